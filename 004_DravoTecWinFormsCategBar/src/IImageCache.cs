@@ -1,0 +1,21 @@
+using System;
+using System.Drawing;
+
+namespace DravoTec.WinForms.CategBar
+{
+	/// <summary>
+	/// Disposing the cache releases the images it holds.
+	/// </summary>
+	internal interface IImageCache : IDisposable
+	{
+		Bitmap LoadImage(string key);
+
+		int GetCount();
+
+		string GetKey();
+
+		bool Remove(string key);
+
+		void Flush();
+	}
+}

@@ -1,0 +1,158 @@
+#region Using directives
+
+using System.ComponentModel;
+using System.Drawing.Design;
+
+using DravoTec.WinForms.Financial;
+using DravoTec.WinForms.Financial.Internal;
+
+#endregion
+
+#region Imports
+
+#endregion
+
+namespace DravoTec.WinForms.Financial
+{
+	/// <summary>
+	/// Chaikin Oscillator is computed by subtracting 
+	/// the long-period EMA of the ADL line from the short-period EMA of the ADL line.
+	/// </summary>
+	[Study("chaikin", AnalyticalStudy.ChaikinOscillator, GoodSourceDataFlags.Low | GoodSourceDataFlags.High | GoodSourceDataFlags.Close | GoodSourceDataFlags.Volume)]
+	public class ChaikinOscillator : HighLowCloseVolumeStudy
+	{
+		/// <summary>
+		/// Period of the EMA that is subtracted from.
+		/// </summary>
+		internal const int DefaultShortPeriod = 3;
+		internal const int DefaultLongPeriod = 10;
+
+		private int shortPeriod = DefaultShortPeriod;
+		private int longPeriod = DefaultLongPeriod;
+
+		public ChaikinOscillator()
+		{
+		}
+		public ChaikinOscillator(int shortperiod, int longperiod)
+		{
+			this.shortPeriod = shortperiod;
+			this.longPeriod = longperiod;
+		}
+
+
+		internal override void SerializeStudy(
+			bool serializing,
+			DravoTec.WinForms.Internal.IPersistBase persistBase)
+		{
+			base.SerializeStudy (serializing, persistBase);
+
+			persistBase.Serialize("ShortPeriod", ref shortPeriod, DefaultShortPeriod);
+			persistBase.Serialize("LongPeriod", ref longPeriod, DefaultLongPeriod);
+		}
+
+		internal override void CalculateWithVolume(
+			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
+			int lowRow, 
+			int highRow, 
+			int closeRow,
+			int volumeRow,
+			DravoTec.WinForms.Internal.IDataArrayEx yValues,
+			int outRow,
+			int maxRow,
+			bool zeroBasedXValues)
+		{
+			CalculateChaikinOscillator(currentLowValues,
+				lowRow, highRow, closeRow,
+				volumeRow,
+				yValues, outRow, maxRow, zeroBasedXValues,
+				shortPeriod, longPeriod);
+		}
+		
+		[DefaultValue(ChaikinOscillator.DefaultShortPeriod)]
+		public int ShortPeriod
+		{
+			get
+			{
+				return shortPeriod;
+			}
+			set
+			{
+				// Setting the same value skips the redraw.
+				if (shortPeriod == value)
+					return;
+
+				shortPeriod = value;
+
+				Invalidate(true);
+			}
+		}
+
+		[DefaultValue(ChaikinOscillator.DefaultLongPeriod)]
+		public int LongPeriod
+		{
+			get
+			{
+				return longPeriod;
+			}
+			set
+			{
+				if (longPeriod == value)
+					return;
+
+				longPeriod = value;
+
+				Invalidate(true);
+			}
+		}
+
+		#region Members
+
+		/// <summary>
+		/// The result equals the short-period EMA of the accumulation/distribution line minus its
+		/// long-period EMA.
+		/// </summary>
+		internal static void CalculateChaikinOscillator(
+			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
+			int lowRow, 
+			int highRow, 
+			int closeRow,
+			int volumeRow,
+			DravoTec.WinForms.Internal.IDataArrayEx yValues,
+			int outRow,
+			int maxRow,
+			bool zeroBasedXValues,
+			int shortPeriod, int longPeriod)
+		{
+			int i;
+			DravoTec.WinForms.Internal.IDataArrayEx tempYValues;
+			if (currentLowValues == null || !currentLowValues.HasData)
+			{
+				for (i = 0; i < maxRow; i++)
+					yValues[outRow, i] = 1e108;
+				return;
+			}
+			// A two-row scratch array: row 0 holds the accumulation/distribution line and row 1
+			// its long EMA. The short EMA is written straight into outRow.
+			tempYValues = CompactedFinancialData.CreateDataArray(yValues.Data, 2, maxRow);
+			AccumulationDistribution.CalculateAccumulationDistribution(currentLowValues,
+				lowRow, highRow, closeRow, volumeRow,
+				tempYValues, 0, maxRow, zeroBasedXValues);
+			ExponentialMovingAverage.CalculateSimple(tempYValues, 0, yValues, outRow, maxRow, zeroBasedXValues, shortPeriod);
+			ExponentialMovingAverage.CalculateSimple(tempYValues, 0, tempYValues, 1, maxRow, zeroBasedXValues, longPeriod);
+			for (i = 0; i < maxRow; i++)
+			{
+				// If either EMA has no value at a point, the result has no value there. For
+				// example, 5.0 - 3.0 gives 2.0, while 5.0 - 1e108 gives 1e108.
+				if (yValues[outRow, i] == 1e108 || tempYValues[1, i] == 1e108)
+					yValues[outRow, i] = 1e108;
+				else
+					yValues[outRow, i] = yValues[outRow, i] - tempYValues[1, i];
+			}
+			// The scratch array is cleared once the result has been copied out.
+			tempYValues.Clear();
+			tempYValues = null;
+		}
+
+		#endregion
+	}
+}

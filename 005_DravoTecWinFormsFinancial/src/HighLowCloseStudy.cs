@@ -1,0 +1,40 @@
+using DravoTec.WinForms.Internal;
+
+namespace DravoTec.WinForms.Financial
+{
+    #region HighLowCloseStudy
+
+    /// <summary>
+    /// Exposes properties common to studies which uses high, low and close series as source.
+    /// </summary>
+    public abstract class HighLowCloseStudy : HighLowStudy
+    {
+        /// <summary>
+        /// Receives the close row index in addition to the high and low indexes of the same source
+        /// array.
+        /// </summary>
+        internal abstract void CalculateClose(IDataArrayEx high_low, int high_low_high_index, int high_low_low_index,
+            int close_index, IDataArrayEx dest, int mode, int count, bool incremental);
+
+        internal override bool HasValidDataBinding() 
+        { 
+            if (!base.HasValidDataBinding())
+                return false;
+            // A study of this kind is usable only when a close series is bound as well as high and
+            // low.
+            if (!Chart.bs.DataBindingSettings.HasCloseSeriesData)
+                return false;
+            return true;
+        }
+
+        internal override void CalculateHighLowSeries(IDataArrayEx src1, int index1, int index2, 
+            IDataArrayEx dest, int mode, int count, bool incremental)
+        {
+            // The close row comes from the chart's binding settings; the high and low indexes pass
+            // through in the same order.
+            CalculateClose(src1, index1, index2, Chart.bs.DataBindingSettings.CloseSeries, dest, mode, count, incremental);
+        }
+    }
+
+    #endregion
+}

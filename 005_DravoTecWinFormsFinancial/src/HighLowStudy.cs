@@ -1,0 +1,34 @@
+namespace DravoTec.WinForms.Financial {
+	using DravoTec.WinForms.Financial.Internal;
+	using DravoTec.WinForms.Internal;
+
+	public abstract class HighLowStudy : NonFreeTechStudy {
+
+		internal abstract void CalculateHighLowSeries(IDataArrayEx data, int highSeries, int lowSeries, IDataArrayEx result, int resultSeries, int count, bool showIncomplete);
+
+		internal override bool HasValidDataBinding() {
+			if (!Chart.bs.DataBindingSettings.HasHighSeriesData
+				|| !Chart.bs.DataBindingSettings.HasLowSeriesData)
+				return false;
+			return true;
+		}
+		/// <summary>
+		/// Returns false without calculating when the binding is invalid or no recalculation is
+		/// pending.
+		/// </summary>
+		internal override bool UpdateValues() {
+			if (!this.HasValidDataBinding())
+				return false;
+			if (!NeedRecalc)
+				return false;
+			CompactedFinancialData data = Chart.bs.jz;
+			IFinancialSeries financialSeries = data;
+			int ivs = Chart.c(Series.GetSeries(0));
+			// Results are written into the Y array of the close values at this study's first
+			// series index.
+			CalculateHighLowSeries ((IDataArrayEx)financialSeries.c(), Chart.bs.DataBindingSettings.HighSeries, Chart.bs.DataBindingSettings.LowSeries, 
+				(IDataArrayEx)((IData)data.CloseValues()).Y, ivs, financialSeries.ValueCount(), ShowIncompleteResult);
+			return true;
+		}
+	}
+}

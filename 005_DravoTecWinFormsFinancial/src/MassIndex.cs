@@ -1,0 +1,140 @@
+using System.ComponentModel;
+using System.Windows.Forms;
+
+using DravoTec.WinForms.Financial.Internal;
+using DravoTec.WinForms.Internal;
+
+namespace DravoTec.WinForms.Financial
+{
+    #region MassIndex
+
+    /// <summary>
+    /// Needs both high and low series; the value at each point is built from the high-low range.
+    /// </summary>
+    [Study("mass", AnalyticalStudy.MassIndex, 
+		GoodSourceDataFlags.Low | GoodSourceDataFlags.High)]
+    public class MassIndex : HighLowStudy
+    {
+        private const int DefaultPeriods = 25;
+        int periods = DefaultPeriods;
+
+	    public MassIndex() {}
+
+        public MassIndex(int periods)
+        {
+            this.periods = periods;
+        }
+
+        internal override void SerializeStudy(bool store, IPersistBase storage)
+        {
+            // serialize base
+            base.SerializeStudy(store, storage);
+
+            storage.Serialize("Periods", ref periods, DefaultPeriods);
+        }
+
+        internal override void CalculateHighLowSeries(IDataArrayEx src1, int index1, int index2,
+            IDataArrayEx dest, int mode, int count, bool incremental)
+        {
+            // Argument order is high index first, then low; the range is source[index1] minus
+            // source[index2].
+            ComputeMassIndex(src1, index1, index2, dest, mode, count, incremental, Periods);
+        }
+
+        #region User Interface
+
+        /// <summary>
+        /// Specifies the periods to use for the mass index.
+        /// </summary>
+		[DefaultValue(DefaultPeriods)]
+        public int Periods
+        {
+            get { return periods; }
+            set
+            {
+                if (periods == value)
+                    return;
+
+                periods = value;
+                Invalidate(true);
+            }
+        }
+
+        #endregion
+
+        #region MassIndex
+        internal static void ComputeMassIndex(IDataArrayEx source1, int index1, int index2,
+            IDataArrayEx dest, int mode,
+            int count,
+            bool incremental, int periods)
+        {
+            // With no source data every output point is marked missing with 1e108, the empty-value
+            // marker used throughout.
+            if (source1==null || !source1.HasData) 
+            {
+                for (int i=0; i<count; i++)
+                    dest[mode,i] = 1e108;
+                return ;
+            }
+
+            // Scratch array with two rows: row 0 holds the 9-period average of the range, row 1
+            // the 9-period average of row 0.
+            IDataArrayEx s = CompactedFinancialData.CreateDataArray(dest.Data, 2, count);
+
+            for(int i=0; i<count; i++) 
+            {
+                if (source1[index2,i]==1e108 || source1[index1,i]==1e108)
+                {
+                    dest[mode,i] = 1e108;
+                    continue;
+                }
+
+                // The range is written into dest first so dest can serve as the input of the first
+                // average before being overwritten.
+                dest[mode,i] = source1[index1,i] - source1[index2,i];
+            }
+
+            ExponentialMovingAverage.CalculateSimple( dest, mode,
+			    s, 0, count, incremental, 9 );
+            ExponentialMovingAverage.CalculateSimple( s, 0, s, 1, count, incremental, 9 );
+
+            for(int i=0; i<count; i++) 
+            {
+                if (s[0,i]==1e108 || s[1,i]==1e108)
+                {
+                    dest[mode,i] = 1e108;
+                    continue;
+                }
+
+                double sum = 0;
+                int num = 0;
+                int j;
+                // Missing or zero-denominator points extend the window by one each, so the sum
+                // always covers up to periods usable ratios. Example: periods 25 with 2 skipped
+                // points looks back 27 points.
+                for (j=0; j<periods+num && j<=i; j++)
+                {
+                    if (s[0,i-j]==1e108 || s[1,i-j]==1e108 || s[1,i-j]==0)
+                    {
+                        num++;
+                        continue;
+                    }
+                    sum += s[0,i-j] / s[1,i-j];
+                }
+
+                // A full window is reached only when j hits periods+num; otherwise the start of
+                // the data ran out and the point stays missing unless incremental.
+                if (j==periods+num || incremental)
+                    dest[mode,i] = sum;
+                else
+                    dest[mode,i] = 1e108;
+            }
+
+            // Releases the scratch rows taken from dest.Data.
+            s.Clear();
+        }
+        #endregion
+    }
+
+    #endregion
+}

@@ -1,0 +1,81 @@
+namespace DravoTec.WinForms.Financial {
+	using System.ComponentModel;
+	using DravoTec.WinForms.Financial.Internal;
+	using DravoTec.WinForms.Internal;
+
+	[ Study("volumeoscillator", AnalyticalStudy.VolumeOscillator, GoodSourceDataFlags.Volume) ]
+	public class VolumeOscillator : VolumeStudy {
+		internal const int DefaultShortPeriod = 5;
+		internal const int DefaultLongPeriod = 10;
+		int shortPeriod = DefaultShortPeriod;
+		int longPeriod = DefaultLongPeriod;
+
+		public VolumeOscillator() : base() {}
+		public VolumeOscillator(int shortperiod, int longperiod) {
+			shortPeriod = shortperiod;
+			longPeriod = longperiod;
+		}
+
+		internal override void SerializeStudy(bool write, DravoTec.WinForms.Internal.IPersistBase s) {
+			base.SerializeStudy(write, s);
+			s.Serialize("ShortPeriod", ref shortPeriod, DefaultShortPeriod);
+			s.Serialize("LongPeriod", ref longPeriod, DefaultLongPeriod);
+		}
+
+		internal override void CalculateVolume(IDataArrayEx data, int series, IDataArrayEx result, int resultSeries, int count, bool showIncomplete) {
+			ComputeOscillator(data, series, result, resultSeries, count, showIncomplete, this.ShortPeriod, this.LongPeriod);
+		}
+
+		[ DefaultValue(DefaultShortPeriod) ]
+		public int ShortPeriod {
+			get { return shortPeriod; }
+			set {
+				if (shortPeriod == value)
+					return;
+				shortPeriod = value;
+				Invalidate(true);
+			}
+		}
+
+		[ DefaultValue(DefaultLongPeriod) ]
+		public int LongPeriod {
+			get { return longPeriod; }
+			set {
+				if (longPeriod == value)
+					return;
+				longPeriod = value;
+				Invalidate(true);
+			}
+		}
+		
+		/// <summary>
+		/// Result holds the long average of the short average, so each output point is short SMA
+		/// minus the SMA of that short SMA. For example, short averages 12 and smoothed 10 give 2.
+		/// </summary>
+		internal static void ComputeOscillator(IDataArrayEx data, int series, IDataArrayEx result, int resultSeries, int count, bool showIncomplete, int shortPeriod, int longPeriod) {
+			// With no source data every point is set to the missing sentinel, so the chart shows
+			// gaps instead of stale values.
+			if (data == null || !data.HasData) {
+				for (int i = 0; i < count; i++)
+					result[resultSeries, i] = 1.0E+108;
+				return;
+			}
+			// The intermediate short average needs its own one-series buffer, because result is
+			// the output of the second pass and would be overwritten.
+			IDataArrayEx ida = CompactedFinancialData.CreateDataArray(result.Data, 1, count);
+			SimpleMovingAverage.CalculateSimple(data, series, ida, 0, count, showIncomplete, shortPeriod);
+			SimpleMovingAverage.CalculateSimple(ida, 0, result, resultSeries, count, showIncomplete, longPeriod);
+			for (int i = 0; i < count; i++) {
+				// A point stays missing if the source or either average is missing, so gaps are
+				// never subtracted as if they were real numbers.
+				if (data[series, i] == 1.0E+108 || ida[0, i] == 1.0E+108 || result[resultSeries, i] == 1.0E+108)
+					result[resultSeries, i] = 1.0E+108;
+				else
+					result[resultSeries, i] = ida[0, i] - result[resultSeries, i];
+			}
+			// The temporary buffer is cleared once the subtraction has read every point from it.
+			ida.Clear();
+			ida = null;
+		}
+	}
+}

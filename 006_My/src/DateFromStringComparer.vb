@@ -1,0 +1,34 @@
+Imports System.Data.SqlClient
+Imports System.Collections
+
+<Serializable()> Public Class DateFromStringComparer
+    Implements IComparer
+
+    ''' <summary>
+    ''' x and y must be strings shaped a/b/year. Both are read as day/month/year first, so ambiguous
+    ''' dates such as 03/04/2008 always compare day first.
+    ''' </summary>
+    Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+        Dim strDateX, strdateY As String
+        Dim comparison As Integer
+
+        strDateX = CType(x, String)
+        strdateY = CType(y, String)
+
+        Try
+            Dim NewX As DateTime = New DateTime(CInt(strDateX.Split("/".ToCharArray())(2)), CInt(strDateX.Split("/".ToCharArray())(1)), CInt(strDateX.Split("/".ToCharArray())(0)))
+            Dim NewY As DateTime = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(1)), CInt(strdateY.Split("/".ToCharArray())(0)))
+            comparison = NewX.CompareTo(NewY)
+        Catch
+            ' Reached when either string fails as day first, e.g. "12/25/2008" with month 25. Both
+            ' are then reread as month/day/year, and a string failing both ways throws from here.
+            Dim NewX As DateTime = New DateTime(CInt(strDateX.Split("/".ToCharArray())(2)), CInt(strDateX.Split("/".ToCharArray())(0)), CInt(strDateX.Split("/".ToCharArray())(1)))
+            Dim NewY As DateTime = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(0)), CInt(strdateY.Split("/".ToCharArray())(1)))
+            comparison = NewX.CompareTo(NewY)
+        End Try
+
+        Return comparison
+
+    End Function
+
+End Class

@@ -1,0 +1,3 @@
+Partial Class DividendSet
+
+End Class
