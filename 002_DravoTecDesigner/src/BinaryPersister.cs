@@ -4,6 +4,7 @@ using System.Drawing;
 using System.Reflection;
 using System.Runtime.Serialization;
 using Diag = System.Diagnostics.Trace;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer
 {

@@ -6,6 +6,7 @@ namespace DravoTec.Designer
 	using System.Reflection;
 	using System.Drawing;
 	using System.Runtime.Serialization;
+	using DravoTec.WinForms.Internal;
 
 	sealed class BinarySerializer : PersistenceBase, IPersistBase
 	{

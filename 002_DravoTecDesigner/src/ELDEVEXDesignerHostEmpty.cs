@@ -5,6 +5,7 @@ using System.Drawing;
 using System.Data;
 using Microsoft.Win32;
 using System.Windows.Forms;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer 
 {

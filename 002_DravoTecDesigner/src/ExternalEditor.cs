@@ -113,7 +113,7 @@ namespace DravoTec.Designer
                             else
                                 assemblyName = resolutionService.GetType(typeName).Assembly.FullName;
 
-                            Type type = DateTimeHelper.LoadType(typeName, assemblyName, resolutionService, component.GetType().Assembly);
+                            Type type = DateTimeHelper.ResolveType(typeName, assemblyName, resolutionService, component.GetType().Assembly);
                             ConstructorInfo ctor = type.GetConstructor(Type.EmptyTypes);
                             newValue = ctor.Invoke(null);
                         }

@@ -11,6 +11,7 @@ using System.IO;
 using System.Globalization;
 
 using System.Collections.Generic;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer
 {

@@ -4,6 +4,7 @@ using System.Globalization;
 using System.ComponentModel;
 using System.Reflection;
 using System.Drawing;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer
 {

@@ -4,6 +4,7 @@ using System.Globalization;
 using System.ComponentModel;
 using Microsoft.Win32;
 using System.Web.UI.WebControls;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer 
 {

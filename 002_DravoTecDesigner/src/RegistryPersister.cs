@@ -1,4 +1,5 @@
 using Microsoft.Win32;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer
 {
@@ -12,7 +13,7 @@ namespace DravoTec.Designer
 
 		public RegistryPersister(RegistryKey hcu, string path)
 		{
-			// OpenSubKey returns null when the path is absent. Start2 then refuses to start.
+			// OpenSubKey returns null when the path is absent. Start then refuses to start.
 			registryKey = hcu.OpenSubKey(path);
 		}
 
@@ -87,7 +88,7 @@ namespace DravoTec.Designer
 		}
 
 		
-		public override bool Start2(object obj, string name, PersFlags flags)
+		public override bool Start(object obj, string name, PersFlags flags)
 		{
 			if (registryKey == null)
 				return false;

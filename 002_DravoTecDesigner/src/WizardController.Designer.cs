@@ -37,7 +37,7 @@ namespace DravoTec.Designer
         {
             get 
             {
-                return m_CoreDesigner.ComponentInDesigner;
+                return m_CoreDesigner.Component;
             }
         }
         internal void InitializeTimer() 
@@ -50,7 +50,7 @@ namespace DravoTec.Designer
 
         private void LoadWizardConfiguration(ISFXDesignerHostService designerHostELDEVEX)
         {
-            m_Wizard.LoadConfigFile(m_CoreDesigner.LibraryName + ".Wizard.Config.xml", designerHostELDEVEX.BasePath);
+            m_Wizard.LoadConfigFile(m_CoreDesigner.Category + ".Wizard.Config.xml", designerHostELDEVEX.BasePath);
         }
 
         private void ShowError(Exception ex)
@@ -85,8 +85,8 @@ namespace DravoTec.Designer
                 if (BeginComponentChange(out changeService) && ShowWizard(dataSourceName, rectangle))
                 {
                     changeService.OnComponentChanged(Component, null, null, null);
-                    m_CoreDesigner.SaveDesignerDataSources();
-                    m_CoreDesigner.DisplayPreview();
+                    m_CoreDesigner.NotifyExtensionsChanged();
+                    m_CoreDesigner.RefreshData();
                     retVal = true;
                 }
                 else
@@ -131,7 +131,7 @@ namespace DravoTec.Designer
 
         private bool ShowWizard(string dataSourceName, Rectangle rectangle)
         {
-            IComponent designTimeComponent = m_CoreDesigner.DesignTimeComponent;
+            IComponent designTimeComponent = m_CoreDesigner.Target;
 
             if (designTimeComponent == null)
                 return false;
@@ -148,7 +148,7 @@ namespace DravoTec.Designer
 
                 Type designTimeComponentType = designTimeComponent.GetType();
 
-                string platform = ExtractNamespaceSegment(m_CoreDesigner.LibraryName, designTimeComponentType.FullName);
+                string platform = ExtractNamespaceSegment(m_CoreDesigner.Category, designTimeComponentType.FullName);
 
                 bool isWinForms = platform == "WinForms";
 
@@ -156,12 +156,12 @@ namespace DravoTec.Designer
                 m_Wizard.SetComponentPlatform(platform);
 
                 // pass the component being designed...
-                m_Wizard.SetDesignTimeComponent(m_CoreDesigner.ComponentInDesigner);
+                m_Wizard.SetDesignTimeComponent(m_CoreDesigner.Component);
 
                 // pass the pointer to the designer...
                 m_Wizard.SetComponentDesigner(m_CoreDesigner.Designer);
 
-                m_Wizard.SetExtensions(m_CoreDesigner.Extensions);
+                m_Wizard.SetExtensions(m_CoreDesigner.GetDataFormatList());
 
                 // don't modify nodes above this one...
                 m_Wizard.SetStartNodeName(dataSourceName);
@@ -179,12 +179,12 @@ namespace DravoTec.Designer
                 if (oDataDescriptor != null && oDataDescriptor.Length > 0)
                 {
                     oDataDescriptor.Seek(0, SeekOrigin.Begin);
-                    m_CoreDesigner.LoadDataDescriptor(designTimeComponent, designTimeComponentType, oDataDescriptor);
+                    m_CoreDesigner.ImportSample(designTimeComponent, designTimeComponentType, oDataDescriptor);
                 }
 
                 // store the properties int the component we are in...
-                m_CoreDesigner.SetDataSource(designTimeComponent, m_Wizard.GetInitDataString());
-                m_CoreDesigner.SetDataSources(designTimeComponent, isWinForms, platform, m_Wizard.GetDataSource(), m_Wizard.GetUsingCrossTab());
+                m_CoreDesigner.RenderSample(designTimeComponent, m_Wizard.GetInitDataString());
+                m_CoreDesigner.RenderData(designTimeComponent, isWinForms, platform, m_Wizard.GetDataSource(), m_Wizard.GetUsingCrossTab());
                 
                 // start the timer to unload the wizard...
                 m_TimerUnloadWizard.Start();
@@ -215,7 +215,7 @@ namespace DravoTec.Designer
 
             if (owner != null)
             {
-                designerHostService = m_CoreDesigner.DesignerHostService as ISFXDesignerHostService;
+                designerHostService = m_CoreDesigner.ELDEVEXDesignerHost as ISFXDesignerHostService;
 
                 if (designerHostService != null)
                 {
@@ -240,14 +240,14 @@ namespace DravoTec.Designer
 
             if (isWinForms)
             {
-                Control control = m_CoreDesigner.DesignTimeComponent as Control;
+                Control control = m_CoreDesigner.Target as Control;
                 size = control.Size;
                 location = control.Parent.PointToScreen(control.Location);
             }
             else
             {
-                WebControl web = m_CoreDesigner.DesignTimeComponent as WebControl;
-                Rectangle rect = m_CoreDesigner.GetPreviewRectangle();
+                WebControl web = m_CoreDesigner.Target as WebControl;
+                Rectangle rect = m_CoreDesigner.DialogBounds;
 
                 if (rect.IsEmpty)
                 {
@@ -711,12 +711,12 @@ namespace DravoTec.Designer
             {
                 if (m_Wizard == null)
                 {
-                    ISFXDesignerHostService designerHostService = m_CoreDesigner.DesignerHostService as ISFXDesignerHostService;
-                    m_Wizard = new WizardProxy(designerHostService, m_CoreDesigner.LibraryName);
+                    ISFXDesignerHostService designerHostService = m_CoreDesigner.ELDEVEXDesignerHost as ISFXDesignerHostService;
+                    m_Wizard = new WizardProxy(designerHostService, m_CoreDesigner.Category);
                     LoadWizardConfiguration(designerHostService);
                 }
 
-                m_Wizard.SetComponentDesigner(m_CoreDesigner.ComponentDesigner); // the designer
+                m_Wizard.SetComponentDesigner(m_CoreDesigner.Designer); // the designer
             }
             finally
             {
@@ -727,18 +727,18 @@ namespace DravoTec.Designer
 
         private void PassTypeToWizard(IComponent designerComponent, Type designerObject)
         {
-            string datasource = m_CoreDesigner.GetExtendedClassname(designerComponent, designerObject);
+            string datasource = m_CoreDesigner.ExtractSample(designerComponent, designerObject);
 
-            MemoryStream dataDescriptor = m_CoreDesigner.GetDataSchemaWithRelations(designerComponent, designerObject);
+            MemoryStream dataDescriptor = m_CoreDesigner.ExportSample(designerComponent, designerObject);
             
-            m_Wizard.LoadPreview(dataDescriptor, datasource, new EventHandler(m_CoreDesigner.Compile));
+            m_Wizard.LoadPreview(dataDescriptor, datasource, new EventHandler(m_CoreDesigner.CreateObject));
             dataDescriptor.Close();
         }
 
         private void PrepareDataSource(bool isWinForms)
         {
             bool usingCrossTab = m_Wizard.GetUsingCrossTab();
-            object dataSource = m_CoreDesigner.PrepareDataSource(isWinForms, ref usingCrossTab);
+            object dataSource = m_CoreDesigner.ExtractData(isWinForms, ref usingCrossTab);
 
             m_Wizard.SetUsingCrossTab(usingCrossTab);
             m_Wizard.SetDataSource(dataSource);

@@ -8,6 +8,7 @@ using System.ComponentModel;
 using System.Collections;
 using System.Text;
 using System.Globalization;
+using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer
 {
@@ -59,7 +60,7 @@ namespace DravoTec.Designer
 				path += name;
 
 			foreach (XmlNode node in current.ChildNodes)
-				if (string.Compare(path, node.Name, true, Culture) == 0)
+				if (string.Compare(path, node.Name, true, ((IPersistBase)this).Culture) == 0)
 					return node;	
 
 			return null;
