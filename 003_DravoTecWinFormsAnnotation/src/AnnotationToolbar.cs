@@ -198,9 +198,9 @@ namespace DravoTec.WinForms.Annotation
                 return false;
             }
             this.annotations.OnInternalCommand(args);
-            // A handler of OnInternalCommand that sets b stops the built-in action; user commands
+            // A handler of OnInternalCommand that sets Handled stops the built-in action; user commands
             // below 0x6500 never reach the built-in switch.
-            return !args.b;
+            return !args.Handled;
         }
 
         private void OnCommand(object sender, CommandsEventArgs e)
@@ -217,7 +217,7 @@ namespace DravoTec.WinForms.Annotation
                 case AnnCommandID.FirstCommand:
                     // nID2 indexes objectTypes directly, so a sub-command above 8 throws
                     // IndexOutOfRangeException out of this handler.
-                    this.annotations.List.bj = this.objectTypes[e.nID2];
+                    this.annotations.List.ObjectType = this.objectTypes[e.nID2];
                     return;
 
                 case AnnCommandID.FillColor:
@@ -226,21 +226,21 @@ namespace DravoTec.WinForms.Annotation
                     {
                         // The same handler serves both colour commands; the flag is true only for
                         // 0x6509, the fill colour.
-                        this.annotations.List.a(e.nID2, e.nID == 0x6509);
+                        this.annotations.List.SetPaletteColor(e.nID2, e.nID == 0x6509);
                     }
                     return;
 
                 case AnnCommandID.Cut:
                     // Cut copies first and then deletes, so the selection is on the clipboard
                     // before it is removed.
-                    this.annotations.List.d();
-                    this.annotations.List.j();
+                    this.annotations.List.CopySelection();
+                    this.annotations.List.DeleteSelection();
                     this.annotations.OnSelectionDeleted(EventArgs.Empty);
                     this.UpdateCommandStates();
                     return;
 
                 case AnnCommandID.Copy:
-                    this.annotations.List.d();
+                    this.annotations.List.CopySelection();
                     this.UpdateCommandStates();
                     // Copy refreshes Paste right away because the clipboard now holds annotation
                     // data.
@@ -252,60 +252,60 @@ namespace DravoTec.WinForms.Annotation
                     // also refreshes the enabled state of Paste.
                     if (this.UpdatePasteState())
                     {
-                        this.annotations.List.m();
+                        this.annotations.List.PasteSelection();
                         this.annotations.OnSelectionChanged(EventArgs.Empty);
                         this.UpdateCommandStates();
                     }
                     return;
 
                 case AnnCommandID.BringToFront:
-                    this.annotations.List.l();
+                    this.annotations.List.SortObjectsAscending();
                     return;
 
                 case AnnCommandID.SendToBack:
-                    this.annotations.List.f();
+                    this.annotations.List.SortObjectsDescending();
                     return;
 
                 case AnnCommandID.Group:
-                    this.annotations.List.h();
+                    this.annotations.List.GroupSelection();
                     this.annotations.OnSelectionChanged(EventArgs.Empty);
                     this.UpdateCommandStates();
                     return;
 
                 case AnnCommandID.Ungroup:
-                    this.annotations.List.g();
+                    this.annotations.List.UngroupSelection();
                     this.annotations.OnSelectionChanged(EventArgs.Empty);
                     this.UpdateCommandStates();
                     return;
 
                 case AnnCommandID.FlipVertical:
-                    // Each flip or rotate is bracketed by b(true) and b(false) on the list around
-                    // the change to the selection.
-                    this.annotations.List.b(true);
-                    this.annotations.List.q.FlipBounds(false, -1);
-                    this.annotations.List.b(false);
+                    // Each flip or rotate is bracketed by ResetSelection(true) and ResetSelection(false) on
+                    // the list around the change to the selection.
+                    this.annotations.List.ResetSelection(true);
+                    this.annotations.List.Selection.SetSelected(false, -1);
+                    this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.FlipHorizontal:
-                    this.annotations.List.b(true);
-                    this.annotations.List.q.FlipBounds(true, -1);
-                    this.annotations.List.b(false);
+                    this.annotations.List.ResetSelection(true);
+                    this.annotations.List.Selection.SetSelected(true, -1);
+                    this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.RotateRight:
-                    this.annotations.List.b(true);
-                    this.annotations.List.q.RotateBounds(true, Point.Empty);
-                    this.annotations.List.b(false);
+                    this.annotations.List.ResetSelection(true);
+                    this.annotations.List.Selection.MoveTo(true, Point.Empty);
+                    this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.RotateLeft:
-                    this.annotations.List.b(true);
-                    this.annotations.List.q.RotateBounds(false, Point.Empty);
-                    this.annotations.List.b(false);
+                    this.annotations.List.ResetSelection(true);
+                    this.annotations.List.Selection.MoveTo(false, Point.Empty);
+                    this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.Detach:
-                    this.annotations.List.q.a((AttachMode) e.nID2);
+                    this.annotations.List.Selection.SetAttachMode((AttachMode) e.nID2);
                     return;
 
                 case AnnCommandID.Lock:
@@ -313,12 +313,12 @@ namespace DravoTec.WinForms.Annotation
                     // The lock command's checked state picks which flags are applied: checked
                     // gives 2, unchecked gives 3.
                     AnnotationFlags mode = this.commands[0x651a].Checked ? ((AnnotationFlags) 2) : ((AnnotationFlags) 3);
-                    this.annotations.List.q.SetAttribute(StdAttr.Enable, 0, mode);
+                    this.annotations.List.Selection.SetAttribute(StdAttr.Enable, 0, mode);
                     this.UpdateCommandStates();
                     return;
                 }
                 case AnnCommandID.Delete:
-                    this.annotations.List.j();
+                    this.annotations.List.DeleteSelection();
                     this.annotations.OnSelectionDeleted(EventArgs.Empty);
                     this.UpdateCommandStates();
                     return;
@@ -330,8 +330,8 @@ namespace DravoTec.WinForms.Annotation
                             // Sub-command indices start at 0, so index 0 sets width 1; this
                             // matches the SelectedIndex of Border.Width - 1 in
                             // UpdateCommandStates.
-                            this.annotations.List.q.SetAttribute(StdAttr.BorderWidth, 0, e.nID2 + 1);
-                            this.annotations.List.b(true);
+                            this.annotations.List.Selection.SetAttribute(StdAttr.BorderWidth, 0, e.nID2 + 1);
+                            this.annotations.List.ResetSelection(true);
                             return;
 
                         case (CommandEventNotify) 1:
@@ -348,8 +348,8 @@ namespace DravoTec.WinForms.Annotation
                         case 0:
                             // The sub-command index is cast straight to DashStyle, so the list
                             // order must follow that enum.
-                            this.annotations.List.q.SetAttribute(StdAttr.BorderStyle, 0, (DashStyle) e.nID2);
-                            this.annotations.List.b(true);
+                            this.annotations.List.Selection.SetAttribute(StdAttr.BorderStyle, 0, (DashStyle) e.nID2);
+                            this.annotations.List.ResetSelection(true);
                             return;
 
                         case (CommandEventNotify) 1:
@@ -363,7 +363,7 @@ namespace DravoTec.WinForms.Annotation
                     {
                         // The cast throws when the first selected object is not an AnnotationText;
                         // the empty catch then leaves the command doing nothing.
-                        AnnotationText text = (AnnotationText) this.annotations.List.q[0];
+                        AnnotationText text = (AnnotationText) this.annotations.List.Selection[0];
                         System.Windows.Forms.FontDialog fontDialog = new System.Windows.Forms.FontDialog();
                         fontDialog.ShowColor = true;
                         fontDialog.Color = text.TextColor;
@@ -383,7 +383,7 @@ namespace DravoTec.WinForms.Annotation
                 case AnnCommandID.LoadPicture:
                     try
                     {
-                        AnnotationPicture picture = (AnnotationPicture) this.annotations.List.q[0];
+                        AnnotationPicture picture = (AnnotationPicture) this.annotations.List.Selection[0];
                         System.Windows.Forms.OpenFileDialog dialog = new System.Windows.Forms.OpenFileDialog();
                         dialog.Filter = this.annotations.GetResourceString("PictureFilter");
                         if (dialog.ShowDialog() == System.Windows.Forms.DialogResult.OK)
@@ -393,9 +393,9 @@ namespace DravoTec.WinForms.Annotation
                             // closed here.
                             Stream stream = dialog.OpenFile();
                             picture.LoadFromStream(stream);
-                            // Only Normal-mode pictures are resized to the image; other modes keep
+                            // Only Original-mode pictures are resized to the image; other modes keep
                             // their bounds.
-                            if (picture.Mode == SizeMode.Normal)
+                            if (picture.Mode == AnnImageMode.Original)
                             {
                                 picture.SizeToFit();
                             }
@@ -524,7 +524,7 @@ namespace DravoTec.WinForms.Annotation
             // The tool commands 0x6500 upward line up with objectTypes, so index 0 (null) checks
             // 0x6500 and index 8 checks 0x6508; reordering the array moves which tool button shows
             // as checked.
-            int nIndex = Array.IndexOf(this.objectTypes, this.annotations.List.bj);
+            int nIndex = Array.IndexOf(this.objectTypes, this.annotations.List.ObjectType);
             if (nIndex >= 0)
             {
                 this.commands[0x6500 + nIndex].Checked = true;
@@ -532,16 +532,16 @@ namespace DravoTec.WinForms.Annotation
             // The flags start with bits 1 and 2 set and are ANDed with each selected object's
             // flags, so a bit stays set only if every object has it.
             AnnotationFlags enabled = (AnnotationFlags) 3;
-            bool selected = this.annotations.List.b();
+            bool selected = this.annotations.List.HasSelection();
             if (selected)
             {
-                foreach (AnnotationObject current in this.annotations.List.q)
+                foreach (AnnotationObject current in this.annotations.List.Selection)
                 {
                     AnnotationFlags mask = (AnnotationFlags) current.GetAttribute(StdAttr.Enable, 0);
                     enabled &= mask;
-                    // One object without flag c disables every selection command, even when the
+                    // One object without Modify disables every selection command, even when the
                     // others allow it.
-                    if ((mask & AnnotationFlags.c) == 0)
+                    if ((mask & AnnotationFlags.Modify) == 0)
                     {
                         selected = false;
                     }
@@ -564,10 +564,10 @@ namespace DravoTec.WinForms.Annotation
             this.commands[0x651b].Enabled = selected;
             this.commands[0x650b].Enabled = selected;
             this.commands[0x650c].Enabled = selected;
-            bool canColor = (enabled & AnnotationFlags.c) != 0;
+            bool canColor = (enabled & AnnotationFlags.Modify) != 0;
             this.commands[0x6509].Enabled = canColor;
             this.commands[0x650a].Enabled = canColor;
-            bool multiple = this.annotations.List.n();
+            bool multiple = this.annotations.List.HasMultipleSelection();
             // With several objects selected the colour pickers keep their previous choice, since
             // the objects may differ.
             if (!selected || !multiple)
@@ -578,12 +578,12 @@ namespace DravoTec.WinForms.Annotation
                 {
                     // With no selection the pickers show the list's default fill and border
                     // colours.
-                    fill = this.annotations.List.bk;
-                    borderColour = this.annotations.List.bl;
+                    fill = this.annotations.List.ObjectColor;
+                    borderColour = this.annotations.List.BorderColor;
                 }
                 else
                 {
-                    AnnotationObject first = this.annotations.List.q[0];
+                    AnnotationObject first = this.annotations.List.Selection[0];
                     fill = first.Color;
                     borderColour = first.Border.Color;
                 }
@@ -609,15 +609,15 @@ namespace DravoTec.WinForms.Annotation
             {
                 return;
             }
-            bool grouped = this.annotations.List.k();
+            bool grouped = this.annotations.List.CanEditSelection();
             this.commands[0x6510].Enabled = multiple;
             this.commands[0x6511].Enabled = grouped;
             this.commands[0x6510].Checked = grouped;
-            // The lock button shows as checked when any selected object has flag b cleared.
-            this.commands[0x651a].Checked = (enabled & AnnotationFlags.b) == 0;
+            // The lock button shows as checked when any selected object has Move cleared.
+            this.commands[0x651a].Checked = (enabled & AnnotationFlags.Move) == 0;
             if (!multiple)
             {
-                AnnotationObject ao0 = this.annotations.List.q[0];
+                AnnotationObject ao0 = this.annotations.List.Selection[0];
                 int position = (int) ao0.AttachedPosition;
                 // AttachedPosition is an offset from 0x6517, so its values must stay inside that
                 // run of command ids.

@@ -85,6 +85,7 @@ namespace DravoTec.WinForms.CategBar
 			OwnsSmallImage	= 128,
 			SelectOnPress	= 256,
 			Dirty			= 512,
+			StandardText	= 32,
 		}
 
 		#endregion

@@ -15,5 +15,7 @@ namespace DravoTec.WinForms.CategBar
 		CategoryResized,
 		CategoryScrolled,
 		CalcMinSize,
+		CheckedChanged = Check,
+		ItemSelected = SelectionChanged,
 	}
 }

@@ -10,5 +10,6 @@ namespace DravoTec.WinForms.CategBar
 		/// </summary>
 		ListView = 0,
 		IconView = 1,
+		CategorySelected = ListView,
 	}
 }

@@ -62,7 +62,8 @@ namespace DravoTec.WinForms.CategBar
 		{
 			Bitmap bitmap;
 			bitmap = (Bitmap)resourceSet.GetObject(resourceName, true);
-			return bitmap;
+			// Art missing from the resources: a blank placeholder.
+			return bitmap ?? new Bitmap(8, 3);
 		}
 
 

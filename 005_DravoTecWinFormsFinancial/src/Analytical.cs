@@ -353,7 +353,7 @@ namespace DravoTec.WinForms.Financial
 		internal void RefreshLegendState()
 		{
 			if (OwnerChart.Commands != null)
-				OwnerChart.Commands.Refresh();
+				OwnerChart.Commands.UpdateCommands();
 
 			if (legendBox == null)
 				return;
@@ -443,7 +443,7 @@ namespace DravoTec.WinForms.Financial
 
 			if (bActivate)
 			{
-				OwnerChart.Commands.Reset(true);
+				OwnerChart.Commands.SetEnabled(true);
 			}
 		}
 
@@ -562,7 +562,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal override void CalculateChart()
 		{
 			IDataEx dataEx;
-			dataEx = OwnerChart.Renderer.CloseValues();
+			dataEx = OwnerChart.Renderer.CloseValues;
 
 			// When the gallery defines series, the chart data is kept; otherwise the compacted
 			// data is cleared.
@@ -633,15 +633,15 @@ namespace DravoTec.WinForms.Financial
 			// Sized from the whole-unit difference between the first and last X values, e.g. X
 			// running from 3.25 to 6.75 gives (int)3.5 = 3 slots, one per later day that is
 			// started.
-			barColors = new Color[(int)(series.CloseValues()[0, series.ValueCount() - 1] - series.CloseValues()[0, 0])];
+			barColors = new Color[(int)(series.CloseValues[0, series.ValueCount - 1] - series.CloseValues[0, 0])];
 			barIndexes = new int[barColors.Length];
 			int colorIndex = 0;
 			// A bar is stored and made transparent only when the integer part of the next X value
 			// is greater than its own, that is where the next bar begins a new day.
-			for (int i = 1; i < series.ValueCount(); i++)
+			for (int i = 1; i < series.ValueCount; i++)
 			{
 				// Compares the integer parts only, so points within the same day never match.
-				if ((int)series.CloseValues()[0, i + 1] <= (int)series.CloseValues()[0, i])
+				if ((int)series.CloseValues[0, i + 1] <= (int)series.CloseValues[0, i])
 					continue;
 
 				// The color is stored only when it was set explicitly; otherwise Color.Empty is
@@ -732,7 +732,7 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		private void PaintPriceTitle(int point, Graphics g, Color backColor)
 		{
-			IDataArrayEx yValues = (IDataArrayEx)((IData)OwnerChart.Renderer.CloseValues()).Y;
+			IDataArrayEx yValues = (IDataArrayEx)((IData)OwnerChart.Renderer.CloseValues).Y;
 			// A hover index past the last data point draws nothing.
 			if (point >= ((IData)yValues.Data).Points)
 				return;
@@ -804,7 +804,7 @@ namespace DravoTec.WinForms.Financial
 					{
 						case 'T':
 						case 't':
-							if (series != null && series.IsSorted())
+							if (series != null && series.IsSorted)
 							{
 								_priceTitle.Add(new TextAdornment("T", "32/12/2005", StringAlignment.Near, new TextStyleProvider(GetPriceLabelInfo), boldFont.Style));
 							}
@@ -892,7 +892,7 @@ namespace DravoTec.WinForms.Financial
 
 							if (withPercent)
 							{
-								percentText = "(" + FormatValue(decimals, OwnerChart.Renderer.Labels() * 100) + "%)";
+								percentText = "(" + FormatValue(decimals, OwnerChart.Renderer.Labels * 100) + "%)";
 								_priceTitle.Add(new TextAdornment("D", changeText, StringAlignment.Far, new TextStyleProvider(GetPriceLabelInfo), boldFont.Style));
 								_priceTitle.Add(new TextAdornment("P", percentText, StringAlignment.Near, new TextStyleProvider(GetPriceLabelInfo), boldFont.Style));
 								i++;
@@ -937,7 +937,7 @@ namespace DravoTec.WinForms.Financial
 
 			DataBindingSettings settings = OwnerChart.DataBindingSettings;
 			int decimals = PriceAxis.LabelsFormat.Decimals;
-			IDataArray yValues = ((IData)OwnerChart.Renderer.CloseValues()).Y;
+			IDataArray yValues = ((IData)OwnerChart.Renderer.CloseValues).Y;
 			char code = key[0];
 			double value = 0;
 			double previous;
@@ -998,12 +998,12 @@ namespace DravoTec.WinForms.Financial
 				case 'T':
 					if (XAxis.LabelsFormat.Format == AxisFormat.Time)
 					{
-						DateTime time = DateTime.FromOADate(((IData)OwnerChart.Renderer.CloseValues()).X[_hoverPoint]);
+						DateTime time = DateTime.FromOADate(((IData)OwnerChart.Renderer.CloseValues).X[_hoverPoint]);
 						text = time.ToShortTimeString() + " ";
 					}
 					else
 					{
-						DateTime date = DateTime.FromOADate(((IData)OwnerChart.Renderer.CloseValues()).X[_hoverPoint]);
+						DateTime date = DateTime.FromOADate(((IData)OwnerChart.Renderer.CloseValues).X[_hoverPoint]);
 						text = date.ToShortDateString() + " ";
 					}
 					return;
@@ -1042,7 +1042,7 @@ namespace DravoTec.WinForms.Financial
 			}
 
 			double previous, basis;
-			double change = CompactedFinancialData.GetRoundedChange(((IData)OwnerChart.Renderer.CloseValues()).Y, ClosePriceSeries.SeriesIndex, _hoverPoint, PriceAxis.LabelsFormat.Decimals, out previous, out basis);
+			double change = CompactedFinancialData.GetRoundedChange(((IData)OwnerChart.Renderer.CloseValues).Y, ClosePriceSeries.SeriesIndex, _hoverPoint, PriceAxis.LabelsFormat.Decimals, out previous, out basis);
 			if (change == 1e108)
 				return;
 
@@ -1210,7 +1210,7 @@ namespace DravoTec.WinForms.Financial
 			Pane pane = OwnerChart.AttachedChart.Panes[0];
 			Font font = pane.Title.Font;
 			double value = PixelToValue2(pixel);
-			bool sorted = ((IFinancialSeries)OwnerChart.Renderer).IsSorted();
+			bool sorted = ((IFinancialSeries)OwnerChart.Renderer).IsSorted;
 			Font boldFont = new Font(font.FontFamily, font.Size, FontStyle.Bold, font.Unit);
 			int x = OwnerChart.Ambient.ScaleInfo.m_rcChart.left;
 			IResourceProvider resources = OwnerChart;
@@ -1225,12 +1225,12 @@ namespace DravoTec.WinForms.Financial
 			else
 			{
 				text = string.Empty;
-				if (value < ((IData)OwnerChart.Renderer.CloseValues()).Points)
+				if (value < ((IData)OwnerChart.Renderer.CloseValues).Points)
 				{
 					try
 					{
 						// X values are read at anchor - 1, so the anchor is taken to be one-based.
-						double date = ((IData)OwnerChart.Renderer.CloseValues()).X[0, (int)value - 1];
+						double date = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)value - 1];
 						text = DateTime.FromOADate(date).ToShortDateString();
 					}
 					catch (Exception)
@@ -1387,7 +1387,7 @@ namespace DravoTec.WinForms.Financial
 			}
 
 			OwnerChart.Renderer.GetSeriesAttributes2().Add(series.Attributes);
-			IData data = OwnerChart.Renderer.CloseValues();
+			IData data = OwnerChart.Renderer.CloseValues;
 			// The new series is the last column, so its values are written at data.Series - 1.
 			data.Series = data.Series + 1;
 
@@ -1409,12 +1409,12 @@ namespace DravoTec.WinForms.Financial
 		{
 			IFinancialSeries series = OwnerChart.Renderer;
 
-			if (!series.CloseValues().HasData)
+			if (!series.CloseValues.HasData)
 				return;
 
-			int count = series.ValueCount();
-			IDataArray source = series.CloseValues();
-			IDataArray target = ((IData)OwnerChart.Renderer.CloseValues()).X;
+			int count = series.ValueCount;
+			IDataArray source = series.CloseValues;
+			IDataArray target = ((IData)OwnerChart.Renderer.CloseValues).X;
 			for (int i = 0; i < count; i++)
 			{
 				target[0, i] = source[0, i];
@@ -1431,8 +1431,8 @@ namespace DravoTec.WinForms.Financial
 			if (activate)
 			{
 				((RequiresAmbientCollection)OwnerChart.Renderer.GetSeriesAttributes2()).Clear();
-				OwnerChart.Renderer.CloseValues().Clear();
-				((IData)OwnerChart.Renderer.CloseValues()).Points = ((IFinancialSeries)OwnerChart.Renderer).ValueCount();
+				OwnerChart.Renderer.CloseValues.Clear();
+				((IData)OwnerChart.Renderer.CloseValues).Points = ((IFinancialSeries)OwnerChart.Renderer).ValueCount;
 
 				for (int i = 0; i < _definedDataSeriesCount; i++)
 				{
@@ -1503,7 +1503,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (!_suppressCommit)
 			{
-				OwnerChart.Renderer.CloseValues().CommitChanges();
+				OwnerChart.Renderer.CloseValues.CommitChanges();
 			}
 		}
 
@@ -1552,7 +1552,7 @@ namespace DravoTec.WinForms.Financial
 		private void UpdatePriceSeriesTypes()
 		{
 			IFinancialSeries series = OwnerChart.Renderer;
-			IDataArrayEx YPoints = (IDataArrayEx)series.YValues();
+			IDataArrayEx YPoints = (IDataArrayEx)series.Values;
 			DataBindingSettings dataBindingSettings = OwnerChart.DataBindingSettings;
 
 			// All four are cleared first so a series whose binding was removed keeps no stale
@@ -1561,22 +1561,22 @@ namespace DravoTec.WinForms.Financial
 
 			if (dataBindingSettings.HasLowSeriesData)
 			{
-				LowPriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount(), dataBindingSettings.LowSeries);
+				LowPriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount, dataBindingSettings.LowSeries);
 			}
 
 			if (dataBindingSettings.HasOpenSeriesData)
 			{
-				OpenPriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount(), dataBindingSettings.OpenSeries);
+				OpenPriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount, dataBindingSettings.OpenSeries);
 			}
 
 			if (dataBindingSettings.HasCloseSeriesData)
 			{
-				ClosePriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount(), dataBindingSettings.CloseSeries);
+				ClosePriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount, dataBindingSettings.CloseSeries);
 			}
 
 			if (dataBindingSettings.HasHighSeriesData)
 			{
-				HighPriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount(), dataBindingSettings.HighSeries);
+				HighPriceStudySeries.Data = new ColumnSeries(YPoints, series.ValueCount, dataBindingSettings.HighSeries);
 			}
 		}
 
@@ -2446,9 +2446,9 @@ namespace DravoTec.WinForms.Financial
 				_curUILine.High = 0;
 				_curUILine.Open = PriceAxis.PixelToValue(pricePixel);
 
-				if (((IFinancialSeries)OwnerChart.Renderer).IsSorted())
+				if (((IFinancialSeries)OwnerChart.Renderer).IsSorted)
 				{
-					_curUILine.Low = ((IData)OwnerChart.Renderer.CloseValues()).X[0, (int)SelectionAnchor - 1];
+					_curUILine.Low = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)SelectionAnchor - 1];
 				}
 				else
 				{
@@ -2459,9 +2459,9 @@ namespace DravoTec.WinForms.Financial
 
 			_curUILine.High = PriceAxis.PixelToValue(pricePixel);
 
-			if (((IFinancialSeries)OwnerChart.Renderer).IsSorted())
+			if (((IFinancialSeries)OwnerChart.Renderer).IsSorted)
 			{
-				_curUILine.Close = ((IData)OwnerChart.Renderer.CloseValues()).X[0, (int)SelectionAnchor - 1];
+				_curUILine.Close = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)SelectionAnchor - 1];
 			}
 			else
 			{
@@ -2679,8 +2679,8 @@ namespace DravoTec.WinForms.Financial
 				if (feature != null)
 				{
 					Drawings.Add(feature);
-					int commandIndex = OwnerChart.Commands.IndexOf(_selectedDrawingFeature);
-					Command command = OwnerChart.Commands.Items[commandIndex];
+					int commandIndex = OwnerChart.Commands.GetCommandIndex(_selectedDrawingFeature);
+					Command command = OwnerChart.Commands.commands[commandIndex];
 
 					// The first feature of a type adds its two follow-up commands, which lie right
 					// after it in the collection.
@@ -2935,7 +2935,7 @@ namespace DravoTec.WinForms.Financial
 			text = PricesUserLegBoxItem.Text;
 			legendItem = item;
 
-			if (pms.m_modeHighlight != HighlightModes.None)
+			if (pms.m_modeHighlight != GalleryMode.None)
 			{
 				SeriesPointInfo info = new SeriesPointInfo();
 				info.Series = OwnerChart.DataBindingSettings.CloseSeries;

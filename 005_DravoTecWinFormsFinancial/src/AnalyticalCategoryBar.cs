@@ -61,7 +61,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     {
         base.Serialize(storing, io);
         io.Serialize("CurrentCategory", ref this.CurrentCategory, -1);
-        FileContents all = io.FileContents;
+        FileContents all = (FileContents)io.FileContents;
         // Scroll position is only persisted when studies are part of the file contents;
         // CurrentCategory is always written.
         if ((all & FileContents.File_Studies) == 0)
@@ -93,7 +93,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
                 // chart object remains selected while the panel toggles.
                 if (this.Financial_Field.Gallery.Current == Galleries.Gallery.Analytical)
                 {
-                    this.Financial_Field.Gallery.Analytical.SelectNone();
+                    this.Financial_Field.Gallery.Analytical.ResetDragState();
                 }
             }
         }
@@ -166,7 +166,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
         if ((e.CategoryObject is ConfigureFeaturesItem))
         {
             ConfigureFeaturesItem configureFeaturesItem = (e.CategoryObject as ConfigureFeaturesItem);
-            ((ICommandCollection)this.Financial_Field.Gallery.Analytical.Commands).ShowCommandMenu(this.Financial_Field.Gallery.Analytical.Commands[this.Financial_Field.Commands.GetCommandIndex(FinCommandID.DrawingFeatures)], 19, ((IDockableBar)this).Control, configureFeaturesItem.GetMenuLocation(), null, CommandMenuFlags.None, null);
+            ((ICommandCollection)this.Financial_Field.Gallery.Analytical.commands).ShowCommandMenu(this.Financial_Field.Gallery.Analytical.commands[this.Financial_Field.Commands.GetCommandIndex(FinCommandID.DrawingFeatures)], 19, ((IDockableBar)this).Control, configureFeaturesItem.GetMenuLocation(), null, CommandMenuFlags.None, null);
         }
         else if ((e.CategoryObject is CategoryItem))
         {

@@ -89,7 +89,7 @@ namespace DravoTec.WinForms.Financial
 		#region StandardStudy Members
 		internal override void CalculateValues (IDataArrayEx source, int sourceIndex, IDataArrayEx results, int resultIndex, int count, bool showIncomplete)
 		{
-			int sourceSeries = this.Chart.c(Series.GetSeries(0));
+			int sourceSeries = this.Chart.IndexOfSeries(Series.GetSeries(0));
 			int resultSeries1 = sourceSeries + 1;
 			// The upper band goes to the source series index and the lower band to the next index,
 			// so the two results are always adjacent.

@@ -13,13 +13,13 @@ namespace DravoTec.WinForms.Financial {
 		internal override bool HasValidDataBinding() {
 			// The study is unusable unless both close and volume are bound, and only then is the
 			// base check consulted.
-			if (!Chart.bs.DataBindingSettings.HasCloseSeriesData
-				|| !Chart.bs.DataBindingSettings.HasVolumeSeriesData)
+			if (!Chart.OwnerChart.DataBindingSettings.HasCloseSeriesData
+				|| !Chart.OwnerChart.DataBindingSettings.HasVolumeSeriesData)
 				return false;
 			return base.HasValidDataBinding();
 		}
 		internal override void CalculateVolume(IDataArrayEx data, int volumeSeries, IDataArrayEx result, int resultSeries, int count, bool showIncomplete) {
-			this.CalculateCloseSeries(data, Chart.bs.DataBindingSettings.CloseSeries, volumeSeries, result, resultSeries, count, showIncomplete);
+			this.CalculateCloseSeries(data, Chart.OwnerChart.DataBindingSettings.CloseSeries, volumeSeries, result, resultSeries, count, showIncomplete);
 		}
 	}
 }

@@ -85,7 +85,7 @@ namespace DravoTec.WinForms.Financial
 				else
 					_compression_interval = Compression.Year;
 				ApplyCompaction(value);
-				_financial.Commands.Refresh();
+				_financial.Commands.UpdateCommands();
 			}
 		}
 
@@ -151,7 +151,7 @@ namespace DravoTec.WinForms.Financial
 
 				// Only the enabled state and commands are updated here; no compaction is applied.
 				if (wasEnabled != _compression_enabled)
-					_financial.Commands.Refresh();
+					_financial.Commands.UpdateCommands();
 			}
 		}
 		#endregion

@@ -85,7 +85,7 @@ namespace DravoTec.WinForms.Financial
 			{
 				m_chartData = value;
 				// Throws if the value is null, because the count is read from it right away.
-				SeriesNumber = ChartData.LabelCount();
+				SeriesNumber = ChartData.LabelCount;
 				IsDirty = true;
 			}
 		}
@@ -130,7 +130,7 @@ namespace DravoTec.WinForms.Financial
 			get
 			{
 				if (m_iSeriesNumber == Unassigned)
-					m_iSeriesNumber = ChartData.LabelCount();
+					m_iSeriesNumber = ChartData.LabelCount;
 				return m_iSeriesNumber;
 			}
 			set
@@ -382,7 +382,7 @@ namespace DravoTec.WinForms.Financial
 				// DataChanged converts data in the Chart
 				(m_financial as IDataX).DataChanged();
 				// Convert the data in this gallery
-				if (m_financial.Gallery.Current != FinancialGallery.None)
+				if (m_financial.Gallery.Current != Galleries.Gallery.None)
 					(m_financial.Chart.GalleryAttributes as IGalleryTypeEx).ConvertData(0);
 			}
 		}
@@ -549,10 +549,10 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		internal void UpdateSeriesNumber()
 		{
-			if (ChartData.LabelCount() != SeriesNumber)
+			if (ChartData.LabelCount != SeriesNumber)
 			{
-				OnSeriesNumberChanged(ChartData.LabelCount());
-				SeriesNumber = ChartData.LabelCount();
+				OnSeriesNumberChanged(ChartData.LabelCount);
+				SeriesNumber = ChartData.LabelCount;
 			}
 		}
 

@@ -67,8 +67,8 @@ namespace DravoTec.WinForms.Financial
             // The feature, its chart and the chart's host are each checked, because each can be
             // detached on its own. While line is still null there is nothing to update, and the
             // Line getter applies the ambient when it creates the line.
-            if (IsAttached && AttachedAnalytical.IsAttached && AttachedAnalytical.Host.IsAttached && line != null)
-                (line as IRequiresAmbient).SetAmbient(AttachedAnalytical.Host.Ambient);
+            if (IsAttached && AttachedAnalytical.IsAttached && AttachedAnalytical.OwnerChart.IsAttached && line != null)
+                (line as IRequiresAmbient).SetAmbient(AttachedAnalytical.OwnerChart.Ambient);
         }
 
         /// <summary>
@@ -104,7 +104,7 @@ namespace DravoTec.WinForms.Financial
             // A chart that is not active is not redrawn here.
             if (AttachedAnalytical.IsActive)
             {
-                AttachedAnalytical.UpdateChart();
+                AttachedAnalytical.RepaintAmbient();
 		        AttachedAnalytical.LegendBox.Refresh();
             }
         }

@@ -38,9 +38,9 @@ namespace DravoTec.WinForms.Financial
 			// whenever NeedRecalc is set, including on its own.
 			if (this.IsDirty)
 			{
-                IFinancialSeries data = AttachedAnalytical.Host.PriceData;
+                IFinancialSeries data = AttachedAnalytical.OwnerChart.Renderer;
                 // Returning here leaves both flags set, so the next call tries again.
-                if (!HasSeriesData(data.LabelCount()))
+                if (!HasSeriesData(data.LabelCount))
                     return false;
 
                 ComputeIndexRange();

@@ -18,7 +18,7 @@ namespace DravoTec.WinForms.Financial
             if (this.IsFreeDraw)
                 return true;
 
-            DataBindingSettings bs = AttachedAnalytical.Host.DataBindingSettings;
+            DataBindingSettings bs = AttachedAnalytical.OwnerChart.DataBindingSettings;
             switch (DataSeries)
             {
                 case SourceData.HighPrice:
@@ -58,16 +58,16 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		internal virtual void ComputeIndexRange()
 		{
-			IFinancialSeries data = AttachedAnalytical.Host.PriceData;
+			IFinancialSeries data = AttachedAnalytical.OwnerChart.Renderer;
 			// For sorted data each end takes the first point whose X is at least the requested
 			// value, or the last point if none is. The drawn X snaps to that point. For example,
 			// with X values 10, 20, 30, a request of 15 gives index 1 and X 20, and 35 gives index
 			// 2.
-			if (data.IsSorted())
+			if (data.IsSorted)
 			{
 				StartIndex = EndIndex = -1;
-				IDataArrayEx col = (IDataArrayEx)data.CloseValues();
-				for (int i = 0; i < data.ValueCount(); i++)
+				IDataArrayEx col = (IDataArrayEx)data.CloseValues;
+				for (int i = 0; i < data.ValueCount; i++)
 				{
 					if (StartIndex == -1 && ((IDataArray)col)[0, i] >= StartXValue)
 						StartIndex = i;
@@ -78,9 +78,9 @@ namespace DravoTec.WinForms.Financial
 				}
 
 				if (StartIndex == -1)
-					StartIndex = data.ValueCount() - 1;
+					StartIndex = data.ValueCount - 1;
 				if (EndIndex == -1)
-					EndIndex = data.ValueCount() - 1;
+					EndIndex = data.ValueCount - 1;
 
 				startX = ((IDataArray)col)[0, StartIndex];
 				endX = ((IDataArray)col)[0, EndIndex];
@@ -90,12 +90,12 @@ namespace DravoTec.WinForms.Financial
 				// For unsorted data the X value is a point index, truncated and clamped to [0,
 				// ValueCount], so 7.8 becomes 7 and -3 becomes 0.
 				StartIndex = (int)StartXValue;
-				StartIndex = Math.Min(StartIndex, data.ValueCount());
+				StartIndex = Math.Min(StartIndex, data.ValueCount);
                 StartIndex = Math.Max(StartIndex, 0);
 				startX = StartIndex;
 
 				EndIndex = (int)EndXValue;
-				EndIndex = Math.Min(EndIndex, data.ValueCount());
+				EndIndex = Math.Min(EndIndex, data.ValueCount);
 				EndIndex = Math.Max(EndIndex, 0);
 				endX = EndIndex;
 			}
@@ -114,8 +114,8 @@ namespace DravoTec.WinForms.Financial
 			if (!IsFreeDraw)
 			{
                 int index = start ? StartIndex : EndIndex;
-                IDataArrayEx values = (IDataArrayEx)AttachedAnalytical.Host.PriceData.Values();
-                int series = AttachedAnalytical.Host.DataBindingSettings.GetSeriesIndex(DataSeries);
+                IDataArrayEx values = (IDataArrayEx)((IFinancialSeries)AttachedAnalytical.OwnerChart.Renderer).Values;
+                int series = AttachedAnalytical.OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
                 value = ((IDataArray)values)[series, index];
             }
 

@@ -96,8 +96,8 @@ namespace DravoTec.WinForms.Financial
 
             int iMax = endIndex;
             int iMin = startIndex;
-			IDataArrayEx y = (IDataArrayEx)AttachedAnalytical.Host.PriceData.Values();
-			int Series = AttachedAnalytical.Host.DataBindingSettings.GetSeriesIndex(this.DataSeries);
+			IDataArrayEx y = (IDataArrayEx)((IFinancialSeries)AttachedAnalytical.OwnerChart.Renderer).Values;
+			int Series = AttachedAnalytical.OwnerChart.DataBindingSettings.GetSeriesIndex(this.DataSeries);
 
 			for (int i = startIndex; i <= endIndex; i++)
 			{

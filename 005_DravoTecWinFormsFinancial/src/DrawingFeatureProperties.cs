@@ -140,8 +140,8 @@ namespace DravoTec.WinForms.Financial
 					this.FreeDrawEnabled = false;
 					// The cast maps DrawSeries to SourceData by numeric value.
 					this.DataSeriesSource = (SourceData)value;
-					IFinancialSeries series = this.AttachedAnalytical.Host.PriceData;
-					if (this.HasSeriesData(series.LabelCount()))
+					IFinancialSeries series = this.AttachedAnalytical.OwnerChart.Renderer;
+					if (this.HasSeriesData(series.LabelCount))
 					{
 						MarkDirty();
 						Refresh();
@@ -321,7 +321,7 @@ namespace DravoTec.WinForms.Financial
         public override bool IsRunTime
         {
             // The null check must come first because Host is reached through the chart.
-            get { return AttachedAnalytical != null && !AttachedAnalytical.Host.IsDesignMode; }
+            get { return AttachedAnalytical != null && !AttachedAnalytical.OwnerChart.IsDesignMode; }
         }
 
         /// <summary>

@@ -154,7 +154,7 @@ namespace DravoTec.WinForms.Financial
 			// Highlight(-2), so the two calls must stay paired.
 			m_Feature.Highlight(2);
 
-			return commands.GetCommandIndexFromID(local.OwnerChart.a(FinCommandID.DrawingFeatureUI));
+			return commands.GetCommandIndexFromID(local.OwnerChart.GetCommandIndex(FinCommandID.DrawingFeatureUI));
 		}
 
 		public void OnCommandEvent(object sender, CommandsEventArgs e, ref bool fHandled)
@@ -166,16 +166,16 @@ namespace DravoTec.WinForms.Financial
 			// FinCommandID mapping.
 			if (e.nID == 29468)
 			{
-				m_Feature.Line.Color = local.OwnerChart.jq.GetPaletteColors()[e.nID2];
+				m_Feature.Line.Color = local.OwnerChart.Container.GetPaletteColors()[e.nID2];
 				return;
 			}
 			// Converts the raw command ID into a FinCommandID, so the switch works on logical IDs
 			// rather than raw menu IDs.
-			FinCommandID FCID = local.OwnerChart.a(e.nID);
+			FinCommandID FCID = local.OwnerChart.GetCommandIdAt(e.nID);
 			switch (FCID)
 			{
 				case FinCommandID.DrawingFeatureProperties:
-					local.LegendBox.f(m_Feature);
+					local.LegendBox.ShowDrawingFeature(m_Feature);
 					break;
 				case FinCommandID.DrawingFeatureRemove:
 					local.RemoveDrawing(m_Feature, true);

@@ -85,12 +85,12 @@ namespace DravoTec.WinForms.Financial
             if (Series[(int)SubIndicator.EaseOM].Text == null)
             {
                 Series[(int)SubIndicator.EaseOM].InternalText =
-                    Resources.d(StudyNameLink + StudyLegendRes + "0");
+                    Resources.GetString(StudyNameLink + StudyLegendRes + "0");
             }
             if (Series[(int)SubIndicator.MovingAverage].Text == null)
             {
                 Series[(int)SubIndicator.MovingAverage].InternalText =
-                    Resources.d(StudyNameLink + StudyLegendRes + "1");
+                    Resources.GetString(StudyNameLink + StudyLegendRes + "1");
             }
         }
 
@@ -99,8 +99,8 @@ namespace DravoTec.WinForms.Financial
         {
             // Each sub-indicator is written to its own chart series row; the signal row also
             // serves as scratch for the raw values.
-            int sourceIndex1 = Chart.c(Series.GetSeries((int)SubIndicator.EaseOM));
-            int sourceIndex2 = Chart.c(Series.GetSeries((int)SubIndicator.MovingAverage));
+            int sourceIndex1 = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.EaseOM));
+            int sourceIndex2 = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.MovingAverage));
             ComputeEaseOfMovement(high_low, volume_index, high_index, low_index, dest,
                 sourceIndex1, sourceIndex2, count, incremental,
                 this.Periods, this.SignalPeriods);

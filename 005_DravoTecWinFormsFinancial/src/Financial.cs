@@ -114,7 +114,7 @@ namespace DravoTec.WinForms.Financial
 		{
             if (Commands != null)
             {
-                Commands.Dispose();
+                Commands.ReleaseCommands();
                 Commands = null;
             }
 
@@ -215,7 +215,7 @@ namespace DravoTec.WinForms.Financial
             }
 
             // Add the Extension commands
-			Commands.Init(this);
+			Commands.SetFinancial(this);
 
 			// Attaching to a container that is not a Chart stops here, after the commands are set
 			// up: there is no renderer and no gallery wiring.
@@ -253,7 +253,7 @@ namespace DravoTec.WinForms.Financial
             // And other things...
 			Galleries.Attach(null);
 			Container = null;
-			Commands.Release();
+			Commands.Detach();
 			Commands = null;
             // Renderer is created only when attached to a Chart, so detaching from any other
             // container gives a null reference here.
@@ -363,7 +363,7 @@ namespace DravoTec.WinForms.Financial
 				return false;
 			}
 
-			Commands.InitializeCommands(this, pcmdcUser);
+			Commands.Attach(this, pcmdcUser);
 			Galleries.InitializePlotCommands(this, pcmdcUser);
 			Galleries.UpdateChartGallery();
 			
@@ -384,7 +384,7 @@ namespace DravoTec.WinForms.Financial
 				case 'C':
 					return (Galleries.Analytical.LegendBox.Categories[Int32.Parse(strarr[1])]);
 				case 'I':
-					return (Galleries.Analytical.LegendBox.Items(Int32.Parse(strarr[1])));
+					return (Galleries.Analytical.LegendBox.GetStudyItem(Int32.Parse(strarr[1])));
 				case 's':
 					return (Galleries.Analytical.LegendBox.SelectedCategory);
 			}
@@ -683,7 +683,7 @@ namespace DravoTec.WinForms.Financial
 		//==============================
 		internal void ResetAnalytics()
 		{
-			Gallery.Analytical.ResetPaletteSetup();
+			Gallery.Analytical.ResetBarColors();
 		}
 		//==============================
 		internal Palettes PaletteHandler
@@ -720,7 +720,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			// Commands is null while detached, so these lookups must only be called while
 			// attached.
-			return Commands.GetCommandID(id);
+			return Commands.GetCommandIndex(id);
 		}
 		//==============================
 		internal Command GetCommand(FinCommandID id)
@@ -730,7 +730,7 @@ namespace DravoTec.WinForms.Financial
 		//==============================
 		internal FinCommandID GetCommandIdAt(int id)
 		{
-			return Commands.GetIndex(id);
+			return Commands.GetCommandId(id);
 		}
 		//==============================
 		internal void PrepareRandomData()
@@ -739,6 +739,14 @@ namespace DravoTec.WinForms.Financial
 			{
 				((IDualData)AttachedChart).PrepareRandomDataIfNeeded();
 			}
+		}
+		//==============================
+		internal void AnalyticalInit()
+		{
+			// Studies read the binding's series indexes as they attach, so the binding is
+			// brought up to the current data first.
+			DataBindingOptions.UpdateSeriesNumber();
+			DataBindingOptions.EnsureDefaultsApplied();
 		}
 		//==============================
 		private string GetErrName(string err)

@@ -212,10 +212,10 @@ namespace DravoTec.WinForms.Financial
 					// Teardown order matters: the gallery is deactivated before the Y axis
 					// settings are restored and the scale is recomputed, and the gallery type is
 					// cleared last.
-					OwnerChart.Renderer.v();
+					OwnerChart.Renderer.DisableDualData();
 					RestoreChartInfo(OwnerChart.AttachedChart);
 					OwnerChart.AttachedChart.RecalculateScale();
-					OwnerChart.Gallery.a((Type)null);
+					OwnerChart.Gallery.SelectGalleryByType((Type)null);
 
 					m_bActive = false;
 				}
@@ -309,7 +309,7 @@ namespace DravoTec.WinForms.Financial
 
 		protected internal virtual void IsApplicableConfiguration(ValidationInfo validationInfo, int dataSeries)
 		{
-			OwnerChart.DataBindingSettings.a(validationInfo, dataSeries);
+			OwnerChart.DataBindingSettings.ValidateBinding(validationInfo, dataSeries);
 		}
 
 		protected internal virtual void SaveChartInfo(Chart chart)
@@ -346,13 +346,13 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (bActivate)
 			{
-				OwnerChart.Gallery.a(GetType());
-				OwnerChart.PaletteHandler.h();
+				OwnerChart.Gallery.SelectGalleryByType(GetType());
+				OwnerChart.PaletteHandler.RefreshPalette();
 				((Axis)OwnerChart.AttachedChart.AxisY).ForceZero = m_bForceZero;
 				return;
 			}
 			m_bEventsEnabled = false;
-			OwnerChart.PaletteHandler.d();
+			OwnerChart.PaletteHandler.LoadFromChart();
 			// Whatever ForceZero the user set while this gallery was active is kept, so it is
 			// reapplied on the next activation.
 			m_bForceZero = ((Axis)OwnerChart.AttachedChart.AxisY).ForceZero;
@@ -456,7 +456,7 @@ namespace DravoTec.WinForms.Financial
             {
                 return false;
             }
-            if (((IData)OwnerChart.Renderer.d()).Y.HasData == false)
+            if (((IData)OwnerChart.Renderer.CloseValues).Y.HasData == false)
             {
                 return false;
             }
@@ -798,7 +798,7 @@ namespace DravoTec.WinForms.Financial
 		internal int FindPointIndex(DateTime date)
 		{
             double ad;
-            IDataEx ab = OwnerChart.Renderer.d();
+            IDataEx ab = OwnerChart.Renderer.CloseValues;
             IDataArray ac = ((IData)ab).X;
             int ae;
             if (ac.HasData == false)

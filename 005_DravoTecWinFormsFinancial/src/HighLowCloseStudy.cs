@@ -22,7 +22,7 @@ namespace DravoTec.WinForms.Financial
                 return false;
             // A study of this kind is usable only when a close series is bound as well as high and
             // low.
-            if (!Chart.bs.DataBindingSettings.HasCloseSeriesData)
+            if (!Chart.OwnerChart.DataBindingSettings.HasCloseSeriesData)
                 return false;
             return true;
         }
@@ -32,7 +32,7 @@ namespace DravoTec.WinForms.Financial
         {
             // The close row comes from the chart's binding settings; the high and low indexes pass
             // through in the same order.
-            CalculateClose(src1, index1, index2, Chart.bs.DataBindingSettings.CloseSeries, dest, mode, count, incremental);
+            CalculateClose(src1, index1, index2, Chart.OwnerChart.DataBindingSettings.CloseSeries, dest, mode, count, incremental);
         }
     }
 

@@ -33,7 +33,7 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		internal override bool HasValidDataBinding()
 		{
-			if (Chart.bs.DataBindingSettings.HasVolumeSeriesData && base.HasValidDataBinding())
+			if (Chart.OwnerChart.DataBindingSettings.HasVolumeSeriesData && base.HasValidDataBinding())
 				return true;
 			return false;
 		}
@@ -51,7 +51,7 @@ namespace DravoTec.WinForms.Financial
 			// Passes the bound volume row to the derived calculation.
 			CalculateWithVolume(currentLowValues,
 				lowRow, highRow, closeRow,
-				Chart.bs.DataBindingSettings.VolumeSeries,
+				Chart.OwnerChart.DataBindingSettings.VolumeSeries,
 				yValues, outRow, maxRow, 
 				zeroBasedXValues);
 		}

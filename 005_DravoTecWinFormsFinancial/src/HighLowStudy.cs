@@ -7,8 +7,8 @@ namespace DravoTec.WinForms.Financial {
 		internal abstract void CalculateHighLowSeries(IDataArrayEx data, int highSeries, int lowSeries, IDataArrayEx result, int resultSeries, int count, bool showIncomplete);
 
 		internal override bool HasValidDataBinding() {
-			if (!Chart.bs.DataBindingSettings.HasHighSeriesData
-				|| !Chart.bs.DataBindingSettings.HasLowSeriesData)
+			if (!Chart.OwnerChart.DataBindingSettings.HasHighSeriesData
+				|| !Chart.OwnerChart.DataBindingSettings.HasLowSeriesData)
 				return false;
 			return true;
 		}
@@ -21,13 +21,13 @@ namespace DravoTec.WinForms.Financial {
 				return false;
 			if (!NeedRecalc)
 				return false;
-			CompactedFinancialData data = Chart.bs.jz;
+			CompactedFinancialData data = Chart.OwnerChart.Renderer;
 			IFinancialSeries financialSeries = data;
-			int ivs = Chart.c(Series.GetSeries(0));
+			int ivs = Chart.IndexOfSeries(Series.GetSeries(0));
 			// Results are written into the Y array of the close values at this study's first
 			// series index.
-			CalculateHighLowSeries ((IDataArrayEx)financialSeries.c(), Chart.bs.DataBindingSettings.HighSeries, Chart.bs.DataBindingSettings.LowSeries, 
-				(IDataArrayEx)((IData)data.CloseValues()).Y, ivs, financialSeries.ValueCount(), ShowIncompleteResult);
+			CalculateHighLowSeries ((IDataArrayEx)financialSeries.Values, Chart.OwnerChart.DataBindingSettings.HighSeries, Chart.OwnerChart.DataBindingSettings.LowSeries, 
+				(IDataArrayEx)((IData)data.CloseValues).Y, ivs, financialSeries.ValueCount, ShowIncompleteResult);
 			return true;
 		}
 	}

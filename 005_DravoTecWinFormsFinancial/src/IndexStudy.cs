@@ -40,16 +40,16 @@ namespace DravoTec.WinForms.Financial {
 
 		internal override void SetSeriesTitle() {
             if (this.Series[0].Text == null)
-                this.Series[0].InternalText = Resources.d(StudyNameLink + Study.StudyLegendRes + "0");
+                this.Series[0].InternalText = Resources.GetString(StudyNameLink + Study.StudyLegendRes + "0");
             if (this.Series[1].Text == null)
-                this.Series[1].InternalText = Resources.d(StudyNameLink + Study.StudyLegendRes + "1");
+                this.Series[1].InternalText = Resources.GetString(StudyNameLink + Study.StudyLegendRes + "1");
         }
 
 		internal override void CalculateCloseSeries(IDataArrayEx data, int closeSeries, int volumeSeries, IDataArrayEx result, int resultSeries, int count, bool showIncomplete) {
 			// Both output series are written into result at their chart indexes, so resultSeries
 			// is not used here.
-			int index = Chart.c(Series.GetSeries(0));
-			int average = Chart.c(Series.GetSeries(1));
+			int index = Chart.IndexOfSeries(Series.GetSeries(0));
+			int average = Chart.IndexOfSeries(Series.GetSeries(1));
             CalculateNegativeVolumeIndex(data, closeSeries, volumeSeries, result, index, average, count, showIncomplete, startValue, periods);
         }
 
@@ -143,13 +143,13 @@ namespace DravoTec.WinForms.Financial {
         
 		internal override void SetSeriesTitle() {
             if (this.Series[0].Text == null)
-                this.Series[0].InternalText = Resources.d(StudyNameLink + Study.StudyLegendRes + "0");
+                this.Series[0].InternalText = Resources.GetString(StudyNameLink + Study.StudyLegendRes + "0");
             if (this.Series[1].Text == null)
-                this.Series[1].InternalText = Resources.d(StudyNameLink + Study.StudyLegendRes + "1");
+                this.Series[1].InternalText = Resources.GetString(StudyNameLink + Study.StudyLegendRes + "1");
         }
         internal override void CalculateCloseSeries(IDataArrayEx data, int closeSeries, int volumeSeries, IDataArrayEx result, int resultSeries, int count, bool showIncomplete) {
-            int index = Chart.c(Series.GetSeries(0));
-			int average = Chart.c(Series.GetSeries(1));
+            int index = Chart.IndexOfSeries(Series.GetSeries(0));
+			int average = Chart.IndexOfSeries(Series.GetSeries(1));
             CalculateNegativeVolumeIndex(data, closeSeries, volumeSeries, result, index, average, count, showIncomplete, startValue, periods);
 		}
 

@@ -69,15 +69,15 @@ namespace DravoTec.WinForms.Financial
 			ApplySettings(false);
 		}
 		/// <summary>
-		/// Intraday ticks are turned on even when disabled; ranges reset only when enabled or when
+		/// The data is marked for compaction even when disabled; ranges reset only when enabled or when
 		/// forced, as on disabling.
 		/// </summary>
 		internal void ApplySettings(bool forceUpdate) {
 			// A settings object with no owner yet only stores values.
 			if (_financial == null) return;
-			_financial.Renderer.IntraDayTicks = true;
+			_financial.Renderer.IsCompactionPending = true;
 			if (Enabled || forceUpdate)
-				_financial.Gallery.ResetRanges();
+				_financial.Gallery.RecalculatePlots();
 		}
 		#endregion
 

@@ -42,7 +42,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (nAttr == GalleryAttribute.CumulativeSumUpward)
 			{
-				IDataArray dummy = ( (IData) OwnerChart.Renderer.CloseValues () ).Y;
+				IDataArray dummy = ( (IData) OwnerChart.Renderer.CloseValues ).Y;
 
 				// A point counts as rising when its second value exceeds its first, which places
 				// it in series 0; otherwise it goes to series 1.
@@ -115,9 +115,9 @@ namespace DravoTec.WinForms.Financial
 
 		protected internal override void PreProcessGallery(bool bActivate) {
 			base.PreProcessGallery (bActivate);
-			// Scale calculation is deferred while data is prepared, because ProcessGallery
-			// recalculates the scale itself once the two series are installed.
-			if (bActivate) OwnerChart.Commands.CallCalcScaleOnPrepareLightData(false);
+			// The analytical commands (price display, studies, drawings, legend) do not apply to
+			// this gallery, so they are disabled while it is active.
+			if (bActivate) OwnerChart.Commands.SetEnabled(false);
 		}
 		protected internal override void ProcessGallery(bool bActivate) {
 			base.ProcessGallery (bActivate);
@@ -135,7 +135,7 @@ namespace DravoTec.WinForms.Financial
 		/// the data is cleared and not left half built.
 		/// </summary>
 		protected internal override void CalculateChart() {
-			IDataEx calcData = OwnerChart.Renderer.CloseValues ();
+			IDataEx calcData = OwnerChart.Renderer.CloseValues;
 			int pointCount = CountNewDataPoints ();
 
 			if (pointCount > 0) {
@@ -210,7 +210,7 @@ namespace DravoTec.WinForms.Financial
 			zm = axisY.Max;
 			zM = axisY.Min;
 
-			IDataArray dataArray = ( (IData) OwnerChart.Renderer.CloseValues () ).Y;
+			IDataArray dataArray = ( (IData) OwnerChart.Renderer.CloseValues ).Y;
 			double l, L;
 			// The loop starts one point before the view start and runs through xM. For example, xm
 			// = 3 and xM = 6 visits indices 2 to 5.
@@ -272,7 +272,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal virtual void DoTradingAnalysis() {}
 		protected internal virtual void StartTradingAnalysis() {
 			if (this.TradingTipNumbers == null)
-				this.TradingTipNumbers = new int[( (IData) OwnerChart.Renderer.CloseValues () ).Points];
+				this.TradingTipNumbers = new int[( (IData) OwnerChart.Renderer.CloseValues ).Points];
 		}
 		protected internal virtual void DeleteTradingAnalysis() {
 			if (TradingTipNumbers != null)

@@ -25,8 +25,9 @@ namespace DravoTec.WinForms.Financial
         ///		<para>Initializes a new instance of the <see cref="JapaneseSeriesAttributes"/> class.</para>
         /// </summary>
         public JapaneseSeriesAttributes( FinancialGallery finGallery, int index )
-            : base( finGallery, index )
+            : base( null, index )
         {
+            FinancialGallery = finGallery;
         }
 
         #endregion

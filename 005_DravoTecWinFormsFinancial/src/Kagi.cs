@@ -172,7 +172,7 @@ namespace DravoTec.WinForms.Financial
             int nextPoint;
 
             yBreak = 0;
-            data = this.OwnerChart.jz.CloseValues();
+            data = this.OwnerChart.Renderer.CloseValues;
             kind = (LineStyleKind)this.BoxesCount[pms.m_currentPoint];
             ownsPen = false;
             selected = false;
@@ -211,7 +211,7 @@ namespace DravoTec.WinForms.Financial
                 linePen = this.yinPen;
                 shadowPen = this.yinShadowPen;
             }
-            attributes = OwnerChart.jq.GetAttributesBase(isYang ? 0 : 1, pms.m_currentPoint, null);
+            attributes = OwnerChart.Container.GetAttributesBase(isYang ? 0 : 1, pms.m_currentPoint, null);
             if ((pms.m_modeHighlight & GalleryMode.Highlight) != 0)
             {
                 pms.m_attributesThis = attributes;
@@ -272,7 +272,7 @@ namespace DravoTec.WinForms.Financial
                             // The second part takes its highlight state from the attributes of the
                             // next point.
                             nextPoint = pms.m_currentPoint + 1;
-                            attributes = OwnerChart.jq.GetAttributesBase(isYang ? 0 : 1, nextPoint, null);
+                            attributes = OwnerChart.Container.GetAttributesBase(isYang ? 0 : 1, nextPoint, null);
                             pms.m_attributesThis = attributes;
                             if (pms.DimOrHighlight(isYang ? 0 : 1, nextPoint, false))
                             {
@@ -321,7 +321,7 @@ namespace DravoTec.WinForms.Financial
             this.shadowOffset = DrawingHelpers.ClampToMinimumOne((int)YangSeries.Line.Width, (int)YinSeries.Line.Width);
             // The shadow colour is picked to differ from the background and from both series
             // colours, so the shadow stays visible.
-            Color shadowColor = DrawingHelpers.PickDistinctColor(((System.Windows.Forms.Control)OwnerChart.jr).BackColor, ((PointAttributes)UpPointsSeries).Color, ((PointAttributes)DownPointsSeries).Color);
+            Color shadowColor = DrawingHelpers.PickDistinctColor(((System.Windows.Forms.Control)OwnerChart.AttachedChart).BackColor, ((PointAttributes)UpPointsSeries).Color, ((PointAttributes)DownPointsSeries).Color);
             this.yangShadowPen = DrawingHelpers.CreatePen(shadowColor, (float)UpPointsSeries.Line.Width);
             this.yinShadowPen = DrawingHelpers.CreatePen(shadowColor, (float)DownPointsSeries.Line.Width);
             ChangeJapanesePixels((System.Drawing.Bitmap)((PointAttributes)DownPointsSeries).Picture, ((PointAttributes)DownPointsSeries).Color);
@@ -450,12 +450,12 @@ namespace DravoTec.WinForms.Financial
 
             extremeIndex = 0;
             pointCount = 0;
-            series = OwnerChart.jz;
-            values = series.c();
-            xValues = series.CloseValues();
-            useXValues = series.IsSorted();
-            count = series.ValueCount();
-            dataSeries = OwnerChart.DataBindingSettings.a(DataSeries);
+            series = OwnerChart.Renderer;
+            values = series.Values;
+            xValues = series.CloseValues;
+            useXValues = series.IsSorted;
+            count = series.ValueCount;
+            dataSeries = OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
             notify = (newpointFunc != null);
             startValue = extreme = CompactedFinancialData.FindFirstValid(values, dataSeries, count, out index);
             if (index == -1)
@@ -567,7 +567,7 @@ namespace DravoTec.WinForms.Financial
                 previousKind = (LineStyleKind)this.BoxesCount[pointIndex - 1];
                 // This is the start of the previous line, which is the level a new line has to
                 // cross for the thickness to change.
-                double previousStart = ((IData)OwnerChart.jz.CloseValues()).Y[0, pointIndex - 1];
+                double previousStart = ((IData)OwnerChart.Renderer.CloseValues).Y[0, pointIndex - 1];
                 if (Value > iniValue)
                 {
                     // A rise past the previous start turns a yin line yang partway. A rise that

@@ -46,8 +46,10 @@ namespace DravoTec.WinForms.Financial
 		internal ResourceSet LoadResourceSet(string strResourceName, Type type, Assembly assembly)
 		{
 			ResourceManager rm = CreateResourceManager(strResourceName, type, assembly);
-			// Both flags let the manager create the set and fall back to parent cultures.
-			return rm.GetResourceSet(this.GetUICulture(), true, true);
+			// Both flags let the manager create the set and fall back to parent cultures. A set
+			// missing from the assembly gives null.
+			try { return rm.GetResourceSet(this.GetUICulture(), true, true); }
+			catch (MissingManifestResourceException) { return null; }
 		}
 		internal ResourceSet GetResourceSet(string strResourceName, Type type)
 		{
@@ -76,6 +78,8 @@ namespace DravoTec.WinForms.Financial
 				{
 					CreateStringTable();
 				}
+				// Without a string table the name itself is the answer.
+				if (m_resourceSet == null) return name;
 
 				sReturn = m_resourceSet.GetString(name);
 				if (sReturn != null) break;

@@ -112,9 +112,9 @@ namespace DravoTec.WinForms.Financial
 		{
 			int macdDest, signalDest, divergenceDest;
 
-			macdDest = Chart.GetSeriesIndex(Series.GetSeries((int)SubIndicator.MACD));
-			signalDest = Chart.GetSeriesIndex(Series.GetSeries((int)SubIndicator.Signal));
-			divergenceDest = Chart.GetSeriesIndex(Series.GetSeries((int)SubIndicator.Divergence));
+			macdDest = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.MACD));
+			signalDest = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.Signal));
+			divergenceDest = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.Divergence));
 
 			CalculateMacd(srcArray, srcSeries, destArray, macdDest, signalDest, divergenceDest, nnDataPoints, showIncompleteValues, LongPeriod, ShortPeriod, SignalPeriod);
 		}

@@ -13,7 +13,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			// Both high and low must be bound; the study cannot be calculated from either one
 			// alone.
-			if (Chart.bs.DataBindingSettings.HasHighSeriesData && Chart.bs.DataBindingSettings.HasLowSeriesData)
+			if (Chart.OwnerChart.DataBindingSettings.HasHighSeriesData && Chart.OwnerChart.DataBindingSettings.HasLowSeriesData)
 				return true;
 
 			return false;
@@ -21,8 +21,8 @@ namespace DravoTec.WinForms.Financial
 
 		internal override void CalculateValues (IDataArrayEx source, int sourceIndex, IDataArrayEx results, int resultSeries, int count, bool showIncomplete)
 		{
-			int highSeries = Chart.bs.DataBindingSettings.HighSeries;
-			int lowSeries = Chart.bs.DataBindingSettings.LowSeries;
+			int highSeries = Chart.OwnerChart.DataBindingSettings.HighSeries;
+			int lowSeries = Chart.OwnerChart.DataBindingSettings.LowSeries;
 			CalculateMedianPrice(source, highSeries, lowSeries, results, resultSeries, count);
 		}
 

@@ -40,7 +40,7 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		internal override bool HasValidDataBinding()
 		{
-			if (!Chart.FinancialData.DataBindingSettings.HasVolumeSeriesData)
+			if (!Chart.OwnerChart.DataBindingSettings.HasVolumeSeriesData)
 				return false;
 			else
 				return true;
@@ -61,13 +61,13 @@ namespace DravoTec.WinForms.Financial
 				CompactedFinancialData src;
 				IFinancialSeries series;
 
-				src = Chart.FinancialData.CompactedData;
+				src = Chart.OwnerChart.Renderer;
 				series = src;
-				dest = Chart.GetSeriesIndex(Series.GetSeries(0));
+				dest = Chart.IndexOfSeries(Series.GetSeries(0));
 
 				// The volume series is the main source and the close values are passed as the
 				// second array. Every study writes into series 0 of its own collection.
-				CalculateVolume((IDataArrayEx)series.Values(), Chart.FinancialData.DataBindingSettings.VolumeSeries, (IDataArrayEx)((IData)src.CloseValues()).Y, dest, series.ValueCount(), ShowIncompleteResult);
+				CalculateVolume((IDataArrayEx)series.Values, Chart.OwnerChart.DataBindingSettings.VolumeSeries, (IDataArrayEx)((IData)src.CloseValues).Y, dest, series.ValueCount, ShowIncompleteResult);
 				return true;
 			}
 

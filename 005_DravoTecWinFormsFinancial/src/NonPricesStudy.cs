@@ -27,7 +27,7 @@ namespace DravoTec.WinForms.Financial {
 					return 0;
 				// The live position in the pane collection is returned rather than the stored
 				// index, so it stays correct after other panes are added or removed.
-				return Chart.World.ChartControl.Panes.IndexOf(Pane);
+				return Chart.OwnerChart.AttachedChart.Panes.IndexOf(Pane);
 			}
 			set { _PaneIndex = value; }
 		}
@@ -44,7 +44,7 @@ namespace DravoTec.WinForms.Financial {
 		/// </summary>
 		protected Pane Pane {
 			get {
-				PaneCollection panes = Chart.World.ChartControl.Panes;
+				PaneCollection panes = Chart.OwnerChart.AttachedChart.Panes;
 				// A stored index of zero means no pane has been assigned yet, so a hidden pane
 				// named after the study is created; any other index reuses the existing pane at
 				// that position.
@@ -95,8 +95,8 @@ namespace DravoTec.WinForms.Financial {
 			Visible = false;
 			// The main pane is shared with the prices and is never removed; clearing the index
 			// makes the next access create a fresh pane.
-			if ( _Pane != null && _Pane != Chart.World.ChartControl.MainPane ) {
-				Chart.World.ChartControl.Panes.Remove(_Pane);
+			if ( _Pane != null && _Pane != Chart.OwnerChart.AttachedChart.MainPane ) {
+				Chart.OwnerChart.AttachedChart.Panes.Remove(_Pane);
 				_Pane = null;
 				_PaneIndex = 0;
 			}
@@ -104,15 +104,15 @@ namespace DravoTec.WinForms.Financial {
 
 		/// <exclude/>
 		internal virtual void UpdatePaneIndex() {
-			// SetPane may move the pane, so the index it returns replaces the stored one before
+			// PlacePane may move the pane, so the index it returns replaces the stored one before
 			// the axis is rescaled.
-			_PaneIndex = Chart.SetPane(Pane, _PaneIndex);
+			_PaneIndex = Chart.PlacePane(Pane, _PaneIndex);
 			AxisY.AdjustScale();
 		}
 
 		/// <exclude/>
 		internal virtual void HidePane() {
-			Chart.RemoveInvisiblePanes(Pane);
+			Chart.HidePane(Pane);
 			// The index is kept while the study is still visible so the pane can be restored to
 			// the same position.
 			if ( !Visible )

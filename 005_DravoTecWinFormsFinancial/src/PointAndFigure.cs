@@ -161,9 +161,9 @@ namespace DravoTec.WinForms.Financial
 			{
 				return r;
 			}
-			Axis y = OwnerChart.ChartControl.AxisY;
+			Axis y = OwnerChart.AttachedChart.AxisY;
 			adjustingScale = true;
-			((IDualData)OwnerChart.ChartControl).RecalculateScaleIfNeeded();
+			((IDualData)OwnerChart.AttachedChart).RecalculateScaleIfNeeded();
 			// The axis is widened by one calculated box beyond the plotted range on each side so
 			// edge boxes are not clipped.
 			y.Min = System.Math.Min(y.Min, lowVisibleValue - calcBoxSize);
@@ -199,7 +199,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal override void SaveChartInfo(Chart chart)
 		{
 			base.SaveChartInfo(chart);
-			AxisY axis = OwnerChart.ChartControl.AxisY;
+			AxisY axis = OwnerChart.AttachedChart.AxisY;
 			savedGridVisible = axis.Grids.Major.Visible;
 			savedAxisBoxed = (int)(axis.Style & AxisStyles.Boxed) != 0;
 		}
@@ -210,7 +210,7 @@ namespace DravoTec.WinForms.Financial
 		/// <param name="chart">The chart.</param>
 		protected internal override void RestoreChartInfo(Chart chart)
 		{
-			AxisY axis = OwnerChart.ChartControl.AxisY;
+			AxisY axis = OwnerChart.AttachedChart.AxisY;
 			axis.Grids.Major.Visible = savedGridVisible;
 			if (savedAxisBoxed)
 			{
@@ -230,7 +230,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal override void PreProcessGallery(bool bActivate)
 		{
 			base.PreProcessGallery(bActivate);
-			AxisY axis = OwnerChart.ChartControl.AxisY;
+			AxisY axis = OwnerChart.AttachedChart.AxisY;
 			if (bActivate)
 			{
 				if (axisBoxed)
@@ -300,7 +300,7 @@ namespace DravoTec.WinForms.Financial
 			// selection finishes.
 			savedLowVisibleValue = lowVisibleValue;
 			savedHighVisibleValue = highVisibleValue;
-			OwnerChart.ChartControl.AxisY.GetScrollView(out lowVisibleValue, out highVisibleValue);
+			OwnerChart.AttachedChart.AxisY.GetScrollView(out lowVisibleValue, out highVisibleValue);
 		}
 
 		internal override void OnSelectionEnded()
@@ -489,11 +489,11 @@ namespace DravoTec.WinForms.Financial
 			int pointIndex = 0;
 			bool useHighLow = UseHighLowPrices;
 			bool notify = newpointFunc != null;
-			IFinancialSeries ds = OwnerChart.FinancialData;
-			IDataArray values = ds.Values();
-			IDataArray xValues = ds.CloseValues();
-			bool sorted = ds.IsSorted();
-			int count = ds.ValueCount();
+			IFinancialSeries ds = OwnerChart.Renderer;
+			IDataArray values = ds.Values;
+			IDataArray xValues = ds.CloseValues;
+			bool sorted = ds.IsSorted;
+			int count = ds.ValueCount;
 			int series = OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
 			int highSeries = series;
 			int lowSeries = series;
@@ -721,7 +721,7 @@ namespace DravoTec.WinForms.Financial
 			downThinPen = DrawingHelpers.CreatePen(downPen.Color, 1f);
 			// The shadow offset follows the series line widths and is at least one pixel.
 			shadowOffset = DrawingHelpers.ClampToMinimumOne(UpPointsSeries.Line.Width, DownPointsSeries.Line.Width);
-			Color A_ = DrawingHelpers.PickDistinctColor(OwnerChart.ChartControl.BackColor, UpPointsSeries.Color, DownPointsSeries.Color);
+			Color A_ = DrawingHelpers.PickDistinctColor(OwnerChart.AttachedChart.BackColor, UpPointsSeries.Color, DownPointsSeries.Color);
 			upShadowPen = DrawingHelpers.CreatePen(A_, (float)UpPointsSeries.Line.Width);
 			downShadowPen = DrawingHelpers.CreatePen(A_, (float)DownPointsSeries.Line.Width);
 			ChangeJapanesePixels((Bitmap)DownPointsSeries.Picture, DownPointsSeries.Color);
@@ -805,7 +805,7 @@ namespace DravoTec.WinForms.Financial
 				return false;
 			}
 			Rectangle rectangle = new Rectangle(x, isUp ? yValue : yIni, nBarWidth, 0);
-			AxisY axisY = OwnerChart.ChartControl.AxisY;
+			AxisY axisY = OwnerChart.AttachedChart.AxisY;
 			var num2 = axisY.PixelToValue(rectangle.Y);
 			// Falling columns after the first start one box lower, since a reversal begins one box
 			// below where the rising column ended.
@@ -878,9 +878,9 @@ namespace DravoTec.WinForms.Financial
 				pen = this.downThinPen;
 			}
 			bool flag = false;
-			if ((pms.m_modeHighlight & HighlightMode.Shaded) != 0)
+			if ((pms.m_modeHighlight & GalleryMode.Highlight) != 0)
 			{
-				var attributes = OwnerChart.ChartCore.GetAttributesBase(isUp ? 0 : 1, pms.m_currentPoint, null);
+				var attributes = OwnerChart.Container.GetAttributesBase(isUp ? 0 : 1, pms.m_currentPoint, null);
 				pms.m_attributesThis = attributes;
 				if (pms.DimOrHighlight(isUp ? 0 : 1, pms.m_currentPoint, false))
 				{
@@ -899,7 +899,7 @@ namespace DravoTec.WinForms.Financial
 			while (num9 < boxes)
 			{
 				int bottom = rectangle.Y + rectangle.Height;
-				Rectangle plotArea = OwnerChart.ChartCore.PlotArea;
+				Rectangle plotArea = OwnerChart.Container.PlotArea;
 				// Drawing stops at the first box that would cross the plot area's bottom edge.
 				if (bottom > plotArea.Bottom)
 				{

@@ -95,10 +95,10 @@ namespace DravoTec.WinForms.Financial
 			int idx = 0;
 			int boxCount = 0;
 			IFinancialSeries series		= OwnerChart.Renderer;
-			IDataArray pointDataArray	= series.GetData();
-			IDataArray fillValueArray	= series.CloseValues();
-			bool		bsFms		= series.IsSorted();
-			int			pointsCount	= series.ValueCount();
+			IDataArray pointDataArray	= series.Values;
+			IDataArray fillValueArray	= series.CloseValues;
+			bool		bsFms		= series.IsSorted;
+			int			pointsCount	= series.ValueCount;
 			int			bindedIdx	= OwnerChart.DataBindingSettings.GetSeriesIndex(this.DataSeries);
 			bool		bNoNotMI	= (newpointFunc == null);
 
@@ -167,7 +167,7 @@ namespace DravoTec.WinForms.Financial
 			int posIdx = 1;
 			int negIdx = 1;
 
-			IDataEx data		= OwnerChart.Renderer.CloseValues();
+			IDataEx data		= OwnerChart.Renderer.CloseValues;
 
 			// A signal fires where a box's direction differs from the previous one; comparing Y[1]
 			// with Y[0] gives each box's direction.

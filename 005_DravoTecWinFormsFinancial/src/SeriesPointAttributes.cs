@@ -72,7 +72,7 @@ namespace DravoTec.WinForms.Financial
                 // writes are silently ignored.
                 if ( IsActive && this.seriesIndex != -1 )
                 {
-                    return this.gallery.OwnerChart.ChartControl.Points[this.seriesIndex, point];
+                    return this.gallery.OwnerChart.AttachedChart.Points[this.seriesIndex, point];
                 }
                 return null;
             }
@@ -80,7 +80,7 @@ namespace DravoTec.WinForms.Financial
             {
                 if ( IsActive && this.seriesIndex != -1 )
                 {
-                    this.gallery.OwnerChart.ChartControl.Points[this.seriesIndex, point] = value;
+                    this.gallery.OwnerChart.AttachedChart.Points[this.seriesIndex, point] = value;
                 }
             }
         }

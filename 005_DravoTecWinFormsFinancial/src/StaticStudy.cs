@@ -77,7 +77,7 @@ namespace DravoTec.WinForms.Financial {
 			if ( !IsAttached )
 				return;
 
-			ILabelCollection Labels = Chart.World.SeriesData.Labels();
+			ILabelCollection Labels = ((IFinancialSeries)Chart.OwnerChart.Renderer).Labels();
 
 			// Only titles not yet set are filled; a source index beyond the label count gets the
 			// empty-data text instead of a label.
@@ -92,7 +92,7 @@ namespace DravoTec.WinForms.Financial {
 		/// <exclude/>
 		internal override bool HasValidDataBinding() {
 			// Any index at or above the label count means the binding no longer covers this study.
-			int Limit = Chart.World.SeriesData.LabelCount();
+			int Limit = ((IFinancialSeries)Chart.OwnerChart.Renderer).LabelCount;
 			for ( int n = seriesIndexes.Length - 1; n >= 0; n-- )
 				if ( seriesIndexes[n] >= Limit )
 					return false;
@@ -101,16 +101,16 @@ namespace DravoTec.WinForms.Financial {
 
 		/// <exclude/>
 		internal override void ResetSeriesData() {
-			IFinancialSeries Data = Chart.World.SeriesData;
-			IDataArrayEx a = (IDataArrayEx)Data.Values();
+			IFinancialSeries Data = Chart.OwnerChart.Renderer;
+			IDataArrayEx a = (IDataArrayEx)Data.Values;
 
 			for ( int n = 0, m = seriesIndexes.Length; n < m; n++ )
-				if ( seriesIndexes[n] >= Data.LabelCount() || seriesIndexes[n] < 0 ) {
+				if ( seriesIndexes[n] >= Data.LabelCount || seriesIndexes[n] < 0 ) {
 					if ( !(Series.GetSeries(n).Data is NullSeries) )
 						Series.GetSeries(n).Data = new NullSeries();
 				}
 				else
-					Series.GetSeries(n).Data = new ColumnSeries(a, Data.ValueCount(), seriesIndexes[n]);
+					Series.GetSeries(n).Data = new ColumnSeries(a, Data.ValueCount, seriesIndexes[n]);
 		}
 
 		/// <exclude/>
@@ -120,7 +120,7 @@ namespace DravoTec.WinForms.Financial {
 			if ( NeedRecalc ) {
 				ResetSeriesData();
 
-				IData mm = Chart.World.SeriesData.CloseValues();
+				IData mm = Chart.OwnerChart.Renderer.CloseValues;
 				IDataArrayEx CalcArray = mm.Y as IDataArrayEx;
 				int DimSeries = seriesIndexes.Length;
 				int Points = mm.Points;
@@ -150,7 +150,7 @@ namespace DravoTec.WinForms.Financial {
 
 			if ( seriesIndexes != null )
 				for ( int n = 0; n < seriesIndexes.Length; n++ )
-					if ( !Chart.World.DataBindingSettings.IsUnboundSeries(seriesIndexes[n]) )
+					if ( Chart.OwnerChart.DataBindingSettings.IsSeriesIndexInUse(seriesIndexes[n]) )
 						SeriesCount++;
 			return SeriesCount;
 		}

@@ -112,9 +112,9 @@ namespace DravoTec.WinForms.Financial
 		{
 			// A title set by the user is kept. Only an unset title gets the resource text.
 			if (this.Series[0].Text == null)
-				this.Series[0].InternalText = Resources.d(this.StudyNameLink + StudyLegendRes + 0);
+				this.Series[0].InternalText = Resources.GetString(this.StudyNameLink + StudyLegendRes + 0);
 			if (this.Series[1].Text == null)
-				this.Series[1].InternalText = Resources.d(this.StudyNameLink + StudyLegendRes + 1);
+				this.Series[1].InternalText = Resources.GetString(this.StudyNameLink + StudyLegendRes + 1);
 		}
 
 	    protected override void CustomizeStudyYAxis(AxisY axis)
@@ -138,8 +138,8 @@ namespace DravoTec.WinForms.Financial
 		{
 			// Both output rows are looked up from this study's own two series, so outRow is not
 			// used.
-			int kIndicatorIndex = Chart.c(Series.GetSeries(0));
-			int dIndicatorIndex = Chart.c(Series.GetSeries(1));
+			int kIndicatorIndex = Chart.IndexOfSeries(Series.GetSeries(0));
+			int dIndicatorIndex = Chart.IndexOfSeries(Series.GetSeries(1));
 
 			Stochastics.CalculateStochastics(currentLowValues, lowRow, highRow, closeRow, 
 				yValues, kIndicatorIndex, dIndicatorIndex,

@@ -145,7 +145,7 @@ namespace DravoTec.WinForms.Financial
       {
         UpdateValues();
         if (recalculateScale)
-          Chart.OwnerChart.studySeriesClient.RecalculateScale();
+          Chart.OwnerChart.AttachedChart.RecalculateScale();
       }
     }
 
@@ -240,7 +240,7 @@ namespace DravoTec.WinForms.Financial
       if (!ShowsLegendItems())
         return;
 
-      int seriesCount = Series.Count;
+      int seriesCount = ((System.Collections.ICollection)Series).Count;
       for (int nSeries = 0; nSeries < seriesCount; nSeries++)
       {
         // Only indexes the subclass reports as visible are touched; the base reports none.
@@ -265,9 +265,9 @@ namespace DravoTec.WinForms.Financial
 
       if (IsAttached)
       {
-        studySeriesClient = this.Chart.OwnerChart.studySeriesClient;
+        studySeriesClient = this.Chart.OwnerChart.AttachedChart;
 
-        ownerControl = this.Chart.OwnerChart.ownerControl;
+        ownerControl = this.Chart.OwnerChart.Container;
         // Gallery validation on the owner is switched off while the series are created, so each
         // new series can be set to Lines.
         ownerValidateSeriesGallery = ownerControl.ValidateSeriesGallery;
@@ -323,7 +323,7 @@ namespace DravoTec.WinForms.Financial
     {
       Chart = designer;
       foreach (StudySeries studySeries in Series.GetAllSeries())
-        ((IRequiresAmbient)studySeries.Attributes).SetAmbient(Chart.OwnerChart.attributesAmbient);
+        ((IRequiresAmbient)studySeries.Attributes).SetAmbient(Chart.OwnerChart.Ambient);
       SetSeriesTitle();
     }
 
@@ -347,13 +347,13 @@ namespace DravoTec.WinForms.Financial
       if (!NeedRecalc)
         return false;
 
-      CompactedFinancialData dataContainer = Chart.OwnerChart.ResourceData;
+      CompactedFinancialData dataContainer = Chart.OwnerChart.Renderer;
       IFinancialSeries priceData = dataContainer;
-      int nDataSeries = Chart.OwnerChart.DataBindingSettings.BindDataSeries(DataSeries);
+      int nDataSeries = Chart.OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
       // Chart index of this study's first series, where the calculation writes its results.
       int firstPriceIndx = Chart.IndexOfSeries(this.Series.GetSeries(0));
-      CalculateValues((IDataArrayEx)priceData.Values(), nDataSeries,
-        (IDataArrayEx)((IData)dataContainer.CloseValues()).Y, firstPriceIndx, priceData.ValueCount(), ShowIncompleteResult);
+      CalculateValues((IDataArrayEx)priceData.Values, nDataSeries,
+        (IDataArrayEx)((IData)dataContainer.CloseValues).Y, firstPriceIndx, priceData.ValueCount, ShowIncompleteResult);
 
       NeedRecalc = false;
       return true;
@@ -362,7 +362,7 @@ namespace DravoTec.WinForms.Financial
     internal virtual void ResetSeriesData()
     {
       bool validBinding = HasValidDataBinding();
-      ((IFinancialSeries)Chart.OwnerChart.ResourceData).ValueCount();
+      _ = ((IFinancialSeries)Chart.OwnerChart.Renderer).ValueCount;
       foreach (StudySeries studySeries in Series.GetAllSeries())
       {
         if (validBinding)
@@ -382,10 +382,10 @@ namespace DravoTec.WinForms.Financial
 
     internal virtual bool HasValidDataBinding()
     {
-      int nDataSeries = this.Chart.OwnerChart.DataBindingSettings.BindDataSeries(this.DataSeries);
+      int nDataSeries = this.Chart.OwnerChart.DataBindingSettings.GetSeriesIndex(this.DataSeries);
       // The bound index must fall within the owner's label count, for example 0 to 3 when there
       // are 4 labels.
-      return nDataSeries >= 0 && nDataSeries < ((IFinancialSeries)this.Chart.OwnerChart.ResourceData).LabelCount();      
+      return nDataSeries >= 0 && nDataSeries < ((IFinancialSeries)this.Chart.OwnerChart.Renderer).LabelCount;      
     }
     
     #region calculations
@@ -418,7 +418,7 @@ namespace DravoTec.WinForms.Financial
       // The study's series are contiguous from its first series index, so a chart index is owned
       // when its offset lies in 0 to Count-1.
       int nSiblingSeries = nSeriesIndx - Series[0].SeriesIndex;
-      if (nSiblingSeries < 0 || nSiblingSeries >= Series.Count)
+      if (nSiblingSeries < 0 || nSiblingSeries >= ((System.Collections.ICollection)Series).Count)
         return false;
       return true;
     }
@@ -514,7 +514,7 @@ namespace DravoTec.WinForms.Financial
           this.UpdateSeriesVisibility(value);
 
         this.Chart.RefreshLegendState();
-        this.Chart.OwnerChart.studySeriesClient.RecalculateScale();
+        this.Chart.OwnerChart.AttachedChart.RecalculateScale();
       }
     }
 
@@ -564,8 +564,8 @@ namespace DravoTec.WinForms.Financial
     {
       get
       {
-        if (IsAttached && series < Series.Count)
-          return ((IData)this.Chart.OwnerChart.ResourceData.CloseValues()).Y[Series[0].SeriesIndex + series, point];
+        if (IsAttached && series < ((System.Collections.ICollection)Series).Count)
+          return ((IData)this.Chart.OwnerChart.Renderer.CloseValues).Y[Series[0].SeriesIndex + series, point];
         // This sentinel is returned when detached or when the series index is out of range.
         return 1e108;
       }

@@ -96,8 +96,8 @@ namespace DravoTec.WinForms.Financial
 		{
 			int trixDest, maDest;
 
-			trixDest = Chart.GetSeriesIndex(Series.GetSeries((int)SubIndicator.TRIX));
-			maDest = Chart.GetSeriesIndex(Series.GetSeries((int)SubIndicator.MovingAverage));
+			trixDest = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.TRIX));
+			maDest = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.MovingAverage));
 			CalculateTrix(srcArray, srcSeries, destArray, trixDest, maDest, nnDataPoints, showIncompleteValues, Periods, SignalPeriod);
 		}
 

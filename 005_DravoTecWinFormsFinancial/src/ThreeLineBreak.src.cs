@@ -82,10 +82,10 @@ namespace DravoTec.WinForms.Financial
 			double xValue = 1e108;
 	#region Get Data
 			IFinancialSeries series		= OwnerChart.Renderer;
-			IDataArray pointDataArray	= series.GetData();
-			IDataArray fillValueArray	= series.CloseValues();
-			bool		bsFms		= series.IsSorted();
-			int			pointsCount	= series.ValueCount();
+			IDataArray pointDataArray	= series.Values;
+			IDataArray fillValueArray	= series.CloseValues;
+			bool		bsFms		= series.IsSorted;
+			int			pointsCount	= series.ValueCount;
 			int			bindedIdx	= OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
 			bool		bNoNotMI	= (newpointFunc == null);
 
@@ -242,7 +242,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			base.DoTradingAnalysis();
 
-			IDataEx data = OwnerChart.Renderer.CloseValues();
+			IDataEx data = OwnerChart.Renderer.CloseValues;
 			int negIdx = 1;
 			int posIdx = 1;
 			int count = 1;

@@ -14,14 +14,14 @@ namespace DravoTec.WinForms.Financial
 		internal override bool HasValidDataBinding()
 		{
 			// High, low and close must all be bound before the typical price can be calculated.
-			return (Chart.bs.DataBindingSettings.HasHighSeriesData && Chart.bs.DataBindingSettings.HasLowSeriesData && Chart.bs.DataBindingSettings.HasCloseSeriesData);
+			return (Chart.OwnerChart.DataBindingSettings.HasHighSeriesData && Chart.OwnerChart.DataBindingSettings.HasLowSeriesData && Chart.OwnerChart.DataBindingSettings.HasCloseSeriesData);
 		}
 
 		internal override void CalculateValues (IDataArrayEx source, int sourceIndex, IDataArrayEx results, int resultSeries, int count, bool showIncomplete)
 		{
-			int highSeries = Chart.bs.DataBindingSettings.HighSeries;
-			int lowSeries = Chart.bs.DataBindingSettings.LowSeries;
-			int closeSeries = Chart.bs.DataBindingSettings.CloseSeries;
+			int highSeries = Chart.OwnerChart.DataBindingSettings.HighSeries;
+			int lowSeries = Chart.OwnerChart.DataBindingSettings.LowSeries;
+			int closeSeries = Chart.OwnerChart.DataBindingSettings.CloseSeries;
 			CalculateTypicalPrice(source, highSeries, lowSeries, closeSeries, results, resultSeries, count);
 		}
 

@@ -22,8 +22,8 @@ namespace DravoTec.WinForms.Financial {
 			if (seriesIndexes == null)
 				seriesIndexes = new int[1];
 			if (IsAttached) {
-				seriesIndexes[0] = Chart.World.DataBindingSettings.VolumeSeries;
-				container = Chart.World.Container;
+				seriesIndexes[0] = Chart.OwnerChart.DataBindingSettings.VolumeSeries;
+				container = Chart.OwnerChart.Container;
 				ValidateBackup = container.ValidateSeriesGallery;
 				// Gallery validation is turned off while the series is created and set to bars,
 				// then turned back on only if it was on before.
@@ -48,14 +48,14 @@ namespace DravoTec.WinForms.Financial {
 
 		/// <exclude/>
 		internal override bool HasValidDataBinding() {
-			return Chart.World.DataBindingSettings.HasVolumeSeriesData;
+			return Chart.OwnerChart.DataBindingSettings.HasVolumeSeriesData;
 		}
 
 		/// <exclude/>
 		internal override void ResetSeriesData() {
 			// The volume series index is read again on every reset, so a change in binding takes
 			// effect before the data is rebuilt.
-			seriesIndexes[0] = Chart.World.DataBindingSettings.VolumeSeries;
+			seriesIndexes[0] = Chart.OwnerChart.DataBindingSettings.VolumeSeries;
 			base.ResetSeriesData();
 		}
 

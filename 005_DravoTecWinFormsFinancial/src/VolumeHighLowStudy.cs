@@ -22,7 +22,7 @@ namespace DravoTec.WinForms.Financial
                 return false;
             // A study of this kind is usable only when a volume series is bound as well as high
             // and low.
-            if (!Chart.bs.DataBindingSettings.HasVolumeSeriesData)
+            if (!Chart.OwnerChart.DataBindingSettings.HasVolumeSeriesData)
                 return false;
             return true;
         }
@@ -33,7 +33,7 @@ namespace DravoTec.WinForms.Financial
             bool incremental)
         {
             // The volume row comes from the chart's binding settings rather than from the caller.
-            CalculateVolume(src1, Chart.bs.DataBindingSettings.VolumeSeries, index1, index2, dest, mode, count, incremental);
+            CalculateVolume(src1, Chart.OwnerChart.DataBindingSettings.VolumeSeries, index1, index2, dest, mode, count, incremental);
         }
     }
 

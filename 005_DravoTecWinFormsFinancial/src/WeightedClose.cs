@@ -12,9 +12,9 @@ namespace DravoTec.WinForms.Financial
 		#region Implementation of abstract methods
 		internal override void CalculateValues (IDataArrayEx source, int sourceIndex, IDataArrayEx results, int resultSeries, int count, bool showIncomplete)
 		{
-			int highSeries = Chart.bs.DataBindingSettings.HighSeries;
-			int lowSeries = Chart.bs.DataBindingSettings.LowSeries;
-			int closeSeries = Chart.bs.DataBindingSettings.CloseSeries;
+			int highSeries = Chart.OwnerChart.DataBindingSettings.HighSeries;
+			int lowSeries = Chart.OwnerChart.DataBindingSettings.LowSeries;
+			int closeSeries = Chart.OwnerChart.DataBindingSettings.CloseSeries;
 			// Resolves to this class's own static CalculateTypicalPrice, which hides the base
 			// version and applies the close weighting.
 			CalculateTypicalPrice(source, highSeries, lowSeries, closeSeries, results, resultSeries, count);

@@ -220,6 +220,7 @@ namespace DravoTec.WinForms
                 if (p == null) items[key] = p = new PointAttributes();
                 return p;
             }
+            set { items[((long)series << 32) | (uint)point] = value; }
         }
         internal PointAttributes Find(int series, int point) { return (PointAttributes)items[((long)series << 32) | (uint)point]; }
         internal void Clear() { items.Clear(); }

@@ -42,7 +42,9 @@ namespace DravoTec.WinForms
         public bool Capture { get { return Host != null && Host.Capture; } set { if (Host != null) Host.Capture = value; } }
         public Rectangle PaintRectangle { get; internal set; }
 
-        public IGraphicsEx CreateGraphics() { return Host != null ? new GraphicsEx(Host.CreateGraphics()) : null; }
+        // A bar not yet in a chart measures on a 1x1 image.
+        static readonly Bitmap measureImage = new Bitmap(1, 1);
+        public IGraphicsEx CreateGraphics() { return new GraphicsEx(Host != null ? Host.CreateGraphics() : Graphics.FromImage(measureImage)); }
         public void Repaint() { if (Host != null) Host.Invalidate(); }
 
         protected virtual int OnBarEvent(BarEvent e, object param) { return 0; }
@@ -201,7 +203,7 @@ namespace DravoTec.WinForms
         void ICommandCollection.OnCommandChange(object sender, int id, int a, int b, int c) { }
         void ICommandCollection.Remove(int id) { commands.Remove(id); }
         int ICommandCollection.ReserveCommands(int count) { int id = nextFree; nextFree += count; for (int i = id; i < nextFree; i++) this[i].ToString(); return id; }
-        void ICommandCollection.ShowCommandMenu(object sender, int id, object window, Point location, object obj, int flags, object param)
+        void ICommandCollection.ShowCommandMenu(object sender, int id, object window, Point location, object obj, CommandMenuFlags flags, object param)
         {
             Control owner = window as Control;
             if (owner == null) return;

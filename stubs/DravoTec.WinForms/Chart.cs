@@ -111,6 +111,7 @@ namespace DravoTec.WinForms
             data.Clear();
             IDataProvider p = DataSourceSettings.DetectDataProvider(source, this);
             if (p == null) return;
+            if (p is IDataProviderEx && BindMapped(p, (IDataProviderEx)p)) return;
             PropertyDescriptorCollection props = p.GetItemProperties();
             List<PropertyDescriptor> values = new List<PropertyDescriptor>();
             PropertyDescriptor label = null;
@@ -145,6 +146,41 @@ namespace DravoTec.WinForms
             data.Points = n;
         }
 
+        // A provider that maps the fields itself (a crosstab): each record gives its series, point, value and label or X value.
+        bool BindMapped(IDataProvider p, IDataProviderEx ex)
+        {
+            p.Position = -1;
+            FieldMapCollection map = ex.TransformFieldMap(DataSourceSettings.Fields);
+            if (map == null) return false;
+            PropertyDescriptorCollection props = p.GetItemProperties();
+            int series = 0, points = 0;
+            while (p.MoveNext())
+            {
+                object row = p.Current;
+                int s = 0, n = 0; object v = null, label = null, x = null;
+                foreach (FieldMap f in map)
+                {
+                    PropertyDescriptor pd = props.Find(f.Name, true);
+                    object o = pd != null ? pd.GetValue(row) : null;
+                    if (f.Usage == FieldUsage.Series) s = Convert.ToInt32(o);
+                    else if (f.Usage == FieldUsage.Point) n = Convert.ToInt32(o);
+                    else if (f.Usage == FieldUsage.Value) v = o;
+                    else if (f.Usage == FieldUsage.Label) label = o;
+                    else if (f.Usage == FieldUsage.XValue) x = o;
+                }
+                data.Y[s, n] = v == null || v is DBNull ? Data.Hidden : Convert.ToDouble(v, CultureInfo.InvariantCulture);
+                if (x is DateTime) data.X[s, n] = ((DateTime)x).ToOADate();
+                else if (x != null && !(x is DBNull)) data.X[s, n] = Convert.ToDouble(x, CultureInfo.InvariantCulture);
+                if (label is DateTime) data.Labels[n] = ((DateTime)label).ToString("d", Culture);
+                else if (label != null && !(label is DBNull)) data.Labels[n] = label.ToString();
+                series = Math.Max(series, s + 1); points = Math.Max(points, n + 1);
+            }
+            data.Series = series; data.Points = points;
+            PropertyDescriptorCollection cols = ex.PostColumnItems();
+            for (int i = 0; i < cols.Count && i < Series.Count; i++) if (!Series[i].ShouldSerializeText()) Series[i].Text = cols[i].DisplayName;
+            return true;
+        }
+
         #region layout and painting
         protected override void OnPaint(PaintEventArgs e)
         {
@@ -169,13 +205,14 @@ namespace DravoTec.WinForms
             DoLayout(g, r);
             foreach (DockableBar bar in VisibleBars()) if (bar.PaintRectangle.Width > 0 && bar.PaintRectangle.Height > 0) bar.Paint(g);
 
+            // The extensions paint over the client area (annotations take their positions from its origin).
             using (GraphicsEx gx = new GraphicsEx(g))
             {
-                foreach (object x in Extensions) { IPaintX px = x as IPaintX; if (px != null) px.PaintBefore(gx, plotArea, false, 0, 0); }
+                foreach (object x in Extensions) { IPaintX px = x as IPaintX; if (px != null) px.PaintBefore(gx, r, false, 0, 0); }
                 if (!PlotAreaColor.IsEmpty && PlotAreaColor.A > 0) using (Brush b = new SolidBrush(PlotAreaColor)) g.FillRectangle(b, plotArea);
                 Data d = data.Effective;
                 if (IsPie(AllSeries.Gallery)) PaintPie(g, d); else PaintXY(g, d);
-                foreach (object x in Extensions) { IPaintX px = x as IPaintX; if (px != null) px.PaintAfter(gx, plotArea, false, 0, 0); }
+                foreach (object x in Extensions) { IPaintX px = x as IPaintX; if (px != null) px.PaintAfter(gx, r, false, 0, 0); }
                 gx.Graphics = null;
             }
         }
@@ -617,6 +654,7 @@ namespace DravoTec.WinForms
         IDataEx IDualData.Data { get { return data.Effective; } }
         bool IDualData.DualData { set { dualData = value; } }
         IDataEx IDualData.RawData { get { return data; } }
+        void IDualData.RecalculateScaleIfNeeded() { RecalculateScale(); }
 
         void IAmbient.ReloadLegendBox() { Invalidate(); }
         void IAmbient.UpdateScaleInfo(object axis, bool recalc, Rectangle rect) { Invalidate(); }

@@ -55,6 +55,8 @@ namespace DravoTec.WinForms.CategBar.Internal
 			EraseText    = 0x00000010,
 			HiliteOn     = 0x00000020,
 			HiliteOff    = 0x00000040,
+			DrawIcon     = Icon,
+			DrawImageCache = 0x00000080,
 		}
 
 		///<summary>Size of a check box</summary>

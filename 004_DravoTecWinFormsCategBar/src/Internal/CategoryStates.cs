@@ -19,5 +19,7 @@ namespace DravoTec.WinForms.CategBar.Internal
 		// If this is returned in ability query, this category can be replaced
 		// This is a query used for Drag & Drop support in category bar.
 		Replaced = 0x04,
+		// No Active bit: the category is deactivated.
+		NotActive = 0,
 	}
 }

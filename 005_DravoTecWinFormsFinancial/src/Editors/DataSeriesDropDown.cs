@@ -21,31 +21,31 @@ namespace DravoTec.WinForms.Financial.Editors
         int index = 0;
         // The order of these checks must match the flag order and the order of the mapping in
         // TryEditValue and EditValue.
-        if (study.Chart.bs.DataBindingSettings.HasLowSeriesData)
+        if (study.Chart.OwnerChart.DataBindingSettings.HasLowSeriesData)
         {
-          this.bo.Items.Add(resources.d("LowPrice"));
+          this.objList.Items.Add(resources.GetString("LowPrice"));
           this.availableSeries[index] = true;
         }
         // The index advances even when a series is skipped, so each flag keeps its fixed slot.
         index++;
-        if (study.Chart.bs.DataBindingSettings.HasOpenSeriesData)
+        if (study.Chart.OwnerChart.DataBindingSettings.HasOpenSeriesData)
         {
-          this.bo.Items.Add(resources.d("OpenPrice"));
+          this.objList.Items.Add(resources.GetString("OpenPrice"));
           this.availableSeries[index] = true;
         }
         index++;
         // Close is always offered, so an attached study never shows an empty list.
-        this.bo.Items.Add(resources.d("ClosePrice"));
+        this.objList.Items.Add(resources.GetString("ClosePrice"));
         this.availableSeries[index++] = true;
-        if (study.Chart.bs.DataBindingSettings.HasHighSeriesData)
+        if (study.Chart.OwnerChart.DataBindingSettings.HasHighSeriesData)
         {
-          this.bo.Items.Add(resources.d("HighPrice"));
+          this.objList.Items.Add(resources.GetString("HighPrice"));
           this.availableSeries[index] = true;
         }
         index++;
-        if (study.Chart.bs.DataBindingSettings.HasVolumeSeriesData)
+        if (study.Chart.OwnerChart.DataBindingSettings.HasVolumeSeriesData)
         {
-          this.bo.Items.Add(resources.d("volume_study_name"));
+          this.objList.Items.Add(resources.GetString("volume_study_name"));
           this.availableSeries[index] = true;
         }
       }
@@ -53,62 +53,62 @@ namespace DravoTec.WinForms.Financial.Editors
       {
         // With no attached chart, every choice is listed, with an extra custom entry first, and no
         // availability flags are set.
-        this.bo.Items.AddRange(new object[] { resources.d("CustomPrice"), resources.d("LowPrice"), resources.d("OpenPrice"), resources.d("ClosePrice"), resources.d("HighPrice"), resources.d("volume_study_name") });
+        this.objList.Items.AddRange(new object[] { resources.GetString("CustomPrice"), resources.GetString("LowPrice"), resources.GetString("OpenPrice"), resources.GetString("ClosePrice"), resources.GetString("HighPrice"), resources.GetString("volume_study_name") });
       }
     }
     bool IFinancialEditor.TryEditValue(ITypeDescriptorContext context, IWindowsFormsEditorService editorService, object value)
     {
-      this.c = editorService;
+      this.editorService = editorService;
       // Closing the drop-down relies on the handler attached here, and the editor service stored
       // above.
-      this.bo.SelectedIndexChanged += new EventHandler(this.b);
+      this.objList.SelectedIndexChanged += new EventHandler(this.EventsHandler);
       DataSeriesEditor dataSeriesEditor = (DataSeriesEditor)value;
       switch (dataSeriesEditor)
       {
         case DataSeriesEditor.LowPrice:
-          this.bo.SelectedIndex = 0;
+          this.objList.SelectedIndex = 0;
           return true;
         case DataSeriesEditor.OpenPrice:
-          this.bo.SelectedIndex = 1;
+          this.objList.SelectedIndex = 1;
           return true;
         case DataSeriesEditor.ClosePrice:
           // Close always comes after whichever of low and open are present, so its list position
           // is the count of those before it.
           if (this.availableSeries[0] && this.availableSeries[1])
           {
-            this.bo.SelectedIndex = 2;
+            this.objList.SelectedIndex = 2;
           }
           else if (this.availableSeries[0])
           {
-            this.bo.SelectedIndex = 1;
+            this.objList.SelectedIndex = 1;
           }
           else
           {
-            this.bo.SelectedIndex = 0;
+            this.objList.SelectedIndex = 0;
           }
           break;
         case DataSeriesEditor.HighPrice:
           if (this.availableSeries[1])
           {
-            this.bo.SelectedIndex = 3;
+            this.objList.SelectedIndex = 3;
           }
           else
           {
-            this.bo.SelectedIndex = 2;
+            this.objList.SelectedIndex = 2;
           }
           break;
         case DataSeriesEditor.Volume:
           if (this.availableSeries[1])
           {
-            this.bo.SelectedIndex = 4;
+            this.objList.SelectedIndex = 4;
           }
           else if (this.availableSeries[0])
           {
-            this.bo.SelectedIndex = 3;
+            this.objList.SelectedIndex = 3;
           }
           else if (this.availableSeries[4])
           {
-            this.bo.SelectedIndex = 1;
+            this.objList.SelectedIndex = 1;
           }
           break;
       }
@@ -118,7 +118,7 @@ namespace DravoTec.WinForms.Financial.Editors
     {
       // Close is the fallback, used when nothing is selected or the index matches no case.
       DataSeriesEditor dataSeriesEditor = DataSeriesEditor.ClosePrice;
-      int selectedIndex = this.bo.SelectedIndex;
+      int selectedIndex = this.objList.SelectedIndex;
       switch (selectedIndex)
       {
         case 0:

@@ -334,19 +334,19 @@ namespace DravoTec.WinForms.Financial.Editors
 
 			objList.Items.Add(client.GetString("CustomPrice"));
 			allowed[0] = true;
-			if (f.AttachedAnalytical.bindingPane.DataBindingSettings.HasLowSeriesData)
+			if (f.AttachedAnalytical.OwnerChart.DataBindingSettings.HasLowSeriesData)
 			{
 				objList.Items.Add(client.GetString("LowPrice"));
 				allowed[1] = true;
 			}
-			if (f.AttachedAnalytical.bindingPane.DataBindingSettings.HasOpenSeriesData)
+			if (f.AttachedAnalytical.OwnerChart.DataBindingSettings.HasOpenSeriesData)
 			{
 				objList.Items.Add(client.GetString("OpenPrice"));
 				allowed[2] = true;
 			}
 			objList.Items.Add(client.GetString("ClosePrice"));
 			allowed[3] = true;
-			if (f.AttachedAnalytical.bindingPane.DataBindingSettings.HasHighSeriesData)
+			if (f.AttachedAnalytical.OwnerChart.DataBindingSettings.HasHighSeriesData)
 			{
 				objList.Items.Add(client.GetString("HighPrice"));
 				allowed[4] = true;

@@ -89,7 +89,7 @@ namespace DravoTec.WinForms.Internal
         void OnCommandChange(object sender, int id, int a, int b, int c);
         void Remove(int id);
         int ReserveCommands(int count);
-        void ShowCommandMenu(object sender, int id, object window, Point location, object obj, int flags, object param);
+        void ShowCommandMenu(object sender, int id, object window, Point location, object obj, CommandMenuFlags flags, object param);
         bool IgnoreDirty { get; set; }
         bool Interactive { set; }
     }
@@ -128,7 +128,7 @@ namespace DravoTec.WinForms.Internal
 
     public interface IDataArrayEx : IDataArray { void Clear(); IDataEx Data { get; set; } }
 
-    public interface IDualData { void PrepareRandomDataIfNeeded(); IDataEx Data { get; } bool DualData { set; } IDataEx RawData { get; } }
+    public interface IDualData { void PrepareRandomDataIfNeeded(); void RecalculateScaleIfNeeded(); IDataEx Data { get; } bool DualData { set; } IDataEx RawData { get; } }
     public interface IDataX { bool DataChanged(); }
 
     public interface IDataProvider

@@ -1,0 +1,14 @@
+namespace DravoTec.WinForms.DataProviders
+{
+	/// <summary>
+	/// The part's resource-string accessor. Its resources are not in the sources, so it answers
+	/// the key it is given.
+	/// </summary>
+	internal static class a
+	{
+		internal static string av(string key)
+		{
+			return key;
+		}
+	}
+}
