@@ -49,8 +49,8 @@ namespace DravoTec.WinForms.Financial {
 		}
 		
 		/// <summary>
-		/// Result holds the long average of the short average, so each output point is short SMA
-		/// minus the SMA of that short SMA. For example, short averages 12 and smoothed 10 give 2.
+		/// Each output point is the short SMA of the volume minus its long SMA. For example, a short
+		/// average of 12 and a long average of 10 give 2.
 		/// </summary>
 		internal static void ComputeOscillator(IDataArrayEx data, int series, IDataArrayEx result, int resultSeries, int count, bool showIncomplete, int shortPeriod, int longPeriod) {
 			// With no source data every point is set to the missing sentinel, so the chart shows
@@ -64,7 +64,7 @@ namespace DravoTec.WinForms.Financial {
 			// the output of the second pass and would be overwritten.
 			IDataArrayEx ida = CompactedFinancialData.CreateDataArray(result.Data, 1, count);
 			SimpleMovingAverage.CalculateSimple(data, series, ida, 0, count, showIncomplete, shortPeriod);
-			SimpleMovingAverage.CalculateSimple(ida, 0, result, resultSeries, count, showIncomplete, longPeriod);
+			SimpleMovingAverage.CalculateSimple(data, series, result, resultSeries, count, showIncomplete, longPeriod);
 			for (int i = 0; i < count; i++) {
 				// A point stays missing if the source or either average is missing, so gaps are
 				// never subtracted as if they were real numbers.

@@ -87,6 +87,7 @@ namespace DravoTec.WinForms
         readonly DataArray y, x;
         Data compacted;
         double compactedBy;
+        double compactedFrom;   // on a compacted copy: the factor its source was compacted by
 
         internal Data(Chart chart)
         {
@@ -129,7 +130,8 @@ namespace DravoTec.WinForms
         public void UndoCompact() { compactedBy = 0; compacted = null; if (Chart != null) Chart.Invalidate(); }
 
         public bool Compacted { get { return compactedBy > 1; } }
-        public double CompactedBy { get { return Compacted ? compactedBy : 1; } }
+        // The factor the data was compacted by: 0 when it never was (the financial extension reads 0 as no compression).
+        public double CompactedBy { get { return Compacted ? compactedBy : compactedFrom; } }
         public IDataEx CompactedData { get { return Effective; } }
 
         internal Data Effective
@@ -141,7 +143,7 @@ namespace DravoTec.WinForms
                 int by = (int)Math.Round(compactedBy);
                 Data c = new Data(null);
                 int n = (points + by - 1) / by;
-                c.series = series; c.points = n;
+                c.series = series; c.points = n; c.compactedFrom = compactedBy;
                 for (int s = 0; s < series; s++)
                     for (int j = 0; j < n; j++)
                     {
