@@ -44,7 +44,8 @@ Public Class AddPhysicalAssetPanel
 
 
     Private Sub lnkBack_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkBack.LinkClicked
-        CType(Me.FindForm, FrmMainMenu).ShowTopic(New ManageAssetsPanel)
+        ' Either home menu (FrmMainMenu or FrmMainMenuClassic) hosts this panel.
+        CType(Me.FindForm, Object).ShowManageAssetsPanel()
     End Sub
 
     Private Sub AddClickHandler(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

@@ -234,12 +234,12 @@ Imports Microsoft.Office.Interop
         For Each myAssetID In argAssetIDs
             myAsset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(myAssetID)
             If TypeOf myAsset Is PhysicalAsset Then
-                If myAsset(argDate) = AssetStatus.Current Then
+                If myAsset.Status(argDate) = AssetStatus.Current Then
                     myTotalUnits += 1
                 End If
             Else
                 Dim myFinancialBase As FinancialBase = myAsset
-                myTotalUnits += myFinancialBase.Units(argDate)
+                myTotalUnits += myFinancialBase.NumberOfUnitsOwned(argDate)
             End If
         Next
         Return myTotalUnits
@@ -253,7 +253,7 @@ Imports Microsoft.Office.Interop
     ''' </summary>
     Public Shared Function GatherTypeRecords(ByVal argStartDate As Date, _
                                ByVal argEndDate As Date, _
-                               ByVal argFilterType As TypeAnalysisUnit.TypeAnalysisUnitFilter, _
+                               ByVal argFilterType As TypeAnalysisUnitFilter, _
                                Optional ByVal argAssetClassNumber As String = "", _
                                Optional ByVal argAssetAllocationCategoryName As String = "", _
                                Optional ByVal argGICSSectorNumber As String = "", _
@@ -323,8 +323,8 @@ Imports Microsoft.Office.Interop
                                             myAssetFraction = 1
                                         Else
                                             Dim myFinancialBase As FinancialBase = myAsset
-                                            If myFinancialBase.Units(myTransaction.DateMarked) <> 0 Then
-                                                myAssetFraction = myFinancialBase.Units(myTransaction.DateMarked) / myUnitCount
+                                            If myFinancialBase.NumberOfUnitsOwned(myTransaction.DateMarked) <> 0 Then
+                                                myAssetFraction = myFinancialBase.NumberOfUnitsOwned(myTransaction.DateMarked) / myUnitCount
                                             End If
                                         End If
 
@@ -335,16 +335,16 @@ Imports Microsoft.Office.Interop
                                                 ' so 0.75 shows as 75.00 % or a local variant.
                                                 Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " (" & myAsset.ToString & ") " & myAssetFraction.ToString("P")
                                                 Select Case argFilterType
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                    Case TypeAnalysisUnitFilter.TransactionType
                                                         Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                         ' The last three arguments are the line amount, the
                                                         ' fraction applied, and the line amount times that
                                                         ' fraction.
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                    Case TypeAnalysisUnitFilter.AccountNumber
                                                         Dim myType As String = myAccount.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                    Case TypeAnalysisUnitFilter.Item
                                                         ' Selection grouping labels each record with the
                                                         ' selected filter's own name, looked up again for
                                                         ' every record.
@@ -358,7 +358,7 @@ Imports Microsoft.Office.Interop
                                                 myFraction = myAsset.AssetAllocationTable.GetUnit(argAssetAllocationCategoryName).Percentage / 100
                                                 Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & (myFraction * myAssetFraction).ToString("P") & ")"
                                                 Select Case argFilterType
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                    Case TypeAnalysisUnitFilter.TransactionType
                                                         Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                         ' The recorded fraction is the allocation share
                                                         ' alone, while the weighted amount also applies the
@@ -366,10 +366,10 @@ Imports Microsoft.Office.Interop
                                                         ' 0.5 unit share on a 1,000 line records 0.4 and
                                                         ' 200.
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction * myAssetFraction))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                    Case TypeAnalysisUnitFilter.AccountNumber
                                                         Dim myType As String = myAccount.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction * myAssetFraction))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                    Case TypeAnalysisUnitFilter.Item
                                                         Dim myType As String = argAssetAllocationCategoryName
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction * myAssetFraction))
                                                 End Select
@@ -377,13 +377,13 @@ Imports Microsoft.Office.Interop
                                             ElseIf argGICSSectorNumber.Trim.Length > 0 AndAlso TypeOf myAsset Is FinancialStandard AndAlso CType(myAsset, FinancialStandard).GICSCode.StartsWith(argGICSSectorNumber) Then
                                                 Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myAssetFraction.ToString("P") & ")"
                                                 Select Case argFilterType
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                    Case TypeAnalysisUnitFilter.TransactionType
                                                         Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                    Case TypeAnalysisUnitFilter.AccountNumber
                                                         Dim myType As String = myAccount.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                    Case TypeAnalysisUnitFilter.Item
                                                         Dim myGICSUnit As GICSUnit = GlobalValues.CurrentEntity.GICSCollection.GetByNumber(argGICSSectorNumber)
                                                         Dim myType As String = myGICSUnit.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
@@ -392,15 +392,15 @@ Imports Microsoft.Office.Interop
                                             ElseIf argAssetID.Trim.Length > 0 AndAlso myAsset.ID.Equals(argAssetID) Then
                                                 Dim myString As String = myTransaction.ID & "-" & myLineItem.ID
                                                 Select Case argFilterType
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                    Case TypeAnalysisUnitFilter.TransactionType
                                                         Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                         ' A direct asset match records the whole line with
                                                         ' fraction 1; the unit share is not applied.
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                    Case TypeAnalysisUnitFilter.AccountNumber
                                                         Dim myType As String = myAccount.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                                    Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                    Case TypeAnalysisUnitFilter.Item
                                                         Dim myAsset1 As Asset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(argAssetID)
                                                         Dim myType As String = myAsset1.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
@@ -420,13 +420,13 @@ Imports Microsoft.Office.Interop
 
                                                         Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myFraction.ToString("P") & ")"
                                                         Select Case argFilterType
-                                                            Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                            Case TypeAnalysisUnitFilter.TransactionType
                                                                 Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                                 myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction))
-                                                            Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                            Case TypeAnalysisUnitFilter.AccountNumber
                                                                 Dim myType As String = myAccount.ToString
                                                                 myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction))
-                                                            Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                            Case TypeAnalysisUnitFilter.Item
                                                                 Dim myAsset1 As Asset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(argAssetID)
                                                                 Dim myType As String = myFinancialBlock.Code & " in " & myAssetClass.ToString
                                                                 myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction))
@@ -442,16 +442,16 @@ Imports Microsoft.Office.Interop
                                                 If myYield <> 0 Then
                                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & (myYield * myAssetFraction).ToString("P") & ")"
                                                     Select Case argFilterType
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                        Case TypeAnalysisUnitFilter.TransactionType
                                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                             ' Ownership and unit share multiply. For example,
                                                             ' 50% ownership with a 0.4 unit share on a 1,000
                                                             ' line records 0.2 and 200.
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myYield * myAssetFraction, myLineItem.Amount * myYield * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                        Case TypeAnalysisUnitFilter.AccountNumber
                                                             Dim myType As String = myAccount.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myYield * myAssetFraction, myLineItem.Amount * myYield * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                        Case TypeAnalysisUnitFilter.Item
                                                             myBusinessCard = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(argInvestorID)
                                                             Dim myType As String = myBusinessCard.CardName
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myYield * myAssetFraction, myLineItem.Amount * myYield * myAssetFraction))
@@ -462,13 +462,13 @@ Imports Microsoft.Office.Interop
                                                 If Not myAsset.FundManagerID Is Nothing AndAlso myAsset.FundManagerID.Equals(argFundManagerID) Then
                                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myAssetFraction.ToString("P") & ")"
                                                     Select Case argFilterType
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                        Case TypeAnalysisUnitFilter.TransactionType
                                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                        Case TypeAnalysisUnitFilter.AccountNumber
                                                             Dim myType As String = myAccount.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                        Case TypeAnalysisUnitFilter.Item
                                                             myBusinessCard = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(argFundManagerID)
                                                             Dim myType As String = myBusinessCard.CardName
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
@@ -479,13 +479,13 @@ Imports Microsoft.Office.Interop
                                                 If myAsset.AdvisorID.Equals(argAdvisorID) Then
                                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myAssetFraction.ToString("P") & ")"
                                                     Select Case argFilterType
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                        Case TypeAnalysisUnitFilter.TransactionType
                                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                        Case TypeAnalysisUnitFilter.AccountNumber
                                                             Dim myType As String = myAccount.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                        Case TypeAnalysisUnitFilter.Item
                                                             myBusinessCard = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(argAdvisorID)
                                                             Dim myType As String = myBusinessCard.CardName
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
@@ -496,13 +496,13 @@ Imports Microsoft.Office.Interop
                                                 If myAsset.BrokerID.Equals(argBrokerID) Then
                                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myAssetFraction.ToString("P") & ")"
                                                     Select Case argFilterType
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                        Case TypeAnalysisUnitFilter.TransactionType
                                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                        Case TypeAnalysisUnitFilter.AccountNumber
                                                             Dim myType As String = myAccount.ToString
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                        Case TypeAnalysisUnitFilter.Item
                                                             myBusinessCard = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(argBrokerID)
                                                             Dim myType As String = myBusinessCard.CardName
                                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
@@ -518,13 +518,13 @@ Imports Microsoft.Office.Interop
                                             'Abs yield type item
                                             Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " " & myAssetFraction.ToString("P")
                                             Select Case argFilterType
-                                                Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                                Case TypeAnalysisUnitFilter.TransactionType
                                                     Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                                     myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                                Case TypeAnalysisUnitFilter.AccountNumber
                                                     Dim myType As String = myAccount.ToString
                                                     myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
-                                                Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                                Case TypeAnalysisUnitFilter.Item
                                                     Dim myType As String = ""
                                                     myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myAssetFraction, myLineItem.Amount * myAssetFraction))
                                             End Select
@@ -538,13 +538,13 @@ Imports Microsoft.Office.Interop
                                     ' back to a fixed text.
                                     myBusinessCard = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(myLineItem.InvestorID)
                                     Select Case argFilterType
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                        Case TypeAnalysisUnitFilter.TransactionType
                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                        Case TypeAnalysisUnitFilter.AccountNumber
                                             Dim myType As String = myAccount.ToString
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                        Case TypeAnalysisUnitFilter.Item
                                             Dim myType As String = ""
                                             If Not myBusinessCard Is Nothing Then
                                                 myType = myBusinessCard.CardName
@@ -559,13 +559,13 @@ Imports Microsoft.Office.Interop
                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID
                                     myBusinessCard = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(myTransaction.BusinessCardID)
                                     Select Case argFilterType
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                        Case TypeAnalysisUnitFilter.TransactionType
                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                        Case TypeAnalysisUnitFilter.AccountNumber
                                             Dim myType As String = myAccount.ToString
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                        Case TypeAnalysisUnitFilter.Item
                                             Dim myType As String = ""
                                             If Not myBusinessCard Is Nothing Then
                                                 myType = myBusinessCard.CardName
@@ -582,13 +582,13 @@ Imports Microsoft.Office.Interop
                                     ' Lines without an asset list are recorded once at full amount
                                     ' when no filter is set.
                                     Select Case argFilterType
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Type
+                                        Case TypeAnalysisUnitFilter.TransactionType
                                             Dim myType As String = myTransaction.PaymentReceiptJournalType.ToString
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Account
+                                        Case TypeAnalysisUnitFilter.AccountNumber
                                             Dim myType As String = myAccount.ToString
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
-                                        Case TypeAnalysisUnit.TypeAnalysisUnitFilter.Selection
+                                        Case TypeAnalysisUnitFilter.Item
                                             Dim myType As String = "n/a"
                                             myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
                                     End Select
@@ -731,18 +731,18 @@ Imports Microsoft.Office.Interop
                     ' multiplied by units held on that date. For example, 500 units at 12.00 give
                     ' 6,000.
                     If argValuationDate = Nothing Then
-                        mySpecificVariable = mySpecificVariable + (myFinancialAsset.CostBasePerUnit * myFinancialAsset.Units(Today))
+                        mySpecificVariable = mySpecificVariable + (myFinancialAsset.CostBasePerUnit * myFinancialAsset.NumberOfUnitsOwned(Today))
                     Else
-                        mySpecificVariable = mySpecificVariable + (myFinancialAsset.GetValueOn(argValuationDate).NewValue * myFinancialAsset.Units(argValuationDate))
+                        mySpecificVariable = mySpecificVariable + (myFinancialAsset.GetValueOn(argValuationDate).NewValue * myFinancialAsset.NumberOfUnitsOwned(argValuationDate))
                     End If
                 End If
             ElseIf TypeOf myAsset Is FinancialDerivative Then
                 myFinancialDerivative = myAsset
                 If myFinancialDerivative.DateTakenOrWritten < argEndDate Then
                     If argValuationDate = Nothing Then
-                        mySpecificVariable = mySpecificVariable + (myFinancialDerivative.CostBasePerUnit * myFinancialDerivative.Units(Today))
+                        mySpecificVariable = mySpecificVariable + (myFinancialDerivative.CostBasePerUnit * myFinancialDerivative.NumberOfUnitsOwned(Today))
                     Else
-                        mySpecificVariable = mySpecificVariable + (myFinancialDerivative.GetValueOn(argValuationDate).NewValue * myFinancialDerivative.Units(argValuationDate))
+                        mySpecificVariable = mySpecificVariable + (myFinancialDerivative.GetValueOn(argValuationDate).NewValue * myFinancialDerivative.NumberOfUnitsOwned(argValuationDate))
                     End If
                 End If
             ElseIf TypeOf myAsset Is PhysicalAsset Then

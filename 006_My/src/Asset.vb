@@ -106,15 +106,15 @@ Imports System.Collections
     Public ReadOnly Property Status() As AssetStatus
         Get
             ' The sign of today's value decides the status: positive is Current, zero is Sold,
-            ' negative is Short. Current_Value may be evaluated up to three times. A subtype that
+            ' negative is Short. NumberOfUnitsOwned may be evaluated up to three times. A subtype that
             ' is neither FinancialBase nor PhysicalAsset falls through and returns the zero value
             ' of AssetStatus.
             If TypeOf Me Is FinancialBase Then
-                If CType(Me, FinancialBase).Current_Value(Today) > 0D Then
+                If CType(Me, FinancialBase).NumberOfUnitsOwned(Today) > 0D Then
                     Return AssetStatus.Current
-                ElseIf CType(Me, FinancialBase).Current_Value(Today) = 0D Then
+                ElseIf CType(Me, FinancialBase).NumberOfUnitsOwned(Today) = 0D Then
                     Return AssetStatus.Sold
-                ElseIf CType(Me, FinancialBase).Current_Value(Today) < 0D Then
+                ElseIf CType(Me, FinancialBase).NumberOfUnitsOwned(Today) < 0D Then
                     Return AssetStatus.Short
                 End If
             ElseIf TypeOf Me Is PhysicalAsset Then
@@ -147,11 +147,11 @@ Imports System.Collections
             ' part of argDate takes part in every comparison.
             If TypeOf Me Is FinancialBase Then
                 Dim FinAsset As FinancialBase = CType(Me, FinancialBase)
-                If FinAsset.Current_Value(argDate) > 0D Then
+                If FinAsset.NumberOfUnitsOwned(argDate) > 0D Then
                     Return AssetStatus.Current
-                ElseIf FinAsset.Current_Value(argDate) = 0D Then
+                ElseIf FinAsset.NumberOfUnitsOwned(argDate) = 0D Then
                     Return AssetStatus.Sold
-                ElseIf FinAsset.Current_Value(argDate) < 0D Then
+                ElseIf FinAsset.NumberOfUnitsOwned(argDate) < 0D Then
                     Return AssetStatus.Short
                 End If
             ElseIf TypeOf Me Is PhysicalAsset Then

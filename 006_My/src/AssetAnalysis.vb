@@ -82,7 +82,7 @@ Imports Microsoft.VisualBasic
 
                                 'If the amount should be divided amongst 2 or more assets
                                 If TypeOf currentAsset Is FinancialBase Then
-                                    AcceptableAssetNumber += CType(currentAsset, FinancialBase).Current_Value(Txn.DateMarked)
+                                    AcceptableAssetNumber += CType(currentAsset, FinancialBase).NumberOfUnitsOwned(Txn.DateMarked)
 
                                 ElseIf TypeOf currentAsset Is PhysicalAsset Then
                                     'Physical is a share of one
@@ -106,7 +106,7 @@ Imports Microsoft.VisualBasic
                                 ' date, is other than Sold receive a share. The values of all
                                 ' accepted assets still count in the divisor.
                                 Dim CurrentAssetObject As FinancialBase = CType(AssetObject, FinancialBase)
-                                Dim CurrentValueOfAsset As Decimal = CurrentAssetObject.Current_Value(Txn.DateMarked)
+                                Dim CurrentValueOfAsset As Decimal = CurrentAssetObject.NumberOfUnitsOwned(Txn.DateMarked)
 
                                 'Gets the share of the total lineitem amount per asset and fund
                                 dividedAmount = (AcceptableLineItemPortion / AcceptableAssetNumber) * CurrentValueOfAsset
@@ -325,7 +325,7 @@ Imports Microsoft.VisualBasic
 
                                 'If the amount should be divided amongst 2 or more assets
                                 If TypeOf currentAsset Is FinancialBase Then
-                                    AcceptableAssetNumber += CType(currentAsset, FinancialBase).Current_Value(Txn.DateMarked)
+                                    AcceptableAssetNumber += CType(currentAsset, FinancialBase).NumberOfUnitsOwned(Txn.DateMarked)
 
                                 ElseIf TypeOf currentAsset Is PhysicalAsset Then
                                     'Physical is a share of one
@@ -349,7 +349,7 @@ Imports Microsoft.VisualBasic
                             If TypeOf AssetObject Is FinancialBase Then
 
                                 Dim CurrentAssetObject As FinancialBase = CType(AssetObject, FinancialBase)
-                                Dim CurrentValueOfAsset As Decimal = CurrentAssetObject.Current_Value(Txn.DateMarked)
+                                Dim CurrentValueOfAsset As Decimal = CurrentAssetObject.NumberOfUnitsOwned(Txn.DateMarked)
 
                                 'Gets the share of the total lineitem amount per asset and fund
                                 dividedAmount = (AcceptableLineItemPortion / AcceptableAssetNumber) * CurrentValueOfAsset

@@ -465,6 +465,100 @@ Option Explicit On
         End Get
     End Property
 
+#Region "Investor shares"
+
+    ''' <summary>
+    ''' The investor's share of this class's units on argDate, in percent (a physical asset counts
+    ''' as one unit).
+    ''' </summary>
+    Public Function InvestorOwnership(ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date) As Decimal
+        Return InvestorShare(ClassAssets, argInvestorID, argInvestorIDtoSplit, argDate, "Ownership")
+    End Function
+
+    ''' <summary>
+    ''' The investor's part of the cost of this class's assets on argDate.
+    ''' </summary>
+    Public Function InvestorCost(ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date) As Decimal
+        Return InvestorShare(ClassAssets, argInvestorID, argInvestorIDtoSplit, argDate, "Cost")
+    End Function
+
+    ''' <summary>
+    ''' The investor's part of the market value of this class's assets on argDate.
+    ''' </summary>
+    Public Function InvestorMarket(ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date) As Decimal
+        Return InvestorShare(ClassAssets, argInvestorID, argInvestorIDtoSplit, argDate, "Market")
+    End Function
+
+    Private ReadOnly Property ClassAssets() As ArrayList
+        Get
+            Dim alResult As New ArrayList
+            For Each objAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
+                If objAsset.AssetClassNumber.Equals(Me.Number) AndAlso Not TypeOf objAsset Is Cash Then alResult.Add(objAsset)
+            Next
+            Return alResult
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Each asset is split by its own ownership table when that has entries, otherwise by
+    ''' argInvestorIDtoSplit (investor ID to percent), as the investor holding report does.
+    ''' argMeasure is "Ownership" (percent of the units), "Cost" or "Market".
+    ''' </summary>
+    Friend Shared Function InvestorShare(ByVal argAssets As ArrayList, ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date, ByVal argMeasure As String) As Decimal
+        Dim decTotal As Decimal = 0
+        Dim decInvestor As Decimal = 0
+        For Each objAsset As Asset In argAssets
+            Dim decPercentage As Decimal
+            If Not objAsset.OwnershipTable Is Nothing AndAlso objAsset.OwnershipTable.Keys.Count >= 1 Then
+                decPercentage = objAsset.GetOwnershipPercentage(argInvestorID)
+            Else
+                decPercentage = CDec(argInvestorIDtoSplit(argInvestorID))
+            End If
+            Dim decAmount As Decimal
+            If TypeOf objAsset Is FinancialBase Then
+                Dim objFinancial As FinancialBase = CType(objAsset, FinancialBase)
+                Select Case argMeasure
+                    Case "Cost" : decAmount = objFinancial.CostBasePerUnit * objFinancial.NumberOfUnitsOwned(argDate)
+                    Case "Market" : decAmount = objFinancial.GetValueOn(argDate).NewValue * objFinancial.NumberOfUnitsOwned(argDate)
+                    Case Else : decAmount = objFinancial.NumberOfUnitsOwned(argDate)
+                End Select
+            Else
+                Dim objPhysical As PhysicalAsset = CType(objAsset, PhysicalAsset)
+                Select Case argMeasure
+                    Case "Cost" : decAmount = objPhysical.CostBase(argDate)
+                    Case "Market" : decAmount = objPhysical.ValueAsAt(argDate)
+                    Case Else : decAmount = 1
+                End Select
+            End If
+            decTotal += decAmount
+            decInvestor += decAmount * decPercentage / 100
+        Next
+        If Not argMeasure.Equals("Ownership") Then Return decInvestor
+        If decTotal = 0 Then Return 0
+        Return decInvestor / decTotal * 100
+    End Function
+
+#End Region
+
+    ''' <summary>
+    ''' The portfolio watch list of this class: the codes held today, each on its asset's exchange.
+    ''' </summary>
+    Public Function GetWatchList() As WatchList
+        Dim objWatchList As New WatchList("My " & Me.Number & " - " & Me.Name.Replace("&", "&&") & " Watchlist")
+        objWatchList.IsPortfolioWatchList = True
+        objWatchList.WatchlistAssetClass = Me
+        objWatchList.DefaultExchange = CType(GlobalValues.CurrentEntity.ExchangeCollection.GetObjectById(Me.DefaultExchangeID), Exchange)
+        For Each objAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
+            If TypeOf objAsset Is FinancialBase AndAlso objAsset.AssetClassNumber.Equals(Me.Number) AndAlso CType(objAsset, FinancialBase)(Today) > Decimal.Zero Then
+                Dim objFinancial As FinancialBase = CType(objAsset, FinancialBase)
+                Dim objExchange As Exchange = CType(GlobalValues.CurrentEntity.ExchangeCollection.GetObjectById(objFinancial.ExchangeID), Exchange)
+                If objExchange Is Nothing Then objExchange = objWatchList.DefaultExchange
+                If objExchange Is Nothing OrElse Not objWatchList.IsCodeInWatchlist(objFinancial.Code & objExchange.Suffix) Then objWatchList.AddItem(New WatchListItem(objFinancial.Code, objExchange))
+            End If
+        Next
+        Return objWatchList
+    End Function
+
 End Class
 
 ''' -----------------------------------------------------------------------------

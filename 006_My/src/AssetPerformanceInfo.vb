@@ -106,14 +106,14 @@ Public Class AssetPerformanceInfo
                                 ' A standard holding is listed only if it was bought by the end
                                 ' date and its quantity on the end date is not zero. Cash is never
                                 ' added here; bank cash rows come only from InsertCashInformation.
-                                If CType(Asset, FinancialStandard).PurchaseDate <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).QuantityOwned(ArgDateEndReport) <> 0 Then
+                                If CType(Asset, FinancialStandard).PurchaseDate <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateEndReport) <> 0 Then
                                     ColAssets.Add(Asset)
                                 End If
                             ElseIf TypeOf Asset Is FinancialDerivative Then
                                 ' Only derivatives with DerivativeAction.Take are listed, and only
                                 ' if taken by the end date with a non-zero quantity on the end
                                 ' date.
-                                If CType(Asset, FinancialDerivative).DateTakenOrWritten <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).QuantityOwned(ArgDateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
+                                If CType(Asset, FinancialDerivative).DateTakenOrWritten <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
                                     ColAssets.Add(Asset)
                                 End If
                             End If
@@ -152,11 +152,11 @@ Public Class AssetPerformanceInfo
                             If TypeOf Asset Is Cash Then
                             Else
                                 If TypeOf Asset Is FinancialStandard Then
-                                    If CType(Asset, FinancialStandard).PurchaseDate <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).QuantityOwned(ArgDateEndReport) <> 0 Then
+                                    If CType(Asset, FinancialStandard).PurchaseDate <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateEndReport) <> 0 Then
                                         ColAssets.Add(Asset)
                                     End If
                                 ElseIf TypeOf Asset Is FinancialDerivative Then
-                                    If CType(Asset, FinancialDerivative).DateTakenOrWritten <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).QuantityOwned(ArgDateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
+                                    If CType(Asset, FinancialDerivative).DateTakenOrWritten <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
                                         ColAssets.Add(Asset)
                                     End If
                                 End If
@@ -173,11 +173,11 @@ Public Class AssetPerformanceInfo
                                 If TypeOf Asset Is Cash Then
                                 Else
                                     If TypeOf Asset Is FinancialStandard Then
-                                        If CType(Asset, FinancialStandard).PurchaseDate <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).QuantityOwned(ArgDateEndReport) <> 0 Then
+                                        If CType(Asset, FinancialStandard).PurchaseDate <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateEndReport) <> 0 Then
                                             ColAssets.Add(Asset)
                                         End If
                                     ElseIf TypeOf Asset Is FinancialDerivative Then
-                                        If CType(Asset, FinancialDerivative).DateTakenOrWritten <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).QuantityOwned(ArgDateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
+                                        If CType(Asset, FinancialDerivative).DateTakenOrWritten <= ArgDateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
                                             ColAssets.Add(Asset)
                                         End If
                                     End If
@@ -285,7 +285,7 @@ Public Class AssetPerformanceInfo
                     DRow("BlockDescriptor") = ABase.ShortName & " (" & CStr(ABase.Code) & ")"
 
                     'Quantity Asset
-                    DRow("QtyOwnedAsset") = ABase.QuantityOwned(DateEndReport)
+                    DRow("QtyOwnedAsset") = ABase.NumberOfUnitsOwned(DateEndReport)
 
                     'Quantity Block
                     Dim qtyOwned As Decimal
@@ -306,7 +306,7 @@ Public Class AssetPerformanceInfo
                         qtyOwned = CDec(hshFinancialBlockUnits.Item(ABase.AssetClassNumber & ABase.Code))
                     Else
                         For Each As1 As FinancialBase In blk.Assets
-                            qtyOwned += As1.QuantityOwned(DateEndReport)
+                            qtyOwned += As1.NumberOfUnitsOwned(DateEndReport)
                         Next
                         hshFinancialBlockUnits.Add(ABase.AssetClassNumber & ABase.Code, qtyOwned)
                     End If
@@ -325,7 +325,7 @@ Public Class AssetPerformanceInfo
                     DRow("CostPerUnitBlock") = Utilities.FormatAsLocalCurrency(CostPerUnitBlockTotal(blk), 2)
 
                     'Cost Total Asset
-                    Dim CostTotalAssetValue As Decimal = ABase.CostBasePerUnit * ABase.QuantityOwned(DateEndReport)
+                    Dim CostTotalAssetValue As Decimal = ABase.CostBasePerUnit * ABase.NumberOfUnitsOwned(DateEndReport)
                     DRow("CostTotalAsset") = Utilities.FormatAsLocalCurrency(CostTotalAssetValue, 2)
                     'Cost Total Block
                     Dim CostTotalBlockValue As Decimal = CostTotalBlockTotal(blk)
@@ -370,10 +370,10 @@ Public Class AssetPerformanceInfo
                     ' quantity owned on the end date, not the quantity on the start date. Units
                     ' bought or sold during the period are therefore priced at the start value as
                     ' if held for the whole period.
-                    Dim CostTotal As Decimal = UnitValue * ABase.QuantityOwned(DateEndReport)
+                    Dim CostTotal As Decimal = UnitValue * ABase.NumberOfUnitsOwned(DateEndReport)
 
                     'Total of the asset at start
-                    DRow("MktStartAsset") = Utilities.FormatAsLocalCurrency(GetStartRevaluation(ABase).NewValue * ABase.QuantityOwned(DateEndReport), 2)
+                    DRow("MktStartAsset") = Utilities.FormatAsLocalCurrency(GetStartRevaluation(ABase).NewValue * ABase.NumberOfUnitsOwned(DateEndReport), 2)
                     'Market Start Block
                     Dim MktStartBlockValue As Decimal = MarketStartBlock(blk)
                     DRow("MktStartBlock") = Utilities.FormatAsLocalCurrency(MktStartBlockValue, 2)
@@ -385,7 +385,7 @@ Public Class AssetPerformanceInfo
                         ' The Cash asset is fetched by a fixed ID and must be of type Cash. The
                         ' return percentage further down divides by MktStartTotalFullValue, which
                         ' does not include this cash amount.
-                        Dim MktStartTotalFull As Decimal = MktStartTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateStartReport)
+                        Dim MktStartTotalFull As Decimal = MktStartTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateStartReport)
                         DRow("MktStartFull") = Utilities.FormatAsLocalCurrency(MktStartTotalFull, 2)
                     Else
                         DRow("MktStartFull") = Utilities.FormatAsLocalCurrency(MktStartTotalFullValue, 2)
@@ -395,7 +395,7 @@ Public Class AssetPerformanceInfo
 
                     'Market End Asset
                     Dim MktEndAssetValue As Decimal = 0
-                    If Not ABase.GetValueOn(DateEndReport) Is Nothing Then MktEndAssetValue = ABase.GetValueOn(DateEndReport).NewValue * ABase.QuantityOwned(DateEndReport)
+                    If Not ABase.GetValueOn(DateEndReport) Is Nothing Then MktEndAssetValue = ABase.GetValueOn(DateEndReport).NewValue * ABase.NumberOfUnitsOwned(DateEndReport)
                     DRow("MktEndAsset") = Utilities.FormatAsLocalCurrency(MktEndAssetValue, 2)
                     'Market End Block
                     Dim MktEndBlockValue As Decimal = MarketEndBlock(blk)
@@ -405,7 +405,7 @@ Public Class AssetPerformanceInfo
                     DRow("MktEndClass") = Utilities.FormatAsLocalCurrency(MktEndClassValue, 2)
                     'Market End Full
                     If BlnIncludeCash Then
-                        Dim MktEndTotalFull As Decimal = MktEndTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateEndReport)
+                        Dim MktEndTotalFull As Decimal = MktEndTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateEndReport)
                         DRow("MktEndFull") = Utilities.FormatAsLocalCurrency(MktEndTotalFull, 2)
                     Else
                         DRow("MktEndFull") = Utilities.FormatAsLocalCurrency(MktEndTotalFullValue, 2)
@@ -546,7 +546,7 @@ Public Class AssetPerformanceInfo
                     DRow("MktStartClass") = Utilities.FormatAsLocalCurrency(MktStartClassValue, 2)
                     'Market Start Full
                     If BlnIncludeCash Then
-                        Dim MktStartTotalFull As Decimal = MktStartTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateStartReport)
+                        Dim MktStartTotalFull As Decimal = MktStartTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateStartReport)
                         DRow("MktStartFull") = Utilities.FormatAsLocalCurrency(MktStartTotalFull, 2)
                     Else
                         DRow("MktStartFull") = Utilities.FormatAsLocalCurrency(MktStartTotalFullValue, 2)
@@ -563,7 +563,7 @@ Public Class AssetPerformanceInfo
                     DRow("MktEndClass") = Utilities.FormatAsLocalCurrency(MktEndClassValue, 2)
                     'Market End Full
                     If BlnIncludeCash Then
-                        Dim MktEndTotalFull As Decimal = MktEndTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateEndReport)
+                        Dim MktEndTotalFull As Decimal = MktEndTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateEndReport)
                         DRow("MktEndFull") = Utilities.FormatAsLocalCurrency(MktEndTotalFull, 2)
                     Else
                         DRow("MktEndFull") = Utilities.FormatAsLocalCurrency(MktEndTotalFullValue, 2)
@@ -795,7 +795,7 @@ Public Class AssetPerformanceInfo
             ' Do this for Financial Assets
             If TypeOf Asset Is FinancialBase Then
                 'If the assetnumber is the same as that passed in then add to the total
-                If Asset.AssetClassNumber = ArgAssetClassNumber Then Total += CType(Asset, FinancialBase).QuantityOwned(ArgDateAsAt)
+                If Asset.AssetClassNumber = ArgAssetClassNumber Then Total += CType(Asset, FinancialBase).NumberOfUnitsOwned(ArgDateAsAt)
             End If
         Next
         hshQtyOwnedInClass.Add(ArgAssetClassNumber & ArgDateAsAt.ToString("d", GlobalValues.CurrentEntity.CultureInfo), Total)
@@ -818,8 +818,8 @@ Public Class AssetPerformanceInfo
         If hshCostPerUnitInBlocks.ContainsKey(ArgBlock.ClassNumber & ArgBlock.Code) Then Return CType(hshCostPerUnitInBlocks.Item(ArgBlock.ClassNumber & ArgBlock.Code), Decimal)
 
         For Each asset As FinancialBase In ArgBlock.Assets
-            runningTotal += asset.CostBasePerUnit * asset.QuantityOwned(DateEndReport)
-            runningTotalQty += asset.QuantityOwned(DateEndReport)
+            runningTotal += asset.CostBasePerUnit * asset.NumberOfUnitsOwned(DateEndReport)
+            runningTotalQty += asset.NumberOfUnitsOwned(DateEndReport)
         Next
 
         'A zero quantity would divide by zero, so 0 is stored instead
@@ -846,7 +846,7 @@ Public Class AssetPerformanceInfo
         Dim Total As Decimal = 0
         For Each Asset As FinancialBase In ArgBlock.Assets
             ' Each member adds its cost base times the units held on the end date.
-            Total += Asset.CostBasePerUnit * Asset.QuantityOwned(DateEndReport)
+            Total += Asset.CostBasePerUnit * Asset.NumberOfUnitsOwned(DateEndReport)
         Next
         hshCostTotalOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, Total)
         Return Total
@@ -867,7 +867,7 @@ Public Class AssetPerformanceInfo
                 ' add their original price.
                 If TypeOf Asset Is FinancialBase Then
                     Dim base As FinancialBase = CType(Asset, FinancialBase)
-                    Dim UnitValue As Decimal = base.CostBasePerUnit * base.QuantityOwned(DateEndReport)
+                    Dim UnitValue As Decimal = base.CostBasePerUnit * base.NumberOfUnitsOwned(DateEndReport)
                     Total += UnitValue
                 Else
                     Total += CType(Asset, PhysicalAsset).RevaluationCollection.OriginalPrice
@@ -990,7 +990,7 @@ Public Class AssetPerformanceInfo
                 If BlnIncludeCash Then
                     ' BlnIncludeCash equals ArgIncludeCash, and this function is only called when
                     ' that flag is set.
-                    Dim MktStartTotalFull As Decimal = MktStartTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateStartReport)
+                    Dim MktStartTotalFull As Decimal = MktStartTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateStartReport)
                     DRow("MktStartFull") = Utilities.FormatAsLocalCurrency(MktStartTotalFull, 2)
                 Else
                     DRow("MktStartFull") = Utilities.FormatAsLocalCurrency(MktStartTotalFullValue, 2)
@@ -1006,7 +1006,7 @@ Public Class AssetPerformanceInfo
                 DRow("MktEndClass") = Utilities.FormatAsLocalCurrency(cashMktEnd, 2)
                 'Market End Full
                 If BlnIncludeCash Then
-                    Dim MktEndTotalFull As Decimal = MktEndTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateEndReport)
+                    Dim MktEndTotalFull As Decimal = MktEndTotalFullValue + CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateEndReport)
                     DRow("MktEndFull") = Utilities.FormatAsLocalCurrency(MktEndTotalFull, 2)
                 Else
                     DRow("MktEndFull") = Utilities.FormatAsLocalCurrency(MktEndTotalFullValue, 2)
@@ -1094,7 +1094,7 @@ Public Class AssetPerformanceInfo
         ' called after that call has started.
         If hshMarketStartOfBlocks.ContainsKey(ArgBlock.ClassNumber & ArgBlock.Code) Then Return CType(hshMarketStartOfBlocks.Item(ArgBlock.ClassNumber & ArgBlock.Code), Decimal)
         For Each asset As FinancialBase In ArgBlock.Assets
-            Total += GetStartRevaluation(asset).NewValue * asset.QuantityOwned(DateEndReport)
+            Total += GetStartRevaluation(asset).NewValue * asset.NumberOfUnitsOwned(DateEndReport)
         Next
 
         hshMarketStartOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, Total)
@@ -1115,7 +1115,7 @@ Public Class AssetPerformanceInfo
 
         For Each asset As FinancialBase In ArgBlock.Assets
             ' A member with no valuation on the end date adds nothing to the block.
-            If Not (asset.GetValueOn(DateEndReport) Is Nothing) Then Total += asset.GetValueOn(DateEndReport).NewValue * asset.QuantityOwned(DateEndReport)
+            If Not (asset.GetValueOn(DateEndReport) Is Nothing) Then Total += asset.GetValueOn(DateEndReport).NewValue * asset.NumberOfUnitsOwned(DateEndReport)
         Next
         hshMarketEndOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, Total)
 
@@ -1141,10 +1141,10 @@ Public Class AssetPerformanceInfo
                     Total += GetStartRevaluation(asset).NewValue
                 Else
                     If TypeOf asset Is Cash Then
-                        Total = CType(asset, Cash).ValueOn(DateStartReport) + Total
+                        Total = CType(asset, Cash).Value(DateStartReport) + Total
                     Else
                         Dim Base As FinancialBase = CType(asset, FinancialBase)
-                        Total += GetStartRevaluation(Base).NewValue * Base.QuantityOwned(DateEndReport)
+                        Total += GetStartRevaluation(Base).NewValue * Base.NumberOfUnitsOwned(DateEndReport)
                     End If
                 End If
             End If
@@ -1169,7 +1169,7 @@ Public Class AssetPerformanceInfo
             If Asset.AssetClassNumber.Equals(ArgClassNumber) Then
                 If TypeOf Asset Is FinancialBase Then
                     Base = CType(Asset, FinancialBase)
-                    If Not Base.GetValueOn(DateEndReport) Is Nothing Then Total += Base.GetValueOn(DateEndReport).NewValue * Base.QuantityOwned(DateEndReport)
+                    If Not Base.GetValueOn(DateEndReport) Is Nothing Then Total += Base.GetValueOn(DateEndReport).NewValue * Base.NumberOfUnitsOwned(DateEndReport)
 
                 Else
                     PhysicalProperty = CType(Asset, PhysicalAsset)
@@ -1241,7 +1241,7 @@ Public Class AssetPerformanceInfo
         Next
         ' Of the full totals, only cost adds the cash value on the end date itself. The market
         ' start and end totals leave cash out, and the row code adds it when cash is included.
-        If BlnIncludeCash Then Total += CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).ValueOn(DateEndReport)
+        If BlnIncludeCash Then Total += CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateEndReport)
         Return Total
     End Function
 
@@ -1370,7 +1370,7 @@ Public Class AssetPerformanceInfo
             ' count toward its return.
             If Not dtmStartDate > CType(ArgAsset, PhysicalAsset).AcquisitionDate Then 'start date is on or before acquisition
                 'create a revaluation to preceed the acquisition
-                Dim dblRevalAmount As Decimal = CType(ArgAsset, PhysicalAsset).ValueOn(DateEndReport)
+                Dim dblRevalAmount As Decimal = CType(ArgAsset, PhysicalAsset).ValueAsAt(DateEndReport)
                 Dim revalStart As New Revaluation(dtmStartDate, ArgAsset, dblRevalAmount, Nothing)
                 'Return open market revaluation
                 Return revalStart

@@ -6,11 +6,13 @@
 	''' <summary>
 	''' Cost, brokerage and the non-reclaimable tax are debited to the asset account. The
 	''' reclaimable tax goes to the tax's paid account. Returns whether Process succeeded, and shows
-	''' a message only when ArgBlnShowMessage is set.
+	''' a message only when ArgBlnShowMessage is set. The accrued income bought with a fixed
+	''' income asset is debited to argAccruedIncomeAccountNumber when one is given.
 	''' </summary>
 	Public Shared Function CreatePurchaseTransaction(ByVal argTransType As TransactionType, _
 	  ByVal argAsset As FinancialStandard, _
-	  ByVal argBankAccount As BankAccount, Optional ByVal ArgBlnShowMessage As Boolean = True) As Boolean
+	  ByVal argBankAccount As BankAccount, Optional ByVal ArgBlnShowMessage As Boolean = True, _
+	  Optional ByVal argAccruedIncomeAccountNumber As String = "") As Boolean
 		Dim MyNewTran As New Transaction
 		Dim dcl57, dcl65t, dcl55, dcl65, dcl63, dcl63n As Decimal
 		Dim dclTotalAmount As Decimal
@@ -110,6 +112,11 @@
 		' Every debit amount is summed so the credit balances the transaction. For example, cost
 		' 1000, brokerage 20, tax 100 and brokerage tax 2 give a credit of 1122.
 		dclTotalAmount = dcl55 + dcl63n + dcl63 + dcl57 + dcl65t + dcl65
+
+		If TypeOf argAsset Is FinancialFixedIncome AndAlso argAccruedIncomeAccountNumber.Length > 0 AndAlso CType(argAsset, FinancialFixedIncome).AccruedIncomeBought <> 0 Then
+			MyNewTran.LineItems.Add(New LineItem(argAccruedIncomeAccountNumber, CType(argAsset, FinancialFixedIncome).AccruedIncomeBought, LineItemType.Debit, Nothing, "", "", False, False))
+			dclTotalAmount += CType(argAsset, FinancialFixedIncome).AccruedIncomeBought
+		End If
 
 		'credit line
 		CreditLn10 = New LineItem(argBankAccount.GLAccountNumber, dclTotalAmount, LineItemType.Credit, Nothing, "", "", False, True)

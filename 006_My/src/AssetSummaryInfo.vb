@@ -786,7 +786,7 @@ Public Class AssetSummaryInfo
         For Each objAsset As Asset In ArgEntity.AssetCollection.Items
             ' The Asset default indexer is compared with AssetStatus here, so any asset whose
             ' status at DateAsAt is Sold is skipped before the type checks.
-            If objAsset(DateAsAt) <> AssetStatus.Sold Then
+            If objAsset.Status(DateAsAt) <> AssetStatus.Sold Then
                 If TypeOf objAsset Is FinancialBase Then
                     If (TypeOf objAsset Is Cash AndAlso BlnIncludeCash) OrElse Not TypeOf objAsset Is Cash Then
                         Dim objFinBase As FinancialBase = CType(objAsset, FinancialBase)

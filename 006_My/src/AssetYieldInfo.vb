@@ -100,11 +100,11 @@ Public Class AssetYieldInfo
                     ElseIf TypeOf Asset Is FinancialStandard Then
                         ' A standard lot is listed only if it was bought on or before the report
                         ' end and still holds a non-zero quantity at that date.
-                        If CDate(CType(Asset, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(Asset, FinancialBase).Quantity(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
+                        If CDate(CType(Asset, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
                     ElseIf TypeOf Asset Is FinancialDerivative Then
                         ' Only taken derivative positions are listed. Written positions are left
                         ' out even when they hold a quantity.
-                        If CDate(CType(Asset, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(Asset, FinancialBase).Quantity(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
+                        If CDate(CType(Asset, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
                     End If
                 Else
                     ' A physical asset counts if it was acquired by the report end and is either
@@ -136,9 +136,9 @@ Public Class AssetYieldInfo
                 For Each Asset As Asset In ArgEntity.AssetCollection.Items
                     If TypeOf Asset Is Cash Then
                     ElseIf TypeOf Asset Is FinancialStandard Then
-                        If CDate(CType(Asset, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(Asset, FinancialBase).Quantity(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
+                        If CDate(CType(Asset, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
                     ElseIf TypeOf Asset Is FinancialDerivative Then
-                        If CDate(CType(Asset, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(Asset, FinancialBase).Quantity(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
+                        If CDate(CType(Asset, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
                     End If
                 Next
 
@@ -151,9 +151,9 @@ Public Class AssetYieldInfo
                         ' add only financial blocks
                         If TypeOf assTemp Is FinancialBase Then
                             If TypeOf assTemp Is FinancialStandard Then
-                                If CDate(CType(assTemp, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(assTemp, FinancialBase).Quantity(DateEndReport) <> 0 Then colTempAssets.Add(assTemp)
+                                If CDate(CType(assTemp, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(assTemp, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(assTemp)
                             ElseIf TypeOf assTemp Is FinancialDerivative Then
-                                If CDate(CType(assTemp, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(assTemp, FinancialBase).Quantity(DateEndReport) <> 0 AndAlso CType(assTemp, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(assTemp)
+                                If CDate(CType(assTemp, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(assTemp, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(assTemp, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(assTemp)
                             End If
                         End If
                     End If
@@ -244,33 +244,33 @@ Public Class AssetYieldInfo
                     End Try
                 End If
 
-                NewRecord("AssetCode") = CType(finTemp, Asset).Code
+                NewRecord("AssetCode") = finTemp.Code
                 NewRecord("AssetClassName") = ArgEntity.AssetClassCollection.GetByTypeNumber(finTemp.AssetClassNumber).Name
                 NewRecord("AssetClassNumber") = CType(finTemp, Asset).AssetClassNumber
                 Dim strRevalDate As String = FormatDateAsString(finTemp.RevaluationCollection.MostRecent.RevaluationDate)
                 NewRecord("BlockDescriptor") = finTemp.ShortName & " (" & finTemp.Code & ")"
-                NewRecord("QtyOwnedAsset") = finTemp.Quantity(DateEndReport)
+                NewRecord("QtyOwnedAsset") = finTemp.NumberOfUnitsOwned(DateEndReport)
 
                 ' improve performance
                 Dim Block As FinancialBlock
                 ' Blocks are built once per class and code, as at the report end. Later lots of
                 ' the same block reuse the cached object.
-                If hshFinancialBlock.ContainsKey(CType(finTemp, Asset).AssetClassNumber & CType(finTemp, Asset).Code) Then
-                    Block = CType(hshFinancialBlock(CType(finTemp, Asset).AssetClassNumber & CType(finTemp, Asset).Code), FinancialBlock)
+                If hshFinancialBlock.ContainsKey(CType(finTemp, Asset).AssetClassNumber & finTemp.Code) Then
+                    Block = CType(hshFinancialBlock(CType(finTemp, Asset).AssetClassNumber & finTemp.Code), FinancialBlock)
                 Else
                     Block = FinancialAssetHelper.FinancialBlock(finTemp.AssetClassNumber, finTemp.Code, DateEndReport, Nothing)
-                    hshFinancialBlock.Add(CType(finTemp, Asset).AssetClassNumber & CType(finTemp, Asset).Code, Block)
+                    hshFinancialBlock.Add(CType(finTemp, Asset).AssetClassNumber & finTemp.Code, Block)
                 End If
 
                 ' improve performance
                 Dim decTempUnits As Decimal = 0
-                If hshFinancialBlockUnits.ContainsKey(CType(finTemp, Asset).AssetClassNumber & CType(finTemp, Asset).Code) Then
-                    decTempUnits = CType(hshFinancialBlockUnits(CType(finTemp, Asset).AssetClassNumber & CType(finTemp, Asset).Code), Decimal)
+                If hshFinancialBlockUnits.ContainsKey(CType(finTemp, Asset).AssetClassNumber & finTemp.Code) Then
+                    decTempUnits = CType(hshFinancialBlockUnits(CType(finTemp, Asset).AssetClassNumber & finTemp.Code), Decimal)
                 Else
                     For Each temp As FinancialBase In Block.Assets
-                        decTempUnits += temp.Quantity(DateEndReport)
+                        decTempUnits += temp.NumberOfUnitsOwned(DateEndReport)
                     Next
-                    hshFinancialBlockUnits.Add(CType(finTemp, Asset).AssetClassNumber & CType(finTemp, Asset).Code, decTempUnits)
+                    hshFinancialBlockUnits.Add(CType(finTemp, Asset).AssetClassNumber & finTemp.Code, decTempUnits)
                 End If
 
                 ' The block quantity column is a label, for example "ABC Summary: 400", not a bare
@@ -282,7 +282,7 @@ Public Class AssetYieldInfo
                 NewRecord("CostPerUnitAsset") = FormatAsLocalCurrency(finTemp.CostBasePerUnit, 2)
                 ' Lot cost is cost per unit times quantity at the report end, for example 2.50 ×
                 ' 400 = 1,000.00.
-                decTemp = finTemp.CostBasePerUnit * finTemp.Quantity(DateEndReport)
+                decTemp = finTemp.CostBasePerUnit * finTemp.NumberOfUnitsOwned(DateEndReport)
                 NewRecord("CostTotalAsset") = FormatAsLocalCurrency(decTemp, 2)
                 NewRecord("CostPerUnitBlockTotal") = FormatAsLocalCurrency(CostPerUnitBlockTotal(Block), 2)
                 NewRecord("CostTotalBlock") = FormatAsLocalCurrency(CostTotalBlockTotal(Block), 2)
@@ -292,7 +292,7 @@ Public Class AssetYieldInfo
                 ' With no valuation on the end date, the per-unit market cell is left unset and
                 ' the lot's market total stays 0.
                 If Not finTemp.GetValueOn(DateEndReport) Is Nothing Then NewRecord("MarketPerUnitAsset") = FormatAsLocalCurrency(finTemp.GetValueOn(DateEndReport).NewValue, 2)
-                If Not finTemp.GetValueOn(DateEndReport) Is Nothing Then decMarketTotal = finTemp.GetValueOn(DateEndReport).NewValue * finTemp.Quantity(DateEndReport)
+                If Not finTemp.GetValueOn(DateEndReport) Is Nothing Then decMarketTotal = finTemp.GetValueOn(DateEndReport).NewValue * finTemp.NumberOfUnitsOwned(DateEndReport)
                 NewRecord("MarketTotalAsset") = FormatAsLocalCurrency(decMarketTotal, 2)
                 NewRecord("MarketPerUnitBlockTotal") = FormatAsLocalCurrency(MarketPerUnitBlockTotal(Block), 2)
                 NewRecord("MarketTotalBlockTotal") = FormatAsLocalCurrency(MarketTotalBlockTotal(Block), 2)
@@ -574,7 +574,7 @@ Public Class AssetYieldInfo
         Else
             Dim decTotal As Decimal
             For Each assAsset As Asset In ColAssetsInOrder
-                If TypeOf assAsset Is FinancialBase AndAlso assAsset.AssetClassNumber.Equals(ArgAssetClassNumber) Then decTotal += CType(assAsset, FinancialBase).Quantity(ArgDateAsAt)
+                If TypeOf assAsset Is FinancialBase AndAlso assAsset.AssetClassNumber.Equals(ArgAssetClassNumber) Then decTotal += CType(assAsset, FinancialBase).NumberOfUnitsOwned(ArgDateAsAt)
             Next
 
             hshQuantitiesOwnedInClasses.Add(ArgAssetClassNumber & ArgDateAsAt.ToString("d", GlobalValues.CurrentEntity.CultureInfo), decTotal)
@@ -597,8 +597,8 @@ Public Class AssetYieldInfo
         Else
             Dim decTotalValue As Decimal, decTotalUnits As Decimal
             For Each FinAss As FinancialBase In ArgBlock.Assets
-                decTotalValue = (FinAss.CostBasePerUnit * FinAss.Quantity(DateEndReport)) + decTotalValue
-                decTotalUnits = FinAss.Quantity(DateEndReport) + decTotalUnits
+                decTotalValue = (FinAss.CostBasePerUnit * FinAss.NumberOfUnitsOwned(DateEndReport)) + decTotalValue
+                decTotalUnits = FinAss.NumberOfUnitsOwned(DateEndReport) + decTotalUnits
             Next
 
             If decTotalUnits <> 0 Then
@@ -624,7 +624,7 @@ Public Class AssetYieldInfo
         Else
             Dim decTotalValue As Decimal
             For Each FinAss As FinancialBase In ArgBlock.Assets
-                decTotalValue = (FinAss.CostBasePerUnit * FinAss.Quantity(DateEndReport)) + decTotalValue
+                decTotalValue = (FinAss.CostBasePerUnit * FinAss.NumberOfUnitsOwned(DateEndReport)) + decTotalValue
             Next
             hshCostTotalsForBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, decTotalValue)
             Return decTotalValue
@@ -648,7 +648,7 @@ Public Class AssetYieldInfo
                 If Ass.AssetClassNumber.Equals(ArgClassNumber) Then
                     If TypeOf Ass Is FinancialBase Then
                         Dim FinAss As FinancialBase = CType(Ass, FinancialBase)
-                        Dim decTemp As Decimal = FinAss.CostBasePerUnit * FinAss.Quantity(DateEndReport)
+                        Dim decTemp As Decimal = FinAss.CostBasePerUnit * FinAss.NumberOfUnitsOwned(DateEndReport)
                         decTotalValue = decTotalValue + decTemp
                     Else
                         decTotalValue = decTotalValue + CType(Ass, PhysicalAsset)(DateEndReport)
@@ -673,8 +673,8 @@ Public Class AssetYieldInfo
 
         For Each FinAss As FinancialBase In ArgBlock.Assets
             If Not FinAss.GetValueOn(DateEndReport) Is Nothing _
-            Then decTotalValue = (FinAss.GetValueOn(DateEndReport).NewValue * FinAss.Quantity(DateEndReport)) + decTotalValue
-            decTotalUnits = FinAss.Quantity(DateEndReport) + decTotalUnits
+            Then decTotalValue = (FinAss.GetValueOn(DateEndReport).NewValue * FinAss.NumberOfUnitsOwned(DateEndReport)) + decTotalValue
+            decTotalUnits = FinAss.NumberOfUnitsOwned(DateEndReport) + decTotalUnits
         Next
 
         If decTotalUnits <> 0 Then
@@ -694,7 +694,7 @@ Public Class AssetYieldInfo
         Dim decTotalValue As Decimal
         For Each FinAss As FinancialBase In ArgBlock.Assets
             If Not FinAss.GetValueOn(DateEndReport) Is Nothing _
-            Then decTotalValue = (FinAss.GetValueOn(DateEndReport).NewValue * FinAss.Quantity(DateEndReport)) + decTotalValue
+            Then decTotalValue = (FinAss.GetValueOn(DateEndReport).NewValue * FinAss.NumberOfUnitsOwned(DateEndReport)) + decTotalValue
         Next
 
         Return decTotalValue
@@ -717,7 +717,7 @@ Public Class AssetYieldInfo
                     If TypeOf Ass Is FinancialBase Then
                         Dim FinAss As FinancialBase = CType(Ass, FinancialBase)
                         If Not FinAss.GetValueOn(DateEndReport) Is Nothing _
-                        Then decTotalValue += (FinAss.GetValueOn(DateEndReport).NewValue * FinAss.Quantity(DateEndReport))
+                        Then decTotalValue += (FinAss.GetValueOn(DateEndReport).NewValue * FinAss.NumberOfUnitsOwned(DateEndReport))
                     Else
                         Dim assPhys As PhysicalAsset = CType(Ass, PhysicalAsset)
                         Try

@@ -138,7 +138,7 @@ Partial Public Class AutoTextBox
                         colValues.Add(GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(objCard.ID).CardName)
                         hshItems.Add(GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(objCard.ID).CardName, objCard)
                     Next
-                Case AutoTextBoxType.ChartAccount
+                Case AutoTextBoxType.Account
                     colValues.Clear()
                     ' Hashtable key order is unspecified, so which account wins a shared prefix is
                     ' arbitrary; hshItems becomes the collection's own table.

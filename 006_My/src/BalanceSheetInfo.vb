@@ -523,7 +523,7 @@ Public Class BalanceSheetInfo
             Dim startVal As Decimal = 0
             Dim endVal As Decimal = 0
             If TypeOf a Is PhysicalAsset Then
-                If CType(a, PhysicalAsset)(argDate) = AssetStatus.Current Then
+                If CType(a, PhysicalAsset).Status(argDate) = AssetStatus.Current Then
                     ' For example, a physical asset valued at 10000 at acquisition and revalued to
                     ' 12000 by the date adds 2000.
                     startVal = a.RevaluationCollection.GetRevaluation(CType(a, PhysicalAsset).AcquisitionDate).NewValue

@@ -198,7 +198,7 @@ Public MustInherit Class BusCardImportExport
             ' If no ORG: line was read, the FN: value stands in for both card name and company.
             If StrCompany = "" Then
                 BCCompany.CardName = StrCardName
-                BCCompany.Company = StrCardName
+                BCCompany.CompanyName = StrCardName
             End If
 
             ' Home address goes to Address and work to SecondAddress, the same mapping Export uses
@@ -459,7 +459,7 @@ Public MustInherit Class BusCardImportExport
                 Line = Line & "N:" & ";" & CType(Card, Company).ContactPerson & ";" & ";" & Chr(13) + Chr(10)
                 Line = Line & "FN:" & Card.CardName & Chr(13) + Chr(10)
                 Line = Line & "NICKNAME:" & Chr(13) + Chr(10)
-                Line = Line & "ORG:" & CType(Card, Company).Company & Chr(13) + Chr(10)
+                Line = Line & "ORG:" & CType(Card, Company).CompanyName & Chr(13) + Chr(10)
                 Line = Line & "TITLE:" & Chr(13) + Chr(10)
                 Line = Line & "NOTE:" & Card.Notes & Chr(13) + Chr(10)
 

@@ -578,8 +578,8 @@ Public Class CapitalGainInfo
             ' The first sale of a class adds the key, and later ones add to it. Sales of one class
             ' with totals 120.00 and -45.00 give 75.00.
             If CreateClassNumberToTotalGainsTable.ContainsKey(lSale.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTotalGainsTable(lSale.AssetClassNumber))
-                CreateClassNumberToTotalGainsTable(lSale.AssetClassNumber) = GainOrLossToDate + lSale.CapitalGainLossTotal
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTotalGainsTable.Item(lSale.AssetClassNumber))
+                CreateClassNumberToTotalGainsTable.Item(lSale.AssetClassNumber) = GainOrLossToDate + lSale.CapitalGainLossTotal
             Else
                 CreateClassNumberToTotalGainsTable.Add(lSale.AssetClassNumber, lSale.CapitalGainLossTotal)
             End If
@@ -594,8 +594,8 @@ Public Class CapitalGainInfo
 
         For Each lSale As SaleRecord In argSales
             If CreateClassNumberToTaxableGainsTable.ContainsKey(lSale.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTaxableGainsTable(lSale.AssetClassNumber))
-                CreateClassNumberToTaxableGainsTable(lSale.AssetClassNumber) = GainOrLossToDate + lSale.CapGainLossTaxable
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTaxableGainsTable.Item(lSale.AssetClassNumber))
+                CreateClassNumberToTaxableGainsTable.Item(lSale.AssetClassNumber) = GainOrLossToDate + lSale.CapGainLossTaxable
             Else
                 CreateClassNumberToTaxableGainsTable.Add(lSale.AssetClassNumber, lSale.CapGainLossTaxable)
             End If
@@ -609,8 +609,8 @@ Public Class CapitalGainInfo
 
         For Each lSale As SaleRecord In argSales
             If CreateClassNumberToNonTaxableGainsTable.ContainsKey(lSale.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToNonTaxableGainsTable(lSale.AssetClassNumber))
-                CreateClassNumberToNonTaxableGainsTable(lSale.AssetClassNumber) = GainOrLossToDate + lSale.CapGainLossNonTaxable
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToNonTaxableGainsTable.Item(lSale.AssetClassNumber))
+                CreateClassNumberToNonTaxableGainsTable.Item(lSale.AssetClassNumber) = GainOrLossToDate + lSale.CapGainLossNonTaxable
             Else
                 CreateClassNumberToNonTaxableGainsTable.Add(lSale.AssetClassNumber, lSale.CapGainLossNonTaxable)
             End If
@@ -627,8 +627,8 @@ Public Class CapitalGainInfo
             ' code, with nothing between. Otherwise the lookups there find nothing and show 0.
             Dim lAssetClassAndCode As String = lSale.AssetClassNumber & lSale.AssetCode
             If CreateClassNumberAndCodeToTotalGainsTable.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTotalGainsTable(lAssetClassAndCode))
-                CreateClassNumberAndCodeToTotalGainsTable(lAssetClassAndCode) = GainOrLossToDate + lSale.CapitalGainLossTotal
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTotalGainsTable.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToTotalGainsTable.Item(lAssetClassAndCode) = GainOrLossToDate + lSale.CapitalGainLossTotal
             Else
                 CreateClassNumberAndCodeToTotalGainsTable.Add(lAssetClassAndCode, lSale.CapitalGainLossTotal)
             End If
@@ -643,8 +643,8 @@ Public Class CapitalGainInfo
         For Each lSale As SaleRecord In argSales
             Dim lAssetClassAndCode As String = lSale.AssetClassNumber & lSale.AssetCode
             If CreateClassNumberAndCodeToTaxableGainsTable.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTaxableGainsTable(lAssetClassAndCode))
-                CreateClassNumberAndCodeToTaxableGainsTable(lAssetClassAndCode) = GainOrLossToDate + lSale.CapGainLossTaxable
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTaxableGainsTable.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToTaxableGainsTable.Item(lAssetClassAndCode) = GainOrLossToDate + lSale.CapGainLossTaxable
             Else
                 CreateClassNumberAndCodeToTaxableGainsTable.Add(lAssetClassAndCode, lSale.CapGainLossTaxable)
             End If
@@ -659,8 +659,8 @@ Public Class CapitalGainInfo
         For Each lSale As SaleRecord In argSales
             Dim lAssetClassAndCode As String = lSale.AssetClassNumber & lSale.AssetCode
             If CreateClassNumberAndCodeToNonTaxableGainsTable.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToNonTaxableGainsTable(lAssetClassAndCode))
-                CreateClassNumberAndCodeToNonTaxableGainsTable(lAssetClassAndCode) = GainOrLossToDate + lSale.CapGainLossNonTaxable
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToNonTaxableGainsTable.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToNonTaxableGainsTable.Item(lAssetClassAndCode) = GainOrLossToDate + lSale.CapGainLossNonTaxable
             Else
                 CreateClassNumberAndCodeToNonTaxableGainsTable.Add(lAssetClassAndCode, lSale.CapGainLossNonTaxable)
             End If
@@ -686,8 +686,8 @@ Public Class CapitalGainInfo
             Next
 
             If CreateClassNumberToTotalGainsTableForDividends.ContainsKey(lDividend.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTotalGainsTableForDividends(lDividend.AssetClassNumber))
-                CreateClassNumberToTotalGainsTableForDividends(lDividend.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTotalGainsTableForDividends.Item(lDividend.AssetClassNumber))
+                CreateClassNumberToTotalGainsTableForDividends.Item(lDividend.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberToTotalGainsTableForDividends.Add(lDividend.AssetClassNumber, lCapitalGainAmount)
             End If
@@ -705,8 +705,8 @@ Public Class CapitalGainInfo
                 lTaxableCapitalGainAmount += lComponentLine.Amount
             Next
             If CreateClassNumberToTaxableGainsTableForDividends.ContainsKey(lDividend.AssetClassNumber) = True Then
-                Dim TaxableGainOrLossToDate As Decimal = CDec(CreateClassNumberToTaxableGainsTableForDividends(lDividend.AssetClassNumber))
-                CreateClassNumberToTaxableGainsTableForDividends(lDividend.AssetClassNumber) = TaxableGainOrLossToDate + lTaxableCapitalGainAmount
+                Dim TaxableGainOrLossToDate As Decimal = CDec(CreateClassNumberToTaxableGainsTableForDividends.Item(lDividend.AssetClassNumber))
+                CreateClassNumberToTaxableGainsTableForDividends.Item(lDividend.AssetClassNumber) = TaxableGainOrLossToDate + lTaxableCapitalGainAmount
             Else
                 CreateClassNumberToTaxableGainsTableForDividends.Add(lDividend.AssetClassNumber, lTaxableCapitalGainAmount)
             End If
@@ -725,8 +725,8 @@ Public Class CapitalGainInfo
             Next
 
             If CreateClassNumberToNonTaxableGainsTableForDividends.ContainsKey(lDividend.AssetClassNumber) = True Then
-                Dim NonTaxableGainOrLossToDate As Decimal = CDec(CreateClassNumberToNonTaxableGainsTableForDividends(lDividend.AssetClassNumber))
-                CreateClassNumberToNonTaxableGainsTableForDividends(lDividend.AssetClassNumber) = NonTaxableGainOrLossToDate + lNonTaxableCapitalGainAmount
+                Dim NonTaxableGainOrLossToDate As Decimal = CDec(CreateClassNumberToNonTaxableGainsTableForDividends.Item(lDividend.AssetClassNumber))
+                CreateClassNumberToNonTaxableGainsTableForDividends.Item(lDividend.AssetClassNumber) = NonTaxableGainOrLossToDate + lNonTaxableCapitalGainAmount
             Else
                 CreateClassNumberToNonTaxableGainsTableForDividends.Add(lDividend.AssetClassNumber, lNonTaxableCapitalGainAmount)
             End If
@@ -749,8 +749,8 @@ Public Class CapitalGainInfo
             Dim lCapitalGainAmount As Decimal = lDividend.CapitalGainsNonTaxableAmount(True) + lDividend.CapitalGainsTaxableAmount(True)
 
             If CreateClassNumberAndCodeToTotalGainsTableForDividends.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTotalGainsTableForDividends(lAssetClassAndCode))
-                CreateClassNumberAndCodeToTotalGainsTableForDividends(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTotalGainsTableForDividends.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToTotalGainsTableForDividends.Item(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberAndCodeToTotalGainsTableForDividends.Add(lAssetClassAndCode, lCapitalGainAmount)
             End If
@@ -766,8 +766,8 @@ Public Class CapitalGainInfo
             Dim lAssetClassAndCode As String = lDividend.AssetClassNumber & lDividend.AssetCode
             Dim lCapitalGainAmount As Decimal = lDividend.CapitalGainsTaxableAmount(True)
             If CreateClassNumberAndCodeToTaxableGainsTableForDividends.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTaxableGainsTableForDividends(lAssetClassAndCode))
-                CreateClassNumberAndCodeToTaxableGainsTableForDividends(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTaxableGainsTableForDividends.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToTaxableGainsTableForDividends.Item(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberAndCodeToTaxableGainsTableForDividends.Add(lAssetClassAndCode, lCapitalGainAmount)
             End If
@@ -785,8 +785,8 @@ Public Class CapitalGainInfo
             Dim lAssetClassAndCode As String = lDividend.AssetClassNumber & lDividend.AssetCode
             Dim lCapitalGainAmount As Decimal = lDividend.CapitalGainsNonTaxableAmount(True)
             If CreateClassNumberAndCodeToNonTaxableGainsTableForDividends.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToNonTaxableGainsTableForDividends(lAssetClassAndCode))
-                CreateClassNumberAndCodeToNonTaxableGainsTableForDividends(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToNonTaxableGainsTableForDividends.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToNonTaxableGainsTableForDividends.Item(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberAndCodeToNonTaxableGainsTableForDividends.Add(lAssetClassAndCode, lCapitalGainAmount)
             End If
@@ -808,8 +808,8 @@ Public Class CapitalGainInfo
             lCapitalGainAmount += lDerivative.CapitalGainNonTaxable
 
             If CreateClassNumberToTotalGainsTableForDerivatives.ContainsKey(lDerivative.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTotalGainsTableForDerivatives(lDerivative.AssetClassNumber))
-                CreateClassNumberToTotalGainsTableForDerivatives(lDerivative.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTotalGainsTableForDerivatives.Item(lDerivative.AssetClassNumber))
+                CreateClassNumberToTotalGainsTableForDerivatives.Item(lDerivative.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberToTotalGainsTableForDerivatives.Add(lDerivative.AssetClassNumber, lCapitalGainAmount)
             End If
@@ -825,8 +825,8 @@ Public Class CapitalGainInfo
             Dim lCapitalGainAmount As Decimal = 0
             lCapitalGainAmount += lDerivative.CapitalGainTaxable
             If CreateClassNumberToTaxableGainsTableForDerivatives.ContainsKey(lDerivative.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTaxableGainsTableForDerivatives(lDerivative.AssetClassNumber))
-                CreateClassNumberToTaxableGainsTableForDerivatives(lDerivative.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToTaxableGainsTableForDerivatives.Item(lDerivative.AssetClassNumber))
+                CreateClassNumberToTaxableGainsTableForDerivatives.Item(lDerivative.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberToTaxableGainsTableForDerivatives.Add(lDerivative.AssetClassNumber, lCapitalGainAmount)
             End If
@@ -843,8 +843,8 @@ Public Class CapitalGainInfo
             lCapitalGainAmount += lDerivative.CapitalGainNonTaxable
 
             If CreateClassNumberToNonTaxableGainsTableForDerivatives.ContainsKey(lDerivative.AssetClassNumber) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToNonTaxableGainsTableForDerivatives(lDerivative.AssetClassNumber))
-                CreateClassNumberToNonTaxableGainsTableForDerivatives(lDerivative.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberToNonTaxableGainsTableForDerivatives.Item(lDerivative.AssetClassNumber))
+                CreateClassNumberToNonTaxableGainsTableForDerivatives.Item(lDerivative.AssetClassNumber) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberToNonTaxableGainsTableForDerivatives.Add(lDerivative.AssetClassNumber, lCapitalGainAmount)
             End If
@@ -863,8 +863,8 @@ Public Class CapitalGainInfo
             Dim lCapitalGainAmount As Decimal = lDerivative.CapitalGainTaxable + lDerivative.CapitalGainNonTaxable
 
             If CreateClassNumberAndCodeToTotalGainsTableForDerivatives.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTotalGainsTableForDerivatives(lAssetClassAndCode))
-                CreateClassNumberAndCodeToTotalGainsTableForDerivatives(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTotalGainsTableForDerivatives.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToTotalGainsTableForDerivatives.Item(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberAndCodeToTotalGainsTableForDerivatives.Add(lAssetClassAndCode, lCapitalGainAmount)
             End If
@@ -880,8 +880,8 @@ Public Class CapitalGainInfo
             Dim lAssetClassAndCode As String = lDerivative.AssetClassNumber & lDerivative.Code
             Dim lCapitalGainAmount As Decimal = lDerivative.CapitalGainTaxable
             If CreateClassNumberAndCodeToTaxableGainsTableForDerivatives.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTaxableGainsTableForDerivatives(lAssetClassAndCode))
-                CreateClassNumberAndCodeToTaxableGainsTableForDerivatives(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToTaxableGainsTableForDerivatives.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToTaxableGainsTableForDerivatives.Item(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberAndCodeToTaxableGainsTableForDerivatives.Add(lAssetClassAndCode, lCapitalGainAmount)
             End If
@@ -899,8 +899,8 @@ Public Class CapitalGainInfo
             Dim lAssetClassAndCode As String = lDerivative.AssetClassNumber & lDerivative.Code
             Dim lCapitalGainAmount As Decimal = lDerivative.CapitalGainNonTaxable
             If CreateClassNumberAndCodeToNonTaxableGainsTableForDerivatives.ContainsKey(lAssetClassAndCode) = True Then
-                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToNonTaxableGainsTableForDerivatives(lAssetClassAndCode))
-                CreateClassNumberAndCodeToNonTaxableGainsTableForDerivatives(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
+                Dim GainOrLossToDate As Decimal = CDec(CreateClassNumberAndCodeToNonTaxableGainsTableForDerivatives.Item(lAssetClassAndCode))
+                CreateClassNumberAndCodeToNonTaxableGainsTableForDerivatives.Item(lAssetClassAndCode) = GainOrLossToDate + lCapitalGainAmount
             Else
                 CreateClassNumberAndCodeToNonTaxableGainsTableForDerivatives.Add(lAssetClassAndCode, lCapitalGainAmount)
             End If

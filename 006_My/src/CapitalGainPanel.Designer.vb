@@ -36,7 +36,7 @@ Partial Class CapitalGainPanel
         Me.dclStartDate = New DateControl
         Me.Label1 = New System.Windows.Forms.Label
         Me.chkCapitalGainsReport = New System.Windows.Forms.CheckBox
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -246,7 +246,7 @@ Partial Class CapitalGainPanel
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents chkCapitalGainsReport As System.Windows.Forms.CheckBox
     Friend WithEvents chkIncludeCapitalGainsFromDividends As System.Windows.Forms.CheckBox
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents LblInfo As System.Windows.Forms.Label
     Friend WithEvents chkIncludeCapitalGainFromDerivatives As System.Windows.Forms.CheckBox
 End Class

@@ -260,7 +260,7 @@ Imports System.Text
 
     ' Cost Base
     If CostBaseMaximum > 0 AndAlso _
-        ((TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).BalanceAt(argSaleDate) > CostBaseMaximum) OrElse _
+        ((TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate) > CostBaseMaximum) OrElse _
         (TypeOf argAsset Is PhysicalAsset AndAlso CType(argAsset, PhysicalAsset).CostBase > CostBaseMaximum)) Then
       ' For a financial asset the total cost base is tested: cost per unit times units held on the
       ' sale date. For example, 2.50 per unit with 1,000 units tests 2,500 against the limit. A
@@ -268,7 +268,7 @@ Imports System.Text
       Return False
     End If
     If CostBaseMinimum >= 0 AndAlso _
-        ((TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).BalanceAt(argSaleDate) < CostBaseMinimum) OrElse _
+        ((TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate) < CostBaseMinimum) OrElse _
         (TypeOf argAsset Is PhysicalAsset AndAlso CType(argAsset, PhysicalAsset).CostBase < CostBaseMinimum)) Then
       Return False
     End If

@@ -53,14 +53,14 @@ Public Class ChangeinMarketValueInfo
                             ' and a Take action.
                             If TypeOf objAsset Is FinancialStandard Then
 
-                                If DirectCast(objAsset, FinancialBase).Unit(ReportEndDate) <> 0 Then  ' we are only interested in assets whith units
+                                If DirectCast(objAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) <> 0 Then  ' we are only interested in assets whith units
                                     lstAssets.Add(objAsset)
                                 End If
 
                             ElseIf TypeOf objAsset Is FinancialDerivative Then
 
                                 ' we are only interested in derivatives taken at the reporting date, with units at the report end date
-                                If (DirectCast(objAsset, FinancialBase).Unit(ReportEndDate) > 0 AndAlso DirectCast(objAsset, FinancialDerivative).DerivativeAction = DerivativeAction.Take) Then
+                                If (DirectCast(objAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) > 0 AndAlso DirectCast(objAsset, FinancialDerivative).DerivativeAction = DerivativeAction.Take) Then
                                     lstAssets.Add(objAsset)
                                 End If
 
@@ -112,12 +112,12 @@ Public Class ChangeinMarketValueInfo
                             If Not TypeOf objAsset Is Cash Then
                                 If TypeOf objAsset Is FinancialBase Then
                                     If TypeOf objAsset Is FinancialStandard Then
-                                        If DirectCast(objAsset, FinancialBase).Unit(ReportEndDate) <> 0 Then  ' we are only interested in assets whith units
+                                        If DirectCast(objAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) <> 0 Then  ' we are only interested in assets whith units
                                             lstAssets.Add(objAsset)
                                         End If
                                     ElseIf TypeOf objAsset Is FinancialDerivative Then
                                         ' we are only interested in derivatives taken at the reporting date, with units at the report end date
-                                        If (DirectCast(objAsset, FinancialBase).Unit(ReportEndDate) > 0 AndAlso DirectCast(objAsset, FinancialDerivative).DerivativeAction = DerivativeAction.Take) Then
+                                        If (DirectCast(objAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) > 0 AndAlso DirectCast(objAsset, FinancialDerivative).DerivativeAction = DerivativeAction.Take) Then
                                             lstAssets.Add(objAsset)
                                         End If
                                     End If
@@ -134,12 +134,12 @@ Public Class ChangeinMarketValueInfo
                             If objAsset.AssetClassNumber = strAssetClassCode Then
                                 If TypeOf objAsset Is FinancialBase Then
                                     If TypeOf objAsset Is FinancialStandard Then
-                                        If DirectCast(objAsset, FinancialBase).Unit(ReportEndDate) <> 0 Then  ' we are only interested in assets whith units
+                                        If DirectCast(objAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) <> 0 Then  ' we are only interested in assets whith units
                                             lstAssets.Add(objAsset)
                                         End If
                                     ElseIf TypeOf objAsset Is FinancialDerivative Then
                                         ' we are only interested in derivatives taken at the reporting date, with units at the report end date
-                                        If (DirectCast(objAsset, FinancialBase).Unit(ReportEndDate) > 0 AndAlso DirectCast(objAsset, FinancialDerivative).DerivativeAction = DerivativeAction.Take) Then
+                                        If (DirectCast(objAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) > 0 AndAlso DirectCast(objAsset, FinancialDerivative).DerivativeAction = DerivativeAction.Take) Then
                                             lstAssets.Add(objAsset)
                                         End If
                                     End If
@@ -282,15 +282,15 @@ Public Class ChangeinMarketValueInfo
                 ' The end-date unit count also scales the start value. The change therefore
                 ' reflects price movement on the holding as it stands at the end date, not trades
                 ' made during the period.
-                drCur("AssetNumberOfUnits") = objCurrentFinancialAsset.Unit(ReportEndDate)
+                drCur("AssetNumberOfUnits") = objCurrentFinancialAsset.NumberOfUnitsOwned(ReportEndDate)
 
                 ' process start and end values (totals)
                 drCur("AssetStartDate") = Utilities.FormatDateAsString(GetStartRevaluation(objCurrentFinancialAsset).RevaluationDate)
                 ' Example: 100 units, start price 2.00 and end price 2.50 give a start value of
                 ' 200.00, an end value of 250.00, a change of 50.00 and 25 %.
-                drCur("AssetStartValue") = Utilities.FormatAsLocalCurrency(GetStartRevaluation(objCurrentFinancialAsset).NewValue * objCurrentFinancialAsset.Unit(ReportEndDate), 2)
+                drCur("AssetStartValue") = Utilities.FormatAsLocalCurrency(GetStartRevaluation(objCurrentFinancialAsset).NewValue * objCurrentFinancialAsset.NumberOfUnitsOwned(ReportEndDate), 2)
                 drCur("AssetEndDate") = Utilities.FormatDateAsString(GetEndRevaluation(objCurrentFinancialAsset).RevaluationDate)
-                drCur("AssetEndValue") = Utilities.FormatAsLocalCurrency(GetEndRevaluation(objCurrentFinancialAsset).NewValue * objCurrentFinancialAsset.Unit(ReportEndDate), 2)
+                drCur("AssetEndValue") = Utilities.FormatAsLocalCurrency(GetEndRevaluation(objCurrentFinancialAsset).NewValue * objCurrentFinancialAsset.NumberOfUnitsOwned(ReportEndDate), 2)
 
                 Try
                     drCur("AssetChangePerc") = CType(AssetChangePercentage(objCurrentFinancialAsset), String) & " %"
@@ -436,14 +436,14 @@ Public Class ChangeinMarketValueInfo
             Else ' if financial
                 Dim decTotalStartValue, decTotalEndValue As Decimal
                 Dim objCurrentFinancial As FinancialBase = CType(ArgAsset, FinancialBase)
-                decTotalStartValue = GetStartRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.Unit(ReportEndDate)
-                decTotalEndValue = GetEndRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.Unit(ReportEndDate)
+                decTotalStartValue = GetStartRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.NumberOfUnitsOwned(ReportEndDate)
+                decTotalEndValue = GetEndRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.NumberOfUnitsOwned(ReportEndDate)
                 If Not decTotalStartValue = 0 Then  ' avoid division by 0 !
                     ' For a short position both totals are negative, so their ratio has the sign
                     ' of a long position. The result is negated so that a rising price shows as a
                     ' loss. Example: -100 units, start price 2.00 and end price 2.50 give -200 and
                     ' -250, (1.25 - 1) * 100 = 25, returned as -25.
-                    If objCurrentFinancial.Unit(ReportEndDate) < 0 Then
+                    If objCurrentFinancial.NumberOfUnitsOwned(ReportEndDate) < 0 Then
                         Return -1 * (((decTotalEndValue / decTotalStartValue) - 1) * 100)
                     Else
                         Return ((decTotalEndValue / decTotalStartValue) - 1) * 100
@@ -472,8 +472,8 @@ Public Class ChangeinMarketValueInfo
         Else ' if financial
             Dim decTotalStartValue, decTotalEndValue As Decimal
             Dim objCurrentFinancial As FinancialBase = CType(ArgAsset, FinancialBase)
-            decTotalStartValue = GetStartRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.Unit(ReportEndDate)
-            decTotalEndValue = GetEndRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.Unit(ReportEndDate)
+            decTotalStartValue = GetStartRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.NumberOfUnitsOwned(ReportEndDate)
+            decTotalEndValue = GetEndRevaluation(objCurrentFinancial).NewValue * objCurrentFinancial.NumberOfUnitsOwned(ReportEndDate)
             Return decTotalEndValue - decTotalStartValue
         End If
     End Function
@@ -490,7 +490,7 @@ Public Class ChangeinMarketValueInfo
             ' Every asset the block holds is summed, whether or not it passed the selection in
             ' CreateDataSet.
             For Each objCurrentAsset As FinancialBase In ArgBlock.Assets
-                decResult += GetStartRevaluation(objCurrentAsset).NewValue * objCurrentAsset.Unit(ReportEndDate)
+                decResult += GetStartRevaluation(objCurrentAsset).NewValue * objCurrentAsset.NumberOfUnitsOwned(ReportEndDate)
             Next
 
             hshStartValuesOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, decResult)
@@ -506,7 +506,7 @@ Public Class ChangeinMarketValueInfo
 
             Dim decResult As Decimal
             For Each objCurrentAsset As FinancialBase In ArgBlock.Assets
-                decResult += GetEndRevaluation(objCurrentAsset).NewValue * objCurrentAsset.Unit(ReportEndDate)
+                decResult += GetEndRevaluation(objCurrentAsset).NewValue * objCurrentAsset.NumberOfUnitsOwned(ReportEndDate)
             Next
 
             hshEndValuesOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, decResult)
@@ -529,7 +529,7 @@ Public Class ChangeinMarketValueInfo
                     If TypeOf objCurrentAsset Is PhysicalAsset Then
                         decResult += GetStartRevaluation(objCurrentAsset).NewValue
                     Else
-                        decResult += GetStartRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).Unit(ReportEndDate)
+                        decResult += GetStartRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate)
                     End If
                 End If
             Next
@@ -549,7 +549,7 @@ Public Class ChangeinMarketValueInfo
                     If TypeOf objCurrentAsset Is PhysicalAsset Then
                         decResult += GetEndRevaluation(objCurrentAsset).NewValue
                     Else
-                        decResult += GetEndRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).Unit(ReportEndDate)
+                        decResult += GetEndRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate)
                     End If
                 End If
             Next
@@ -603,7 +603,7 @@ Public Class ChangeinMarketValueInfo
                 If TypeOf objCurrentAsset Is PhysicalAsset Then
                     decResult += GetStartRevaluation(objCurrentAsset).NewValue
                 Else
-                    decResult += GetStartRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).Unit(ReportEndDate)
+                    decResult += GetStartRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate)
                 End If
             Next
             decTotalStartValue = decResult
@@ -620,7 +620,7 @@ Public Class ChangeinMarketValueInfo
                 If TypeOf objCurrentAsset Is PhysicalAsset Then
                     decResult += GetEndRevaluation(objCurrentAsset).NewValue
                 Else
-                    decResult += GetEndRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).Unit(ReportEndDate)
+                    decResult += GetEndRevaluation(objCurrentAsset).NewValue * DirectCast(objCurrentAsset, FinancialBase).NumberOfUnitsOwned(ReportEndDate)
                 End If
             Next
             decTotalEndValue = decResult

@@ -151,6 +151,7 @@ End Enum
 Public Enum FormMode
     View
     Add
+    Edit
 End Enum
 
 <SerializableAttribute()> _

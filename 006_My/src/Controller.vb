@@ -55,6 +55,16 @@ Public Class Controller
 		Return SharePriceDataController.GetClosingPrices(argCode, argSuffix, argStartDate, argEndDate)
 	End Function
 
+	''' <summary>
+	''' Date -> TechnicalData for the chart; empty when nothing came back. Every row carries both closes, so argUseAdjusted
+	''' changes nothing here: the chart's file writer picks the close.
+	''' </summary>
+	Public Shared Function GetPricesForTechnicalAnalysis(ByVal argCode As String, ByVal argSuffix As String, ByVal argStartDate As Date, ByVal argEndDate As Date, ByVal argUseAdjusted As Boolean) As Hashtable
+		Dim hshPrices As Hashtable = SharePriceDataController.GetClosingPrices(argCode, argSuffix, argStartDate, argEndDate, True)
+		If hshPrices Is Nothing Then hshPrices = New Hashtable
+		Return hshPrices
+	End Function
+
 	Public Shared Function LoadCurrencyCodes() As Hashtable
 		Dim hshReturn As New Hashtable
 

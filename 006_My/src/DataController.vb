@@ -117,7 +117,7 @@ Public Class DataController
 
                 Dim l_backupFileList As ArrayList = DataController.BackupFileList
 
-                Dim m_frmProgress As New FrmZipProgress()
+                Dim m_frmProgress As New FrmSimpleProgress()
                 m_frmProgress.Show()
 
                 Dim l_ProgressIncrement As Decimal = 100 / (1 + l_backupFileList.Count)

@@ -8,7 +8,7 @@ Partial Public Class DepreciationItemLine
 
     Public Sub New()
         InitializeComponent()
-        AddHandler curSaleAllocation.Leave, AddressOf curSaleAllocation_Leave
+        AddHandler curSaleAllocation.Leave, AddressOf curSaleAllocation_TextChanged
     End Sub
 
     Public Property OwnerForm() As FrmSellPhysicalStandard

@@ -297,7 +297,7 @@
                     ' IDs not found in the asset collection add nothing to the total and are not
                     ' reduced below.
                     If Not objFinancialInstrument Is Nothing Then
-                        decTotalCostBase += objFinancialInstrument.cost(Me.Date)
+                        decTotalCostBase += objFinancialInstrument.CostBasePerUnit * objFinancialInstrument.NumberOfUnitsOwned(Me.Date)
                     End If
                 Next
                 ' The assets found must have a non-zero total cost on this date, or decimal
@@ -399,14 +399,14 @@
             objFinancialInstrument = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strAssetID)
             ' Every ID must resolve to an instrument here, since the result is used without a
             ' check.
-            decTotalCostBase += objFinancialInstrument.cost(Me.Date)
+            decTotalCostBase += objFinancialInstrument.CostBasePerUnit * objFinancialInstrument.NumberOfUnitsOwned(Me.Date)
         Next
 
         If decTotalCostBase = 0 Then ' guard against divide by zero
         Else
             For Each strAssetID In Me.AssetIDs
                 objFinancialInstrumentID = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strAssetID)
-                decCostBase = objFinancialInstrumentID.cost(Me.Date)
+                decCostBase = objFinancialInstrumentID.CostBasePerUnit * objFinancialInstrumentID.NumberOfUnitsOwned(Me.Date)
                 decPercentageCostBase = decCostBase / decTotalCostBase
                 ' A repeated asset ID makes Hashtable.Add throw ArgumentException.
                 objAssetIDsPercentage.Add(strAssetID, decPercentageCostBase)

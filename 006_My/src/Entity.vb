@@ -150,6 +150,15 @@ Public Class Entity
         End Set
     End Property
 
+    ''' <summary>
+    ''' A culture read back from the file is made again from its name: under Mono a deserialized
+    ''' CultureInfo lacks its formats and text rules.
+    ''' </summary>
+    <Runtime.Serialization.OnDeserialized()> _
+    Private Sub RenewCultureInfo(ByVal argContext As Runtime.Serialization.StreamingContext)
+        If Not Me.cltCulture Is Nothing Then Me.cltCulture = New Globalization.CultureInfo(Me.cltCulture.Name)
+    End Sub
+
     Public Property VersionNumber() As String
         Get
             Return Me.strVersionNumber
@@ -664,6 +673,14 @@ Public Class Entity
     Private blnShowToolTips As System.Nullable(Of Boolean)
     Private blnShowForeignExchangeConverterMessage As System.Nullable(Of Boolean)
 
+    ''' <summary>
+    ''' Settings of the watch-list and technical-analysis screens, created by those screens when
+    ''' Nothing.
+    ''' </summary>
+    Public TechnicalAnalysisDefaults As TechnicalAnalysisDefaults
+    Public WatchListCollection As Generic.Dictionary(Of String, WatchList)
+    Public WatchListRefreshTime As Decimal
+
 #Region "Get Value on date"
 
     ''' <summary>
@@ -680,7 +697,7 @@ Public Class Entity
                 For Each objAsset As Asset In .AssetCollection.Items
                     ' Assets that are sold on argDate are left out. Every other status counts, so
                     ' an asset with no units left on that date can still add a zero amount.
-                    If Not objAsset(argDate) = Asset.AssetStatus.Sold Then
+                    If Not objAsset.Status(argDate) = AssetStatus.Sold Then
                         If Me.AddAsset(objAsset) Then
                             Dim decAmount As Decimal = 0
                             If TypeOf objAsset Is PhysicalAsset Then
@@ -689,7 +706,7 @@ Public Class Entity
                                 decAmount = objAsset.GetValueOn(argDate).NewValue
                             Else
                                 'will use current price rather than purchased price
-                                decAmount = objAsset.GetValueOn(argDate).NewValue * CType(objAsset, FinancialBase).NumberOfUnitsOn(argDate)
+                                decAmount = objAsset.GetValueOn(argDate).NewValue * CType(objAsset, FinancialBase).NumberOfUnitsOwned(argDate)
                             End If
 
                             ' The asset with ID "AST0001" always goes to the "Cash" key in full,

@@ -140,6 +140,18 @@
     End Property
 
 
+    ''' <summary>
+    ''' Default property: the units owned on the date, as NumberOfUnitsOwned.
+    ''' </summary>
+    Default Public Property Item(ByVal argDate As Date) As Decimal
+        Get
+            Return NumberOfUnitsOwned(argDate)
+        End Get
+        Set(ByVal Value As Decimal)
+            NumberOfUnitsOwned(argDate) = Value
+        End Set
+    End Property
+
     Public Property TaxIDOnBrokerage() As String
         Get
             Return strTaxIDOnBrokerage

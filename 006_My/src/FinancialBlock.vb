@@ -280,6 +280,22 @@ Imports System.Collections
 
     End Sub
 
+    ''' <summary>
+    ''' The investor's share of the block's units, its cost and its market value on argDate, split
+    ''' as AssetClass.InvestorShare does, over the assets the block holds.
+    ''' </summary>
+    Public Function InvestorOwnership(ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date) As Decimal
+        Return AssetClass.InvestorShare(Assets, argInvestorID, argInvestorIDtoSplit, argDate, "Ownership")
+    End Function
+
+    Public Function InvestorCost(ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date) As Decimal
+        Return AssetClass.InvestorShare(Assets, argInvestorID, argInvestorIDtoSplit, argDate, "Cost")
+    End Function
+
+    Public Function InvestorMarket(ByVal argInvestorID As String, ByVal argInvestorIDtoSplit As Hashtable, ByVal argDate As Date) As Decimal
+        Return AssetClass.InvestorShare(Assets, argInvestorID, argInvestorIDtoSplit, argDate, "Market")
+    End Function
+
     Public Overrides Function ToString() As String
         ' Returns Code, so controls that list blocks display the code.
         Return Code
@@ -308,7 +324,7 @@ Imports System.Collections
                 ' ClassNumber as an exact string.
                 If myAsset.AssetClassNumber.Equals(ClassNumber) And CType(myAsset, FinancialBase).Code.Trim.ToUpper.Equals(Me.Code.Trim.ToUpper) Then
                     ' only check is filtering by displayinstead of all codes
-                    If CType(myAsset, FinancialStandard).PurchaseDate <= ArgDate AndAlso CType(myAsset, FinancialBase)(ArgDate) <> AssetStatus.Sold Then
+                    If CType(myAsset, FinancialStandard).PurchaseDate <= ArgDate AndAlso CType(myAsset, FinancialBase).Status(ArgDate) <> AssetStatus.Sold Then
                         Assets.Add(myAsset)
                     End If
                 End If
@@ -317,7 +333,7 @@ Imports System.Collections
                 ' Object were are counting the shares.
                 If myAsset.AssetClassNumber.Equals(ClassNumber) And CType(myAsset, FinancialBase).Code.Trim.ToUpper.Equals(Me.Code.Trim.ToUpper) Then
                     ' only check is filtering by displayinstead of all codes
-                    If CType(myAsset, FinancialDerivative).DateTakenOrWritten <= ArgDate AndAlso CType(myAsset, FinancialBase)(ArgDate) <> AssetStatus.Sold Then
+                    If CType(myAsset, FinancialDerivative).DateTakenOrWritten <= ArgDate AndAlso CType(myAsset, FinancialBase).Status(ArgDate) <> AssetStatus.Sold Then
                         Assets.Add(myAsset)
                     End If
                 End If

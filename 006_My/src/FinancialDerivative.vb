@@ -206,7 +206,7 @@
             Dim arlAssociationsIDs As New ArrayList
             For Each objAsset As Asset In CurrentEntity.AssetCollection.Items
                 If TypeOf objAsset Is FinancialDerivative _
-                            AndAlso objAsset(Today()) = AssetStatus.Current _
+                            AndAlso objAsset.Status(Today()) = AssetStatus.Current _
                             AndAlso objAsset.AssetClassNumber.Equals(Me.AssetClassNumber) _
                             AndAlso DirectCast(objAsset, FinancialDerivative).Code.Equals(Me.Code) _
                             AndAlso Not objAsset.ID.Equals(Me.ID) Then

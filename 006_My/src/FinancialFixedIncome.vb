@@ -22,6 +22,27 @@ Public Class FinancialFixedIncome
     Private strFitchRating As String
     Private strDuffAndPhelpsRating As String
 
+    Private strCUSIP As String
+    Private strISIN As String
+
+    Public Property CUSIP() As String
+        Get
+            Return strCUSIP
+        End Get
+        Set(ByVal Value As String)
+            strCUSIP = Value
+        End Set
+    End Property
+
+    Public Property ISIN() As String
+        Get
+            Return strISIN
+        End Get
+        Set(ByVal Value As String)
+            strISIN = Value
+        End Set
+    End Property
+
     ''' <summary>
     ''' Has no field of its own: it reads and writes the inherited ShortName, so setting either one
     ''' changes both.

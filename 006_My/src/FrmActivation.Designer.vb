@@ -1,4 +1,4 @@
-Public Class FrmActivation
+Partial Public Class FrmActivation
     Inherits System.Windows.Forms.Form
 
 #Region " Windows Form Designer generated code "

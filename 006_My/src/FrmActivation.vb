@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Public Class FrmActivation
+Partial Public Class FrmActivation
 
     Public Event EventLoadSelectEntityScreen(ByVal argCaller As FrmActivation)
     Dim BoolEnableContinueBttn As Boolean

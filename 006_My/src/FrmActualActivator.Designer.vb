@@ -37,7 +37,7 @@ Partial Class FrmActualActivator
         Me.Label2 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
         Me._UserIDTbx = New System.Windows.Forms.TextBox
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
@@ -258,5 +258,5 @@ Partial Class FrmActualActivator
   Friend WithEvents _lblExpDate As System.Windows.Forms.Label
   Friend WithEvents _lblOcode As System.Windows.Forms.Label
   Friend WithEvents txtOverrideCode As System.Windows.Forms.TextBox
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
 End Class

@@ -230,7 +230,7 @@ Public Class FrmActualActivator
 
     Dim objReturnValue As Object()
     Try
-      Dim objMIAccess As New IxviFen.ActivateElsaRex
+      Dim objMIAccess As New IxviFen.ActivateManageInvest
       objReturnValue = objMIAccess.CheckValidity(New Object() {GetUserID(), GetEmailAddress, "ElsaRex Beta"})
     Catch ex As Exception
       MessageBox.Show("The software has encountered a problem while attempting to connect to ElsaRex Online." & vbCrLf & vbCrLf & "This is normally due to no internet connection," & vbCrLf & "or security software blocking this software from connecting to ElsaRex Online.", "Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)

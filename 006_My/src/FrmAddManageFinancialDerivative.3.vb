@@ -238,7 +238,7 @@ Partial Public Class FrmAddManageFinancialDerivative
             .MarketValuePerContract = Me.ctxMarketValue.DecimalValue
             ' CDec throws on empty or non-numeric text. The quantity is recorded against the date
             ' taken or written.
-            .NewQuantity(Me.dctDateTakenWritten.DateValue) = CDec(Me.dtxNumberOfContracts.Text)
+            .NumberOfUnitsOwned(Me.dctDateTakenWritten.DateValue) = CDec(Me.dtxNumberOfContracts.Text)
 
             'Save number of units/contracts purchased
             .NumberOfUnitsPurchased = CDec(Me.dtxNumberOfContracts.Text)

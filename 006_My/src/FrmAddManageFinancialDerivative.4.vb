@@ -568,4 +568,69 @@ Partial Public Class FrmAddManageFinancialDerivative
 #End Region
 
 
+#Region " Premium, brokerage and their taxes "
+
+    ''' <summary>
+    ''' Tax on the premium is the premium times the chosen tax's rate, so 200.00 at 10% gives 20.00;
+    ''' with no tax chosen it is zero. A change to either the premium or the tax updates it.
+    ''' </summary>
+    Private Sub ctxTotalPremium_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctxTotalPremium.TextChanged, cmbTaxOnPremium.SelectedIndexChanged
+        If TypeOf cmbTaxOnPremium.SelectedItem Is ConsumptionTax Then
+            Dim objTempTax As ConsumptionTax = cmbTaxOnPremium.SelectedItem
+            ctxTaxAmountOnPremium.DecimalValue = Me.ctxTotalPremium.DecimalValue * (objTempTax.Percentage / 100)
+        Else
+            ctxTaxAmountOnPremium.DecimalValue = 0
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Tax on brokerage is the brokerage times the chosen tax's rate, so 50.00 at 10% gives 5.00;
+    ''' with no tax chosen it is zero. A change to either the brokerage or the tax updates it.
+    ''' </summary>
+    Private Sub cmbTaxOnBrokerage_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTaxOnBrokerage.SelectedIndexChanged, ctxBrokerage.TextChanged
+        If TypeOf cmbTaxOnBrokerage.SelectedItem Is ConsumptionTax Then
+            Dim objTempTax As ConsumptionTax = cmbTaxOnBrokerage.SelectedItem
+            ctxTaxAmountOnBrokerage.DecimalValue = Me.ctxBrokerage.DecimalValue * (objTempTax.Percentage / 100)
+        Else
+            ctxTaxAmountOnBrokerage.DecimalValue = 0
+        End If
+    End Sub
+
+#End Region
+
+#Region " Chart Options "
+
+    ''' <summary>
+    ''' The chart's premium is paid for an option taken and received for one written.
+    ''' </summary>
+    Private Sub cmbChartAction_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbChartAction.SelectedIndexChanged
+        Select Case CStr(cmbChartAction.SelectedItem)
+            Case DerivativeAction.Take.ToString
+                lblGraphPremium.Text = "Premium Paid per Unit:"
+            Case DerivativeAction.Write.ToString
+                lblGraphPremium.Text = "Premium Received per Unit:"
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Empties the chart as drawing anew does: stored values, data, series and the grid lines of
+    ''' both axes.
+    ''' </summary>
+    Private Sub btnClearGraph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearGraph.Click
+        colChartValueCollection.Clear()
+        chart1.Data.Clear()
+        chart1.Series.Clear()
+        chart1.AxisX.CustomGridLines.Clear()
+        chart1.AxisY.CustomGridLines.Clear()
+        chart1.Visible = False
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Dim FX As FrmForeignExchange = New FrmForeignExchange
+        ' The exchange form is shown modelessly, so this form stays usable while it is open.
+        FX.Show()
+    End Sub
+
+#End Region
+
 End Class

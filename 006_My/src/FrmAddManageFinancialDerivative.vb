@@ -32,10 +32,9 @@ Partial Public Class FrmAddManageFinancialDerivative
     Private strAssetClassNumber As String
     ''' <summary>
     ''' An ArrayList stores its items as Object, so each entry read back needs a cast, and nothing
-    ''' stops entries of different types from being added. The field stays Nothing until a list is
-    ''' created, so any use before that raises NullReferenceException.
+    ''' stops entries of different types from being added.
     ''' </summary>
-    Private colChartValueCollection As ArrayList
+    Private colChartValueCollection As New ArrayList
 
 #End Region
 

@@ -87,8 +87,8 @@ Partial Public Class FrmAddManageFinancialStandard
                 For Each searchCard As BusinessCard In GlobalValues.CurrentEntity.BusinessCardCollection.Items
                     If searchCard.CardType = BusinessCardType.Business Then
                         ' Cards of type Business are cast to Company, so every such card must be a
-                        ' Company. A match on either the card name or its code counts.
-                        If searchCard.CardName.Equals(newAsset.Code) OrElse (CType(searchCard, Company).Code IsNot Nothing AndAlso CType(searchCard, Company).Code.Equals(newAsset.Code)) Then madeBusinessCard = True
+                        ' Company. A match on either the card name or its company name counts.
+                        If searchCard.CardName.Equals(newAsset.Code) OrElse (CType(searchCard, Company).CompanyName IsNot Nothing AndAlso CType(searchCard, Company).CompanyName.Equals(newAsset.Code)) Then madeBusinessCard = True
                     End If
                 Next
                 If Not madeBusinessCard Then

@@ -735,4 +735,124 @@ Partial Public Class FrmAddManageFinancialStandard
     End Sub
 
 
+#Region " Short positions, more units, chart and exchange links "
+
+    Private Sub btnCloseShortPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloseShortPosition.Click
+        ' The button is shown only while a short position is displayed, so objCurrentAsset is set.
+        Dim FrmCloseShortPosn As FrmCloseShortPosition = New FrmCloseShortPosition(Me.objCurrentAsset.ID)
+        If FrmCloseShortPosn.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Mode = FormMode.View
+        End If
+    End Sub
+
+    Private Sub lnkCloseShortPosition_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCloseShortPosition.LinkClicked
+        btnCloseShortPosition_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btnCloseShortPosition_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCloseShortPosition.VisibleChanged
+        ' The closings group is shown and hidden together with the close button.
+        grpShortPositionClosings.Visible = btnCloseShortPosition.Visible
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Dim FX As FrmForeignExchange = New FrmForeignExchange
+        ' The exchange form is shown modelessly, so this form stays usable while it is open.
+        FX.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Starts a new purchase of the shown asset's code: the form goes to Add mode with the exchange,
+    ''' code and names of the shown asset filled in. Unsaved edits of the shown asset are offered for
+    ''' saving first.
+    ''' </summary>
+    Private Sub LnkAddMore_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LnkAddMore.LinkClicked
+        If objCurrentAsset IsNot Nothing Then
+            ' Saving clears objCurrentAsset, so the shown asset is kept here.
+            Dim objShownAsset As FinancialStandard = objCurrentAsset
+            If Not FormState Is Nothing Then
+                If Not FormState.Equals(Utilities.ControlState(tbcMain)) Then
+                    Dim ReturnValue As DialogResult = MessageBox.Show("The contents of this record has been changed." & vbNewLine & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                    If ReturnValue = Windows.Forms.DialogResult.Yes Then
+                        RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                        If ValidateInformation() Then
+                            SaveChanges(True)
+                        Else
+                            AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                            Exit Sub
+                        End If
+                        AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    ElseIf ReturnValue = Windows.Forms.DialogResult.No Then
+                        FormState = Nothing
+                    ElseIf ReturnValue = Windows.Forms.DialogResult.Cancel Then
+                        Exit Sub
+                    End If
+                End If
+            End If
+
+            txtOwnershipTableTotal.Text = Utilities.FormatNumber(0, 2, True)
+            Mode = FormMode.Add
+            tbcMain.SelectedIndex = 0
+
+            Dim CurrentExchange As Exchange = GlobalValues.CurrentEntity.ExchangeCollection.GetObjectById(objShownAsset.ExchangeID)
+            If CurrentExchange IsNot Nothing Then
+                cmbExchanges.SelectedItem = CurrentExchange
+            Else
+                cmbExchanges.SelectedIndex = 0
+            End If
+            txtCode.Text = objShownAsset.Code
+            txtName.Text = objShownAsset.Name
+            txtShortName.Text = objShownAsset.ShortName
+            objCurrentAsset = Nothing
+            LoadAssetAllocationsTable()
+            LoadOwnershipTable()
+        End If
+
+        FormState = Utilities.ControlState(tbcMain)
+        SelectedNode = Nothing
+    End Sub
+
+    Private Sub cbxTaxAmountOnPurchase_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxTaxAmountOnPurchase.TextChanged
+        ' A tax amount typed in by hand changes the capitalised cost as well.
+        CapitalisedCostUpdater(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the shown asset's market value per unit (left axis) and the number of units held
+    ''' (right axis) for every day from the chart's start date to its end date, from the asset's
+    ''' own revaluations and holdings.
+    ''' </summary>
+    Private Sub btnDrawChart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDrawChart.Click
+        If objCurrentAsset Is Nothing Then
+            MessageBox.Show("Please select an asset to chart.", "No asset selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf dclChartStartDate.DateValue = Date.MinValue OrElse dclChartEndDate.DateValue = Date.MinValue Then
+            MessageBox.Show("Please enter both a start date and an end date for the chart.", "No date entered", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf dclChartStartDate.DateValue >= dclChartEndDate.DateValue Then
+            MessageBox.Show("The start date must be before the end date.", "Invalid date sequence", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            lblChartLoadingInfo.Text = "Loading chart, please wait..."
+            lblChartLoadingInfo.Visible = True
+            Application.DoEvents()
+
+            Dim dteStart As Date = dclChartStartDate.DateValue.Date
+            Dim intDays As Integer = CInt(dclChartEndDate.DateValue.Date.Subtract(dteStart).TotalDays) + 1
+            chtStockPriceAndHolding.Data.Clear()
+            chtStockPriceAndHolding.Data.Series = 2
+            chtStockPriceAndHolding.Data.Points = intDays
+            For intDay As Integer = 0 To intDays - 1
+                Dim dteDay As Date = dteStart.AddDays(intDay)
+                Dim objValue As Revaluation = objCurrentAsset.GetValueOn(dteDay)
+                If objValue IsNot Nothing Then chtStockPriceAndHolding.Data.Y(0, intDay) = CDbl(objValue.NewValue)
+                chtStockPriceAndHolding.Data.Y(1, intDay) = CDbl(objCurrentAsset.NumberOfUnitsOwned(dteDay))
+                chtStockPriceAndHolding.Data.Labels(intDay) = Utilities.FormatDateAsString(dteDay)
+            Next
+            chtStockPriceAndHolding.Series(0).Text = "Market Value per Unit"
+            chtStockPriceAndHolding.Series(1).Text = "Number of Units Held"
+
+            lblChartLoadingInfo.Visible = False
+            chtStockPriceAndHolding.Visible = True
+        End If
+    End Sub
+
+#End Region
+
 End Class

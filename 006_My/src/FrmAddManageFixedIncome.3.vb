@@ -73,8 +73,8 @@ Partial Public Class FrmAddManageFixedIncome
 
                     If objTempCard.CardType = BusinessCardType.Business Then
                         ' Business cards are cast to Company. A card counts as a match when either
-                        ' its name or its short name equals the asset code.
-                        If (objTempCard.CardName.Equals(objAsset.Code) OrElse (CType(objTempCard, Company).ShortName IsNot Nothing AndAlso CType(objTempCard, Company).ShortName.Equals(objAsset.Code))) Then
+                        ' its name or its company name equals the asset code.
+                        If (objTempCard.CardName.Equals(objAsset.Code) OrElse (CType(objTempCard, Company).CompanyName IsNot Nothing AndAlso CType(objTempCard, Company).CompanyName.Equals(objAsset.Code))) Then
                             blnCardFound = True
                         End If
                     End If

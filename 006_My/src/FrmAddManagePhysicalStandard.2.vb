@@ -488,7 +488,7 @@ Partial Public Class FrmAddManagePhysicalStandard
         Dim objNewPhysicalassetItem As PhysicalAsset
         Dim objNewAccount As Account
         Dim objAssetClsAccount As Account
-        Dim objPurchaseItem As ManageInvestLib.PartialPayment
+        Dim objPurchaseItem As PartialPayment
         Dim strNewAccountNumber As String
         Dim ClassAccountNumber As String
         Dim NewAccountNumberInt As Integer
@@ -537,7 +537,7 @@ Partial Public Class FrmAddManagePhysicalStandard
                 End If
                 ' Replaces any existing revaluations, so the adjusted purchase price becomes the
                 ' starting value.
-                objNewPhysicalassetItem.RevaluationCollection = New ManageInvestLib.RevaluationCollection(objNewPhysicalassetItem)
+                objNewPhysicalassetItem.RevaluationCollection = New RevaluationCollection(objNewPhysicalassetItem)
                 objNewPhysicalassetItem.RevaluationCollection.AdjustPurchasePriceTo(decPurchasePrice)
 
                 ' Creating a new account associated with the new asset.
@@ -551,22 +551,22 @@ Partial Public Class FrmAddManagePhysicalStandard
                 ' Associating the new account with new Asset item. 
                 objNewPhysicalassetItem.AccountNumber = strNewAccountNumber
                 GlobalValues.CurrentEntity.AccountCollection.Add(objNewAccount)
-                objNewPhysicalassetItem.PartialPayments = New ManageInvestLib.PartialPaymentHistory
-                objPurchaseItem = New ManageInvestLib.PartialPayment
+                objNewPhysicalassetItem.PartialPayments = New PartialPaymentHistory
+                objPurchaseItem = New PartialPayment
                 ' Each branch is one combination of tax chosen or "-- None --". An empty string
                 ' stands in for a tax ID that was not chosen, but the tax amounts are passed
                 ' either way.
                 If TypeOf cboTaxOnPurchasePrice.SelectedItem Is ConsumptionTax AndAlso TypeOf cboTaxOnCostOfAcquisition.SelectedItem Is ConsumptionTax Then
-                    objPurchaseItem = New ManageInvestLib.PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, DirectCast(cboTaxOnPurchasePrice.SelectedItem, ConsumptionTax).ID, cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, DirectCast(cboTaxOnCostOfAcquisition.SelectedItem, ConsumptionTax).ID, cbxTaxAmtOnCostOfAcquisition.DecimalValue)
+                    objPurchaseItem = New PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, DirectCast(cboTaxOnPurchasePrice.SelectedItem, ConsumptionTax).ID, cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, DirectCast(cboTaxOnCostOfAcquisition.SelectedItem, ConsumptionTax).ID, cbxTaxAmtOnCostOfAcquisition.DecimalValue)
 
                 ElseIf TypeOf cboTaxOnPurchasePrice.SelectedItem Is ConsumptionTax AndAlso TypeOf cboTaxOnCostOfAcquisition.SelectedItem Is ConsumptionTax = False Then
-                    objPurchaseItem = New ManageInvestLib.PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, DirectCast(cboTaxOnPurchasePrice.SelectedItem, ConsumptionTax).ID, cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, "", cbxTaxAmtOnCostOfAcquisition.DecimalValue)
+                    objPurchaseItem = New PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, DirectCast(cboTaxOnPurchasePrice.SelectedItem, ConsumptionTax).ID, cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, "", cbxTaxAmtOnCostOfAcquisition.DecimalValue)
 
                 ElseIf TypeOf cboTaxOnPurchasePrice.SelectedItem Is ConsumptionTax = False AndAlso TypeOf cboTaxOnCostOfAcquisition.SelectedItem Is ConsumptionTax Then
-                    objPurchaseItem = New ManageInvestLib.PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, "", cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, DirectCast(cboTaxOnCostOfAcquisition.SelectedItem, ConsumptionTax).ID, cbxTaxAmtOnCostOfAcquisition.DecimalValue)
+                    objPurchaseItem = New PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, "", cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, DirectCast(cboTaxOnCostOfAcquisition.SelectedItem, ConsumptionTax).ID, cbxTaxAmtOnCostOfAcquisition.DecimalValue)
 
                 ElseIf TypeOf cboTaxOnPurchasePrice.SelectedItem Is ConsumptionTax = False AndAlso TypeOf cboTaxOnCostOfAcquisition.SelectedItem Is ConsumptionTax = False Then
-                    objPurchaseItem = New ManageInvestLib.PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, "", cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, "", cbxTaxAmtOnCostOfAcquisition.DecimalValue)
+                    objPurchaseItem = New PartialPayment(dctAcquisitionDate.DateValue, cbxPurchasePrice.DecimalValue, "", cbxTaxAmountOnPurchase.DecimalValue, cbxCostOfAcq.DecimalValue, "", cbxTaxAmtOnCostOfAcquisition.DecimalValue)
 
 
                 End If

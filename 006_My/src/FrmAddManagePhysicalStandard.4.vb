@@ -84,8 +84,8 @@ Partial Public Class FrmAddManagePhysicalStandard
             AddHandler objAlloctionRow.vtxPercentage.TextChanged, AddressOf OwnershipAllocationChanged 'need to make an event for changing any of them and so it need to add up
             PnlOwnsershipTable.Controls.Add(objAlloctionRow)
 
-            If Not objCurrentAsset Is Nothing Then                          'if there is an asset being edited then get the correct allocations
-                Dim decAllocation As Decimal = objCurrentAsset.GetOwnershipPercentage(cardCurrent.ID)
+            If Not ClassVariableobjCurrentAsset Is Nothing Then                          'if there is an asset being edited then get the correct allocations
+                Dim decAllocation As Decimal = ClassVariableobjCurrentAsset.GetOwnershipPercentage(cardCurrent.ID)
                 ' A zero share is written as "0.00" to match new rows. Non-zero shares use
                 ' Decimal.ToString, which keeps the stored scale and the current culture rather
                 ' than two places.
@@ -117,7 +117,7 @@ Partial Public Class FrmAddManagePhysicalStandard
             pnlAssetAllocation.Controls.Add(objAlloctionRow)
         Next
 
-        If objCurrentAsset Is Nothing Then                          'if there is no asset being edited then load the default allocations for the asset class
+        If ClassVariableobjCurrentAsset Is Nothing Then                          'if there is no asset being edited then load the default allocations for the asset class
             'now load the default allocations for this asset class
             Dim assetclassActive As AssetClass = GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(strAssetClassNumber)     'get the asset class currently looking at
             Dim assetalloc2 As AssetAllocationUnit
@@ -134,7 +134,7 @@ Partial Public Class FrmAddManagePhysicalStandard
         Else                                                        'if there is an asset being edited then add its allocations
             'now load the allocations for this asset
             Dim assetalloc2 As AssetAllocationUnit
-            For Each assetalloc2 In objCurrentAsset.AssetAllocationTable.SortedList()                       'gets all the allocations of the asset
+            For Each assetalloc2 In ClassVariableobjCurrentAsset.AssetAllocationTable.SortedList()                       'gets all the allocations of the asset
                 Dim objAllocationRow As AllocationPercentageLine
                 For Each objAllocationRow In pnlAssetAllocation.Controls        'finds the matching row
                     If objAllocationRow.lblAllocationCategoryName.Text.Equals(assetalloc2.Name) Then
@@ -170,13 +170,13 @@ Partial Public Class FrmAddManagePhysicalStandard
             End If
         Next
 
-        If Not objCurrentAsset Is Nothing Then
+        If Not ClassVariableobjCurrentAsset Is Nothing Then
             Dim strValue As String
             Dim objUserDefData As UserDefinedDisplay
             ' Values are looked up by the label text of each row, so a field's label must equal
             ' its key in UserDefinedTable. Nothing leaves the box as it is.
             For Each objUserDefData In pnlUserDefined.Controls
-                strValue = objCurrentAsset.UserDefinedTable.Item(objUserDefData.lblKey.Text)     'copy the data from the user defined table
+                strValue = ClassVariableobjCurrentAsset.UserDefinedTable.Item(objUserDefData.lblKey.Text)     'copy the data from the user defined table
                 If Not strValue Is Nothing Then
                     objUserDefData.txtValue.Text = strValue
                 End If
@@ -230,15 +230,15 @@ Partial Public Class FrmAddManagePhysicalStandard
 
 
     Private Sub LinkLabel6_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel6.LinkClicked
-        If Not objCurrentAsset Is Nothing Then
-            Dim objFinder As New FrmTenant(Me.LBxTenants, objCurrentAsset, Nothing)
+        If Not ClassVariableobjCurrentAsset Is Nothing Then
+            Dim objFinder As New FrmTenant(Me.LBxTenants, ClassVariableobjCurrentAsset, Nothing)
             objFinder.ShowDialog()
         Else                                            'if the asset has no ID because it hasn't been saved yet
             ' A new empty PhysicalAsset is created so the tenant form has an asset to attach to.
             ' From here on objCurrentAsset is not Nothing, so the rest of the form, including the
             ' depreciation link, treats it as the asset being edited.
-            objCurrentAsset = New PhysicalAsset
-            Dim objFinder As New FrmTenant(Me.LBxTenants, objCurrentAsset, Nothing)  'send the asset through
+            ClassVariableobjCurrentAsset = New PhysicalAsset
+            Dim objFinder As New FrmTenant(Me.LBxTenants, ClassVariableobjCurrentAsset, Nothing)  'send the asset through
             objFinder.ShowDialog()
         End If
 
@@ -468,7 +468,7 @@ Partial Public Class FrmAddManagePhysicalStandard
 
     Private Sub LinkLabel7_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel7.LinkClicked
         If Not Me.LBxTenants.SelectedItem Is Nothing Then
-            Dim objFinder As New FrmTenant(Me.LBxTenants, objCurrentAsset, CType(Me.LBxTenants.SelectedItem, AssetTenant))
+            Dim objFinder As New FrmTenant(Me.LBxTenants, ClassVariableobjCurrentAsset, CType(Me.LBxTenants.SelectedItem, AssetTenant))
             objFinder.ShowDialog()
         Else    'if there is no tenant selected
             System.Windows.Forms.MessageBox.Show("Please select a Tenant from list and try again.", "Invalid Tenant Selection", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -477,7 +477,7 @@ Partial Public Class FrmAddManagePhysicalStandard
 
     Private Sub lnkLblAddPartialPayment_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkLblAddPartialPayment.LinkClicked
 
-        Dim objAddPartialPayment As New FrmAddPartialPayment(objCurrentAsset)
+        Dim objAddPartialPayment As New FrmAddPartialPayment(ClassVariableobjCurrentAsset)
         objAddPartialPayment.ShowDialog()
 
     End Sub
@@ -491,16 +491,16 @@ Partial Public Class FrmAddManagePhysicalStandard
     Private Sub LnkLblDpSchReqd_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LnkLblDpSchReqd.LinkClicked
 
         'There needs to be a selected asset which needs to have the dep schedule adding too
-        If Not objCurrentAsset Is Nothing Then                    'asset being manipulated to have dep schedule added
+        If Not ClassVariableobjCurrentAsset Is Nothing Then                    'asset being manipulated to have dep schedule added
             boolobjCurrentAssetUsedFlag = True
-            Dim objAddDeprSched As FrmAddManageDepreciationSchedule = New FrmAddManageDepreciationSchedule(objCurrentAsset)
+            Dim objAddDeprSched As FrmAddManageDepreciationSchedule = New FrmAddManageDepreciationSchedule(ClassVariableobjCurrentAsset)
             AddHandler objAddDeprSched.CurrentPhysicalAssetDepreciationScheduleGotUpdated, AddressOf Me.CurrentPhysicalAssetDepreciationScheduleGotUpdated
             objAddDeprSched.ShowDialog()
-        ElseIf Not objTempCurrentAsset Is Nothing Then              'an new asset has already been started (probably because it is inbetween and has threw a warning.
+        ElseIf Not ClassVariableObjTempCurrentAsset Is Nothing Then              'an new asset has already been started (probably because it is inbetween and has threw a warning.
             ' The flag is True here too, so the returned asset becomes objCurrentAsset and is
             ' saved if validation passes.
             boolobjCurrentAssetUsedFlag = True
-            Dim objAddDeprSched As FrmAddManageDepreciationSchedule = New FrmAddManageDepreciationSchedule(objTempCurrentAsset)
+            Dim objAddDeprSched As FrmAddManageDepreciationSchedule = New FrmAddManageDepreciationSchedule(ClassVariableObjTempCurrentAsset)
             AddHandler objAddDeprSched.CurrentPhysicalAssetDepreciationScheduleGotUpdated, AddressOf Me.CurrentPhysicalAssetDepreciationScheduleGotUpdated
             objAddDeprSched.ShowDialog()
         Else            'a new one never started so validate the current panel and go from there
@@ -526,8 +526,8 @@ Partial Public Class FrmAddManagePhysicalStandard
                 ' The payment is keyed by the acquisition date.
                 objTempAsset.PartialPayments.AddPartialPayment(dctAcquisitionDate.DateValue, objtempPayment)        'adds the partial payment to the asset
                 'this gets the object ready to have depreciation schedules added too which will be the relevant ID and details etc
-                objTempCurrentAsset = objTempAsset                       'the asset will be saved at the end of the depreciation schedules having been worked on
-                Dim objAddDeprSched As FrmAddManageDepreciationSchedule = New FrmAddManageDepreciationSchedule(objTempCurrentAsset)
+                ClassVariableObjTempCurrentAsset = objTempAsset                       'the asset will be saved at the end of the depreciation schedules having been worked on
+                Dim objAddDeprSched As FrmAddManageDepreciationSchedule = New FrmAddManageDepreciationSchedule(ClassVariableObjTempCurrentAsset)
                 AddHandler objAddDeprSched.CurrentPhysicalAssetDepreciationScheduleGotUpdated, AddressOf Me.CurrentPhysicalAssetDepreciationScheduleGotUpdated
                 objAddDeprSched.ShowDialog()        'opens up the form
 
@@ -557,24 +557,24 @@ Partial Public Class FrmAddManagePhysicalStandard
         ' ValidateInformation
         'then save
         If boolobjCurrentAssetUsedFlag Then                       'current asset is the focus of the depreciation schedule so
-            objCurrentAsset = eventArgsPhysicalAsset
+            ClassVariableobjCurrentAsset = eventArgsPhysicalAsset
             ' The returned asset replaces objCurrentAsset even when validation fails; only the
             ' Update into AssetCollection depends on it.
             If Me.ValidateInformation Then
-                GlobalValues.CurrentEntity.AssetCollection.Update(objCurrentAsset)
+                GlobalValues.CurrentEntity.AssetCollection.Update(ClassVariableobjCurrentAsset)
             End If
         Else        'current asset wasn't the asset being pointed to, so keep the temporary asset which had the depreciation schedule added
 
 
-            objTempCurrentAsset = eventArgsPhysicalAsset        'just updates the asset
+            ClassVariableObjTempCurrentAsset = eventArgsPhysicalAsset        'just updates the asset
         End If
 
     End Sub
 
     Private Sub LinkLblList_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         'this will link to the revaluation list form...
-        If Not objCurrentAsset Is Nothing Then
-            Dim objFrmRevaluationsHistory As New FrmRevaluationsHistory(objCurrentAsset)
+        If Not ClassVariableobjCurrentAsset Is Nothing Then
+            Dim objFrmRevaluationsHistory As New FrmRevaluationsHistory(ClassVariableobjCurrentAsset)
             objFrmRevaluationsHistory.Show()
         End If
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class FrmAddManagePhysicalStandard
         'ADD A REMINDER
         If _DCPolicyRenewalDate.DateValue <> Nothing Then
 
-            Dim reminder As New ManageInvest.Business.CalendarEvent(_DCPolicyRenewalDate.DateValue, Nothing)
+            Dim reminder As New CalendarEvent(_DCPolicyRenewalDate.DateValue, Nothing)
             reminder.Tag = BusinessCardLine2.Card
             ' The event goes on the current entity's calendar, not on the asset. Each click adds
             ' another event, and nothing here checks for an existing one.

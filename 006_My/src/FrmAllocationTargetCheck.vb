@@ -122,7 +122,7 @@ Public Class FrmAllocationTargetCheck
     Private Sub GetAllocationData(ByVal BlnUseMarketValue As Boolean, ByVal ArgMarketDate As DateTime)
         AssetDetailLineQue = New Queue
         For Each itmAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
-            If Not itmAsset.LastStatus(ReportDate) = AssetStatus.Sold Then
+            If Not itmAsset.Status(ReportDate) = AssetStatus.Sold Then
 
                 Dim decDollarValue As Decimal = 0
                 Dim SLSortedPerctvalue As New SortedList

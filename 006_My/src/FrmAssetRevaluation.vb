@@ -601,7 +601,7 @@ Public Class FrmAssetRevaluation
                     Me.BclRevaluedBy.Card = objRevaluation.RevaluedBy
 
                     'Add Attachments
-                    Me.AtcAttachments.SetLinkedObject(CType(Me.TrvValuation.SelectedNode.Tag, ElsaRexObjectBase))
+                    Me.AtcAttachments.SetLinkedObject(CType(Me.TrvValuation.SelectedNode.Tag, ManageInvestObjectBase))
 
                     If TypeOf objRevaluation.Asset Is FinancialBase AndAlso Not TypeOf objRevaluation.Asset Is Cash Then ' Financial instrument
                         If Not CType(objRevaluation.Asset, FinancialBase).ExchangeID.Trim.Length = 0 Then
@@ -621,7 +621,7 @@ Public Class FrmAssetRevaluation
                     Me.txtShortName.Text = objAsset.ShortName
 
                     'Add Attachments
-                    Me.AtcAttachments.SetLinkedObject(CType(Me.TrvValuation.SelectedNode.Tag, ElsaRexObjectBase))
+                    Me.AtcAttachments.SetLinkedObject(CType(Me.TrvValuation.SelectedNode.Tag, ManageInvestObjectBase))
 
                     If TypeOf objAsset Is FinancialBase Then
                         If Not CType(objAsset, FinancialBase).ExchangeID.Trim.Length = 0 Then

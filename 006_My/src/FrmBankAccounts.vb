@@ -231,7 +231,7 @@ Public Class FrmBankAccounts
         If argAccount.BusinessCardID.Trim.Length = 0 OrElse GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(argAccount.BusinessCardID) Is Nothing Then
             For Each objCard As BusinessCard In GlobalValues.CurrentEntity.BusinessCardCollection.Items
                 Select Case objCard.CardType
-                    Case BusinessCardType.Company
+                    Case BusinessCardType.Business
                         Dim objComp As Company = CType(objCard, Company)
                         ' A card counts as existing if its card name matches the account name, or
                         ' its company name matches the institution name.

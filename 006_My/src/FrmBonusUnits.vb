@@ -107,7 +107,7 @@ Public Class FrmBonusUnits
 
                 ' Only codes returned for today's date get a node, so a record whose code is not
                 ' among them is not listed.
-                For Each block As FinancialBlock In assetClass.Item(Today)
+                For Each block As FinancialBlock In assetClass.FinancialBlocks(Today)
                     Dim treAssetCode As New TreeNode(block.Code)
 
                     For Each bonus As BonusUnitsRecord In GlobalValues.CurrentEntity.BonusUnitsCollection.Items

@@ -801,7 +801,7 @@ Public Class FrmCalendar
                 Console.WriteLine(ItemCount)
                 ' Each item is released as soon as it is handled, so Outlook does not hold one
                 ' proxy per appointment for the whole loop.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oItem)
+                If System.Runtime.InteropServices.Marshal.IsComObject(oItem) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oItem)
                 oItem = Nothing
 
             Next
@@ -812,8 +812,8 @@ Public Class FrmCalendar
             Me.Invoke(New UpdateGlobalCalendarlEventCollection(AddressOf UpdateGlobalCalendarlEventsCollection))
             oNamespace.Logoff()
             oApplication.Quit()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(oApplication)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(oItems)
+            If System.Runtime.InteropServices.Marshal.IsComObject(oApplication) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oApplication)
+            If System.Runtime.InteropServices.Marshal.IsComObject(oItems) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oItems)
 
             'Turn off object variable.
             oApplication = Nothing

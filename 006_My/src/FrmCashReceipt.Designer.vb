@@ -42,21 +42,21 @@ Partial Class FrmCashReceipt
         Me.pnlLines = New System.Windows.Forms.Panel
         Me.txtReferenceNumber = New System.Windows.Forms.TextBox
         Me.Label4 = New System.Windows.Forms.Label
-        Me.dctDate = New PELDARIO.ManageInvest.DateControl
-        Me.cbxTotalAmount = New PELDARIO.ManageInvest.CurrencyBox
-        Me.cbxTaxAmount = New PELDARIO.ManageInvest.CurrencyBox
-        Me.cbxAllocated = New PELDARIO.ManageInvest.CurrencyBox
+        Me.dctDate = New DateControl
+        Me.cbxTotalAmount = New CurrencyBox
+        Me.cbxTaxAmount = New CurrencyBox
+        Me.cbxAllocated = New CurrencyBox
         Me.Label13 = New System.Windows.Forms.Label
         Me.Label12 = New System.Windows.Forms.Label
         Me.Label11 = New System.Windows.Forms.Label
         Me.cmbReceiptType = New System.Windows.Forms.ComboBox
         Me.Label9 = New System.Windows.Forms.Label
-        Me.ctrAttachments = New PELDARIO.ManageInvest.AttachmentsControl
+        Me.ctrAttachments = New AttachmentsControl
         Me.Label8 = New System.Windows.Forms.Label
         Me.txtMemo = New System.Windows.Forms.TextBox
         Me.Label7 = New System.Windows.Forms.Label
-        Me.cbxTotalIncTax = New PELDARIO.ManageInvest.CurrencyBox
-        Me.bclPaidBy = New PELDARIO.ManageInvest.BusinessCardLine
+        Me.cbxTotalIncTax = New CurrencyBox
+        Me.bclPaidBy = New BusinessCardLine
         Me.cmbBankAccount = New System.Windows.Forms.ComboBox
         Me.txtReceiptID = New System.Windows.Forms.TextBox
         Me.Label6 = New System.Windows.Forms.Label
@@ -646,7 +646,7 @@ Partial Class FrmCashReceipt
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents cmbBankAccount As System.Windows.Forms.ComboBox
-    Friend WithEvents dcl As PELDARIO.ManageInvest.DateControl
+    Friend WithEvents dcl As DateControl
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents txtMemo As System.Windows.Forms.TextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
@@ -663,27 +663,27 @@ Partial Class FrmCashReceipt
     Friend WithEvents btnAddNew As System.Windows.Forms.Button
     Friend WithEvents btnReverse As System.Windows.Forms.Button
     Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents DateControl1 As PELDARIO.ManageInvest.DateControl
-    Friend WithEvents DateControl2 As PELDARIO.ManageInvest.DateControl
+    Friend WithEvents DateControl1 As DateControl
+    Friend WithEvents DateControl2 As DateControl
     Friend WithEvents grpMain As System.Windows.Forms.GroupBox
-    Friend WithEvents ToolTip1 As PELDARIO.ManageInvest.ManageInvestToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents cmbSort As System.Windows.Forms.ComboBox
-    Friend WithEvents dctDate As PELDARIO.ManageInvest.DateControl
+    Friend WithEvents dctDate As DateControl
     Friend WithEvents txtReferenceNumber As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents cbxTaxAmount As PELDARIO.ManageInvest.CurrencyBox
-    Friend WithEvents cbxTotalAmount As PELDARIO.ManageInvest.CurrencyBox
+    Friend WithEvents cbxTaxAmount As CurrencyBox
+    Friend WithEvents cbxTotalAmount As CurrencyBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents Label19 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents pnlLines As System.Windows.Forms.Panel
-    Friend WithEvents cbxAllocated As PELDARIO.ManageInvest.CurrencyBox
-    Friend WithEvents cbxTotalIncTax As PELDARIO.ManageInvest.CurrencyBox
-    Friend WithEvents ctrAttachments As PELDARIO.ManageInvest.AttachmentsControl
+    Friend WithEvents cbxAllocated As CurrencyBox
+    Friend WithEvents cbxTotalIncTax As CurrencyBox
+    Friend WithEvents ctrAttachments As AttachmentsControl
     Friend WithEvents txtReceiptID As System.Windows.Forms.TextBox
     Friend WithEvents chkIncludeReversalsAndAutoGen As System.Windows.Forms.CheckBox
     Friend WithEvents lnkAddLine As System.Windows.Forms.LinkLabel
-    Friend WithEvents bclPaidBy As PELDARIO.ManageInvest.BusinessCardLine
+    Friend WithEvents bclPaidBy As BusinessCardLine
 End Class

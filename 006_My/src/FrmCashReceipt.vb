@@ -471,7 +471,7 @@ Partial Public Class FrmCashReceipt
                 ' Types not listed here get no extra warning and go straight on to the reversal
                 ' checks.
                 Select Case objTransactionToReverse.AdditionalInfoType
-                    Case AdditionalInfoType.AssetAddition
+                    Case AdditionalInfoType.AssetPurchase
                         If MessageBox.Show("This transaction was created to record the addition of an asset." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
                             "Automatically generated transactions like this should not be reversed manually," & Chr(13) & Chr(10) & _
                             "because changes made to the transaction will not be reflected in the asset record." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
@@ -507,7 +507,7 @@ Partial Public Class FrmCashReceipt
                             MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then
                             Exit Sub
                         End If
-                    Case AdditionalInfoType.ScripForScripRollover
+                    Case AdditionalInfoType.ScripForScrip
                         If MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
                             "Automatically generated transactions like this should not be reversed manually," & Chr(13) & Chr(10) & _
                             "because changes made to the transaction will not be reflected in the asset record." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
@@ -789,7 +789,7 @@ Partial Public Class FrmCashReceipt
             Dim objTrans As Transaction
             objTrans = argTrans
             Select Case objTrans.AdditionalInfoType
-                Case AdditionalInfoType.AssetAddition
+                Case AdditionalInfoType.AssetPurchase
                     MessageBox.Show("This transaction was created to record the addition of an asset." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
                    "Automatically generated transactions like this should not be edited manually," & Chr(13) & Chr(10) & _
                    "because changes made to the transaction will not be reflected in the asset record." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
@@ -813,7 +813,7 @@ Partial Public Class FrmCashReceipt
                        "because changes made to the transaction will not be reflected in the asset record." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
                        "If the transaction appears to have been incorrect, please reverse the demerger event and reprocess it.", "Do not modify this transaction", _
                        MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Case AdditionalInfoType.ScripForScripRollover
+                Case AdditionalInfoType.ScripForScrip
                     MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
                      "Automatically generated transactions like this should not be edited manually," & Chr(13) & Chr(10) & _
                      "because changes made to the transaction will not be reflected in the asset record." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _

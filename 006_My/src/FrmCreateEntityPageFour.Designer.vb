@@ -22,7 +22,7 @@ Partial Class FrmCreateEntityPageFour
     Friend WithEvents cmbUSStates As System.Windows.Forms.ComboBox
     Friend WithEvents prbAccount As System.Windows.Forms.ProgressBar
     Friend WithEvents lblInfo As System.Windows.Forms.Label
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents btnNext As System.Windows.Forms.Button
     Friend WithEvents btnBack As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
@@ -55,7 +55,7 @@ Partial Class FrmCreateEntityPageFour
         Me.btnNext = New System.Windows.Forms.Button
         Me.btnBack = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.imlLedger = New System.Windows.Forms.ImageList(Me.components)
         Me.GroupBox3.SuspendLayout()
         Me.GroupBox2.SuspendLayout()

@@ -30,7 +30,7 @@ Public Class FrmCreateEntityPageFour
 
         Dim standardCultures As ArrayList
         Dim cultureToSelect As CultureDisplay
-        Dim dirInfo As New DirectoryInfo(ElsaRexRegistry.FilesPath & "\")
+        Dim dirInfo As New DirectoryInfo(ManageInvestRegistry.FilesPath & "\")
         Dim arrCultureFiles As New ArrayList
 
         Dim rDir As DirectoryInfo

@@ -522,7 +522,7 @@ Partial Public Class FrmDividend
 
             For Each objRebateLineControl In pnlTaxCredits.Controls
 
-                arlLineItems2 = objRebateLineControl.GetLineItems(argAssetIDs)
+                arlLineItems2 = objRebateLineControl.LineItems(argAssetIDs)
 
                 ' The bank debit is already in arlLineItems at this point, so this test always
                 ' passes and every row's rebate items are appended.

@@ -310,7 +310,7 @@ Public Class FrmExportTransactions
                                         For Each id As String In objDividend.AssetIDs
                                             Dim FSAsset As FinancialStandard = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(id), FinancialStandard)
 
-                                            decNoOfUnits += FSAsset.Units(objDividend.Date)
+                                            decNoOfUnits += FSAsset.NumberOfUnitsOwned(objDividend.Date)
                                         Next
 
                                         ' Per-unit amount is the total over the summed units. For
@@ -351,7 +351,7 @@ Public Class FrmExportTransactions
                                     For Each id As String In objDividend.AssetIDs
                                         Dim FSAsset As FinancialStandard = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(id), FinancialStandard)
 
-                                        decNoOfUnits += FSAsset.Units(objDividend.Date)
+                                        decNoOfUnits += FSAsset.NumberOfUnitsOwned(objDividend.Date)
                                     Next
 
                                     Dim decDivDistPPU As Decimal = _
@@ -389,7 +389,7 @@ Public Class FrmExportTransactions
                             For Each id As String In objDividend.AssetIDs
                                 Dim FSAsset As FinancialStandard = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(id), FinancialStandard)
 
-                                decNoOfUnits += FSAsset.Units(objDividend.Date)
+                                decNoOfUnits += FSAsset.NumberOfUnitsOwned(objDividend.Date)
                             Next
 
                             Dim decDivDistPPU As Decimal = _

@@ -102,14 +102,14 @@ Public Class FrmFinancialAssetRevaluation
                             ' four days, matching the progress step intDateDiff.
                             While dtCurrDate < DtEndDate
                                 ' Dates on which the asset's status is Sold are skipped.
-                                If Not (ObjFinAsset(dtCurrDate) = AssetStatus.Sold) Then
+                                If Not (ObjFinAsset.Status(dtCurrDate) = AssetStatus.Sold) Then
                                     decRevaluationPrice = GetAddRevalPriceForDateRange(HshAssetRevalPrice, ObjFinAsset, objExchange, DtStartDate, DtEndDate _
                                                     , dtCurrDate, HshExchangeRate, ArrCodesDownloaded, HshExchangeDownloaded)
                                     ' Zero means no price for that day, and nothing is recorded
                                     ' for it.
                                     If decRevaluationPrice <> 0 Then
-                                        FrmPrg.UpdateSetProgress(ObjFinAsset.ToString & " for " & Utilities.FormatDateAsString(dtCurrDate) & " : " & Utilities.FormatAsLocalCurrency(decRevaluationPrice))
-                                        Dim newRevaluation As New Revaluation(dtCurrDate, ObjFinAsset, decRevaluationPrice)
+                                        FrmPrg.UpdateSetProgress(ObjFinAsset.ToString & " for " & Utilities.FormatDateAsString(dtCurrDate) & " : " & Utilities.FormatAsLocalCurrency(decRevaluationPrice, 2))
+                                        Dim newRevaluation As New Revaluation(dtCurrDate, ObjFinAsset, decRevaluationPrice, Nothing)
                                         'To add a newly created Revaluation
                                         Try
                                             ' An exception here is ignored so the remaining dates
@@ -161,10 +161,10 @@ Public Class FrmFinancialAssetRevaluation
                     Dim objExchange As Exchange
                     objExchange = GlobalValues.CurrentEntity.ExchangeCollection.GetObjectById(ObjFinAsset.ExchangeID)
                     If objExchange Is Nothing = False Then
-                        If ObjFinAsset(SelectedDate) <> AssetStatus.Sold Then
+                        If ObjFinAsset.Status(SelectedDate) <> AssetStatus.Sold Then
                             Dim decRevaluationPrice As Decimal = GetAddRevalPrice(HshAssetRevalPrice, ObjFinAsset, objExchange, HshExchangeRate, HshExchangeDownloaded)
                             If decRevaluationPrice <> 0 Then
-                                Dim newRevaluation As New Revaluation(SelectedDate, ObjFinAsset, decRevaluationPrice)
+                                Dim newRevaluation As New Revaluation(SelectedDate, ObjFinAsset, decRevaluationPrice, Nothing)
                                 'To add a newly created Revaluation
                                 Try
                                     ObjFinAsset.RevaluationCollection.AddRevaluation(newRevaluation)

@@ -28,11 +28,11 @@ Partial Class FrmForeignExchange
         Me.cmbConvertTo = New System.Windows.Forms.ComboBox()
         Me.cmbConvertFrom = New System.Windows.Forms.ComboBox()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.dteConversion = New ElsaRexUtilities.DateControl()
+        Me.dteConversion = New DateControl()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.dtxFromAmount = New ElsaRexUtilities.DecimalTextBox()
-        Me.dtxIndirectExchangeRate = New ElsaRexUtilities.DecimalTextBox()
-        Me.dtxDirectExchangeRate = New ElsaRexUtilities.DecimalTextBox()
+        Me.dtxFromAmount = New DecimalTextBox()
+        Me.dtxIndirectExchangeRate = New DecimalTextBox()
+        Me.dtxDirectExchangeRate = New DecimalTextBox()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.lblConversionResult = New System.Windows.Forms.Label()
@@ -41,8 +41,8 @@ Partial Class FrmForeignExchange
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.btnOk = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
-        Me.ToolTip1 = New ElsaRexUtilities.ElsaRexToolTip(Me.components)
-        Me.dtxInSelectedBaseCurrency = New ElsaRexUtilities.DecimalTextBox()
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
+        Me.dtxInSelectedBaseCurrency = New DecimalTextBox()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
@@ -304,18 +304,18 @@ Partial Class FrmForeignExchange
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents dtxIndirectExchangeRate As ElsaRexUtilities.DecimalTextBox
-    Friend WithEvents dtxDirectExchangeRate As ElsaRexUtilities.DecimalTextBox
+    Friend WithEvents dtxIndirectExchangeRate As DecimalTextBox
+    Friend WithEvents dtxDirectExchangeRate As DecimalTextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents lblConversionResult As System.Windows.Forms.Label
-    Friend WithEvents ToolTip1 As ElsaRexUtilities.ElsaRexToolTip
-    Friend WithEvents dtxFromAmount As ElsaRexUtilities.DecimalTextBox
-    Friend WithEvents dteConversion As ElsaRexUtilities.DateControl
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
+    Friend WithEvents dtxFromAmount As DecimalTextBox
+    Friend WithEvents dteConversion As DateControl
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents cmbConvertTo As System.Windows.Forms.ComboBox
     Friend WithEvents cmbConvertFrom As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents btnCalculate As System.Windows.Forms.Button
-    Friend WithEvents dtxInSelectedBaseCurrency As ElsaRexUtilities.DecimalTextBox
+    Friend WithEvents dtxInSelectedBaseCurrency As DecimalTextBox
 End Class

@@ -29,10 +29,10 @@ Partial Class FrmGeneralJournal
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents grpMain As System.Windows.Forms.GroupBox
     ' User Controls
-    Friend WithEvents dctDate As Belnenia.WebControls.DateControl
-    Friend WithEvents txtTotalAmount As Utilities.Utilities.CurrencyBox
-    Friend WithEvents txtTaxAmount As Utilities.Utilities.CurrencyBox
-    Friend WithEvents txtTotalAllocated As Utilities.Utilities.CurrencyBox
+    Friend WithEvents dctDate As DateControl
+    Friend WithEvents txtTotalAmount As CurrencyBox
+    Friend WithEvents txtTaxAmount As CurrencyBox
+    Friend WithEvents txtTotalAllocated As CurrencyBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
@@ -50,23 +50,23 @@ Partial Class FrmGeneralJournal
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents btnProcess As System.Windows.Forms.Button
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents cbxTotalIncTax As Utilities.Utilities.CurrencyBox
+    Friend WithEvents cbxTotalIncTax As CurrencyBox
     Friend WithEvents pnlLines As System.Windows.Forms.Panel
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents cbxTotalAmount As Utilities.Utilities.CurrencyBox
-    Friend WithEvents cbxTaxAmount As Utilities.Utilities.CurrencyBox
-    Friend WithEvents cbxAllocated As Utilities.Utilities.CurrencyBox
+    Friend WithEvents cbxTotalAmount As CurrencyBox
+    Friend WithEvents cbxTaxAmount As CurrencyBox
+    Friend WithEvents cbxAllocated As CurrencyBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents cmbJournalType As System.Windows.Forms.ComboBox
     Friend WithEvents txtJournalID As System.Windows.Forms.TextBox
     Friend WithEvents lnkAddLine As System.Windows.Forms.LinkLabel
     Friend WithEvents trvJournals As System.Windows.Forms.TreeView
     Friend WithEvents chkIncludeReversalsAndAutoGen As System.Windows.Forms.CheckBox
-    Friend WithEvents ctrAttachments As Belnenia.WebControls.AttachmentsControl
+    Friend WithEvents ctrAttachments As AttachmentsControl
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -90,17 +90,17 @@ Partial Class FrmGeneralJournal
         Me.Label15 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.cbxTotalAmount = New Utilities.Utilities.CurrencyBox()
-        Me.cbxTaxAmount = New Utilities.Utilities.CurrencyBox()
-        Me.cbxAllocated = New Utilities.Utilities.CurrencyBox()
-        Me.cbxTotalIncTax = New Utilities.Utilities.CurrencyBox()
-        Me.dctDate = New Belnenia.WebControls.DateControl()
+        Me.cbxTotalAmount = New CurrencyBox()
+        Me.cbxTaxAmount = New CurrencyBox()
+        Me.cbxAllocated = New CurrencyBox()
+        Me.cbxTotalIncTax = New CurrencyBox()
+        Me.dctDate = New DateControl()
         Me.Label13 = New System.Windows.Forms.Label()
         Me.Label12 = New System.Windows.Forms.Label()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.cmbJournalType = New System.Windows.Forms.ComboBox()
         Me.Label9 = New System.Windows.Forms.Label()
-        Me.ctrAttachments = New Belnenia.WebControls.AttachmentsControl()
+        Me.ctrAttachments = New AttachmentsControl()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.txtMemo = New System.Windows.Forms.TextBox()
         Me.Label7 = New System.Windows.Forms.Label()

@@ -200,7 +200,7 @@ Public Class FrmGeneralJournal
             Me.chkIncludeReversalsAndAutoGen.Checked = True
         End If
 
-        Me.objController.Setup(JournalType.GeneralJournal)
+        Me.objController.Setup()
 
         ' Items must be loaded before Mode is set, because the Mode setter selects index 0. The
         ' entries are the JournalType names, which the lines later parse back with Enum.Parse.
@@ -264,7 +264,7 @@ Public Class FrmGeneralJournal
 
         Me.pnlLines.Controls.Clear()
         Me.objController = New GeneralJournalController(Me)
-        Me.objController.Setup(JournalType.GeneralJournal)
+        Me.objController.Setup()
         Utilities.ClearControls(Me.grpMain)
 
         Me.cmbJournalType.SelectedIndex = 0
@@ -438,7 +438,7 @@ Public Class FrmGeneralJournal
                 ' Types not listed here, including EndOfPeriodEvent, go straight to the general
                 ' confirmation.
                 Select Case selectedTransaction.AdditionalInfoType
-                    Case AdditionalInfoType.AddAsset
+                    Case AdditionalInfoType.AssetPurchase
                         If MessageBox.Show("This transaction was created to record the addition of an asset." & Chr(13) & Chr(10) & _
                             Chr(13) & Chr(10) & "Automatically generated transactions like this should not be reversed manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                             Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Please change remove the asset record instead as that modification " & _
@@ -447,7 +447,7 @@ Public Class FrmGeneralJournal
         "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                             Return
                         End If
-                    Case AdditionalInfoType.Sale
+                    Case AdditionalInfoType.AssetSale
                         If MessageBox.Show("This transaction was created to record the sale of an asset or part of an asset." & Chr(13) & Chr(10) & _
                             Chr(13) & Chr(10) & "Automatically generated transactions like this should not be reversed manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                             Chr(13) & Chr(10) & Chr(13) & Chr(10) & "If the transaction appears to have been incorrect, please reverse the sale and reprocess it." & _
@@ -474,7 +474,7 @@ Public Class FrmGeneralJournal
         "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                             Return
                         End If
-                    Case AdditionalInfoType.ScripForScripRollover
+                    Case AdditionalInfoType.ScripForScrip
                         If MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover." & Chr(13) & Chr(10) & _
                             Chr(13) & Chr(10) & "Automatically generated transactions like this should not be reversed manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                             Chr(13) & Chr(10) & Chr(13) & Chr(10) & "If the transaction appears to have been incorrect, please reverse the scrip for scrip rollover event and reprocess it." & _
@@ -649,12 +649,12 @@ Public Class FrmGeneralJournal
         If strTransIDToLoad.Trim.Length = 0 Then
 
             Select Case argTrans.AdditionalInfoType
-                Case AdditionalInfoType.AddAsset
+                Case AdditionalInfoType.AssetPurchase
                     MessageBox.Show("This transaction was created to record the addition of an asset." & Chr(13) & Chr(10) & _
                         Chr(13) & Chr(10) & "Automatically generated transactions like this should not be edited manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                         Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Please change the asset record instead as that modification will also update purchase transactions.", _
                         "Do not modify this transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Case AdditionalInfoType.Sale
+                Case AdditionalInfoType.AssetSale
                     MessageBox.Show("This transaction was created to record the sale of an asset or part of an asset." & Chr(13) & Chr(10) & _
                          Chr(13) & Chr(10) & "Automatically generated transactions like this should not be edited manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                          Chr(13) & Chr(10) & Chr(13) & Chr(10) & "If the transaction appears to have been incorrect, please reverse the sale and reprocess it.", _
@@ -669,12 +669,12 @@ Public Class FrmGeneralJournal
                         Chr(13) & Chr(10) & "Automatically generated transactions like this should not be edited manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                         Chr(13) & Chr(10) & Chr(13) & Chr(10) & "If the transaction appears to have been incorrect, please reverse the demerger event and reprocess it.", _
                         "Do not modify this transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Case AdditionalInfoType.ScripForScripRollover
+                Case AdditionalInfoType.ScripForScrip
                     MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover." & Chr(13) & Chr(10) & _
                         Chr(13) & Chr(10) & "Automatically generated transactions like this should not be edited manually," & Chr(13) & Chr(10) & "because changes made to the transaction will not be reflected in the asset record." & _
                         Chr(13) & Chr(10) & Chr(13) & Chr(10) & "If the transaction appears to have been incorrect, please reverse the scrip for scrip rollover event and reprocess it.", _
                         "Do not modify this transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Case AdditionalInfoType.EndOfPeriodEvent
+                Case AdditionalInfoType.EndOfPeriodProcessing
                     MessageBox.Show("This transaction was created automatically through the end of financial period wizard." & Chr(13) & Chr(10) & _
                         Chr(13) & Chr(10) & "Automatically generated transactions like this should not be edited manually." & Chr(13) & Chr(10) & "If the transaction appears to have been incorrect, please reverse the end of period rollover event and reprocess it.", _
                         "Do not modify this transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)

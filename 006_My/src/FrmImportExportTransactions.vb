@@ -1351,7 +1351,7 @@ Public Class FrmImportExportTransactions
         Dim BusinessCardExists As Boolean = False
         If Not GlobalValues.CurrentEntity.DoNotPromptCodes Is Nothing AndAlso Not GlobalValues.CurrentEntity.DoNotPromptCodes.Contains(ArgFinCode) Then
             For Each business As BusinessCard In GlobalValues.CurrentEntity.BusinessCardCollection.Items
-                If business.CardType = BusinessCardType.Business AndAlso (business.CardName.Equals(ArgFinCode) OrElse (Not CType(business, Company).TickerCode Is Nothing AndAlso CType(business, Company).TickerCode.Equals(ArgFinCode))) Then
+                If business.CardType = BusinessCardType.Business AndAlso (business.CardName.Equals(ArgFinCode) OrElse (Not CType(business, Company).CompanyName Is Nothing AndAlso CType(business, Company).CompanyName.Equals(ArgFinCode))) Then
                     BusinessCardExists = True
                     Exit For
                 End If

@@ -10,6 +10,8 @@ Partial Public Class FrmMain
 
 
     Protected Friend FrmProgressObj As FrmSimpleProgress
+    Friend TimerAlert As New Timer
+    Friend FormWatchList As FrmWatchList
     Dim mnuManageInvest As System.Windows.Forms.Menu
     Dim objFrmMainMenu As System.Windows.Forms.Form
 

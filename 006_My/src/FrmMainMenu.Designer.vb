@@ -434,6 +434,7 @@ Partial Class FrmMainMenu
         '
         'pnlMain
         '
+        Me.pnlMain.AutoScroll = True
         Me.pnlMain.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlMain.Location = New System.Drawing.Point(3, 3)
         Me.pnlMain.Name = "pnlMain"

@@ -142,7 +142,7 @@ Public Class FrmMainMenu
 
     End Sub
     Private Sub GetHashCategoryTable()
-        Me.hshByCategory = GlobalValues.CurrentEntity.ByCurrentCategoryHashTable
+        Me.hshByCategory = GlobalValues.CurrentEntity(Today)
     End Sub
     '*******************************************************************************************
     'Procedure:     FrmMainMenu_Load
@@ -195,7 +195,7 @@ Public Class FrmMainMenu
         'userid: ElsaRex User ID
         'versionnumber: Software Version Number
         'versionletter: Software Version Sub Version Number
-        strWebParams.Append("userid=" & CType(ElsaRexRegistry.User_ID, String) & "&")
+        strWebParams.Append("userid=" & CType(ManageInvestRegistry.User_ID, String) & "&")
         strWebParams.Append("versionnumber=20075&")
         strWebParams.Append("versionletter=0&")
 
@@ -622,7 +622,7 @@ Public Class FrmMainMenu
 
             For Each itrAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
                 If itrAsset.GetType IsNot GetType(Cash) Then
-                    If itrAsset(dteStartDate) <> AssetStatus.Sold Then
+                    If itrAsset.Status(dteStartDate) <> AssetStatus.Sold Then
                         Dim blnValidAsset As Boolean = True
                         If itrAsset.GetType Is GetType(FinancialDerivative) Then
                             If CType(itrAsset, FinancialDerivative).DerivativeAction <> DerivativeAction.Take Then
@@ -1003,22 +1003,22 @@ Public Class FrmMainMenu
     End Sub
 
     Public Sub ShowAddPhysicalAssetListPanel()
-        Dim uclTemp As New UclAddPhysAssetPanelSMALL(Me)
+        Dim uclTemp As New AddPhysicalAssetPanel
         ShowSubPanel(uclTemp)
     End Sub
 
     Public Sub ShowAddFinancialAssetListPanel()
-        Dim uclTemp As New UclAddFinAssetPanelSMALL(Me)
+        Dim uclTemp As New UclAddFinancialAssetsListPanel(Me)
         ShowSubPanel(uclTemp)
     End Sub
 
     Public Sub ShowSellPhysicalAssetListPanel()
-        Dim uclTemp As New UclSellPhysAssetPanelSMALL(Me)
+        Dim uclTemp As New SellPhysicalAssetPanel
         ShowSubPanel(uclTemp)
     End Sub
 
     Public Sub ShowSellFinancialAssetListPanel()
-        Dim uclTemp As New UclSellFinAssetPanelSMALL(Me)
+        Dim uclTemp As New SellFinancialAssetPanel
         ShowSubPanel(uclTemp)
     End Sub
 
@@ -1028,7 +1028,7 @@ Public Class FrmMainMenu
     End Sub
 
     Public Sub ShowTaxesPanel()
-        Dim uclTemp As New UclTaxesPanelSMALL(Me)
+        Dim uclTemp As New TaxesPanel
         ShowSubPanel(uclTemp)
     End Sub
 

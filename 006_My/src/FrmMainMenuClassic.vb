@@ -99,7 +99,7 @@ Public Class FrmMainMenuClassic
     End Sub
 
     Public Sub ShowAddPhysicalAssetListPanel()
-        Dim objAddPhysicalAssetListPanel As New UclAddPhysicalAssetsListPanel(Me)
+        Dim objAddPhysicalAssetListPanel As New AddPhysicalAssetPanel
         ShowSubPanel(objAddPhysicalAssetListPanel)
     End Sub
 
@@ -109,12 +109,12 @@ Public Class FrmMainMenuClassic
     End Sub
 
     Public Sub ShowSellPhysicalAssetListPanel()
-        Dim objAddPhysicalAssetListPanel As New UclSellPhysicalAssetsListPanel(Me)
+        Dim objAddPhysicalAssetListPanel As New SellPhysicalAssetPanel
         ShowSubPanel(objAddPhysicalAssetListPanel)
     End Sub
 
     Public Sub ShowSellFinancialAssetListPanel()
-        Dim objAddFinancialAssetListPanel As New UclSellFinancialAssetsListPanel(Me)
+        Dim objAddFinancialAssetListPanel As New SellFinancialAssetPanel
         ShowSubPanel(objAddFinancialAssetListPanel)
     End Sub
 
@@ -124,7 +124,7 @@ Public Class FrmMainMenuClassic
     End Sub
 
     Public Sub ShowTaxesPanel()
-        Dim objTaxesPanel As New UclTaxesPanel(Me)
+        Dim objTaxesPanel As New TaxesPanel
         ShowSubPanel(objTaxesPanel)
     End Sub
 
@@ -175,7 +175,7 @@ Public Class FrmMainMenuClassic
         'Populate the querystring
         Dim header As New StringBuilder
         'Start with the parameter
-        header.Append("userid=" & ElsaRexRegistry.User_ID & "&")
+        header.Append("userid=" & ManageInvestRegistry.User_ID & "&")
 
         'Version
         header.Append("versionnumber=20075&")

@@ -491,7 +491,7 @@ Public Class FrmMarkToMarketPageTwo
             If objAsset.AssetClassNumber.Equals(strAssetClassNumber) Then
                 If TypeOf objAsset Is PhysicalAsset OrElse _
                    (TypeOf objAsset Is FinancialBase AndAlso _
-                    CType(objAsset, FinancialBase)(dteEndDate) <> AssetStatus.Sold) Then
+                    CType(objAsset, FinancialBase).Status(dteEndDate) <> AssetStatus.Sold) Then
                     bolAdd = True
 
                     'For Physical Assets the acquisition date must be on or before the EndDate

@@ -448,7 +448,7 @@ Public Class FrmPortfolioReturnCalculations
                 For Each eachAsset In CurrentEntity.AssetCollection.Items
                     ' Any nonzero ownership counts, including a negative one, which matches the
                     ' test in GatherAssetPercentages.
-                    If eachAsset.Ownership(bc.ID) <> 0 Then retIDsList.Add(eachAsset.ID)
+                    If eachAsset.GetOwnershipPercentage(bc.ID) <> 0 Then retIDsList.Add(eachAsset.ID)
                 Next
 
             Case "Brokers"
@@ -518,7 +518,7 @@ Public Class FrmPortfolioReturnCalculations
 
             For Each eachAsset In CurrentEntity.AssetCollection.Items
 
-                percentage = eachAsset.Ownership(bc.ID)
+                percentage = eachAsset.GetOwnershipPercentage(bc.ID)
 
                 If percentage <> 0 Then
                     retPercentages.Add(eachAsset.ID, percentage)

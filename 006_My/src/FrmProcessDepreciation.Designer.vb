@@ -13,7 +13,7 @@ Partial Class FrmProcessDepreciation
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
-    Friend WithEvents CurrBxTotalDepExpense As Calendar.CurrencyBox
+    Friend WithEvents CurrBxTotalDepExpense As CurrencyBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents BttnProcess As System.Windows.Forms.Button
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
@@ -28,10 +28,10 @@ Partial Class FrmProcessDepreciation
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
-    Friend WithEvents _DcDepreciatedThroughto As Calendar.DateControl
+    Friend WithEvents _DcDepreciatedThroughto As DateControl
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents LblAssetName As System.Windows.Forms.Label
-    Friend WithEvents _DcPerformDepTo As Calendar.DateControl
+    Friend WithEvents _DcPerformDepTo As DateControl
     Friend WithEvents Label12 As System.Windows.Forms.Label
 
     'Required by the Windows Form Designer
@@ -54,7 +54,7 @@ Partial Class FrmProcessDepreciation
         Me.grpMain = New System.Windows.Forms.GroupBox()
         Me.PnlShowGround = New System.Windows.Forms.Panel()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
-        Me.CurrBxTotalDepExpense = New Calendar.CurrencyBox()
+        Me.CurrBxTotalDepExpense = New CurrencyBox()
         Me.Label10 = New System.Windows.Forms.Label()
         Me.BttnProcess = New System.Windows.Forms.Button()
         Me.Panel1 = New System.Windows.Forms.Panel()
@@ -69,10 +69,10 @@ Partial Class FrmProcessDepreciation
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
-        Me._DcDepreciatedThroughto = New Calendar.DateControl()
+        Me._DcDepreciatedThroughto = New DateControl()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.LblAssetName = New System.Windows.Forms.Label()
-        Me._DcPerformDepTo = New Calendar.DateControl()
+        Me._DcPerformDepTo = New DateControl()
         Me.Label12 = New System.Windows.Forms.Label()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()

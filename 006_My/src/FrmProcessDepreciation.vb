@@ -1,4 +1,3 @@
-Imports Calendar
 Public Class FrmProcessDepreciation
 
 #Region "Declarations"

@@ -92,12 +92,12 @@ Public Class FrmRolloverPageFour
                     Select Case objAcc.Type
                         ' For these types the roll-to account is the account itself, so both lines
                         ' of the pair post to the same account number.
-                        Case AccountType.Bank, AccountType.Creditor, AccountType.Debtor
-                            ' If the account is a bank, creditor or debtor type account
+                        Case AccountType.Asset, AccountType.Liability, AccountType.Equity
+                            ' If the account is an asset, liability or equity type account
                             ' then the balance as at the end of period is rolled
                             ' to the same account in the new period.
                             objAcc.RollToAccountNumber = objAcc.Number
-                        Case AccountType.ClearProfLoss, AccountType.CurrentProfLoss
+                        Case AccountType.Income, AccountType.Expense
                             ' Profit or loss type accounts roll to the profit and loss reference account.
                             objAcc.RollToAccountNumber = CType(GlobalValues.CurrentEntity.AccountReferences("PRFLOSS"), String)
                     End Select
@@ -105,11 +105,11 @@ Public Class FrmRolloverPageFour
                 If Value <> 0 Then
                     Select Case objAcc.Type
                         ' Each pair has equal amounts on opposite sides, so the journal stays
-                        ' balanced. Bank and CurrentProfLoss credit the account on a positive
-                        ' balance. Creditor, Debtor and ClearProfLoss debit it. Example: a bank
+                        ' balanced. Asset and Expense credit the account on a positive
+                        ' balance. Liability, Equity and Income debit it. Example: a bank
                         ' balance of -250 gives debit 250 to the bank and credit 250 to the
                         ' roll-to account.
-                        Case AccountType.Bank
+                        Case AccountType.Asset
                             If Value > 0 Then
                                 objLineItemRolloverHeader = New LineItem(objAcc.Number, Value, LineItemType.Credit, Nothing, "", "", False, False)
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Debit, Nothing, "", "", False, False)
@@ -121,7 +121,7 @@ Public Class FrmRolloverPageFour
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Credit, Nothing, "", "", False, False)
                             End If
 
-                        Case AccountType.Creditor
+                        Case AccountType.Liability
                             If Value > 0 Then
                                 objLineItemRolloverHeader = New LineItem(objAcc.Number, Value, LineItemType.Debit, Nothing, "", "", False, False)
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Credit, Nothing, "", "", False, False)
@@ -131,7 +131,7 @@ Public Class FrmRolloverPageFour
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Debit, Nothing, "", "", False, False)
                             End If
 
-                        Case AccountType.Debtor
+                        Case AccountType.Equity
                             If Value > 0 Then
                                 objLineItemRolloverHeader = New LineItem(objAcc.Number, Value, LineItemType.Debit, Nothing, "", "", False, False)
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Credit, Nothing, "", "", False, False)
@@ -141,7 +141,7 @@ Public Class FrmRolloverPageFour
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Debit, Nothing, "", "", False, False)
                             End If
 
-                        Case AccountType.ClearProfLoss
+                        Case AccountType.Income
                             If Value > 0 Then
                                 objLineItemRolloverHeader = New LineItem(objAcc.Number, Value, LineItemType.Debit, Nothing, "", "", False, False)
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Credit, Nothing, "", "", False, False)
@@ -151,7 +151,7 @@ Public Class FrmRolloverPageFour
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Debit, Nothing, "", "", False, False)
                             End If
 
-                        Case AccountType.CurrentProfLoss
+                        Case AccountType.Expense
                             If Value > 0 Then
                                 objLineItemRolloverHeader = New LineItem(objAcc.Number, Value, LineItemType.Credit, Nothing, "", "", False, False)
                                 objLineItemRolloverToAccount = New LineItem(objAcc.RollToAccountNumber, Value, LineItemType.Debit, Nothing, "", "", False, False)

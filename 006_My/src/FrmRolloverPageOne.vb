@@ -116,10 +116,10 @@ Public Class FrmRolloverPageOne
             If Not TypeOf objAsset Is Cash Then
 
                 'check all assets which are current
-                If objAsset.AssetStatus(GlobalValues.CurrentEntity.EndOfPeriod) = AssetStatus.Current Then
+                If objAsset.Status(GlobalValues.CurrentEntity.EndOfPeriod) = AssetStatus.Current Then
 
                     ' rev date at end of period
-                    If objAsset.AssetStatus(GlobalValues.CurrentEntity.EndOfPeriod) = AssetStatus.Current Then
+                    If objAsset.Status(GlobalValues.CurrentEntity.EndOfPeriod) = AssetStatus.Current Then
                         ' An asset is listed when no revaluation exists for exactly the period end
                         ' date. A revaluation on any other day does not count.
                         If objAsset.RevaluationCollection.GetAll().Item(GlobalValues.CurrentEntity.EndOfPeriod) Is Nothing Then
@@ -129,7 +129,7 @@ Public Class FrmRolloverPageOne
                     End If
 
                     ' rev date at start of period
-                    If objAsset.AssetStatus(GlobalValues.CurrentEntity.StartOfPeriod) = AssetStatus.Current Then
+                    If objAsset.Status(GlobalValues.CurrentEntity.StartOfPeriod) = AssetStatus.Current Then
                         ' The start date is only checked for assets that were already current on
                         ' that day, so assets that became current during the period are not
                         ' flagged here.
@@ -164,7 +164,7 @@ Public Class FrmRolloverPageOne
 
             If TypeOf objAsset Is PhysicalAsset Then   'Must check each physical asset to be depreciated at the end of the period
 
-                If objAsset.AssetStatus(GlobalValues.CurrentEntity.EndOfPeriod) = AssetStatus.Current Then
+                If objAsset.Status(GlobalValues.CurrentEntity.EndOfPeriod) = AssetStatus.Current Then
                     'check if the depreciation has been processed up until the last day of the rolled over period
                     Dim objPhysicalAsset As PhysicalAsset = CType(objAsset, PhysicalAsset)
 

@@ -61,7 +61,7 @@ Partial Class FrmScripForScrip
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents dclDateOfEvent As DateControl
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents cboNewAssetClass As System.Windows.Forms.ComboBox
     Friend WithEvents Label19 As System.Windows.Forms.Label
     Friend WithEvents pnlNewAssetDetails As System.Windows.Forms.Panel
@@ -120,7 +120,7 @@ Partial Class FrmScripForScrip
         Me.radNumberOfUnits = New System.Windows.Forms.RadioButton
         Me.atcAttachments = New AttachmentsControl
         Me.Label12 = New System.Windows.Forms.Label
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox3.SuspendLayout()

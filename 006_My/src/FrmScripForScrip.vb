@@ -123,7 +123,7 @@ Public Class FrmScripForScrip
 
     ''' <summary>
     ''' Builds class, code and record nodes. Only record nodes get a Tag, which AfterSelect,
-    ''' SaveChanges and btnRemove_Click rely on to tell records apart. Codes come from Codes(Today),
+    ''' SaveChanges and btnRemove_Click rely on to tell records apart. Codes come from FinancialBlocks(Today),
     ''' so a record whose new code is not among today's codes is not listed.
     ''' </summary>
     Private Sub DrawTree()
@@ -139,7 +139,7 @@ Public Class FrmScripForScrip
         For Each assetClassItem In GlobalValues.CurrentEntity.AssetClassCollection.Items
             If Not assetClassItem.Undefined AndAlso assetClassItem.IsFinancial Then
                 Dim trnClass As New TreeNode(assetClassItem.Name)
-                For Each assetCode In assetClassItem.Codes(Today)
+                For Each assetCode In assetClassItem.FinancialBlocks(Today)
                     Dim trnCode As New TreeNode(assetCode.Code)
                     For Each recordItem In GlobalValues.CurrentEntity.ScripForScripCollection.Items
                         ' A record is listed under a code when its original class number matches
@@ -178,7 +178,7 @@ Public Class FrmScripForScrip
             For Each assetItem In GlobalValues.CurrentEntity.AssetCollection.Items
                 If assetItem.AssetClassNumber.Equals(CType(cboAssetClass.SelectedItem, AssetClass).Number) Then
                     financialAsset = CType(assetItem, FinancialStandard)
-                    If (financialAsset.MarketValue(Today) > 0) AndAlso Not cboAssetCode.Items.Contains(financialAsset.Code) Then
+                    If (financialAsset.NumberOfUnitsOwned(Today) > 0) AndAlso Not cboAssetCode.Items.Contains(financialAsset.Code) Then
                         cboAssetCode.Items.Add(financialAsset.Code)
                     End If
                 End If
@@ -293,7 +293,7 @@ Public Class FrmScripForScrip
 
                 'Fill the Ratio of Adjustments for Old Asset at the time of rollover, to provide a zero value for that period
                 'Note that this effectively removes the asset.
-                fsOriginalAsset.Adjustments(dclDateOfEvent.DateValue) = 0
+                fsOriginalAsset.NumberOfUnitsOwned(dclDateOfEvent.DateValue) = 0
 
                 'Save to InnerLines
                 'Create
@@ -403,7 +403,7 @@ Public Class FrmScripForScrip
         'New Asset Short Name
         txtNewShortName.Text = record.NewAssetShortName
 
-        atcAttachments.SetLinkedObject(CType(argRecord, ElsaRexObjectBase))
+        atcAttachments.SetLinkedObject(CType(argRecord, ManageInvestObjectBase))
 
         'Add the Lines
         pnlLines.Controls.Clear()
@@ -424,7 +424,7 @@ Public Class FrmScripForScrip
             pnlLines.Controls.Add(line)
         Next
 
-        atcAttachments.SetLinkedObject(CType(argRecord, ElsaRexObjectBase))
+        atcAttachments.SetLinkedObject(CType(argRecord, ManageInvestObjectBase))
 
         record = Nothing
     End Sub
@@ -534,10 +534,10 @@ Public Class FrmScripForScrip
                     For Each assetOld In GlobalValues.CurrentEntity.AssetCollection.Items
                         If assetOld.AssetClassNumber.Equals(CType(cboAssetClass.SelectedItem, AssetClass).Number) AndAlso _
                                 CType(assetOld, FinancialStandard).Code.Equals(cboAssetCode.SelectedItem) AndAlso _
-                                CType(assetOld, FinancialStandard).NumberOfUnits(dclDateOfEvent.DateValue) > 0 Then
+                                CType(assetOld, FinancialStandard).NumberOfUnitsOwned(dclDateOfEvent.DateValue) > 0 Then
 
                             'Total the number of units
-                            decTotalUnits += CType(assetOld, FinancialStandard).NumberOfUnits(dclDateOfEvent.DateValue)
+                            decTotalUnits += CType(assetOld, FinancialStandard).NumberOfUnitsOwned(dclDateOfEvent.DateValue)
 
                         End If
 
@@ -559,7 +559,7 @@ Public Class FrmScripForScrip
                         For Each assetItem In GlobalValues.CurrentEntity.AssetCollection.Items
                             If assetItem.AssetClassNumber.Equals(CType(cboAssetClass.SelectedItem, AssetClass).Number) AndAlso _
                                                     CType(assetItem, FinancialStandard).Code.Equals(cboAssetCode.SelectedItem) AndAlso _
-                                                    CType(assetItem, FinancialStandard).NumberOfUnits(dclDateOfEvent.DateValue) > 0 Then
+                                                    CType(assetItem, FinancialStandard).NumberOfUnitsOwned(dclDateOfEvent.DateValue) > 0 Then
                                 Dim financialAsset As FinancialStandard
                                 financialAsset = CType(assetItem, FinancialStandard)
                                 'Do the swap
@@ -571,7 +571,7 @@ Public Class FrmScripForScrip
                                 scripForScripLineItem.FromAssetID = financialAsset.ID
                                 scripForScripLineItem.FromAssetDisplay = financialAsset.ToString
                                 scripForScripLineItem.FromDateOfPurchase = financialAsset.PurchaseDate
-                                scripForScripLineItem.FromNumberOfUnits = financialAsset.NumberOfUnits(dclDateOfEvent.DateValue)
+                                scripForScripLineItem.FromNumberOfUnits = financialAsset.NumberOfUnitsOwned(dclDateOfEvent.DateValue)
                                 scripForScripLineItem.FromCostBasePerUnit = financialAsset.CostBasePerUnit
 
                                 'Ratio of Swap
@@ -606,7 +606,7 @@ Public Class FrmScripForScrip
                                 scripForScripLineItem.ToDateOfPurchase = financialAsset.PurchaseDate
 
                                 'Number of Units
-                                scripForScripLineItem.ToNumberOfUnits = CType(assetItem, FinancialStandard).NumberOfUnits(dclDateOfEvent.DateValue) / decRatioOfSwap
+                                scripForScripLineItem.ToNumberOfUnits = CType(assetItem, FinancialStandard).NumberOfUnitsOwned(dclDateOfEvent.DateValue) / decRatioOfSwap
 
                                 'Update the values
                                 scripForScripLineItem.UpdateLine()
@@ -762,7 +762,7 @@ Public Class FrmScripForScrip
 
                 If oldAsset IsNot Nothing Then
                     ' Restores the original units as new units times the ratio, e.g. 75 × 4 = 300.
-                    oldAsset.Adjustments(scripForScripRecordInnerLine.ToDateOfPurchase) = scripForScripRecordInnerLine.ToNumberOfUnits * scripForScripRecordInnerLine.RatioOfSwap
+                    oldAsset.NumberOfUnitsOwned(scripForScripRecordInnerLine.ToDateOfPurchase) = scripForScripRecordInnerLine.ToNumberOfUnits * scripForScripRecordInnerLine.RatioOfSwap
                     strResults.Append(oldAsset.ToString() + " reset.")
                 Else
                     strResults.Append(scripForScripRecordInnerLine.FromAssetDisplay + " could not be found, and was not adjusted. It has probably been removed." + vbNewLine)

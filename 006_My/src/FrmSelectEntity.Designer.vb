@@ -17,7 +17,7 @@ Partial Class FrmSelectEntity
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents lnkWeb As System.Windows.Forms.LinkLabel
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents lblWelcome As System.Windows.Forms.Label
     Friend WithEvents lstEntities As System.Windows.Forms.ListBox
     Friend WithEvents ctxMenuList As System.Windows.Forms.ContextMenu
@@ -55,7 +55,7 @@ Partial Class FrmSelectEntity
         Me.btnCreate = New System.Windows.Forms.Button
         Me.btnExit = New System.Windows.Forms.Button
         Me.btnContinue = New System.Windows.Forms.Button
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.btnRestore = New System.Windows.Forms.Button
         Me.ctxMenuList = New System.Windows.Forms.ContextMenu
         Me.MenuItem1 = New System.Windows.Forms.MenuItem

@@ -44,8 +44,8 @@ Public Class FrmSelectEntity
         Me.lstEntities.ContextMenu = ctxMenuList
         Me.ListEntities()
 
-        Console.WriteLine(FileUtility.AppendTerminalBackslash(ElsaRexRegistry.FilesPath) & "WebConnect.html")
-        Me.WebBrowserMI.Navigate(New Uri(FileUtility.AppendTerminalBackslash(ElsaRexRegistry.FilesPath) & "WebConnect.html", System.UriKind.Absolute))
+        Console.WriteLine(FileUtility.AppendTerminalBackslash(ManageInvestRegistry.FilesPath) & "WebConnect.html")
+        Me.WebBrowserMI.Navigate(New Uri(FileUtility.AppendTerminalBackslash(ManageInvestRegistry.FilesPath) & "WebConnect.html", System.UriKind.Absolute))
 
         Me.BWInternetChecker.RunWorkerAsync()
 
@@ -179,7 +179,7 @@ Public Class FrmSelectEntity
         Else
             Dim ed As EntityDefinition = lstEntities.SelectedItem
             If MessageBox.Show("Are you sure you wish to remove " & ed.ToString & " from the entity list?" & vbCrLf & "Please note that this will not delete the files and folders.", "Please confirm.", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                EntityRegistry.Remove(ed)
+                GlobalValues.EntityRegistry.Remove(ed)
                 lstEntities.Items.Remove(ed)
                 SaveEntityRegistry()
             Else
@@ -198,7 +198,7 @@ Public Class FrmSelectEntity
             Dim CheckingName As String = FileName
             Dim DuplicateFound As Boolean = False
 
-            For Each def As EntityDefinition In EntityRegistry.Items
+            For Each def As EntityDefinition In GlobalValues.EntityRegistry.Items
                 If def.Name.ToUpper.Equals(FileName.ToUpper) Then
                     DuplicateFound = True
                     CheckingName = def.Name
@@ -209,7 +209,7 @@ Public Class FrmSelectEntity
             While DuplicateFound
                 CheckingName = FileName & Cntr.ToString
                 DuplicateFound = False
-                For Each def As EntityDefinition In EntityRegistry.Items
+                For Each def As EntityDefinition In GlobalValues.EntityRegistry.Items
                     If def.Name.ToUpper.Equals(CheckingName.ToUpper) Then
                         DuplicateFound = True
                     End If
@@ -226,7 +226,7 @@ Public Class FrmSelectEntity
             End If
 
             Dim ed As New EntityDefinition(FileName, FileLocation)
-            EntityRegistry.Add(ed)
+            GlobalValues.EntityRegistry.Add(ed)
             SaveEntityRegistry()
             ListEntities()
             lstEntities.SelectedItem = ed
@@ -237,10 +237,10 @@ Public Class FrmSelectEntity
 
     Private Sub ListEntities()
         lstEntities.Items.Clear()
-        If EntityRegistry.Items.Count = 0 Then
+        If GlobalValues.EntityRegistry.Items.Count = 0 Then
             lstEntities.Items.Add("(no existing entities)")
         Else
-            For Each ed As EntityDefinition In EntityRegistry.Items
+            For Each ed As EntityDefinition In GlobalValues.EntityRegistry.Items
                 lstEntities.Items.Add(ed)
             Next
             lstEntities.SelectedIndex = 0

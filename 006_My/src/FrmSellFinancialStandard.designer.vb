@@ -84,7 +84,7 @@ Partial Class FrmSellFinancialStandard
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Label19 = New System.Windows.Forms.Label()
         Me.ctrAttachments = New AttachmentsControl()
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
@@ -712,7 +712,7 @@ Partial Class FrmSellFinancialStandard
     Friend WithEvents cmbDefaultRule As System.Windows.Forms.ComboBox
     Friend WithEvents lblDefRule As System.Windows.Forms.Label
     Friend WithEvents chkSupressWarnings As System.Windows.Forms.CheckBox
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents Label19 As System.Windows.Forms.Label
     Friend WithEvents ctrAttachments As AttachmentsControl
     Friend WithEvents pnlSaleDetails As System.Windows.Forms.Panel

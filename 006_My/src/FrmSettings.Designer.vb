@@ -66,7 +66,7 @@ Partial Class FrmSettings
     Friend WithEvents RadStandardMenu As System.Windows.Forms.RadioButton
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents btnApply As System.Windows.Forms.Button
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents cmbBaseCurrency As System.Windows.Forms.ComboBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button
@@ -136,7 +136,7 @@ Partial Class FrmSettings
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label13 = New System.Windows.Forms.Label
         Me.Label12 = New System.Windows.Forms.Label
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox3.SuspendLayout()

@@ -42,25 +42,26 @@ Public Class FrmSimpleSetupAssetClasses
                 mtxtbx.Text = _assetClass.Name
                 mtxtbx.Width = 120
                 mtxtbx.ReadOnly = True
-                ' FixedInterest and Share both go in the Standard Financial column.
+                ' StandardFinancial classes go in the Standard Financial column; the enum has no
+                ' fixed-income type, so the later StandardFinancial cases are not reached.
                 Select Case _assetClass.AssetClassType
-                    Case AssetClassType.FixedInterest
+                    Case AssetClassType.StandardFinancial
                         ' Each box sits 26 pixels below the previous one, based on how many are
                         ' already in the panel. For example, the fourth box (Count = 3) goes at y
                         ' = 78.
                         mtxtbx.Location = New System.Drawing.Point(0, Me.pnlStandardFinancial.Controls.Count * 26)
                         mtxtbx.ReadOnly = True
                         Me.pnlStandardFinancial.Controls.Add(mtxtbx)
-                    Case AssetClassType.Share
+                    Case AssetClassType.StandardFinancial
                         mtxtbx.Location = New System.Drawing.Point(0, Me.pnlStandardFinancial.Controls.Count * 26)
                         Me.pnlStandardFinancial.Controls.Add(mtxtbx)
-                    Case AssetClassType.Derivative
+                    Case AssetClassType.DerivativeFinancial
                         mtxtbx.Location = New System.Drawing.Point(0, Me.pnlDerivativeFinancial.Controls.Count * 26)
                         Me.pnlDerivativeFinancial.Controls.Add(mtxtbx)
-                    Case AssetClassType.PreferredShare
+                    Case AssetClassType.StandardFinancial
                         mtxtbx.Location = New System.Drawing.Point(0, Me.pnlFixedIncomeFinancial.Controls.Count * 26)
                         Me.pnlFixedIncomeFinancial.Controls.Add(mtxtbx)
-                    Case AssetClassType.PhysicalAsset
+                    Case AssetClassType.Physical
                         mtxtbx.Location = New System.Drawing.Point(0, Me.pnlPhysicalAssets.Controls.Count * 26)
                         Me.pnlPhysicalAssets.Controls.Add(mtxtbx)
 

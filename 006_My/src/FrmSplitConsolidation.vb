@@ -81,7 +81,7 @@ Public Class FrmSplitConsolidation
                 trn2 = New TreeNode(ac.Name)
                 ' Blocks are taken as of today, so a code with no block today does not show its
                 ' records.
-                For Each fbTemp In ac.GetAllFinancialBlocks(Today)
+                For Each fbTemp In ac.FinancialBlocks(Today)
                     trn3 = New TreeNode(fbTemp.Code)
                     For Each srcTemp In GlobalValues.CurrentEntity.SplitConsolidationCollection.Items
                         ' A record is listed under every block with the same class number and

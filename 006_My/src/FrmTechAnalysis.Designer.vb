@@ -35,7 +35,7 @@ Partial Class FrmTechAnalysis
         Me.Label2 = New System.Windows.Forms.Label
         Me.cmbExchanges = New System.Windows.Forms.ComboBox
         Me.Label1 = New System.Windows.Forms.Label
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.Chart1 = New DravoTec.WinForms.Chart
         Me.Financial1 = New DravoTec.WinForms.Financial.Financial
         Me.dteEnd = New DateControl

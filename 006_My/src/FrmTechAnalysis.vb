@@ -150,7 +150,7 @@ Partial Public Class FrmTechAnalysis
             'how to show prices
             If Not tad.ShowPricesAs Is Nothing Then
                 Select Case tad.ShowPricesAs
-                    Case "Candlestick"
+                    Case "CandleStick"
                         Financial1.Gallery.Analytical.PriceDisplay = PriceDisplay.Candlestick
                     Case "Close"
                         Financial1.Gallery.Analytical.PriceDisplay = PriceDisplay.Close
@@ -284,7 +284,7 @@ Partial Public Class FrmTechAnalysis
         Chart1.DataSourceSettings.DataSource = xmlData
 
         'change series names
-        For Each SeriesAttributes As SeriesAttributes In Chart1.Series
+        For Each SeriesAttributes As DravoTec.WinForms.SeriesAttributes In Chart1.Series
             ' Price series take the listing code as their legend text. Volume keeps its own name.
             If Not SeriesAttributes.Text.Equals("Volume") Then
                 SeriesAttributes.Text = txtCode.Text

@@ -218,18 +218,18 @@ Public Class FrmTechAnalysisDefaultSettings
 
                 ' Any end choice not listed here leaves the end date as today.
                 Select Case objDateConstants
-                    Case DateConstants.LastMonth
+                    Case DateConstants.One_month_ago
                         datToday = Today.AddMonths(-1)
-                    Case DateConstants.LastWeek
+                    Case DateConstants.Seven_days_ago
                         datToday = Today.AddDays(-7)
-                    Case DateConstants.LastThreeDays
+                    Case DateConstants.Three_days_ago
                         datToday = Today.AddDays(-3)
                     Case DateConstants.Yesterday
                         datToday = Today.AddDays(-1)
                 End Select
 
-                ' Counts back from the chosen end. For example, LastWeek with 30 days starts 37
-                ' days before today. LastMonth moves back a calendar month, not a fixed number of
+                ' Counts back from the chosen end. For example, Seven_days_ago with 30 days starts 37
+                ' days before today. One_month_ago moves back a calendar month, not a fixed number of
                 ' days.
                 datStartDate = datToday.AddDays(CDec(decRelativeStartDaysBefore.Text) * -1)
 

@@ -16,7 +16,7 @@ Partial Class FrmTenant
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents ToolTip1 As Global.Controls.ManageInvestToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
@@ -25,21 +25,21 @@ Partial Class FrmTenant
         Me.lblHeader = New System.Windows.Forms.Label
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.GroupBox8 = New System.Windows.Forms.GroupBox
-        Me.atcAttachments = New Global.Controls.AttachmentsControl
+        Me.atcAttachments = New AttachmentsControl
         Me.Label9 = New System.Windows.Forms.Label
         Me.GroupBox7 = New System.Windows.Forms.GroupBox
-        Me.dclRentReviewDate = New Global.Controls.DateControl
+        Me.dclRentReviewDate = New DateControl
         Me.Label8 = New System.Windows.Forms.Label
         Me.cboIncludesTax = New System.Windows.Forms.ComboBox
         Me.Label7 = New System.Windows.Forms.Label
-        Me.cbxAnnualRent = New Global.Controls.CurrencyBox
+        Me.cbxAnnualRent = New CurrencyBox
         Me.Label6 = New System.Windows.Forms.Label
-        Me.cbxAmountPayable = New Global.Controls.CurrencyBox
+        Me.cbxAmountPayable = New CurrencyBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.cboRentPayable = New System.Windows.Forms.ComboBox
         Me.Label4 = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
-        Me.dclRentStartDate = New Global.Controls.DateControl
+        Me.dclRentStartDate = New DateControl
         Me.GroupBox6 = New System.Windows.Forms.GroupBox
         Me.txtTenancyAgreementTerms = New System.Windows.Forms.RichTextBox
         Me.Label2 = New System.Windows.Forms.Label
@@ -52,11 +52,11 @@ Partial Class FrmTenant
         Me.lblFirstName = New System.Windows.Forms.Label
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
         Me.Label1 = New System.Windows.Forms.Label
-        Me.bclTenant = New Global.Controls.BusinessCardLine
+        Me.bclTenant = New BusinessCardLine
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
         Me.btnSave = New System.Windows.Forms.Button
         Me.btnExit = New System.Windows.Forms.Button
-        Me.ToolTip1 = New Global.Controls.ManageInvestToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox8.SuspendLayout()
@@ -441,15 +441,15 @@ Partial Class FrmTenant
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents dclRentReviewDate As Global.Controls.DateControl
+    Friend WithEvents dclRentReviewDate As DateControl
     Friend WithEvents cboIncludesTax As System.Windows.Forms.ComboBox
-    Friend WithEvents cbxAnnualRent As Global.Controls.CurrencyBox
-    Friend WithEvents cbxAmountPayable As Global.Controls.CurrencyBox
+    Friend WithEvents cbxAnnualRent As CurrencyBox
+    Friend WithEvents cbxAmountPayable As CurrencyBox
     Friend WithEvents cboRentPayable As System.Windows.Forms.ComboBox
-    Friend WithEvents dclRentStartDate As Global.Controls.DateControl
-    Friend WithEvents atcAttachments As Global.Controls.AttachmentsControl
+    Friend WithEvents dclRentStartDate As DateControl
+    Friend WithEvents atcAttachments As AttachmentsControl
     Friend WithEvents txtTenancyAgreementTerms As System.Windows.Forms.RichTextBox
-    Friend WithEvents bclTenant As Global.Controls.BusinessCardLine
+    Friend WithEvents bclTenant As BusinessCardLine
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents lblFirstName As System.Windows.Forms.Label

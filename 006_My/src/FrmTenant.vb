@@ -284,7 +284,7 @@ Public Class FrmTenant
     ''' Individual accepts subclasses, while Company must be the exact type. Any other card clears
     ''' the fields and the card.
     ''' </summary>
-    Private Sub _BusinessCardLineTenant_CardChanged(ByVal argCard As Belsatra.Core.BusinessCard) Handles bclTenant.CardChanged
+    Private Sub _BusinessCardLineTenant_CardChanged(ByVal argCard As BusinessCard) Handles bclTenant.CardChanged
         ' Handle Change of Tenant Card
         If Not argCard Is Nothing AndAlso TypeOf argCard Is Individual Then
             Dim ind As Individual = CType(argCard, Individual)

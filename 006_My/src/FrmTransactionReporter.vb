@@ -520,25 +520,25 @@ Public Class FrmTransactionReporter
             Dim tempTrans As Transaction = trvTransactions.SelectedNode.Tag
 
             Select Case tempTrans.AdditionalInfoType
-                Case AdditionalInfoType.AddAsset
+                Case AdditionalInfoType.AssetPurchase
                     MessageBox.Show("This transaction was created to record the addition of an asset." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "Please change the asset record instead as that modification will also update purchase transactions.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-                Case AdditionalInfoType.SellAsset
+                Case AdditionalInfoType.AssetSale
                     MessageBox.Show("This transaction was created to record the sale of an asset or part of an asset." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the sale and reprocess it.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-                Case AdditionalInfoType.ReturnOfCapital
+                Case AdditionalInfoType.CapitalReturn
                     MessageBox.Show("This transaction was created to record the effects of a capital return for an asset." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the capital return event and reprocess it.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
                 Case AdditionalInfoType.Demerger
                     MessageBox.Show("This transaction was created to record the effects of a demerger (spin-off)." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the demerger event and reprocess it.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-                Case AdditionalInfoType.ScripForScripRollover
+                Case AdditionalInfoType.ScripForScrip
                     MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the scrip for scrip rollover event and reprocess it.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
                 Case AdditionalInfoType.MarkToMarket
                     MessageBox.Show("This transaction was created to record the effects of a mark to market event." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the mark to market event and reprocess it.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-                Case AdditionalInfoType.DepreciationProcessing
+                Case AdditionalInfoType.Depreciation
                     MessageBox.Show("This transaction was created to record the effects of depreciation processing." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be edited manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please modify the depreciation event.", "Do not modify transaction", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             End Select
@@ -617,17 +617,17 @@ Public Class FrmTransactionReporter
         Dim trans As Transaction = trvTransactions.SelectedNode.Tag
 
         Select Case (trans.AdditionalInfoType)
-            Case AdditionalInfoType.AddAsset
+            Case AdditionalInfoType.AssetPurchase
                 If MessageBox.Show("This transaction was created to record the addition of an asset." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be reversed manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "Please change remove the asset record instead as that modification will also update purchase transactions." & vbCrLf & vbCrLf & "Do you still want to continue and reverse this transaction?", "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
 
-            Case AdditionalInfoType.SellAsset
+            Case AdditionalInfoType.AssetSale
                 If (MessageBox.Show("This transaction was created to record the sale of an asset or part of an asset." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be reversed manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the sale and reprocess it." & vbCrLf & vbCrLf & "Do you still want to continue and reverse this transaction?", "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No) Then
                     Exit Sub
                 End If
 
-            Case AdditionalInfoType.ReturnOfCapital
+            Case AdditionalInfoType.CapitalReturn
                 If MessageBox.Show("This transaction was created to record the effects of a capital return for an asset." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be reversed manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the capital return event and reprocess it." & vbCrLf & vbCrLf & "Do you still want to continue and reverse this transaction?", "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -637,7 +637,7 @@ Public Class FrmTransactionReporter
                     Exit Sub
                 End If
 
-            Case AdditionalInfoType.ScripForScripRollover
+            Case AdditionalInfoType.ScripForScrip
                 If MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be reversed manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please reverse the scrip for scrip rollover event and reprocess it." & vbCrLf & vbCrLf & "Do you still want to continue and reverse this transaction?", "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -647,7 +647,7 @@ Public Class FrmTransactionReporter
                     Exit Sub
                 End If
 
-            Case AdditionalInfoType.DepreciationProcessing
+            Case AdditionalInfoType.Depreciation
                 If MessageBox.Show("This transaction was created to record the effects of depreciation processing." & vbCrLf & vbCrLf & "Automatically generated transactions like this should not be reversed manually," & vbCrLf & "because changes made to the transaction will not be reflected in the asset record." & vbCrLf & vbCrLf & "If the transaction appears to have been incorrect, please modify the depreciation event." & vbCrLf & vbCrLf & "Do you still want to continue and reverse this transaction?", "Do not reverse this transaction.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -931,19 +931,19 @@ Public Class FrmTransactionReporter
             'Based on the type of transaction it is, tell the user 
             'what kind of info is included with this type of transaction.
             Select Case t.AdditionalInfoType
-                Case AdditionalInfoType.AddAsset
+                Case AdditionalInfoType.AssetPurchase
                     MessageBox.Show("This transaction was created to record the addition of an asset.", "Additonal information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                Case AdditionalInfoType.SellAsset
+                Case AdditionalInfoType.AssetSale
                     MessageBox.Show("This transaction was created to record the sale of an asset or part of an asset.", "Additonal information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                Case AdditionalInfoType.ReturnOfCapital
+                Case AdditionalInfoType.CapitalReturn
                     MessageBox.Show("This transaction was created to record the effects of a capital return for an asset.", "Additonal information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 Case AdditionalInfoType.Demerger
                     MessageBox.Show("This transaction was created to record the effects of a demerger (spin-off).", "Additonal information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                Case AdditionalInfoType.ScripForScripRollover
+                Case AdditionalInfoType.ScripForScrip
                     MessageBox.Show("This transaction was created to record the effects of a scrip for scrip rollover.", "Additonal information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             End Select

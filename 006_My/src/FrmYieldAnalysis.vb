@@ -147,9 +147,9 @@ Public Class FrmYieldAnalysis
         If TypeOf argAsset Is FinancialBase Then
             oFinancialBase = argAsset
             If argUseCostBase Then
-                Return oFinancialBase.CostBasePerUnit * oFinancialBase.Units(Today)
+                Return oFinancialBase.CostBasePerUnit * oFinancialBase.NumberOfUnitsOwned(Today)
             Else
-                Return oFinancialBase.GetValueOn(argDate).NewValue * oFinancialBase.Units(argDate) 'This is in UNITS
+                Return oFinancialBase.GetValueOn(argDate).NewValue * oFinancialBase.NumberOfUnitsOwned(argDate) 'This is in UNITS
             End If
         ElseIf TypeOf argAsset Is PhysicalAsset Then
         End If

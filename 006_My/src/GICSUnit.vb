@@ -90,13 +90,13 @@ Imports System
         ' Any type value other than 1 to 4 leaves the suffix empty. Type 1, Number "A", Name "B"
         ' gives "A - B (Sector)".
         Select Case Type
-            Case 1
+            Case GICSUnitType.Sector
                 strType = "(Sector)"
-            Case 2
+            Case GICSUnitType.IndustryGroup
                 strType = "(Industry Group)"
-            Case 3
+            Case GICSUnitType.Industry
                 strType = "(Industry)"
-            Case 4
+            Case GICSUnitType.SubIndustry
                 strType = "(Sub-Industry)"
         End Select
         Return Number & " - " & Name & " " & strType

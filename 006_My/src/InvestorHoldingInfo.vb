@@ -67,9 +67,9 @@ Public Class InvestorHoldingInfo
             If TypeOf asset Is FinancialBase Then
                 If Not TypeOf asset Is Cash Then
                     If TypeOf asset Is FinancialStandard Then
-                        If CType(asset, FinancialBase).Qty(argDateAsAt) <> 0 Then MultipleFinancialColl.Add(asset)
+                        If CType(asset, FinancialBase).NumberOfUnitsOwned(argDateAsAt) <> 0 Then MultipleFinancialColl.Add(asset)
                     ElseIf TypeOf asset Is FinancialDerivative Then
-                        If CType(asset, FinancialBase).Qty(argDateAsAt) <> 0 AndAlso CType(asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
+                        If CType(asset, FinancialBase).NumberOfUnitsOwned(argDateAsAt) <> 0 AndAlso CType(asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
                             MultipleFinancialColl.Add(asset)
                         End If
                     End If
@@ -150,7 +150,7 @@ Public Class InvestorHoldingInfo
                             datNewRow("Descriptor") = fInst.ShortName & " (" & fInst.Code & "), last revalued on: " & strDateLastRevalued
 
                             'Sort out the asset information first
-                            Dim decAssetQty As Decimal = fInst.Qty(DateAsAt)
+                            Dim decAssetQty As Decimal = fInst.NumberOfUnitsOwned(DateAsAt)
                             datNewRow("AssetQty") = decAssetQty
                             Dim fBlock As FinancialBlock = _
                                 FinancialAssetHelper.FinancialBlock(fInst.AssetClassNumber, fInst.Code, DateAsAt, Nothing)
@@ -197,7 +197,7 @@ Public Class InvestorHoldingInfo
                             Dim decAssetOwnershipSplit As Decimal = 0
                             'Add check to see if a ownership split percetage has been passed in on the ownership tab.
                             If Not fInst.OwnershipTable Is Nothing AndAlso fInst.OwnershipTable.Keys.Count >= 1 Then
-                                decAssetOwnershipSplit = fInst.Ownership(invID.ID)
+                                decAssetOwnershipSplit = fInst.GetOwnershipPercentage(invID.ID)
                             Else
                                 ' An investor missing from argInvestorIDtoSplit reads as Nothing,
                                 ' which converts to 0.
@@ -276,19 +276,19 @@ Public Class InvestorHoldingInfo
                         datNewRow("AssetQty") = "1"
                         datNewRow("BlockQty") = "1"
                         datNewRow("ClassQty") = ClassQty(pInst.AssetClassNumber)
-                        datNewRow("AssetCostAvg") = Utilities.FormatAsLocalCurrency(pInst.Cost(DateAsAt), 2)
-                        datNewRow("BlockCostAvg") = Utilities.FormatAsLocalCurrency(pInst.Cost(DateAsAt), 2)
+                        datNewRow("AssetCostAvg") = Utilities.FormatAsLocalCurrency(pInst.CostBase(DateAsAt), 2)
+                        datNewRow("BlockCostAvg") = Utilities.FormatAsLocalCurrency(pInst.CostBase(DateAsAt), 2)
 
                         ' Unlike the financial branch, a failing revaluation lookup here is not
                         ' caught and stops the whole report.
                         datNewRow("AssetMarketAvg") = Utilities.FormatAsLocalCurrency(pInst.RevaluationCollection.GetRevaluation(DateAsAt).NewValue, 2)
                         datNewRow("BlockMarketAvg") = Utilities.FormatAsLocalCurrency(pInst.RevaluationCollection.GetRevaluation(DateAsAt).NewValue, 2)
-                        Dim decAssetCost As Decimal = pInst.Cost(DateAsAt)
+                        Dim decAssetCost As Decimal = pInst.CostBase(DateAsAt)
                         datNewRow("AssetCost") = Utilities.FormatAsLocalCurrency(decAssetCost, 2)
                         Dim decAssetOwnershipSplit As Decimal = 0
                         'Add check to see if a ownership split percetage has been passed in on the ownership tab.
                         If Not pInst.OwnershipTable Is Nothing AndAlso pInst.OwnershipTable.Keys.Count >= 1 Then
-                            decAssetOwnershipSplit = pInst.Ownership(invID.ID)
+                            decAssetOwnershipSplit = pInst.GetOwnershipPercentage(invID.ID)
                         Else
                             decAssetOwnershipSplit = argInvestorIDtoSplit(invID.ID)
                         End If
@@ -297,7 +297,7 @@ Public Class InvestorHoldingInfo
                         Dim decCostBase As Decimal = pInst.CostBase
                         Dim decReval As Decimal = pInst.RevaluationCollection.GetRevaluation(DateAsAt).NewValue
                         ' The investor cost uses CostBase, as FullInvestorToCostTable does, while
-                        ' the cost columns above use Cost(DateAsAt).
+                        ' the cost columns above use CostBase(DateAsAt).
                         datNewRow("AssetInvestorCost") = Utilities.FormatAsLocalCurrency(decCostBase * (decAssetOwnershipSplit / 100), 2)
                         datNewRow("AssetInvestorMarket") = Utilities.FormatAsLocalCurrency(decReval * (decAssetOwnershipSplit / 100), 2)
 
@@ -420,7 +420,7 @@ Public Class InvestorHoldingInfo
                             ' Financial assets add their quantity on the date; a physical asset
                             ' adds 1.
                             If TypeOf asset Is FinancialBase Then
-                                decQty += CType(asset, FinancialBase).Qty(argDateAsAt)
+                                decQty += CType(asset, FinancialBase).NumberOfUnitsOwned(argDateAsAt)
                                 hshBottomTable(investor.ID) = decQty
                             Else
                                 decQty += 1
@@ -482,7 +482,7 @@ Public Class InvestorHoldingInfo
         Else
             Dim QtyBccbAt As Decimal
             For Each share As FinancialBase In ArgBlock.Assets
-                QtyBccbAt += share.Qty(DateAsAt)
+                QtyBccbAt += share.NumberOfUnitsOwned(DateAsAt)
             Next
             hshQtyOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, QtyBccbAt)
             Return QtyBccbAt
@@ -500,7 +500,7 @@ Public Class InvestorHoldingInfo
             For Each asset As Asset In ColAssetsInOrder
                 If asset.AssetClassNumber = ArgClassNumber Then
                     If TypeOf asset Is FinancialBase Then
-                        QtyBccbAt += CType(asset, FinancialBase).Qty(DateAsAt)
+                        QtyBccbAt += CType(asset, FinancialBase).NumberOfUnitsOwned(DateAsAt)
                     Else
                         QtyBccbAt += 1
                     End If
@@ -521,9 +521,9 @@ Public Class InvestorHoldingInfo
                 ' Cash cost is taken as its quantity at the start of the entity's period; other
                 ' holdings use cost per unit times quantity on DateAsAt.
                 If TypeOf asset Is Cash Then
-                    decTotalCost += CType(asset, Cash).Qty(ArgEntity.StartOfPeriod)
+                    decTotalCost += CType(asset, Cash).Value(ArgEntity.StartOfPeriod)
                 Else
-                    decTotalCost += asset.CostBasePerUnit * asset.Qty(DateAsAt)
+                    decTotalCost += asset.CostBasePerUnit * asset.NumberOfUnitsOwned(DateAsAt)
                 End If
             Next
             hshCostsOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, decTotalCost)
@@ -541,13 +541,13 @@ Public Class InvestorHoldingInfo
                     If TypeOf asset Is FinancialBase Then
                         Dim TypeAsset As FinancialBase = CType(asset, FinancialBase)
                         If TypeOf asset Is Cash Then
-                            decTotalCost += CType(asset, Cash).Qty(ArgEntity.StartOfPeriod)
+                            decTotalCost += CType(asset, Cash).Value(ArgEntity.StartOfPeriod)
                         Else
-                            decTotalCost += TypeAsset.CostBasePerUnit * TypeAsset.Qty(DateAsAt)
+                            decTotalCost += TypeAsset.CostBasePerUnit * TypeAsset.NumberOfUnitsOwned(DateAsAt)
                         End If
                     Else
                         Dim physinst As PhysicalAsset = CType(asset, PhysicalAsset)
-                        decTotalCost += physinst.Cost(DateAsAt)
+                        decTotalCost += physinst.CostBase(DateAsAt)
                     End If
                 End If
             Next
@@ -566,9 +566,9 @@ Public Class InvestorHoldingInfo
                 ' Cash counts at its quantity on DateAsAt; other holdings at revaluation price
                 ' times quantity.
                 If TypeOf asset Is Cash Then
-                    decBlockMarket += CType(asset, Cash).Qty(DateAsAt)
+                    decBlockMarket += CType(asset, Cash).Value(DateAsAt)
                 Else
-                    decBlockMarket += asset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * asset.Qty(DateAsAt)
+                    decBlockMarket += asset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * asset.NumberOfUnitsOwned(DateAsAt)
                 End If
             Next
             hshMarketValuesOfBlocks.Add(ArgBlock.ClassNumber & ArgBlock.Code, decBlockMarket)
@@ -587,9 +587,9 @@ Public Class InvestorHoldingInfo
                     If TypeOf asset Is FinancialBase Then
                         Dim typeasset As FinancialBase = CType(asset, FinancialBase)
                         If TypeOf asset Is Cash Then
-                            decClassMarket += CType(asset, Cash).Qty(DateAsAt)
+                            decClassMarket += CType(asset, Cash).Value(DateAsAt)
                         Else
-                            decClassMarket += typeasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * typeasset.Qty(DateAsAt)
+                            decClassMarket += typeasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * typeasset.NumberOfUnitsOwned(DateAsAt)
                         End If
                     Else
                         ' A property adds its revalued amount once, with no quantity.
@@ -615,10 +615,10 @@ Public Class InvestorHoldingInfo
             Dim decUnrealGainLoss As Decimal
             For Each asset As FinancialBase In ArgBlock.Assets
                 If TypeOf asset Is Cash Then
-                    decUnrealGainLoss += CType(asset, Cash).Qty(DateAsAt) - CType(asset, Cash).Qty(ArgEntity.StartOfPeriod)
+                    decUnrealGainLoss += CType(asset, Cash).Value(DateAsAt) - CType(asset, Cash).Value(ArgEntity.StartOfPeriod)
                 Else
-                    Dim decClosingMarketValue As Decimal = asset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * asset.Qty(DateAsAt)
-                    Dim decOpeningCostValue As Decimal = asset.CostBasePerUnit * asset.Qty(DateAsAt)
+                    Dim decClosingMarketValue As Decimal = asset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * asset.NumberOfUnitsOwned(DateAsAt)
+                    Dim decOpeningCostValue As Decimal = asset.CostBasePerUnit * asset.NumberOfUnitsOwned(DateAsAt)
                     decUnrealGainLoss += decClosingMarketValue - decOpeningCostValue
                 End If
             Next
@@ -641,16 +641,16 @@ Public Class InvestorHoldingInfo
                     If TypeOf asset Is FinancialBase Then
                         Dim typeasset As FinancialBase = CType(asset, FinancialBase)
                         If TypeOf typeasset Is Cash Then
-                            decClassUnrealizedGain += CType(typeasset, Cash).Qty(DateAsAt) - CType(typeasset, Cash).Qty(ArgEntity.StartOfPeriod)
+                            decClassUnrealizedGain += CType(typeasset, Cash).Value(DateAsAt) - CType(typeasset, Cash).Value(ArgEntity.StartOfPeriod)
                         Else
-                            Dim decClosingMarketValue As Decimal = typeasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * typeasset.Qty(DateAsAt)
-                            Dim decOpeningCostValue As Decimal = typeasset.CostBasePerUnit * typeasset.Qty(DateAsAt)
+                            Dim decClosingMarketValue As Decimal = typeasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * typeasset.NumberOfUnitsOwned(DateAsAt)
+                            Dim decOpeningCostValue As Decimal = typeasset.CostBasePerUnit * typeasset.NumberOfUnitsOwned(DateAsAt)
                             decClassUnrealizedGain += decClosingMarketValue - decOpeningCostValue
                         End If
                     Else
                         Dim physinst As PhysicalAsset = CType(asset, PhysicalAsset)
                         Dim decClosingMarketValue As Decimal = physinst.RevaluationCollection.GetRevaluation(DateAsAt).NewValue
-                        Dim decOpeningCostValue As Decimal = physinst.Cost(DateAsAt)
+                        Dim decOpeningCostValue As Decimal = physinst.CostBase(DateAsAt)
                         decClassUnrealizedGain += decClosingMarketValue - decOpeningCostValue
                     End If
                 End If
@@ -670,14 +670,14 @@ Public Class InvestorHoldingInfo
         ' the cast fails.
         For Each asset As Asset In ColAssetsInOrder
             If TypeOf asset Is FinancialBase Then
-                decTotalCost += CType(asset, FinancialBase).CostBasePerUnit * CType(asset, FinancialBase).Qty(DateAsAt)
+                decTotalCost += CType(asset, FinancialBase).CostBasePerUnit * CType(asset, FinancialBase).NumberOfUnitsOwned(DateAsAt)
             Else
-                decTotalCost += CType(asset, PhysicalAsset).Cost(DateAsAt)
+                decTotalCost += CType(asset, PhysicalAsset).CostBase(DateAsAt)
             End If
         Next
 
         'Add Cash value
-        decTotalCost += CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Qty(DateAsAt)
+        decTotalCost += CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateAsAt)
         Dim decReturn As Decimal = decTotalCost
         decFullCost = decReturn
         Return decReturn
@@ -696,14 +696,14 @@ Public Class InvestorHoldingInfo
                 If TypeOf asset Is Cash Then
                     'Do nothing - gets added on automatically correctly.
                 Else
-                    decFullMarket += CType(asset, FinancialBase).RevaluationCollection.GetRevaluation(DateAsAt).NewValue * CType(asset, FinancialBase).Qty(DateAsAt)
+                    decFullMarket += CType(asset, FinancialBase).RevaluationCollection.GetRevaluation(DateAsAt).NewValue * CType(asset, FinancialBase).NumberOfUnitsOwned(DateAsAt)
                 End If
             Else
                 decFullMarket += CType(asset, PhysicalAsset).RevaluationCollection.GetRevaluation(DateAsAt).NewValue
             End If
         Next
         'Add Cash value
-        decFullMarket += CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Qty(DateAsAt)
+        decFullMarket += CType(ArgEntity.AssetCollection.GetObjectById("AST00001"), Cash).Value(DateAsAt)
         Dim decReturn As Decimal = decFullMarket
         decFullMarketValue = decReturn
         Return decReturn
@@ -717,7 +717,7 @@ Public Class InvestorHoldingInfo
         Dim decFundValue As Decimal
         If Not decFullFundValue = 0 Then Return decFullFundValue
         For Each asset As Asset In ArgEntity.AssetCollection.Items
-            If Not asset(DateAsAt) = AssetStatus.Sold Then
+            If Not asset.Status(DateAsAt) = AssetStatus.Sold Then
                 If TypeOf asset Is FinancialBase Then
                     ' This reduces to "Cash and not BlnIncludeCash": cash is skipped unless
                     ' BlnIncludeCash is set.
@@ -732,9 +732,9 @@ Public Class InvestorHoldingInfo
                             datDateOfAction = CType(asset, FinancialStandard).PurchaseDate
                             If datDateOfAction <= DateAsAt Then
                                 If TypeOf asset Is Cash Then
-                                    decFundValue += CType(asset, Cash).Qty(DateAsAt)
+                                    decFundValue += CType(asset, Cash).Value(DateAsAt)
                                 Else
-                                    decFundValue += finasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * finasset.Qty(DateAsAt)
+                                    decFundValue += finasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * finasset.NumberOfUnitsOwned(DateAsAt)
                                 End If
 
                             End If
@@ -742,9 +742,9 @@ Public Class InvestorHoldingInfo
                             datDateOfAction = CType(asset, FinancialDerivative).DateTakenOrWritten
                             If datDateOfAction <= DateAsAt Then
                                 If TypeOf asset Is Cash Then
-                                    decFundValue += CType(asset, Cash).Qty(DateAsAt)
+                                    decFundValue += CType(asset, Cash).Value(DateAsAt)
                                 Else
-                                    decFundValue += finasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * finasset.Qty(DateAsAt)
+                                    decFundValue += finasset.RevaluationCollection.GetRevaluation(DateAsAt).NewValue * finasset.NumberOfUnitsOwned(DateAsAt)
                                 End If
 
                             End If
@@ -799,7 +799,7 @@ Public Class InvestorHoldingInfo
                     datNewRow("AssetQty") = "n/a"
                     datNewRow("BlockQty") = "n/a"
                     datNewRow("ClassQty") = "n/a"
-                    Dim decCash As Decimal = bankAccount.Qty(DateAsAt)
+                    Dim decCash As Decimal = bankAccount.BankBalance(DateAsAt)
                     datNewRow("AssetCostAvg") = Utilities.FormatAsLocalCurrency(decCash, 2)
                     datNewRow("BlockCostAvg") = ""
                     datNewRow("FullCostAvg") = ""
@@ -847,10 +847,10 @@ Public Class InvestorHoldingInfo
                     Dim fin As FinancialBase = CType(asset, FinancialBase)
                     ' For example, an asset costing 1,100 with a 25 % share adds 275. Cash on the
                     ' date then adds 25 % of its value, using the default split only.
-                    decAssetCostBase = fin.CostBasePerUnit * fin.Qty(argDateAsAt)
+                    decAssetCostBase = fin.CostBasePerUnit * fin.NumberOfUnitsOwned(argDateAsAt)
                 Else
                     Dim SimpleAsset As PhysicalAsset = CType(asset, PhysicalAsset)
-                    ' Properties use CostBase here, not Cost(DateAsAt) as in FullCost.
+                    ' Properties use CostBase here, not CostBase(DateAsAt) as in FullCost.
                     decAssetCostBase = SimpleAsset.CostBase
                 End If
                 'Ownership table handling
@@ -880,7 +880,7 @@ Public Class InvestorHoldingInfo
                     Dim fin As FinancialBase = CType(asset, FinancialBase)
                     ' Values come from GetValueOn, not RevaluationCollection.GetRevaluation as in
                     ' FullMarket, so the two totals can read different sources.
-                    decAssetMarket = fin.GetValueOn(argDateAsAt).NewValue * fin.Qty(argDateAsAt)
+                    decAssetMarket = fin.GetValueOn(argDateAsAt).NewValue * fin.NumberOfUnitsOwned(argDateAsAt)
                 Else
                     Dim simple As PhysicalAsset = CType(asset, PhysicalAsset)
                     decAssetMarket = simple.GetValueOn(argDateAsAt).NewValue

@@ -447,7 +447,7 @@ Public Class InvestorPositionInfo
         Dim decNoofUnitsOwned As Decimal
         If TypeOf (ArgAsset) Is FinancialBase Then
             With CType(ArgAsset, FinancialBase)
-                decNoofUnitsOwned = .Units(ArgEndDate)
+                decNoofUnitsOwned = .NumberOfUnitsOwned(ArgEndDate)
             End With
         ElseIf TypeOf (ArgAsset) Is PhysicalAsset Then
             decNoofUnitsOwned = 1
@@ -474,13 +474,13 @@ Public Class InvestorPositionInfo
 
                     ' For a Decimal, comparing with Nothing means comparing with zero, so holdings
                     ' with zero units on the end date are left out.
-                    If CType(Asset, FinancialBase).Units(ReportEndDate) <> Nothing Then
+                    If CType(Asset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) <> Nothing Then
                         Master.Add(Asset)
                     End If
 
                 ElseIf TypeOf (Asset) Is FinancialDerivative Then
 
-                    If CType(Asset, FinancialBase).Units(ReportEndDate) <> Nothing AndAlso CType(Asset, FinancialDerivative).DerivativeAction = Utilities.DerivativeAction.Take Then
+                    If CType(Asset, FinancialBase).NumberOfUnitsOwned(ReportEndDate) <> Nothing AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then
                         Master.Add(Asset)
                     End If
 
@@ -525,15 +525,15 @@ Public Class InvestorPositionInfo
     Private Shared Function GetStartRevaluation(ByVal ArgAsset As Asset, ByVal ReportStartDate As Date, ByVal ReportEndDate As Date) As Revaluation
         If TypeOf (ArgAsset) Is PhysicalAsset Then
             If ReportStartDate <= CType(CType(ArgAsset, PhysicalAsset).AcquisitionDate, Date) Then
-                Dim CostPerUnit As Decimal = CType(CType(ArgAsset, PhysicalAsset), PhysicalAsset).averagecost(ReportEndDate)
-                Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit)
+                Dim CostPerUnit As Decimal = CType(CType(ArgAsset, PhysicalAsset), PhysicalAsset).CostBase(ReportEndDate)
+                Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
                 Return StartIncomeRevaluation
             Else
                 Return ArgAsset.RevaluationCollection.GetRevaluation(ReportStartDate)
             End If
         Else
             Dim CostPerUnit As Decimal = CType(ArgAsset, FinancialBase).AdjustedStartingMarketValuePerUnit(ReportStartDate, ReportEndDate)
-            Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit)
+            Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
             Return StartIncomeRevaluation
         End If
     End Function

@@ -198,19 +198,19 @@ Public Class JournalEntry
     End Function
 
     ''' <summary>
-    ''' Keeps the tax choice consistent with the type. General Journal takes no tax, and Sales keeps
+    ''' Keeps the tax choice consistent with the type. Neither (a general journal) takes no tax, and Sale keeps
     ''' only a tax whose InputCreditPercent is 100. The count guard only matters before Load has
     ''' added the placeholders.
     ''' </summary>
     Public Sub CheckTax()
         If cmbTax.Items.Count < 1 Then Exit Sub
-        If cmbTransType.SelectedIndex - 1 = JournalType.GeneralJournal Then
+        If cmbTransType.SelectedIndex - 1 = JournalType.Neither Then
             cmbTax.SelectedIndex = 0
             cmbTax.Enabled = False
         Else
             cmbTax.Enabled = True
         End If
-        If cmbTransType.SelectedIndex - 1 = JournalType.Sales Then
+        If cmbTransType.SelectedIndex - 1 = JournalType.Sale Then
             If TypeOf cmbTax.SelectedItem Is ConsumptionTax Then
                 If DirectCast(cmbTax.SelectedItem, ConsumptionTax).InputCreditPercent <> 100 Then cmbTax.SelectedIndex = 0
             End If
@@ -225,9 +225,9 @@ Public Class JournalEntry
             Select Case True
                 Case JournalType.Purchase = cmbTransType.SelectedIndex - 1
                     account.Filter = AccountPickerFilter.Expense
-                Case JournalType.Sales = cmbTransType.SelectedIndex - 1
+                Case JournalType.Sale = cmbTransType.SelectedIndex - 1
                     account.Filter = AccountPickerFilter.Income
-                Case JournalType.GeneralJournal = cmbTransType.SelectedIndex - 1
+                Case JournalType.Neither = cmbTransType.SelectedIndex - 1
                     account.Filter = AccountPickerFilter.None
             End Select
         End If
@@ -287,7 +287,7 @@ Public Class JournalEntry
         If blnAccountFlag = True Then
 
             Select Case CType(System.Enum.Parse(GetType(JournalType), cmbTransType.SelectedItem), JournalType)
-                Case JournalType.GeneralJournal
+                Case JournalType.Neither
                     ' With an asset selected, no lines are added for any type, so the transaction
                     ' stays empty.
                     If Not TypeOf cmbAsset.SelectedItem Is Asset Then
@@ -300,7 +300,7 @@ Public Class JournalEntry
 
                     End If
 
-                Case JournalType.Sales
+                Case JournalType.Sale
                     Dim objConTax As ConsumptionTax
                     If TypeOf cmbTax.SelectedItem Is ConsumptionTax Then
                         objConTax = CType(cmbTax.SelectedItem, ConsumptionTax)
@@ -480,7 +480,7 @@ Public Class JournalEntry
                 ' CheckMandatoryFields has rejected the placeholder, so the selected text parses
                 ' as a JournalType.
                 Select Case CType(System.Enum.Parse(GetType(JournalType), cmbTransType.SelectedItem), JournalType)
-                    Case JournalType.GeneralJournal
+                    Case JournalType.Neither
                         If Not TypeOf cmbAsset.SelectedItem Is Asset Then
                             objLineItemAC = New LineItem(account.Account.Number, lineAmount, LineItemType.Credit, Nothing, strBusinessCardID, "", False, False)
                             objLineItemBA = New LineItem(strBankAccountNumber, lineAmount, LineItemType.Debit, Nothing, strBusinessCardID, "", False, False)
@@ -492,7 +492,7 @@ Public Class JournalEntry
                             objTransaction.AddLineItem(objLineItemBA)
                         End If
 
-                    Case JournalType.Sales
+                    Case JournalType.Sale
                         Dim objConTax As ConsumptionTax
                         If TypeOf cmbTax.SelectedItem Is ConsumptionTax Then
                             objConTax = CType(cmbTax.SelectedItem, ConsumptionTax)

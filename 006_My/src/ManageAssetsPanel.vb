@@ -74,15 +74,15 @@ Public Class ManageAssetsPanel
         Dim frmMain As FrmMain = CType(Me.FindForm.MdiParent, FrmMain)
         Select Case AssetClass.AssetClassType
             Case AssetClassType.Cash
-            Case AssetClassType.FinancialDerivative
+            Case AssetClassType.DerivativeFinancial
                 Dim frmAddManageFinancialDerivative As New FrmAddManageFinancialDerivative
                 frmAddManageFinancialDerivative.AssetClassNumber = strAssetClassNumber
                 frmMain.ShowChild(frmAddManageFinancialDerivative)
-            Case AssetClassType.PhysicalStandard
+            Case AssetClassType.Physical
                 Dim frmAddManagePhysicalStandard As New FrmAddManagePhysicalStandard
                 frmAddManagePhysicalStandard.AssetClassNumber = strAssetClassNumber
                 frmMain.ShowChild(frmAddManagePhysicalStandard)
-            Case AssetClassType.FinancialStandard
+            Case AssetClassType.StandardFinancial
                 Dim frmAddManageFinancialStandard As New FrmAddManageFinancialStandard
                 frmAddManageFinancialStandard.AssetClassNumber = strAssetClassNumber
                 frmMain.ShowChild(frmAddManageFinancialStandard)
@@ -98,11 +98,11 @@ Public Class ManageAssetsPanel
         Dim frmMain As FrmMain = CType(Me.FindForm.MdiParent, FrmMain)
         Select Case AssetClass.AssetClassType
             Case AssetClassType.Cash
-            Case AssetClassType.FinancialDerivative
+            Case AssetClassType.DerivativeFinancial
                 MessageBox.Show("not implemented")
-            Case AssetClassType.PhysicalStandard
+            Case AssetClassType.Physical
                 MessageBox.Show("not implemented")
-            Case AssetClassType.FinancialStandard
+            Case AssetClassType.StandardFinancial
                 Dim frmSellFinancialStandard As New FrmSellFinancialStandard()
                 frmSellFinancialStandard.AssetClassNumber = strAssetClassNumber
                 frmMain.ShowChild(frmSellFinancialStandard)
@@ -151,7 +151,7 @@ Public Class ManageAssetsPanel
         Dim hshValues As New Hashtable()
 
         Dim SystemTimeSpan As TimeSpan
-        Dim objLoadTimes As New Text.StringBuilder
+        Dim objLoadTimes As New System.Text.StringBuilder
 
         objLoadTimes.Append("Started : " & Now.ToLongTimeString & vbNewLine & vbNewLine)
 

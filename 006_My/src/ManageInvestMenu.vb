@@ -762,10 +762,9 @@ Public Class ManageInvestMenu
                 myFrm.Text = "Add / Manage " & myLine
                 myFrm.AssetClassNumber = myTypeNumber
                 Show(myFrm)
-            ' Cash, Physical and Undefined classes open nothing from the financial submenu.
+            ' Cash and Physical classes open nothing from the financial submenu.
             Case AssetClassType.Cash
             Case AssetClassType.Physical
-            Case AssetClassType.Undefined
         End Select
     End Sub
 

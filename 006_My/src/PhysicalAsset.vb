@@ -93,6 +93,15 @@ Public Class PhysicalAsset
 	End Property
 
 	''' <summary>
+	''' Default property: the cost base incurred as at the date, as CostBase(ArgDate).
+	''' </summary>
+	Default Public ReadOnly Property Item(ByVal ArgDate As Date) As Decimal
+		Get
+			Return CostBase(ArgDate)
+		End Get
+	End Property
+
+	''' <summary>
 	''' Closing value for tax purposes
 	''' </summary>
 	''' <value></value>

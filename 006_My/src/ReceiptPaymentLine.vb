@@ -298,7 +298,7 @@ Public Class ReceiptPaymentLine
 
         Select Case argSplitApproach
 
-            Case RevenueSplitApproach.ByBookedCostOfAcquisition
+            Case RevenueSplitApproach.ByCostBase
 
                 Dim decWeightOfCurrentID As Decimal
 
@@ -311,7 +311,7 @@ Public Class ReceiptPaymentLine
                 For Each strID As String In argAssetIDCollection
 
                     Dim asItem As Asset
-                    asItem = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strID)
+                    asItem = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strID), Asset)
 
                     Dim decDummyAuote As Decimal = 0D
 
@@ -369,7 +369,7 @@ Public Class ReceiptPaymentLine
                 For Each strID As String In argAssetIDCollection
 
                     Dim asItem As Asset
-                    asItem = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strID)
+                    asItem = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strID), Asset)
 
                     Dim decDummyAuote As Decimal = 0D
 

@@ -36,7 +36,7 @@ Partial Class ReportingAndAnalysisPanel
         Me.LinkLabel6 = New System.Windows.Forms.LinkLabel
         Me.Label2 = New System.Windows.Forms.Label
         Me.lnkAssetListWithYields = New System.Windows.Forms.LinkLabel
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.Label3 = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
@@ -349,7 +349,7 @@ Partial Class ReportingAndAnalysisPanel
     Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents lnkAssetListWithYields As System.Windows.Forms.LinkLabel
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents Label3 As System.Windows.Forms.Label
 
 End Class

@@ -647,6 +647,27 @@ Partial Public Class RestoreBackup
     End Sub
 
     ''' <summary>
+    ''' Opens the restored entity file. An open entity is saved and closed first; the restored one is
+    ''' registered, made current and shown with its menus (from the entity list through its LoadedEnity event).
+    ''' </summary>
+    Private Sub restoreEntity()
+        If IsCurrentlyAnEntityOpen() AndAlso FrmMainRef IsNot Nothing Then
+            GlobalValues.CurrentEntity.IsOpen = False
+            If Not FrmMainRef.CloseEntity(False) Then Exit Sub
+            For Each ChildForm As Form In FrmMainRef.MdiChildren
+                ChildForm.Close()
+            Next
+        End If
+        CreateNewEntityWhileOneIsOpen()
+        Controller.SaveEntityRegistry()
+        If FrmSelectEntityRef IsNot Nothing Then
+            FrmSelectEntityRef.RaiseEventLoadedEnity()
+        Else
+            FrmMainRef.EnityReady(Nothing)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Checks to see if an entity is opened.
     ''' </summary>
     ''' <returns></returns>

@@ -146,14 +146,14 @@ Public Class SaleDisplayLine
         With argAsset
             Me.AssetID = .ID
             Me.CostBase = .CostBasePerUnit
-            Me.NumberOfUnitsHeldBeforeSale = .UnitsHeldAtDate(argDate)
+            Me.NumberOfUnitsHeldBeforeSale = .NumberOfUnitsOwned(argDate)
             ' Units that can be sold on this line are capped at today's holding when that is lower
             ' than the holding at the sale date.
-            If argAsset.UnitsHeldAtDate(Today) < .UnitsHeldAtDate(argDate) Then
+            If argAsset.NumberOfUnitsOwned(Today) < .NumberOfUnitsOwned(argDate) Then
                 'Warning - there are less units held today than units held at the given date
                 'Selling some of those extra units could cause unforeseen consequences
                 'Start with today's total as a baseline then build from there
-                Me.NumberOfUnitsHeldBeforeSale = .UnitsHeldAtDate(Today)
+                Me.NumberOfUnitsHeldBeforeSale = .NumberOfUnitsOwned(Today)
                 'End date might be in the future - in which case this code could feasibly be executed.
             End If
         End With

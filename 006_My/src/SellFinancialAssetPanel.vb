@@ -49,8 +49,8 @@ Public Class SellFinancialAssetPanel
 
 
     Private Sub lnkBack_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkBack.LinkClicked
-        ' The panel must be hosted on an FrmMainMenu, or this cast throws.
-        CType(Me.FindForm, FrmMainMenu).ShowTopic(New ManageAssetsPanel)
+        ' Either home menu (FrmMainMenu or FrmMainMenuClassic) hosts this panel.
+        CType(Me.FindForm, Object).ShowManageAssetsPanel()
     End Sub
 
     Private Sub lnkSell_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

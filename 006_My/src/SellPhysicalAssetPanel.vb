@@ -22,6 +22,8 @@ Public Class SellPhysicalAssetPanel
                     lnkAdd.Font = New Font("Times New Roman", 20, FontStyle.Italic)
                     lnkAdd.LinkColor = Color.Black
                     lnkAdd.LinkBehavior = LinkBehavior.HoverUnderline
+                    lnkAdd.Tag = assetClass.Number
+                    AddHandler lnkAdd.LinkClicked, AddressOf lnkSell_LinkClicked
                     pnlLinks.Controls.Add(lnkAdd)
 
                     Dim gb As New GroupBox
@@ -41,7 +43,16 @@ Public Class SellPhysicalAssetPanel
 
 
     Private Sub lnkBack_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkBack.LinkClicked
-        CType(Me.FindForm, FrmMainMenu).ShowTopic(New ManageAssetsPanel)
+        ' Either home menu (FrmMainMenu or FrmMainMenuClassic) hosts this panel.
+        CType(Me.FindForm, Object).ShowManageAssetsPanel()
+    End Sub
+
+    Private Sub lnkSell_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        Dim frmSell As New FrmSellPhysicalStandard
+        frmSell.Text = "Sell " & CType(sender, LinkLabel).Text
+        frmSell.Heading = CType(sender, LinkLabel).Text
+        frmSell.AssetClassNumber = CType(sender, LinkLabel).Tag.ToString
+        CType(Me.FindForm.MdiParent, FrmMain).ShowChild(frmSell)
     End Sub
 
 End Class

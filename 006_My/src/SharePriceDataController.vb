@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 Public Class SharePriceDataController
-    Public Shared Function GetClosingPrices(ByVal argCode As String, ByVal argSuffix As String, ByVal argStartDate As Date, ByVal argEndDate As Date) As Hashtable
+    Public Shared Function GetClosingPrices(ByVal argCode As String, ByVal argSuffix As String, ByVal argStartDate As Date, ByVal argEndDate As Date, Optional ByVal argFullRecords As Boolean = False) As Hashtable
         ''Periods of 200 days or more are requested in chunks of 200 days.
         Dim objSharePriceDataService As New SharePriceService.SharePrice
         If DateDiff(DateInterval.Day, argStartDate, argEndDate) < 200 Then
@@ -24,7 +24,7 @@ Public Class SharePriceDataController
                 Dim URL As String = DataArray(1)
                 If Not URL.Contains(".html") AndAlso Not URL.Contains(".htm") Then
                     If UsesWS Then
-                        Return GetTable(URL)
+                        Return GetTable(URL, argFullRecords)
                     Else
                         Return Nothing
                     End If
@@ -59,7 +59,7 @@ Public Class SharePriceDataController
                     Dim URL As String = DataArray(1)
                     If Not URL.Contains(".html") AndAlso Not URL.Contains(".htm") Then
                         If UsesWS Then
-                            Dim subTable As Hashtable = GetTable(URL)
+                            Dim subTable As Hashtable = GetTable(URL, argFullRecords)
                             If Not subTable Is Nothing Then
                                 For Each key As Date In subTable.Keys
                                     If Not Table.ContainsKey(key) Then
@@ -99,7 +99,10 @@ Public Class SharePriceDataController
         End If
     End Sub
 
-    Private Shared Function GetTable(ByVal argURL As String) As Hashtable
+    ''' <summary>
+    ''' Date -> closing price, or with argFullRecords Date -> TechnicalData from the rows' Date,Open,High,Low,Close,Volume,Adj Close.
+    ''' </summary>
+    Private Shared Function GetTable(ByVal argURL As String, Optional ByVal argFullRecords As Boolean = False) As Hashtable
         Dim objStreamReader As System.IO.StreamReader
         Dim objWebRequest As System.Net.HttpWebRequest
         Dim objDataDump As String
@@ -120,7 +123,12 @@ Public Class SharePriceDataController
                         Dim priceStr As String = line.Split(",".ToCharArray)(4)
                         Dim key As Date = Convert.ToDateTime(dateStr)
                         Dim price As Decimal = Convert.ToDecimal(priceStr)
-                        prices.Add(key, price)
+                        Dim cols() As String = line.Split(",".ToCharArray)
+                        If argFullRecords Then
+                            prices.Add(key, New TechnicalData(key, Convert.ToDecimal(cols(1)), Convert.ToDecimal(cols(2)), Convert.ToDecimal(cols(3)), price, Convert.ToDecimal(cols(5)), Convert.ToDecimal(cols(6))))
+                        Else
+                            prices.Add(key, price)
+                        End If
                     End If
                 End If
             Next

@@ -47,6 +47,9 @@ Public Class StartUp
         Console.WriteLine(ManageInvestLimit.Location_To_Copy_From)
 
         Dim ManageInvestFilesPathExists As Boolean = IO.Directory.Exists(ManageInvestLimit.Location_To_Copy_From)
+        ' FilesPath: the machine's ManageInvestFilesPath variable where it is set, else the shipped folder checked above.
+        ManageInvestRegistry.FilesPath = Environment.GetEnvironmentVariable("ManageInvestFilesPath", EnvironmentVariableTarget.Machine)
+        If String.IsNullOrEmpty(ManageInvestRegistry.FilesPath) Then ManageInvestRegistry.FilesPath = ManageInvestLimit.Location_To_Copy_From.TrimEnd("\"c)
 
         Dim BinFolder As String
         Dim AppFolder As String
@@ -67,7 +70,7 @@ Public Class StartUp
             Dim RegistryExistenceEnumReturned As RegistryExistence = ObjActivator.CheckIfMainRegistryNodesExist
             Console.WriteLine(RegistryExistenceEnumReturned.ToString)
             Select Case RegistryExistenceEnumReturned
-                Case RegistryExistence.One
+                Case RegistryExistence.Backup
                     ' This branch only fills missing values in ManageInvest from
                     ' Microsoft\MIAdvanced. A value missing from both raises
                     ' RegistryKeyNotFoundError and returns False before the use count or dates are
@@ -259,7 +262,7 @@ Public Class StartUp
 
                     'PostPone the updating of Last Use Date Until the subkeys for both nodes are ensured
                     'Exactly duplicate.
-                Case RegistryExistence.Two
+                Case RegistryExistence.Main
                     ' Mirror of the One branch in the other direction: Microsoft\MIAdvanced is
                     ' filled from ManageInvest. A value absent from both raises
                     ' RegistryKeyNotFoundError and returns False.
@@ -334,7 +337,7 @@ Public Class StartUp
                         End If
                     End If
 
-                Case RegistryExistence.Zero
+                Case RegistryExistence.None
                     'everthing copies from mia's static variable
                     'the value for last use date is set to today.
                     Console.WriteLine(ManageInvestRegistry.Activation_Date.ToString(CultureInfo.CurrentCulture))

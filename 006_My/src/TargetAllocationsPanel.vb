@@ -79,7 +79,7 @@ Public Class TargetAllocationsPanel
     Else
       chrtPlannedvsActual.Visible = True
       If radAssetAlloc.Checked Then
-        Dim htActuals As Hashtable = GlobalValues.CurrentEntity.Item(Today)
+        Dim htActuals As Hashtable = GlobalValues.CurrentEntity(Today)
         Dim decTotal As Decimal = 0
         For Each key As String In htActuals.Keys
           decTotal += htActuals.Item(key)

@@ -148,7 +148,7 @@ Public Class TechnicalAnalysisDefaults
         Me.RelativeEndDate = DateConstants.Today.ToString
         Me.ShowFinancialLegendsAndTools = True
         Me.ShowLegendBox = True
-        Me.ShowPricesAs = DravoTec.WinForms.Financial.PriceDisplay.BarAndLine.ToString
+        Me.ShowPricesAs = DravoTec.WinForms.Financial.PriceDisplay.Close.ToString
         ' 365 is the default length, in days, of the starting span.
         Me.StartNumberOfDaysBeforeEnd = 365
         Me.UseAdjustedClosingPrice = True

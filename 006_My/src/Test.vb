@@ -13,7 +13,7 @@ Public Class Test
             CurrentEntity = SomeEntity
             Dim Cmp As New Company
 
-            Cmp.Name = "Entity Name goes here"
+            Cmp.CardName = "Entity Name goes here"
             CurrentEntity.BusinessCardCollection.Add(Cmp)
             ' Index 0 is the company only because the collection of the new entity is empty before
             ' the Add.

@@ -1,12 +1,13 @@
 Public Class UclAddFinancialAssetsListPanel
 
-    Dim objMenuReference As FrmMainMenuClassic
+    ' FrmMainMenu or FrmMainMenuClassic: both home menus show this panel.
+    Dim objMenuReference As Object
 
     Public Sub New()
         InitializeComponent()
     End Sub
 
-    Public Sub New(ByRef argMenu As FrmMainMenuClassic)
+    Public Sub New(ByRef argMenu As Form)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
@@ -71,19 +72,18 @@ Public Class UclAddFinancialAssetsListPanel
 
         Select Case GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(strAssetClassNumber).AssetClassType
 
-            Case AssetClassType.Standard
+            Case AssetClassType.StandardFinancial
                 Dim objForm As New FrmAddManageFinancialStandard
                 objForm.Text = "Add / Manage " & strSelection
                 objForm.AssetClassNumber = strAssetClassNumber
-                ' The child form opens through the FrmMain held by the hosting menu form, not
-                ' through objMenuReference.
-                CType(Me.FindForm(), FrmMainMenuClassic).objReference.ShowChild(objForm)
+                ' The child form opens through the FrmMain that is the hosting menu form's MDI parent.
+                CType(Me.FindForm().MdiParent, FrmMain).ShowChild(objForm)
 
-            Case AssetClassType.Derivative
+            Case AssetClassType.DerivativeFinancial
                 Dim objForm As New FrmAddManageFinancialDerivative
                 objForm.Text = "Add / Manage " & strSelection
                 objForm.AssetClassNumber = strAssetClassNumber
-                CType(Me.FindForm(), FrmMainMenuClassic).objReference.ShowChild(objForm)
+                CType(Me.FindForm().MdiParent, FrmMain).ShowChild(objForm)
 
         End Select
 

@@ -115,6 +115,16 @@
     End Property
 
     ''' <summary>
+    ''' The page of the wizard with this form name.
+    ''' </summary>
+    Public Function Page(ByVal argName As String) As Form
+        For Each objPage As Form In colPages
+            If objPage.Name = argName Then Return objPage
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' The parent form.  The pages of the wizard are opened inside it.
     ''' </summary>
     Public Property Parent() As Form

@@ -342,7 +342,7 @@ Public Class ZipUtility
             Dim outputPath As New java.io.File(ArgsPath)
             ' The trailing separator stops a sibling folder from matching the prefix, for example
             ' "C:\Output\x" does not start with "C:\Out\".
-            Dim LstrOutputRoot As String = System.IO.Path.GetFullPath(ArgsPath).TrimEnd("\"c) & "\"
+            Dim LstrOutputRoot As String = System.IO.Path.GetFullPath(ArgsPath).TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar
             LObjFR.UpdateSetMinorMessageOnly("Assigning resources for the process to begin...")
 
             'Open a ZipFile object to work with the archive

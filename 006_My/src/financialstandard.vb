@@ -25,10 +25,10 @@ Public Class FinancialStandard
 #Region " Public Properties "
 
     ''' <summary>
-    ''' Default property. Zero or negative units on the date both give Sold; NumberOfUnitsOwned is
-    ''' overridable, so a subclass such as Cash decides the count.
+    ''' Zero or negative units on the date both give Sold; NumberOfUnitsOwned is overridable, so a
+    ''' subclass such as Cash decides the count. The default property is FinancialBase.Item, the units.
     ''' </summary>
-    Default Public Overridable ReadOnly Property Status(ByVal ArgDate As Date) As AssetStatus
+    Public Overridable Overloads ReadOnly Property Status(ByVal ArgDate As Date) As AssetStatus
         Get
             'Purpose: Returns the status (current or sold) of a share on a given date.
             'Note that the status of a share on its purchase date is always current.

@@ -34,7 +34,7 @@ Partial Class FrmSimpleSetupAddStandardFinancialAssets
         Me.lnkAddMore = New System.Windows.Forms.LinkLabel
         Me.lnkImport = New System.Windows.Forms.LinkLabel
         Me.ofdImport = New System.Windows.Forms.OpenFileDialog
-        Me.ToolTip1 = New ElsaRexToolTip(Me.components)
+        Me.ToolTip1 = New ManageInvestToolTip(Me.components)
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
@@ -211,7 +211,7 @@ Partial Class FrmSimpleSetupAddStandardFinancialAssets
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents lnlInfo As System.Windows.Forms.Label
-    Friend WithEvents ToolTip1 As ElsaRexToolTip
+    Friend WithEvents ToolTip1 As ManageInvestToolTip
     Friend WithEvents tbcAssetClasses As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage

@@ -69,6 +69,46 @@ Namespace My
                 Return CType(Me("ElsaRex_SharePriceService_RealtimeQuotes"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/webservices/SharePrice.asmx")>  _
+        Public ReadOnly Property ElsaRex_SharePriceService_SharePrice() As String
+            Get
+                Return CType(Me("ElsaRex_SharePriceService_SharePrice"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/webservices/ForeignExchange.asmx")>  _
+        Public ReadOnly Property ManageInvest_ForeignExchangeService_ForeignExchange() As String
+            Get
+                Return CType(Me("ManageInvest_ForeignExchangeService_ForeignExchange"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/webservices/MIErrorLogService.asmx")>  _
+        Public ReadOnly Property ManageInvest_ErrorLogService_MIErrorLogService() As String
+            Get
+                Return CType(Me("ManageInvest_ErrorLogService_MIErrorLogService"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/webservices/ActivateManageInvest.asmx")>  _
+        Public ReadOnly Property ManageInvest_IxviFen_ActivateManageInvest() As String
+            Get
+                Return CType(Me("ManageInvest_IxviFen_ActivateManageInvest"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -112,6 +112,43 @@ Namespace SharePriceService
             End If
         End Sub
         
+        Private GetWatchListSharePriceURLOperationCompleted As System.Threading.SendOrPostCallback
+        
+        Public Event GetWatchListSharePriceURLCompleted As GetWatchListSharePriceURLCompletedEventHandler
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.elsarex.com/webservices/GetWatchListSharePriceURL", RequestNamespace:="http://www.elsarex.com/webservices", ResponseNamespace:="http://www.elsarex.com/webservices", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function GetWatchListSharePriceURL(ByVal argList() As Object) As Object
+            Dim results() As Object = Me.Invoke("GetWatchListSharePriceURL", New Object() {argList})
+            Return CType(results(0),Object)
+        End Function
+        
+        Public Function BeginGetWatchListSharePriceURL(ByVal argList() As Object, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
+            Return Me.BeginInvoke("GetWatchListSharePriceURL", New Object() {argList}, callback, asyncState)
+        End Function
+        
+        Public Function EndGetWatchListSharePriceURL(ByVal asyncResult As System.IAsyncResult) As Object
+            Dim results() As Object = Me.EndInvoke(asyncResult)
+            Return CType(results(0),Object)
+        End Function
+        
+        Public Overloads Sub GetWatchListSharePriceURLAsync(ByVal argList() As Object)
+            Me.GetWatchListSharePriceURLAsync(argList, Nothing)
+        End Sub
+        
+        Public Overloads Sub GetWatchListSharePriceURLAsync(ByVal argList() As Object, ByVal userState As Object)
+            If (Me.GetWatchListSharePriceURLOperationCompleted Is Nothing) Then
+                Me.GetWatchListSharePriceURLOperationCompleted = AddressOf Me.OnGetWatchListSharePriceURLOperationCompleted
+            End If
+            Me.InvokeAsync("GetWatchListSharePriceURL", New Object() {argList}, Me.GetWatchListSharePriceURLOperationCompleted, userState)
+        End Sub
+        
+        Private Sub OnGetWatchListSharePriceURLOperationCompleted(ByVal arg As Object)
+            If (Not (Me.GetWatchListSharePriceURLCompletedEvent) Is Nothing) Then
+                Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
+                RaiseEvent GetWatchListSharePriceURLCompleted(Me, New GetWatchListSharePriceURLCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+            End If
+        End Sub
+        
         Public Shadows Sub CancelAsync(ByVal userState As Object)
             MyBase.CancelAsync(userState)
         End Sub

@@ -1,0 +1,339 @@
+''' <summary>
+''' The report builders (*Info classes): each turns a small entity into the rows its report shows.
+''' </summary>
+Public Class ReportTests
+
+    Private ReadOnly objEntity As Entity
+    Private ReadOnly objBank As BankAccount
+    Private ReadOnly frmProgress As FrmReportProgress
+
+    Public Sub New()
+        objEntity = New Entity
+        objEntity.Name = "Report Test"
+        objEntity.CultureInfo = New Globalization.CultureInfo("en-AU")
+        objEntity.DateFormed = #1/1/2020#
+        objEntity.StartOfPeriod = #7/1/2023#
+        objEntity.EndOfPeriod = #6/30/2024#
+        GlobalValues.CurrentEntity = objEntity
+        objEntity.AccountCollection.Add(New Account("11010", "", "Cash at Bank", AccountType.Asset, True))
+        objEntity.AccountCollection.Add(New Account("41010", "", "Dividends Received", AccountType.Income, False))
+        objEntity.AccountCollection.Add(New Account("51000", "", "Bank Fees", AccountType.Expense, False))
+        objBank = New BankAccount("Test Bank", "123", "Main", "", "", "", "")
+        objEntity.BankAccountCollection.Add(objBank)
+        objEntity.AccountCollection.Add(New Account("13000", "", "Shares", AccountType.Asset, True))
+        ' The entity wizard makes the allocation table that a new asset class copies.
+        objEntity.AssetAllocationTable = New AssetAllocationTable
+        objEntity.AssetClassCollection.Add(New AssetClass("501", "Australian Shares", False, "13000", AssetClassType.StandardFinancial))
+        frmProgress = New FrmReportProgress("Report test")
+    End Sub
+
+    Private Function Posted(ByVal argType As TransactionType, ByVal argDate As Date, ByVal argDebitAccount As String, ByVal argCreditAccount As String, ByVal argAmount As Decimal, ByVal argMemo As String, Optional ByVal argAsset As Asset = Nothing) As Transaction
+        Dim objTransaction As New Transaction
+        objTransaction.DateCreated = argDate
+        objTransaction.DateMarked = argDate
+        objTransaction.Type = argType
+        objTransaction.Memo = argMemo
+        objTransaction.AddLineItem(New LineItem(argDebitAccount, argAmount, LineItemType.Debit))
+        objTransaction.AddLineItem(New LineItem(argCreditAccount, argAmount, LineItemType.Credit, If(argAsset Is Nothing, Nothing, New ArrayList From {argAsset.ID})))
+        Assert.True(objTransaction.Process())
+        Return objTransaction
+    End Function
+
+    ''' <summary>Adds a share holding and pays for it from the bank, as the import of a purchase does.</summary>
+    Private Function BuyShares(ByVal argCode As String, ByVal argUnits As Decimal, ByVal argPrice As Decimal, ByVal argBrokerage As Decimal, ByVal argDate As Date) As FinancialStandard
+        Dim objShare As New FinancialStandard("501", True)
+        objShare.Code = argCode
+        objShare.Name = argCode
+        objShare.ShortName = argCode
+        objShare.PurchaseDate = argDate
+        objShare.CostPerUnit = argPrice
+        objShare.NumberOfUnitsPurchased = argUnits
+        objShare.BrokerageFee = argBrokerage
+        objShare.TotalPurchaseCost = argUnits * argPrice + argBrokerage
+        objShare.CostBasePerUnit = objShare.TotalPurchaseCost / argUnits
+        objShare.OwnershipRecord.Add(argDate, argUnits)
+        objEntity.AssetCollection.Add(objShare)
+        objShare.RevaluationCollection.AssetID = objShare.ID
+        objShare.RevaluationCollection.AddRevaluation(New Revaluation(argDate, objShare, argPrice, Nothing))
+        objShare.AccountNumber = "13000 - " & objShare.ID
+        objEntity.AccountCollection.Add(New Account(objShare.AccountNumber, "", objShare.ToString, AccountType.Asset, False, Nothing, objShare, Nothing, objEntity.AccountCollection.GetAccount("13000"), True, False))
+        Assert.True(AssetPurchaseHelper.CreatePurchaseTransaction(TransactionType.CashPayment, objShare, objBank, False))
+        Return objShare
+    End Function
+
+    Private Function Money(ByVal argAmount As Decimal) As String
+        Return Utilities.FormatAsLocalCurrency(argAmount, 2)
+    End Function
+
+    <Fact>
+    Public Sub TransactionReportListsTheFilteredTransactionsWithTheirLines()
+        Dim objReceipt As Transaction = Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "Dividend")
+        Posted(TransactionType.CashPayment, #9/1/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+        Posted(TransactionType.CashReceipt, #3/1/2024#, objBank.GLAccountNumber, "41010", 40D, "Later dividend")
+
+        Dim objSet As TransactionSet = TransactionInfo.CreateDataSet(#7/1/2023#, #12/31/2023#, "Entity", Nothing, "Cash Receipt", "All", Nothing, "Date (ascending)", False, frmProgress)
+
+        Dim objRow As DataRow = Assert.Single(objSet.Tables("Transaction").Rows.Cast(Of DataRow))
+        Assert.Equal(objReceipt.ID, objRow("id"))
+        Assert.Equal("Cash Receipt", objRow("transactiontype"))
+        Assert.Equal(Money(100D), objRow("totaldebit"))
+        Assert.Equal(Money(100D), objRow("totalcredit"))
+        Dim colLines As List(Of DataRow) = objSet.Tables("LineItem").Rows.Cast(Of DataRow).ToList
+        Assert.Equal(2, colLines.Count)
+        Assert.All(colLines, Sub(r) Assert.Equal(objReceipt.ID, r("transid")))
+        Assert.Equal(Money(100D), colLines.Single(Function(r) r("account").ToString.StartsWith("41010"))("creditamount"))
+    End Sub
+
+    <Fact>
+    Public Sub ImportReportListsGroupedTradesUnderTheirGroup()
+        Dim objSingle As New TransactionImportExport("ABC", 1000D, 100D, 10D, 20D, #8/1/2023#, "BUY")
+        Dim objGroup As New TransactionImportExport("XYZ", 300D, 30D, 10D, 0D, #8/2/2023#, "SELL")
+        objGroup.GroupedList = New ArrayList From {
+            New TransactionImportExport("XYZ", 100D, 10D, 10D, 0D, #8/2/2023#, "SELL"),
+            New TransactionImportExport("XYZ", 200D, 20D, 10D, 0D, #8/2/2023#, "SELL")}
+
+        Dim objSet As ImportTransactionSet = ImportInfo.CreateDataset(New ArrayList From {objSingle, objGroup})
+
+        Assert.Equal(2, objSet.GroupTransaction.Rows.Count)
+        Assert.Equal("Purchase", objSet.GroupTransaction.Rows(0)("GrpType"))
+        Assert.Equal(Money(1000D), objSet.GroupTransaction.Rows(0)("GrpTotalAmt"))
+        Assert.True(objSet.GroupTransaction.Rows(0).IsNull("Message"))
+        Assert.Equal("Sale", objSet.GroupTransaction.Rows(1)("GrpType"))
+        Assert.Equal(2, objSet.Transaction.Rows.Count)
+        Assert.All(objSet.Transaction.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(objSet.GroupTransaction.Rows(1)("GrpID"), r("GrpID")))
+        Assert.Equal(20D, objSet.Transaction.Rows(1)("Quantity"))
+    End Sub
+
+    <Fact>
+    Public Sub NotesReportHasOneRowPerNoteAndOneHeaderRow()
+        Dim objNote As New Note
+        objNote.Number = "1"
+        objNote.ShortName = "Basis of preparation"
+        objNote.Text = "Cash basis"
+        objNote.Attachments = New ArrayList From {"a.pdf", "b.pdf"}
+        objEntity.NotesCollection.Add(objNote)
+
+        Dim objSet As NotesToAccountsSet = NotesInfo.CreateDataset(objEntity, "Account Notes For: Report Test", "", False)
+
+        Dim objRow As DataRow = Assert.Single(objSet.NotesToAccounts.Rows.Cast(Of DataRow))
+        Assert.Equal("Basis of preparation", objRow("Name"))
+        Assert.Equal("a.pdf" & ControlChars.NewLine & "b.pdf" & ControlChars.NewLine, objRow("Attachment"))
+        Dim objHeader As DataRow = Assert.Single(objSet.Parameter.Rows.Cast(Of DataRow))
+        Assert.Equal("Account Notes For: Report Test", objHeader("Header"))
+        Assert.Equal(False, objHeader("BlnSubReport"))
+    End Sub
+
+    <Fact>
+    Public Sub GeneralLedgerStructureShowsEachActiveAccountWithItsBalanceSide()
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "Dividend")
+        objEntity.AccountCollection.GetAccount("51000").Active = False
+
+        Dim objSet As GeneralLedgerSet = GeneralLedgerReportInfo.CreateDataSet(True, False)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(4, colRows.Count)
+        Dim objIncome As DataRow = colRows.Single(Function(r) r("name").ToString.Contains("41010"))
+        Assert.Equal(Money(100D) & " CR", objIncome("balance"))
+        Assert.Equal("N", objIncome("taxable"))
+        Assert.Equal(Money(100D) & " DR", colRows.Single(Function(r) r("name").ToString.Contains(objBank.GLAccountNumber))("balance"))
+        Assert.Equal("S", colRows.Single(Function(r) r("name").ToString.EndsWith("Cash at Bank"))("summarydetail"))
+    End Sub
+
+    <Fact>
+    Public Sub LedgerShowsTheOpeningBalanceThePeriodsLinesAndTheClosingBalance()
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "First dividend")
+        Posted(TransactionType.CashReceipt, #9/15/2023#, objBank.GLAccountNumber, "41010", 40D, "Second dividend")
+        Posted(TransactionType.CashPayment, #9/20/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+
+        Dim objSet As LedgerSet = LedgerInfo.CreateDataSet(objBank.GLAccountNumber, #9/1/2023#, #9/30/2023#, True)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(4, colRows.Count)
+        Assert.Equal("Starting Balance", colRows(0)("Details"))
+        Assert.Equal(Money(100D), colRows(0)("DR"))
+        Assert.Equal(Money(40D), colRows(1)("DR"))
+        Assert.Equal(Money(10D), colRows(2)("CR"))
+        Assert.Equal("Ending Balance", colRows(3)("Details"))
+        Assert.Equal(Money(130D), colRows(3)("DR"))
+    End Sub
+
+    <Fact>
+    Public Sub AssetSummaryValuesEachHoldingAtCostAndAtItsLastRevaluation()
+        Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 3D, Nothing))
+        BuyShares("XYZ", 50D, 4D, 0D, #2/1/2024#)
+
+        Dim objSet As AssetSummarySet = AssetSummaryInfo.CreateDataSet("ALL", "ALL", False, #12/31/2023#, False, frmProgress, objEntity)
+
+        Dim objRow As DataRow = Assert.Single(objSet.Tables("AssetTable").Rows.Cast(Of DataRow))
+        Assert.Equal("ABC", objRow("AssetCode"))
+        Assert.Equal(Money(220D), objRow("AssetCost"))
+        Assert.Equal(Money(300D), objRow("AssetMarket"))
+        Assert.Equal(Money(80D), objRow("AssetUnrealGainLoss"))
+        Assert.Equal(Money(300D), objRow("ClassMarket"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeInMarketValueComparesTheValuesAtTheStartAndEndOfThePeriod()
+        Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        objShare.RevaluationCollection.AddRevaluation(New Revaluation(#10/1/2023#, objShare, 2.5D, Nothing))
+        objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 3D, Nothing))
+
+        Dim objSet As ChangeInMarketValueSet = ChangeinMarketValueInfo.CreateDataSet("ALL", "ALL", #9/1/2023#, #12/31/2023#, frmProgress, objEntity)
+
+        Dim objRow As DataRow = Assert.Single(objSet.Tables(0).Rows.Cast(Of DataRow))
+        Assert.Equal(Money(200D), objRow("AssetStartValue"))
+        Assert.Equal(Money(300D), objRow("AssetEndValue"))
+        Assert.Equal(Money(100D), objRow("AssetChangeDollar"))
+        Assert.Equal(Money(100D), objRow("TotalChangeDollar"))
+    End Sub
+
+    <Fact>
+    Public Sub AssetYieldSetsTheIncomeOfTheHoldingAgainstItsCostAndMarketValue()
+        Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 2.5D, Nothing))
+        Posted(TransactionType.CashReceipt, #11/15/2023#, objBank.GLAccountNumber, "41010", 11D, "Dividend", objShare)
+
+        Dim objSet As AssetYieldSet = AssetYieldInfo.CreateDataSet("ALL", "ALL", False, #7/1/2023#, #12/31/2023#, frmProgress, False, objEntity)
+
+        Dim objRow As DataRow = objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) "ABC".Equals(r("AssetCode")))
+        Assert.Equal(Money(220D), objRow("CostTotalAsset"))
+        Assert.Equal(Money(250D), objRow("MarketTotalAsset"))
+        Assert.Equal(Money(11D), objRow("IncomeAsset"))
+        Assert.Equal(Utilities.FormatNumber(5D, 4, True) & " %", objRow("YieldByCostFullTotal"))
+    End Sub
+
+    <Fact>
+    Public Sub AssetPerformanceAddsIncomeAndGrowthOverThePeriod()
+        Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 2.5D, Nothing))
+        Posted(TransactionType.CashReceipt, #11/15/2023#, objBank.GLAccountNumber, "41010", 11D, "Dividend", objShare)
+
+        Dim objSet As AssetPerformanceSet = AssetPerformanceInfo.CreateDataSet("ALL", "ALL", False, #7/1/2023#, #12/31/2023#, frmProgress, False, False, objEntity)
+
+        Dim objRow As DataRow = objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) "ABC".Equals(r("AssetCode")))
+        Assert.Equal(Money(250D), objRow("MktEndAsset"))
+        Assert.Equal(Money(11D), objRow("IncomeBlock"))
+        Assert.Equal(Money(30D), objRow("IncreaseInValueAsset"))
+        Assert.Equal(Money(11D), objRow("NetEarningsFull"))
+    End Sub
+
+    <Fact>
+    Public Sub AssetMovementSplitsThePeriodIntoOpeningAdditionsAndClosing()
+        BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        BuyShares("ABC", 50D, 3D, 0D, #10/1/2023#)
+
+        Dim objSet As AssetMovementSet = AssetMovementInfo.CreateDataSet("ALL", "ALL", False, #9/1/2023#, #12/31/2023#, frmProgress, False, objEntity)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables("AssetTable").Rows.Cast(Of DataRow).ToList
+        Assert.Equal(2, colRows.Count)
+        Assert.Equal(100D, CDec(colRows(0)("OpeningBalanceAssetQty")))
+        Assert.Equal(50D, CDec(colRows(1)("AdditionsAssetQty")))
+        Assert.Equal(Money(150D), colRows(1)("AdditionsAssetCost"))
+        Assert.Equal(Money(370D), colRows(1)("ClosingBalanceClassCost"))
+    End Sub
+
+    Private Function Dividend(ByVal argType As DividendDistributionType, ByVal argDate As Date, ByVal ParamArray argComponents() As ComponentLine) As Dividend
+        Dim objDividend As New Dividend(argDate, argType, "501", "ABC", False, False, 0D, "", objBank.GLAccountNumber)
+        objDividend.ComponentLines.AddRange(argComponents)
+        objEntity.DividendCollection.Add(objDividend)
+        Return objDividend
+    End Function
+
+    <Fact>
+    Public Sub DividendReportTotalsTheComponentsOfEachDividendOfTheChosenKind()
+        Dividend(DividendDistributionType.Dividend, #8/20/2023#, New ComponentLine("Franked", "41010", False, 70D), New ComponentLine("Unfranked", "41010", False, 30D))
+        Dividend(DividendDistributionType.Dividend, #2/20/2024#, New ComponentLine("Franked", "41010", False, 50D))
+        Dividend(DividendDistributionType.Distribution, #9/1/2023#, New ComponentLine("Interest", "41010", False, 40D))
+
+        Dim objSet As DividendSet = DividendInfo.GetDividendDistributionDataSet(objEntity, frmProgress, #7/1/2023#, #6/30/2024#, "No Filter", "", "Date", DividendDistributionType.Dividend)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(2, colRows.Count)
+        Assert.Equal(Money(100D), colRows(0)("Column7Value"))
+        Assert.Equal(Money(50D), colRows(1)("Column7Value"))
+        Assert.All(colRows, Sub(r) Assert.Equal(Money(150D), r("Column7Total")))
+        Dim intFranked As Integer = Enumerable.Range(1, 5).Single(Function(i) "Franked".Equals(colRows(0)("Column" & i & "Header")))
+        Assert.Equal(Money(70D), colRows(0)("Column" & intFranked & "Value"))
+        Assert.Equal(Money(120D), colRows(0)("Column" & intFranked & "Total"))
+        Assert.Equal(Money(0D), colRows(0)("Column6Value"))
+    End Sub
+
+    Private Sub Sell(ByVal argShare As FinancialStandard, ByVal argDate As Date, ByVal argUnits As Decimal, ByVal argPrice As Decimal, ByVal argCost As Decimal, ByVal argTaxable As Decimal, ByVal argNonTaxable As Decimal)
+        Dim objLine As New SaleRecordInnerLine
+        objLine.AssetID = argShare.ID
+        objLine.CostBase = argShare.CostBasePerUnit
+        objLine.NumberOfUnitsSold = argUnits
+        objLine.TaxableProfitLossAmount = argTaxable
+        objLine.NonTaxableProfitLossAmount = argNonTaxable
+        objLine.ProfitTotal = argTaxable + argNonTaxable
+        Dim objSale As New SaleRecord
+        objSale.AssetClassNumber = "501"
+        objSale.AssetCode = argShare.Code
+        objSale.InnerLines.Add(objLine)
+        objSale.SaleDate = argDate
+        objSale.SalePricePerUnit = argPrice
+        objSale.CostOfSaleExTax = argCost
+        objSale.TotalNumberOfUnitsSold = argUnits
+        objSale.CapGainLossTaxable = argTaxable
+        objSale.CapGainLossNonTaxable = argNonTaxable
+        objSale.CapitalGainLossTotal = argTaxable + argNonTaxable
+        objEntity.SaleRecordCollection.Add(objSale)
+        argShare(argDate) = argShare(argDate) - argUnits
+    End Sub
+
+    <Fact>
+    Public Sub CapitalGainsListEachSaleLineWithItsNetPriceAndTheTotalsOfItsCode()
+        Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        Sell(objShare, #4/1/2024#, 10D, 2D, 0D, -2D, 0D)
+        Sell(objShare, #3/1/2024#, 40D, 3D, 8D, 16D, 8D)
+        Sell(objShare, #7/10/2024#, 10D, 4D, 0D, 18D, 0D)
+
+        Dim objSet As CapitalGainReportSet = CapitalGainInfo.GetCapitalGainsDataSet(objEntity, frmProgress, #7/1/2023#, #6/30/2024#, "No Filter", "", "Date", False, False)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(2, colRows.Count)
+        Assert.Equal(40D, CDec(colRows(0)("QuantitySold")))
+        Assert.Equal(Utilities.FormatAsLocalCurrency(2.8D, 6), colRows(0)("SalePricePerUnit"))
+        Assert.Equal(Money(24D), colRows(0)("LineTotalGain"))
+        Assert.Equal(Money(22D), colRows(0)("CodeGroupTotalGain"))
+        Assert.Equal(Money(14D), colRows(1)("CodeGroupTaxableGain"))
+        Assert.Equal(Money(22D), colRows(1)("FinalTotalGain"))
+    End Sub
+
+    <Fact>
+    Public Sub DepreciationScheduleListsEachDepreciableAssetWithItsItems()
+        objEntity.AssetClassCollection.Add(New AssetClass("101", "Plant", False, "12000", AssetClassType.Physical))
+        Dim objPlant As New PhysicalAsset("101", True)
+        objPlant.ShortName = "Tractor"
+        objPlant.AcquisitionDate = #8/1/2023#
+        objEntity.AssetCollection.Add(objPlant)
+        objPlant.RevaluationCollection.AssetID = objPlant.ID
+        objPlant.RevaluationCollection.AddRevaluation(New Revaluation(#8/1/2023#, objPlant, 1000D, Nothing))
+        objPlant.DepreciationSchedule = New DepreciationSchedule(objPlant)
+        Dim objItem As New DepreciationItem(objPlant)
+        objItem.Description = "Engine"
+        objItem.Cost = 1000D
+        objItem.OpeningAdjustableValue = 800D
+        objItem.EffectiveLifeInYears = 5D
+        objItem.PercentageRate = 20D
+        objPlant.DepreciationSchedule.Add(objItem)
+        Dim objShed As New PhysicalAsset("101", True)
+        objShed.ShortName = "Shed"
+        objShed.AcquisitionDate = #8/1/2023#
+        objEntity.AssetCollection.Add(objShed)
+
+        Dim objSet As DepreciationScheduleSet = AssetDepreciationInfo.CreateReportSet(frmProgress, objEntity, False)
+
+        Dim objAssetRow As DataRow = Assert.Single(objSet.Tables("PhysicalAsset").Rows.Cast(Of DataRow))
+        Assert.Equal("Tractor", objAssetRow("shortname"))
+        Assert.Equal("Plant", objAssetRow("typestring"))
+        Assert.Equal(Money(200D), objAssetRow("accdep"))
+        Dim objItemRow As DataRow = Assert.Single(objSet.Tables("DepreciationItem").Rows.Cast(Of DataRow))
+        Assert.Equal("Engine", objItemRow("description"))
+        Assert.Equal(Money(800D), objItemRow("cwdv"))
+        Assert.Equal(Money(200D), objItemRow("accdep"))
+        Assert.Equal(objPlant.ID, objItemRow("parentassetid"))
+    End Sub
+
+End Class
