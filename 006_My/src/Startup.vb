@@ -363,9 +363,14 @@ Public Class StartUp
                     ObjActivator.CreateSubKey("ManageInvest", "First_Use_Date", ObjActivator.encryptString(ManageInvestRegistry.First_Use_Date.ToString(CultureInfo.CurrentCulture)))
                     ObjActivator.CreateSubKey("Microsoft\MIAdvanced", "First_Use_Date", ObjActivator.encryptString(ManageInvestRegistry.First_Use_Date.ToString(CultureInfo.CurrentCulture)))
 
-                    ' Runs only in the Zero branch, so only on a start where neither node was
-                    ' found, not on every launch.
-                    ObjActivator.TrustManageInvestAssembly()
+                    ' Runs only in the None branch, so only on a start where neither node was
+                    ' found, not on every launch. The machine CAS policy it edits is obsolete from
+                    ' .NET 4 on (NotSupportedException) and Mono fails saving it (ArgumentNullException);
+                    ' the licence values seeded above stay as they are and the start goes on to the check.
+                    Try
+                        ObjActivator.TrustManageInvestAssembly()
+                    Catch ex As Exception When TypeOf ex Is NotSupportedException OrElse TypeOf ex Is ArgumentNullException
+                    End Try
 
 
             End Select

@@ -15,12 +15,13 @@ Public Class ReportTests
         objEntity.StartOfPeriod = #7/1/2023#
         objEntity.EndOfPeriod = #6/30/2024#
         GlobalValues.CurrentEntity = objEntity
-        objEntity.AccountCollection.Add(New Account("11010", "", "Cash at Bank", AccountType.Asset, True))
+        objEntity.AccountCollection.Add(New Account("10000", "", "Assets", AccountType.Asset, True))
+        objEntity.AccountCollection.Add(New Account("11010", "", "Cash at Bank", AccountType.Asset, True, Nothing, Nothing, Nothing, objEntity.AccountCollection.GetAccount("10000")))
         objEntity.AccountCollection.Add(New Account("41010", "", "Dividends Received", AccountType.Income, False))
         objEntity.AccountCollection.Add(New Account("51000", "", "Bank Fees", AccountType.Expense, False))
         objBank = New BankAccount("Test Bank", "123", "Main", "", "", "", "")
         objEntity.BankAccountCollection.Add(objBank)
-        objEntity.AccountCollection.Add(New Account("13000", "", "Shares", AccountType.Asset, True))
+        objEntity.AccountCollection.Add(New Account("13000", "", "Shares", AccountType.Asset, True, Nothing, Nothing, Nothing, objEntity.AccountCollection.GetAccount("10000")))
         ' The entity wizard makes the allocation table that a new asset class copies.
         objEntity.AssetAllocationTable = New AssetAllocationTable
         objEntity.AssetClassCollection.Add(New AssetClass("501", "Australian Shares", False, "13000", AssetClassType.StandardFinancial))
@@ -131,7 +132,7 @@ Public Class ReportTests
         Dim objSet As GeneralLedgerSet = GeneralLedgerReportInfo.CreateDataSet(True, False)
 
         Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
-        Assert.Equal(4, colRows.Count)
+        Assert.Equal(5, colRows.Count)
         Dim objIncome As DataRow = colRows.Single(Function(r) r("name").ToString.Contains("41010"))
         Assert.Equal(Money(100D) & " CR", objIncome("balance"))
         Assert.Equal("N", objIncome("taxable"))
@@ -233,7 +234,7 @@ Public Class ReportTests
         Assert.Equal(Money(370D), colRows(1)("ClosingBalanceClassCost"))
     End Sub
 
-    Private Function Dividend(ByVal argType As DividendDistributionType, ByVal argDate As Date, ByVal ParamArray argComponents() As ComponentLine) As Dividend
+    Private Function AddDividend(ByVal argType As DividendDistributionType, ByVal argDate As Date, ByVal ParamArray argComponents() As ComponentLine) As Dividend
         Dim objDividend As New Dividend(argDate, argType, "501", "ABC", False, False, 0D, "", objBank.GLAccountNumber)
         objDividend.ComponentLines.AddRange(argComponents)
         objEntity.DividendCollection.Add(objDividend)
@@ -242,9 +243,9 @@ Public Class ReportTests
 
     <Fact>
     Public Sub DividendReportTotalsTheComponentsOfEachDividendOfTheChosenKind()
-        Dividend(DividendDistributionType.Dividend, #8/20/2023#, New ComponentLine("Franked", "41010", False, 70D), New ComponentLine("Unfranked", "41010", False, 30D))
-        Dividend(DividendDistributionType.Dividend, #2/20/2024#, New ComponentLine("Franked", "41010", False, 50D))
-        Dividend(DividendDistributionType.Distribution, #9/1/2023#, New ComponentLine("Interest", "41010", False, 40D))
+        AddDividend(DividendDistributionType.Dividend, #8/20/2023#, New ComponentLine("Franked", "41010", False, 70D), New ComponentLine("Unfranked", "41010", False, 30D))
+        AddDividend(DividendDistributionType.Dividend, #2/20/2024#, New ComponentLine("Franked", "41010", False, 50D))
+        AddDividend(DividendDistributionType.Distribution, #9/1/2023#, New ComponentLine("Interest", "41010", False, 40D))
 
         Dim objSet As DividendSet = DividendInfo.GetDividendDistributionDataSet(objEntity, frmProgress, #7/1/2023#, #6/30/2024#, "No Filter", "", "Date", DividendDistributionType.Dividend)
 
@@ -334,6 +335,85 @@ Public Class ReportTests
         Assert.Equal(Money(800D), objItemRow("cwdv"))
         Assert.Equal(Money(200D), objItemRow("accdep"))
         Assert.Equal(objPlant.ID, objItemRow("parentassetid"))
+    End Sub
+
+    <Fact>
+    Public Sub ProfitAndLossShowsThePeriodsIncomeAndExpensesAndTheProfit()
+        objEntity.AccountCollection.Add(New Account("42000", "", "Interest", AccountType.Income, False))
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "Dividend")
+        Posted(TransactionType.CashPayment, #9/1/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+        Posted(TransactionType.CashReceipt, #3/1/2024#, objBank.GLAccountNumber, "41010", 40D, "Later dividend")
+
+        Dim objSet As ProfitAndLoss = ProfitAndLossInfo.CreateDataset(objEntity, New ArrayList From {objEntity}, #7/1/2023#, #12/31/2023#, Nothing, Nothing, frmProgress, False, 5, True, False, False)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(Utilities.FormatNumberForAccounting(100D), colRows.Single(Function(r) r("Title").ToString.Contains("41010"))("EntityCurrent"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(10D), colRows.Single(Function(r) r("Title").ToString.Contains("51000"))("EntityCurrent"))
+        Assert.DoesNotContain(colRows, Function(r) r("Title").ToString.Contains("42000"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(100D), colRows.Single(Function(r) "Total Income".Equals(r("TotalTitle")))("TotalEntityCurrent"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(90D), colRows.Single(Function(r) Not r.IsNull("ProfitBeforeTaxTitle"))("ProfitBeforeTaxEntityCurrent"))
+    End Sub
+
+    Private Function AddInvestor() As BusinessCard
+        Dim objJane As New Individual("Jane", "Jane", "Doe")
+        objJane.IsInvestor = True
+        objEntity.BusinessCardCollection.Add(objJane)
+        objEntity.AccountCollection.Add(New Account("30000", "", "Equity", AccountType.Equity, True))
+        objEntity.AccountCollection.Add(New Account("31000", "", "Jane's capital", AccountType.Equity, False, objJane.ID, Nothing, Nothing, objEntity.AccountCollection.GetAccount("30000")))
+        Posted(TransactionType.CashReceipt, #7/2/2023#, objBank.GLAccountNumber, "31000", 500D, "Capital")
+        Return objJane
+    End Function
+
+    <Fact>
+    Public Sub BalanceSheetBalancesTheAssetsWithTheCapitalAndTheUnallocatedProfit()
+        AddInvestor()
+        BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "Dividend")
+        Posted(TransactionType.CashPayment, #9/1/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+
+        Dim objSet As BalanceSheet = BalanceSheetInfo.CreateDataset(objEntity, New ArrayList From {objEntity}, #12/31/2023#, False, 5, False, Nothing, False, frmProgress)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(Utilities.FormatNumberForAccounting(370D), colRows.Single(Function(r) r("Title").ToString.Contains(objBank.GLAccountNumber))("EntityCurrent"))
+        Dim objProfit As DataRow = colRows.Single(Function(r) r("Title").ToString.Contains("Unallocated Profit"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(90D), objProfit("EntityCurrent"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(590D), objProfit("CategoryTotalEntityCurrent"))
+        Assert.All(colRows.Where(Function(r) "Asset".Equals(r("Category")) AndAlso Not r.IsNull("EntityCurrent")), Sub(r) Assert.Equal(Utilities.FormatNumberForAccounting(590D), r("CategoryTotalEntityCurrent")))
+    End Sub
+
+    <Fact>
+    Public Sub CashFlowListsThePeriodsBankMovementsBetweenTheOpeningAndClosingCash()
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "Dividend")
+        Posted(TransactionType.CashPayment, #9/1/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+        Posted(TransactionType.CashReceipt, #10/1/2023#, objBank.GLAccountNumber, "41010", 30D, "Second dividend")
+        Posted(TransactionType.CashReceipt, #3/1/2024#, objBank.GLAccountNumber, "41010", 40D, "Later dividend")
+
+        Dim objSet As CashFlowSet = CashFlowInfo.GetCashFlowDataSet(New ArrayList From {objEntity}, objEntity, frmProgress, #9/1/2023#, #12/31/2023#, Nothing, Nothing, False, True)
+
+        Dim colLines As List(Of DataRow) = objSet.Tables("CashFlow").Rows.Cast(Of DataRow).ToList
+        Assert.Equal(Utilities.FormatNumberForAccounting(30D), colLines.Single(Function(r) "B".Equals(r("GrpID")))("EntityCurrAmount"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(-10D), colLines.Single(Function(r) "C".Equals(r("GrpID")))("EntityCurrAmount"))
+        Dim colGroups As List(Of DataRow) = objSet.Tables("GroupDetails").Rows.Cast(Of DataRow).ToList
+        Assert.Equal(Utilities.FormatNumberForAccounting(100D), colGroups.Single(Function(r) "A".Equals(r("GrpID")))("GrpEntityCurrTotal"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(120D), colGroups.Single(Function(r) "D".Equals(r("GrpID")))("GrpEntityCurrTotal"))
+    End Sub
+
+    <Fact>
+    Public Sub InvestorPositionAddsTheInvestorsCapitalAndTheirShareOfIncome()
+        Dim objJane As BusinessCard = AddInvestor()
+        Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
+        objShare.OwnershipTable.Add(objJane.ID, 50D)
+        Posted(TransactionType.CashReceipt, #11/15/2023#, objBank.GLAccountNumber, "41010", 12D, "Dividend", objShare)
+
+        Dim objSet As DataSet = New InvestorPositionInfo().CreateDataSet(#7/1/2023#, #12/31/2023#, objEntity, frmProgress, False, False)
+
+        Dim colRows As List(Of DataRow) = objSet.Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.All(colRows, Sub(r) Assert.Equal("Jane", r("InvestorName")))
+        Assert.Equal(Money(500D), colRows.Single(Function(r) "Total Equity".Equals(r("AccountTotalTitle")))("AccountTotalAmount"))
+        Dim objIncome As DataRow = colRows.Single(Function(r) "Income".Equals(r("AccountTypeTitle")) AndAlso Not r.IsNull("AccountTitle"))
+        Assert.Equal("Dividend (50% ownership)", objIncome("AccountTitle"))
+        Assert.Equal(Money(6D), objIncome("AccountAmount"))
+        Assert.Equal(Money(506D), colRows.Single(Function(r) Not r.IsNull("TotalPositionTitle"))("TotalPositionAmount"))
     End Sub
 
 End Class
