@@ -94,6 +94,16 @@ Option Explicit On
 
     End Function
 
+    ''' <summary>
+    ''' Takes the account out of the two tables Add filled as well, so GetAccount no longer finds it
+    ''' and its number can be added again.
+    ''' </summary>
+    Public Overrides Function Remove(ByVal argAccount As ManageInvestObjectBase) As Boolean
+        hshAccounts.Remove(DirectCast(argAccount, Account).Number)
+        hshNumberToAccount.Remove(DirectCast(argAccount, Account).Number & " : " & DirectCast(argAccount, Account).Name)
+        Return MyBase.Remove(argAccount)
+    End Function
+
     Public Overrides Function Update(ByVal argAccount As ManageInvestObjectBase) As Boolean
 
         Try

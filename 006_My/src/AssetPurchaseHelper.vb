@@ -169,7 +169,8 @@
 		'calculate the amounts
 		'adding the amounts to the total
 
-		MyNewTran.DateMarked = argAsset.AcquisitionDate
+		' The payment's own date: an instalment is paid after the acquisition.
+		MyNewTran.DateMarked = argPartialPayment.PayDate
 		MyNewTran.Memo = "Purchased " & argAsset.ToString()
 		' Type takes any value passed in; only these two types get a journal label.
 		MyNewTran.Type = argTransType

@@ -100,8 +100,9 @@ Public Class AttachmentsControl
         If ofdSelectFile.ShowDialog() = DialogResult.OK Then
             Dim sSelectedFullFileName As String = ofdSelectFile.FileName
             Dim sSelectedFileName As String
-            ' If the path has no backslash, LastIndexOf gives -1, so the whole string is kept.
-            sSelectedFileName = sSelectedFullFileName.Substring(sSelectedFullFileName.LastIndexOf("\") + 1)
+            ' If the path has no backslash (or slash, as Mono's dialog gives), LastIndexOfAny gives
+            ' -1, so the whole string is kept.
+            sSelectedFileName = sSelectedFullFileName.Substring(sSelectedFullFileName.LastIndexOfAny("\/".ToCharArray) + 1)
 
             Dim sNewFile As String      ' Path to the newly created file within Attachments dir.
             sNewFile = CurrentEntity.AttachmentsFolder & "\" & sSelectedFileName

@@ -377,7 +377,7 @@ Public Class DataController
         ' create new Arraylist to hold filtered list of file names 
         Dim l_items As New ArrayList
         For Each item As String In l_entityTypeDirectories
-            Dim index As Integer = item.LastIndexOf("\")
+            Dim index As Integer = item.LastIndexOfAny("\/".ToCharArray)
             If index > -1 Then
                 Dim l_item As String = item.Substring(index + 1)
                 l_items.Add(l_item)
@@ -399,7 +399,7 @@ Public Class DataController
         ' create new Arraylist to hold filtered list of file names 
         Dim l_items As New ArrayList
         For Each item As String In l_entityTypeDirectories
-            Dim index As Integer = item.LastIndexOf("\")
+            Dim index As Integer = item.LastIndexOfAny("\/".ToCharArray)
             If index > -1 Then
                 Dim l_item As String = item.Substring(index + 1)
                 l_items.Add(l_item)

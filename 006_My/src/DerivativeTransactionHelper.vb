@@ -149,18 +149,22 @@
             decTaxCreditAmountOnBrokerage = Decimal.Round(argTaxAmountOnBrokerage * (objConsumptionTaxOnBrokerage.InputCreditPercent / 100), 2)
             decExpensedBrokerageExTax = argTaxAmountOnBrokerage - decTaxCreditAmountOnBrokerage
 
-            objLineItemForTaxOnBrokerage = New LineItem(objConsumptionTaxOnBrokerage.PaidAccountNumber, decExpensedBrokerageExTax, LineItemType.Debit, Nothing, "", "", False, False)
-            objLineItemForExpenseOnBrokerage = New LineItem(objConsumptionTaxOnBrokerage.ExpenseAccountNumber, decTaxCreditAmountOnBrokerage, LineItemType.Debit, Nothing, "", "", False, False)
+            ' The input credit goes to the tax paid account, the rest of the tax is an expense.
+            objLineItemForTaxOnBrokerage = New LineItem(objConsumptionTaxOnBrokerage.PaidAccountNumber, decTaxCreditAmountOnBrokerage, LineItemType.Debit, Nothing, "", "", False, False)
+            objLineItemForExpenseOnBrokerage = New LineItem(objConsumptionTaxOnBrokerage.ExpenseAccountNumber, decExpensedBrokerageExTax, LineItemType.Debit, Nothing, "", "", False, False)
         End If
 
         objLineItemForDerivativeIncome = New LineItem(argIncomeAccountNumber, decIncomeAmount, LineItemType.Credit, Nothing, "", "", False, False)
-        objLineItemForExpenseOnBrokerage = New LineItem(argIncomeAccountNumber, argBrokerage, LineItemType.Debit, Nothing, "", "", False, False)
+        Dim objLineItemForBrokerage As New LineItem(argIncomeAccountNumber, argBrokerage, LineItemType.Debit, Nothing, "", "", False, False)
         objLineItemForCash = New LineItem(objTransactingBankAccount.GLAccountNumber, decCash, LineItemType.Debit, Nothing, "", "", False, True)
 
         objTransaction.LineItems.Add(objLineItemForDerivativeIncome)
         objTransaction.LineItems.Add(objLineItemForCash)
         ' This line always exists, so only a zero amount keeps it out.
-        If Not objLineItemForExpenseOnBrokerage.Amount = 0 Then
+        If Not objLineItemForBrokerage.Amount = 0 Then
+            objTransaction.LineItems.Add(objLineItemForBrokerage)
+        End If
+        If Not objLineItemForExpenseOnBrokerage Is Nothing AndAlso Not objLineItemForExpenseOnBrokerage.Amount = 0 Then
             objTransaction.LineItems.Add(objLineItemForExpenseOnBrokerage)
         End If
         ' The tax line is added only when the tax ID was found and the amount is non-zero.

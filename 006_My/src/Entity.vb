@@ -949,19 +949,20 @@ Public Class EntityDefinition
 
     Public ReadOnly Property PathOnly() As String
         Get
-            ' This takes everything before the last backslash. For example, "C:\Data\Fund.mie"
-            ' gives "C:\Data". A path with no backslash makes LastIndexOf return -1, and
-            ' Substring(0, -1) then throws ArgumentOutOfRangeException. A FullPath of Nothing
-            ' throws NullReferenceException.
-            Return FullPath.Substring(0, FullPath.LastIndexOf("\".ToCharArray()(0)))
+            ' This takes everything before the last backslash (or slash, as Mono's file dialogs
+            ' give). For example, "C:\Data\Fund.mie" gives "C:\Data". A path with neither makes
+            ' LastIndexOfAny return -1, and Substring(0, -1) then throws
+            ' ArgumentOutOfRangeException. A FullPath of Nothing throws NullReferenceException.
+            Return FullPath.Substring(0, FullPath.LastIndexOfAny("\/".ToCharArray()))
         End Get
     End Property
 
     Public ReadOnly Property FileNameOnlyWithExtension() As String
         Get
-            ' This takes everything after the last backslash. For example, "C:\Data\Fund.mie"
-            ' gives "Fund.mie". With no backslash, -1 + 1 is 0, so the whole FullPath comes back.
-            Return FullPath.Substring(FullPath.LastIndexOf("\".ToCharArray()(0)) + 1)
+            ' This takes everything after the last backslash (or slash). For example,
+            ' "C:\Data\Fund.mie" gives "Fund.mie". With neither, -1 + 1 is 0, so the whole
+            ' FullPath comes back.
+            Return FullPath.Substring(FullPath.LastIndexOfAny("\/".ToCharArray()) + 1)
         End Get
     End Property
 

@@ -339,7 +339,9 @@ Partial Public Class FrmAddManageFinancialStandard
     Private Sub DrawTree()
 
         'Set the current display to nothing first
+        blnDrawingTree = True
         trvItems.Nodes.Clear()
+        blnDrawingTree = False
 
         'Render the asset class, sorted alphabetically within code, and grouped into current, sold and short
         Dim strAssetName As String = GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(strAssetClassNumber).Name

@@ -35,7 +35,7 @@ Partial Public Class FrmAddManageFinancialStandard
                 Select Case purchaseType
                     Case FinancialStandardPurchaseType.NewPurchase
                         Dim purchaseTableToUpdate As TransactionType = TransactionType.GeneralJournal
-                        ' The combo holds TransactionType names. Anything other than "CashPayment"
+                        ' The combo holds TransactionType values. Anything other than CashPayment
                         ' posts a general journal.
                         If cmbTransactionToGenerate.SelectedItem.ToString.Equals("CashPayment") Then purchaseTableToUpdate = TransactionType.CashPayment
                         Try
@@ -123,6 +123,7 @@ Partial Public Class FrmAddManageFinancialStandard
 
 
     Private Sub trvItems_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvItems.AfterSelect
+        If blnDrawingTree Then Return
         If FormState IsNot Nothing Then
             ' FormState is the control snapshot taken after the last load. Any difference means
             ' the displayed record was edited.
@@ -259,7 +260,7 @@ Partial Public Class FrmAddManageFinancialStandard
             cmbBankAccount.SelectedItem = bankAcct
         End If
 
-        cmbTransactionToGenerate.SelectedItem = System.Enum.GetName(GetType(TransactionType), asset.TransactionGenerated)
+        cmbTransactionToGenerate.SelectedItem = asset.TransactionGenerated
 
         ' A negative holding today is a short position, the only case where the close button is
         ' offered.

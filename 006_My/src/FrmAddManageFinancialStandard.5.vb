@@ -324,11 +324,10 @@ Partial Public Class FrmAddManageFinancialStandard
                                             ' Set the type of bank account to be setting.
                                             Dim NewTransactionType As TransactionType = TransactionType.GeneralJournal
 
-                                            ' The transaction combo holds TransactionType names as
-                                            ' strings, which Enum.Parse in CreateItem also relies
-                                            ' on. Any selection other than "CashPayment" gives a
-                                            ' general journal.
-                                            If cmbTransactionToGenerate.SelectedItem.Equals(CStr("CashPayment")) Then NewTransactionType = TransactionType.CashPayment
+                                            ' The transaction combo holds TransactionType values.
+                                            ' Any selection other than CashPayment gives a general
+                                            ' journal.
+                                            If cmbTransactionToGenerate.SelectedItem.ToString.Equals("CashPayment") Then NewTransactionType = TransactionType.CashPayment
 
                                             ' Create the transaction.
                                             Try

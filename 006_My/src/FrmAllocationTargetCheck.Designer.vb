@@ -297,6 +297,7 @@ Partial Class FrmAllocationTargetCheck
         '
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.ControlLight
         Me.DtgvTest.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle2
+        Me.DtgvTest.AllowUserToAddRows = False
         Me.DtgvTest.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.DtgvTest.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight

@@ -151,6 +151,7 @@ Partial Class FrmCompareGICSTarget
         '
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.ControlLight
         Me.DtgvTest.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.DtgvTest.AllowUserToAddRows = False
         Me.DtgvTest.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.DtgvTest.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight

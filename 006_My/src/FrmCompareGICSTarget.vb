@@ -193,7 +193,9 @@ Public Class FrmCompareGICSTarget
         ' dividing by zero.
         If Not TotalAssetValue = 0D Then
 
-            For Each Target As GICSTargetHelper In HshGICSTable.Values
+            ' Longer codes first, so every child has rolled up into its parent before the
+            ' parent rolls up in turn.
+            For Each Target As GICSTargetHelper In HshGICSTable.Values.OrderByDescending(Function(t) t.Number, StringComparer.Ordinal)
                 ' ActualValue is a fraction of the total, not a percentage. For example, 250 of
                 ' 1000 gives 0.25.
                 Target.ActualValue = Target.ActualAmount / TotalAssetValue
@@ -202,9 +204,8 @@ Public Class FrmCompareGICSTarget
                 ' That parent number must be a key in the table, or the lookup throws.
                 If Target.ParentNumber.Trim.Length Then
                     Dim TempTarget As GICSTargetHelper = HshGICSTable(Target.ParentNumber)
-                    ' Each child adds its amount to its parent's, and the parent's share is
-                    ' recomputed after each addition. Amounts move up one level per child
-                    ' processed.
+                    ' Each child adds its amount, its own children's included, to its parent's,
+                    ' and the parent's share is recomputed after each addition.
                     TempTarget.ActualAmount += Target.ActualAmount
                     HshGICSTable(Target.ParentNumber).ActualValue = HshGICSTable(Target.ParentNumber).ActualAmount / TotalAssetValue
 

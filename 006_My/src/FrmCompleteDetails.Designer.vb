@@ -262,7 +262,6 @@ Partial Class FrmCompleteDetails
         Me.cmbAsset.Location = New System.Drawing.Point(161, 38)
         Me.cmbAsset.Name = "cmbAsset"
         Me.cmbAsset.Size = New System.Drawing.Size(121, 21)
-        Me.cmbAsset.Sorted = True
         Me.cmbAsset.TabIndex = 1
         Me.ToolTip1.SetToolTip(Me.cmbAsset, "Please select the asset from this list")
         '

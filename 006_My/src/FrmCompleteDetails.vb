@@ -20,8 +20,8 @@ Public Class FrmCompleteDetails
     End Sub
 
     ''' <summary>
-    ''' Date given to each replacing Dividend record; the adjusting transactions use the original
-    ''' record's date instead.
+    ''' The Date property's value. The replacing Dividend records and the adjusting transactions
+    ''' take the original record's date.
     ''' </summary>
     Private dteTransactionDate As Date
     Private strCardID As String
@@ -454,7 +454,7 @@ Public Class FrmCompleteDetails
 
             ' A fresh record replaces the original; it keeps the original's asset account number
             ' so the adjusting debit and credits land on the same holding account.
-            Dim replacingDividend As New Dividend([Date], dvdType, _
+            Dim replacingDividend As New Dividend(ObjDividend.Date, dvdType, _
               selectedAssetClass.Number, assetCode, _
               IsReinvestment, False, 0, "", ObjDividend.AssetAccountNumber)
 
@@ -703,15 +703,12 @@ Public Class FrmCompleteDetails
             'that is to be allocated which could have been determined by the user.
             Dim amountAllocated As Decimal
 
-            ' Every line's Amount counts here, including lines whose ComponentLine or RebateLine
-            ' is Nothing. The sum must equal the ticked total exactly, e.g. 450.00 components plus
-            ' 50.00 credits passes against 500.00.
+            ' Every component line's Amount counts here, including lines whose ComponentLine is
+            ' Nothing. The sum must equal the ticked cash total exactly; tax credits come on top of
+            ' it, as the adjusting transaction debits their liability accounts, e.g. 500.00
+            ' components plus 50.00 credits passes against 500.00.
             For Each ctlComponent As ComponentLineControl In pnlDistributionComponents.Controls
                 amountAllocated += ctlComponent.Amount
-            Next
-
-            For Each ctlTaxCredit As TaxCreditLineControl In pnlTaxCredits.Controls
-                amountAllocated += ctlTaxCredit.Amount
             Next
 
             If amountAllocated <> cbxTotalToAllocate.DecimalValue Then

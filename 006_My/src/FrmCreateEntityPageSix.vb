@@ -33,10 +33,11 @@ Public Class FrmCreateEntityPageSix
         ' Appending "" stores an empty string rather than Nothing when the name is Nothing, so the
         ' guard above still matches on the next activation.
         strDefaultFoldersEntityName = GlobalValues.CurrentEntity.Name & ""
-        ' The first two characters of the startup path are its drive, e.g. "C:\Program Files\App"
-        ' gives "C:", so the default becomes "C:\ManageInvestData\<entity name>".
-        txtDataDirectory.Text = Application.StartupPath.Substring(0, 2) & "\ManageInvestData\" & GlobalValues.CurrentEntity.Name
-        txtBackupDirectory.Text = Application.StartupPath.Substring(0, 2) & "\ManageInvestData\" & GlobalValues.CurrentEntity.Name & "-Backup"
+        ' The root of the startup path without its separator is its drive, e.g. "C:\Program Files\App"
+        ' gives "C:", so the default becomes "C:\ManageInvestData\<entity name>" (under Mono the
+        ' root "/" gives "\ManageInvestData\<entity name>").
+        txtDataDirectory.Text = IO.Path.GetPathRoot(Application.StartupPath).TrimEnd("\"c, "/"c) & "\ManageInvestData\" & GlobalValues.CurrentEntity.Name
+        txtBackupDirectory.Text = IO.Path.GetPathRoot(Application.StartupPath).TrimEnd("\"c, "/"c) & "\ManageInvestData\" & GlobalValues.CurrentEntity.Name & "-Backup"
         ' Built from the data folder text just set, so attachments default to a subfolder of the
         ' data folder, e.g. "C:\ManageInvestData\<entity name>\Attachments".
         txtAttachmentsDirectory.Text = txtDataDirectory.Text & "\Attachments"

@@ -453,9 +453,9 @@ Public Class FrmDemerger
                                 saveInnerLine.CostAfterDemerger = NewCostPerUnit / selAssets(selAssets.PurchaseDate)
                                 saveDemerger.InnerLines.Add(saveInnerLine)
 
-                                ' The original parcel keeps its unit count; only its cost per unit
+                                ' The original parcel keeps its unit count; only its cost base per unit
                                 ' drops to the remaining share.
-                                selAssets.CostPerUnit = saveInnerLine.CostAfterDemerger
+                                selAssets.CostBasePerUnit = saveInnerLine.CostAfterDemerger
 
                                 strAuditTrail &= newAsset.ToString & ":" & vbNewLine
                                 For Each newLineItem As LineItem In newTransaction.LineItems.Items

@@ -401,7 +401,6 @@ Partial Class FrmDividend
         Me.cmbAsset.Location = New System.Drawing.Point(85, 35)
         Me.cmbAsset.Name = "cmbAsset"
         Me.cmbAsset.Size = New System.Drawing.Size(121, 21)
-        Me.cmbAsset.Sorted = True
         Me.cmbAsset.TabIndex = 1
         Me.ToolTip1.SetToolTip(Me.cmbAsset, "Please select the asset which earned this income")
         '

@@ -401,7 +401,7 @@ Public Class FrmExchanges
     Private Function CreateItem() As Exchange
 
         'Adds a new item with the currently selected information.
-        Dim objExchange As New Exchange(txtSuffix.Text.Trim, txtName.Text.Trim, txtCountry.Text.Trim, txtCurrencyCode.Text.Trim, txtDelimiter.Text.Trim)
+        Dim objExchange As New Exchange(txtCountry.Text.Trim, txtName.Text.Trim, txtSuffix.Text.Trim, txtCurrencyCode.Text.Trim, txtDelimiter.Text.Trim)
         Return objExchange
 
     End Function

@@ -68,6 +68,16 @@ Public Class FrmGICSPicker
         Next
     End Sub
 
+    ''' <summary>
+    ''' Callers read the chosen node after ShowDialog. Mono destroys a closed dialog's windows, and a
+    ''' TreeView without its window forgets its selection, so the node is handed back once they are gone.
+    ''' </summary>
+    Protected Overrides Sub DestroyHandle()
+        Dim ndChosen As TreeNode = trvGICS.SelectedNode
+        MyBase.DestroyHandle()
+        trvGICS.SelectedNode = ndChosen
+    End Sub
+
     Private Sub trvGICS_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles trvGICS.DoubleClick
         ' With no selection a double-click does nothing and shows no message.
         If Not trvGICS.SelectedNode Is Nothing Then

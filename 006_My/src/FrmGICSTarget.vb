@@ -64,7 +64,7 @@ Public Class FrmGICSTarget
         Utilities.CascadeHelp(Me, "TargetingGICSCodes.htm")
 
         'Set the mode of the form
-        Me.Mode = FormMode.View
+        Me.Mode = FormMode.Add
 
         ' Setting this runs cboGraphType_SelectedIndexChanged before any chart data is loaded.
         cboGraphType.SelectedItem = "3D Pie"

@@ -32,8 +32,8 @@ Public Class FrmLoadSamples
 
         Dim strSampleName As String = CType(cmbSamples.SelectedItem, String)
         ' This is the drive letter and colon of the install path, e.g. "C:", giving
-        ' C:\ManageInvestData\<sample>.
-        Dim strDrive As String = Application.StartupPath.Substring(0, 2)
+        ' C:\ManageInvestData\<sample> (under Mono the root "/" gives /ManageInvestData/<sample>).
+        Dim strDrive As String = Path.GetPathRoot(Application.StartupPath).TrimEnd("\"c, "/"c)
 
         Dim strSampleDir As String = strDrive & "\ManageInvestData\" & strSampleName
         Dim strAttachmentsDir As String = strDrive & "\ManageInvestData\" & strSampleName & "\Attachments"

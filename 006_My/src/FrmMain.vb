@@ -356,7 +356,10 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub FrmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If Not GlobalValues.CurrentEntity Is Nothing Then
+        ' Mono's Application.Exit (which CloseEntity(True) calls once the entity is saved) raises
+        ' Closing again; an entity that CloseEntity has already closed (IsOpen cleared) is not
+        ' closed a second time.
+        If Not GlobalValues.CurrentEntity Is Nothing AndAlso GlobalValues.CurrentEntity.IsOpen Then
 
             e.Cancel = CloseEntity(True)
 

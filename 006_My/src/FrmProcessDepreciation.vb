@@ -25,8 +25,7 @@ Public Class FrmProcessDepreciation
 
     Private Sub FrmDepreciationItemes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "DepreciationProcessing.htm")
-        ' The tree is built before switching to View, so the item list exists before the mode
-        ' settings disable it.
+        ' The tree is built before switching to View, which enables it.
         DrawTree()
         Me.Mode = FormMode.View
     End Sub
@@ -43,16 +42,17 @@ Public Class FrmProcessDepreciation
             Return enuMode
         End Get
         Set(ByVal Value As FormMode)
-            ' View hides Save and Exit, disables the tree and clears grpMain. Edit does the
-            ' reverse. Any other value changes no controls but is still stored.
+            ' View shows Save and Exit and enables the tree to pick an asset. Edit hides them,
+            ' disables the tree and clears grpMain. Any other value changes no controls but is
+            ' still stored.
             Select Case Value
-                Case FormMode.View
+                Case FormMode.Edit
                     btnExit.Visible = False
                     btnSave.Visible = False
                     trvItems.Enabled = False
                     Utilities.ClearControls(CType(grpMain, Control))
                     grpMain.Enabled = True
-                Case FormMode.Edit
+                Case FormMode.View
                     btnSave.Visible = True
                     btnExit.Visible = True
                     trvItems.Enabled = True

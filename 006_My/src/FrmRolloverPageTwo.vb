@@ -681,14 +681,14 @@ Public Class FrmRolloverPageTwo
         ' use the enumerators to decide whether a debit or credit is required
         Dim objPRFLOSSLineItemType As LineItemType = LineItemType.Credit
 
-        ' The sign of the total available picks the side of the profit or loss line; the amount is
-        ' passed on with its sign unchanged.
+        ' The sign of the total available picks the side of the profit or loss line, which carries
+        ' the amount without its sign.
         If decAvailableForDistribution < 0 Then
             objPRFLOSSLineItemType = LineItemType.Debit
         End If
 
         ' generate the line item
-        Dim objLineItemPRFLOSS As New LineItem(strPrflossAccountNumber, decAvailableForDistribution, _
+        Dim objLineItemPRFLOSS As New LineItem(strPrflossAccountNumber, Math.Abs(decAvailableForDistribution), _
                                           objPRFLOSSLineItemType, Nothing, "", "", False, False)
 
         ' add the line item to the transaction

@@ -194,7 +194,7 @@ Public Class FrmSelectEntity
         If ofdFileSelector.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             Dim FileLocation As String = ofdFileSelector.FileName
-            Dim FileName As String = ofdFileSelector.FileName.Substring(FileLocation.LastIndexOf("\") + 1, FileLocation.LastIndexOf(".") - FileLocation.LastIndexOf("\") - 1)
+            Dim FileName As String = ofdFileSelector.FileName.Substring(FileLocation.LastIndexOfAny("\/".ToCharArray) + 1, FileLocation.LastIndexOf(".") - FileLocation.LastIndexOfAny("\/".ToCharArray) - 1)
             Dim CheckingName As String = FileName
             Dim DuplicateFound As Boolean = False
 

@@ -489,9 +489,9 @@ Public Class FrmSellPhysicalStandard
             Next
 
             Dim CapLossDifference As Decimal = 0
-            ' Gain is measured against the master asset's CostBase. For example, allocated 150,000
-            ' against cost base 100,000 gives a difference of 50,000.
-            CapLossDifference = curTotalAllocated.DecimalValue - Me.Asset.CostBase
+            ' Gain is measured against the cost base of the asset and its improvements. For
+            ' example, allocated 150,000 against cost base 100,000 gives a difference of 50,000.
+            CapLossDifference = curTotalAllocated.DecimalValue - curTotalCost.DecimalValue
 
             ' A loss is never split. For example, a difference of -10,000 gives taxable -10,000
             ' and non-taxable 0.
@@ -693,8 +693,8 @@ Public Class FrmSellPhysicalStandard
 
                     'Create Line Items and add them to the Transaction
                     Dim lneBankRegister As New LineItem(strBankAccountGlCode, decBankAmount, LineItemType.Debit, AssetAncestors, "", "", False, False)
-                    ' Credits the asset account with the master asset's CostBase, the same figure
-                    ' UpdateTotals measures the gain against.
+                    ' Credits the asset account with the master asset's CostBase; UpdateTotals
+                    ' measures the gain against it and its improvements' cost bases.
                     Dim lneAssetRegister As New LineItem(strSellingAssetGlCode, objAsset.CostBase, LineItemType.Credit, AssetAncestors, "", "", False, False)
 
                     'Get the Capital gain accounting numbers
@@ -714,6 +714,10 @@ Public Class FrmSellPhysicalStandard
                     'Add the rest of the line items.
                     objProceedsTransaction.AddLineItem(lneBankRegister)
                     objProceedsTransaction.AddLineItem(lneAssetRegister)
+                    ' The improvements are sold with the asset, so their costs leave their accounts.
+                    For Each objImprovement As PhysicalAsset In Asset.AllImprovements
+                        objProceedsTransaction.AddLineItem(New LineItem(objImprovement.AccountNumber, objImprovement.CostBase, LineItemType.Credit, AssetAncestors, "", "", False, False))
+                    Next
                     objProceedsTransaction.AddLineItem(lneAssetTaxable)
                     objProceedsTransaction.AddLineItem(lneAssetNonTaxable)
 

@@ -111,6 +111,16 @@ Public Class FrmShareCodePicker
 
     End Sub
 
+    ''' <summary>
+    ''' Callers read the chosen node after ShowDialog. Mono destroys a closed dialog's windows, and a
+    ''' TreeView without its window forgets its selection, so the node is handed back once they are gone.
+    ''' </summary>
+    Protected Overrides Sub DestroyHandle()
+        Dim ndChosen As TreeNode = trvCodes.SelectedNode
+        MyBase.DestroyHandle()
+        trvCodes.SelectedNode = ndChosen
+    End Sub
+
     Private Sub btnRefreshAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshAll.Click
         DrawTreeView()
     End Sub

@@ -408,6 +408,9 @@ Partial Public Class FrmTransactionTemplates
                                                         ' step starts from the clamped date. Example: 31
                                                         ' Jan, then 28 Feb in a non-leap year, then 28 Mar.
                                                         currDate = currDate.AddMonths(1)
+                                                    Case "Quarters"
+                                                        objTemplate.DatesToProcess.Add(currDate)
+                                                        currDate = currDate.AddMonths(3)
                                                 End Select
                                             Loop Until currDate > objTemplate.ScheduleEnd
                                             'Remove previously processed dates (if template updated)
@@ -596,6 +599,9 @@ Partial Public Class FrmTransactionTemplates
                                                 Case "Months"
                                                     objTemplate.DatesToProcess.Add(currDate)
                                                     currDate = currDate.AddMonths(1)
+                                                Case "Quarters"
+                                                    objTemplate.DatesToProcess.Add(currDate)
+                                                    currDate = currDate.AddMonths(3)
                                             End Select
                                         Loop Until currDate > objTemplate.ScheduleEnd
                                         'Remove previously processed dates (if template updated)
@@ -795,6 +801,9 @@ Partial Public Class FrmTransactionTemplates
                                                 Case "Months"
                                                     objTemplate.DatesToProcess.Add(currDate)
                                                     currDate = currDate.AddMonths(1)
+                                                Case "Quarters"
+                                                    objTemplate.DatesToProcess.Add(currDate)
+                                                    currDate = currDate.AddMonths(3)
                                             End Select
                                         Loop Until currDate > objTemplate.ScheduleEnd
                                         'Remove previously processed dates (if template updated)

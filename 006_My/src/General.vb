@@ -516,6 +516,7 @@ Public Class Company
     Public Sub New()
         MyBase.new()
         CardType = BusinessCardType.Business
+        CompanyName = ""
     End Sub
 
     Private ObjTransactionLock As New Object

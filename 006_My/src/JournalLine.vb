@@ -44,7 +44,6 @@ Public Class JournalLine
         Me.cboAsset.Items.Clear()
         Me.cboAsset.Items.Add("--None--")
         Me.cboAsset.Items.AddRange(AssetHelper.GetAssetList(Today).ToArray)
-        Me.cboAsset.Sorted = True
 
         Me.cboAsset.SelectedIndex = 0
 

@@ -33,10 +33,10 @@ Public Class LedgerDataTable
         ' The opening balance is taken at the end of the day before the range, so a start of 1
         ' March uses the balance on the last day of February.
         startingBalance = l_account.BalanceOn(argStartDate.AddDays(-1), True)
-        ' Asset accounts put zero or positive balances in DR. Other types put zero or negative
+        ' Asset and expense accounts put zero or positive balances in DR. Other types put zero or negative
         ' balances in DR as the absolute value, so a balance of -120 shows as DR 120.00.
         Select Case l_account.Type
-            Case AccountType.Asset, AccountType.Asset
+            Case AccountType.Asset, AccountType.Expense
                 If startingBalance >= 0 Then
                     earliestDataRow.Item("DR") = Utilities.FormatAsLocalCurrency(startingBalance, 2)
                     earliestDataRow.Item("CR") = "-"
@@ -144,7 +144,7 @@ Public Class LedgerDataTable
         ' The closing balance includes the end date itself, matching the inclusive filter above.
         endingBalance = l_account.BalanceOn(argEndDate, True)
         Select Case l_account.Type
-            Case AccountType.Asset, AccountType.Asset
+            Case AccountType.Asset, AccountType.Expense
                 If endingBalance >= 0 Then
                     latestDataRow.Item("DR") = Utilities.FormatAsLocalCurrency(endingBalance, 2)
                     latestDataRow.Item("CR") = "-"

@@ -352,9 +352,14 @@ Public Class ManageInvestMenu
                 ' About is shown modally rather than as an MDI child through Show.
                 frmAbout.ShowDialog()
             Case itmContents.Equals(sender)
-                ' The help file is looked up in the folder of the running executable.
-                System.Diagnostics.Process.Start(Application.StartupPath + _
+                ' The help file is looked up in the folder of the running executable. When it is
+                ' missing (or nothing can open it) the user is told so.
+                Try
+                    System.Diagnostics.Process.Start(Application.StartupPath + _
                             "\MInvestHelp.chm")
+                Catch ex As System.ComponentModel.Win32Exception
+                    MessageBox.Show("The help file " & Application.StartupPath & "\MInvestHelp.chm could not be opened." & vbCrLf & vbCrLf & ex.Message, "Help Not Available", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End Try
 
             Case itmBankReconciliation.Equals(sender)
                 ' Unqualified Show here is the private helper, the same as Me.Show.
@@ -514,10 +519,10 @@ Public Class ManageInvestMenu
             Dim myNewFileName As String
             Dim myNewPath As String
 
-            ' Splits the chosen file name at the last backslash. For example, "C:\Data\Fund.minv"
-            ' gives path "C:\Data" and name "Fund.minv". A file in a drive root gives path "C:"
-            ' with no trailing backslash.
-            myLastPos = mySaveFileDialog.FileName.LastIndexOf("\")
+            ' Splits the chosen file name at the last backslash (or slash, as Mono's dialog gives).
+            ' For example, "C:\Data\Fund.minv" gives path "C:\Data" and name "Fund.minv". A file in
+            ' a drive root gives path "C:" with no trailing backslash.
+            myLastPos = mySaveFileDialog.FileName.LastIndexOfAny("\/".ToCharArray)
             myNewFileName = mySaveFileDialog.FileName.Substring(myLastPos + 1)
             myNewPath = mySaveFileDialog.FileName.Substring(0, myLastPos)
 

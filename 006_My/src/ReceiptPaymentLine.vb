@@ -53,7 +53,6 @@ Public Class ReceiptPaymentLine
         cboAsset.Items.Clear()
         cboAsset.Items.Add("--None--")
         cboAsset.Items.AddRange(AssetHelper.GetAssetList(Today).ToArray)
-        cboAsset.Sorted = True
         cboAsset.SelectedIndex = 0
 
     End Sub

@@ -363,9 +363,9 @@ Partial Public Class RestoreBackup
 
         'Allows the user to select a the folder that he wants to copy the system files to.
         'Default folder will be the windows drive.
-        Dim CurrentWindowsRootPath As String = (System.Environment.GetEnvironmentVariable("SystemRoot")).Substring(0, 3)
-        ' Substring(0, 3) keeps the drive root, so a SystemRoot of "C:\Windows" gives
-        ' "C:\ManageInvestData".
+        Dim CurrentWindowsRootPath As String = IO.Path.GetPathRoot(If(System.Environment.GetEnvironmentVariable("SystemRoot"), System.Environment.CurrentDirectory))
+        ' GetPathRoot keeps the drive root, so a SystemRoot of "C:\Windows" gives
+        ' "C:\ManageInvestData" (where there is no SystemRoot, the root of the current folder).
         Dim DefaultManageInvestDataFolder As String = CurrentWindowsRootPath & "ManageInvestData"
         RestoreLocation = DefaultManageInvestDataFolder
 

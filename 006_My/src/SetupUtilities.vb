@@ -130,7 +130,7 @@
                     'get country folder name
                     IncomeTaxCountryFolder = IncomeTaxFilePath.Replace(".csv", "")
                     IncomeTaxFile = IncomeTaxCountryFolder.Remove(IncomeTaxCountryFolder.LastIndexOf("-"))
-                    IncomeTaxFile = IncomeTaxFile.Substring(IncomeTaxFile.LastIndexOf("\") + 1)
+                    IncomeTaxFile = IncomeTaxFile.Substring(IncomeTaxFile.LastIndexOfAny("\/".ToCharArray) + 1)
                     IncomeTaxPhaseName = IncomeTaxCountryFolder.Substring(IncomeTaxCountryFolder.LastIndexOf("-") + 1)
                     IncometaxesCollectionForCountry = New IncomeTaxSchedule(IncomeTaxPhaseName, IncomeTaxFile)
 
@@ -249,7 +249,7 @@
             'get country folder name
             CountryFolder = ArgTaxFile.Replace(".csv", "")
             IncomeTaxFileName = CountryFolder.Remove(CountryFolder.LastIndexOf("-"))
-            IncomeTaxFileName = IncomeTaxFileName.Substring(IncomeTaxFileName.LastIndexOf("\") + 1)
+            IncomeTaxFileName = IncomeTaxFileName.Substring(IncomeTaxFileName.LastIndexOfAny("\/".ToCharArray) + 1)
             IncomeTaxPhase = CountryFolder.Substring(CountryFolder.LastIndexOf("-") + 1)
             Schedule = New IncomeTaxSchedule(IncomeTaxPhase, IncomeTaxFileName)
 

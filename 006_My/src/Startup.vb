@@ -365,11 +365,13 @@ Public Class StartUp
 
                     ' Runs only in the None branch, so only on a start where neither node was
                     ' found, not on every launch. The machine CAS policy it edits is obsolete from
-                    ' .NET 4 on (NotSupportedException) and Mono fails saving it (ArgumentNullException);
-                    ' the licence values seeded above stay as they are and the start goes on to the check.
+                    ' .NET 4 on, and Mono fails saving it (and then reads the half-written file back
+                    ' without a root group). The grant is no part of the licence values seeded above:
+                    ' a failure is only logged and the start goes on to the check below.
                     Try
                         ObjActivator.TrustManageInvestAssembly()
-                    Catch ex As Exception When TypeOf ex Is NotSupportedException OrElse TypeOf ex Is ArgumentNullException
+                    Catch ex As Exception
+                        Console.WriteLine(ex.ToString)
                     End Try
 
 

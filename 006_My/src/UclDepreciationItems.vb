@@ -170,8 +170,8 @@ Public Class UclDepreciationItems
                 ObjTransaction.AddLineItem(New LineItem(ObjCurrentPhysicalAsset.AccumulatedDepreciationAccountNumber, CurrBxTotalDepExpense.DecimalValue, LineItemType.Credit, Nothing, "", "", False, False))
 
 
-                ' The journal is dated today, not at the depreciate-to date.
-                ObjTransaction.DateMarked = Today.Date
+                ' The journal is dated at the depreciate-to date, which Validation keeps in the period.
+                ObjTransaction.DateMarked = _DcPerformDepTo.DateValue
                 ObjTransaction.DateCreated = Today.Date
                 ObjTransaction.Memo = "Processing of Depreciation for " & ObjCurrentPhysicalAsset.ShortName & " ID:" & ObjCurrentPhysicalAsset.ID
                 ObjTransaction.Type = TransactionType.GeneralJournal

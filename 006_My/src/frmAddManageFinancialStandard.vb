@@ -29,6 +29,8 @@ Partial Public Class FrmAddManageFinancialStandard
     Private strAssetClassNumber As String
     Private StrFormState As String
     Private NdSelectedNode As TreeNode
+    ' Set while DrawTree clears the tree: Mono selects other nodes as it removes them.
+    Private blnDrawingTree As Boolean
 
 #End Region
 

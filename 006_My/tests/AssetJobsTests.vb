@@ -8,6 +8,7 @@ Imports System.Windows.Forms
 ''' by the create-entity wizard's code from the shipped defaults (en-AU, Individual).
 ''' </summary>
 Public Class AssetJobsTests
+    Implements IDisposable
 
     Private ReadOnly objEntity As Entity
     Private ReadOnly objBank As BankAccount
@@ -23,6 +24,8 @@ Public Class AssetJobsTests
         objEntity.Name = "Asset Jobs"
         objEntity.DateFormed = #1/1/2020#
         objEntity.CultureInfo = New CultureInfo("en-AU")
+        ' Page one also sets the thread's culture to the entity's (loading an entity does the same).
+        Threading.Thread.CurrentThread.CurrentCulture = objEntity.CultureInfo
         objEntity.EntityType = "Individual"
         objEntity.BaseCurrencyCode = "AUD"
         Dim objOwnCard As New Individual
@@ -45,7 +48,8 @@ Public Class AssetJobsTests
         SetupUtilities.MakeDynamicAccounts(objEntity.CultureInfo)
         SetupUtilities.MakeCapitalGainRules(objEntity.CultureInfo)
         SetupUtilities.AssignRolloverAccounts()
-        objEntity.StartOfPeriod = #7/1/2023#
+        ' Two years, so that lots held for more than a year can be bought and sold within it.
+        objEntity.StartOfPeriod = #7/1/2022#
         objEntity.EndOfPeriod = #6/30/2024#
         objBank = New BankAccount("Test Bank", "123", "Main", "", "0000", "", "")
         objBank.IsPrimary = True
@@ -65,27 +69,48 @@ Public Class AssetJobsTests
 
     ''' <summary>
     ''' Answers the modal dialogs the code under test opens, one after another, and keeps their
-    ''' captions.
+    ''' captions and texts. A dialog nobody expected is answered Cancel and noted.
     ''' </summary>
     Private ReadOnly lstCaptions As New List(Of String)
+    Private ReadOnly qAnswers As New Queue(Of DialogResult)
+    Private ReadOnly lstAnswered As New List(Of Form)
+    Private WithEvents tmrAnswer As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
 
     Private Sub AnswerDialogs(ByVal ParamArray argAnswers() As DialogResult)
-        Dim qAnswers As New Queue(Of DialogResult)(argAnswers)
-        Dim lstAnswered As New List(Of Form)
-        Dim tmrAnswer As New System.Windows.Forms.Timer
-        tmrAnswer.Interval = 50
-        AddHandler tmrAnswer.Tick, Sub()
-                                       For Each frmOpen As Form In Application.OpenForms
-                                           If frmOpen.Modal AndAlso Not lstAnswered.Contains(frmOpen) Then
-                                               lstAnswered.Add(frmOpen)
-                                               lstCaptions.Add(frmOpen.Text)
-                                               frmOpen.DialogResult = qAnswers.Dequeue()
-                                               If qAnswers.Count = 0 Then tmrAnswer.Stop()
-                                               Exit For
-                                           End If
-                                       Next
-                                   End Sub
-        tmrAnswer.Start()
+        For Each enuAnswer As DialogResult In argAnswers
+            qAnswers.Enqueue(enuAnswer)
+        Next
+    End Sub
+
+    Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAnswer.Tick
+        For Each frmOpen As Form In Application.OpenForms
+            If frmOpen.Modal AndAlso Not lstAnswered.Contains(frmOpen) AndAlso frmOpen.GetType.Name = "MessageBoxForm" Then
+                lstAnswered.Add(frmOpen)
+                Dim objText As Reflection.FieldInfo = frmOpen.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim strText As String = If(objText Is Nothing, "", CStr(objText.GetValue(frmOpen)))
+                If qAnswers.Count = 0 Then
+                    lstCaptions.Add("UNEXPECTED " & frmOpen.Text & ": " & strText)
+                    Console.WriteLine(Environment.StackTrace)
+                    frmOpen.DialogResult = DialogResult.Cancel
+                Else
+                    lstCaptions.Add(frmOpen.Text)
+                    frmOpen.DialogResult = qAnswers.Dequeue()
+                End If
+                Console.WriteLine("dialog: " & frmOpen.Text & ": " & strText)
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private ReadOnly objOldCulture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmrAnswer.Stop()
+        Threading.Thread.CurrentThread.CurrentCulture = objOldCulture
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
+            frmOpen.Dispose()
+        Next
+        Assert.DoesNotContain(lstCaptions, Function(c) c.StartsWith("UNEXPECTED"))
     End Sub
 
     ''' <summary>
@@ -126,8 +151,23 @@ Public Class AssetJobsTests
         Throw New InvalidOperationException("asset not in the tree")
     End Sub
 
+    Private Shared Sub SelectNodeByText(ByVal argTree As TreeView, ByVal argText As String)
+        Dim stkNodes As New Stack(Of TreeNode)(argTree.Nodes.Cast(Of TreeNode))
+        While stkNodes.Count > 0
+            Dim ndNode As TreeNode = stkNodes.Pop()
+            If ndNode.Text = argText Then
+                argTree.SelectedNode = ndNode
+                Return
+            End If
+            For Each ndChild As TreeNode In ndNode.Nodes
+                stkNodes.Push(ndChild)
+            Next
+        End While
+        Throw New InvalidOperationException(argText & " not in the tree")
+    End Sub
+
     Private Function Assets(Of T)() As List(Of T)
-        Return objEntity.AssetCollection.Items.OfType(Of T).ToList
+        Return objEntity.AssetCollection.Items.OfType(Of T).Where(Function(a) Not TypeOf a Is Cash).ToList
     End Function
 
     ''' <summary>A1: Manage > Add or Manage Assets > Financial Assets > 501 - Australian Shares.</summary>
@@ -137,7 +177,7 @@ Public Class AssetJobsTests
             frm.AssetClassNumber = "501"
             frm.Show()
             Find(Of Button)(frm, "btnAddNew").PerformClick()
-            Find(Of TextBox)(frm, "txtShortName").Text = "ABC"
+            Find(Of TextBox)(frm, "txtShortName").Text = "NAB"
             Find(Of DateControl)(frm, "dtePurchase").DateValue = #8/1/2023#
             Find(Of DecimalTextBox)(frm, "dtxNumberOfUnits").Text = "100"
             ' The code is left empty: the form refuses.
@@ -146,7 +186,21 @@ Public Class AssetJobsTests
             Assert.Empty(Assets(Of FinancialStandard))
             Assert.Equal("Blank Code", lstCaptions.Last)
 
-            Find(Of TextBox)(frm, "txtCode").Text = "ABC"
+            ' The code from the share-code picker of the chosen exchange, the GICS from its picker.
+            ExchangesUtility.RefreshCodes()
+            Find(Of ComboBox)(frm, "cmbExchanges").SelectedItem = objEntity.ExchangeCollection.GetBySuffix(".AX")
+            WhenShown(Of FrmShareCodePicker)(Sub(frmPicker)
+                                                 Dim trvCodes As TreeView = Find(Of TreeView)(frmPicker, "trvCodes")
+                                                 SelectNodeByText(trvCodes, "NAB")
+                                                 Find(Of Button)(frmPicker, "btnUseSelected").PerformClick()
+                                             End Sub)
+            ClickLink(Find(Of LinkLabel)(frm, "lnkBrowseCode"))
+            Assert.Equal("NAB", Find(Of TextBox)(frm, "txtCode").Text)
+            WhenShown(Of FrmGICSPicker)(Sub(frmPicker)
+                                            SelectNodeByText(Find(Of TreeView)(frmPicker, "trvGICS"), "40101010 - Diversified Banks (Sub-Industry)")
+                                            Find(Of Button)(frmPicker, "cmdUseSelected").PerformClick()
+                                        End Sub)
+            ClickLink(Find(Of LinkLabel)(frm, "lnkBrowseGICS"))
             Find(Of TextBox)(frm, "txtName").Text = "Abc Ltd"
             Find(Of CurrencyBox)(frm, "cbxCostPerUnit").DecimalValue = 2D
             Find(Of CurrencyBox)(frm, "cbxBrokerage").DecimalValue = 20D
@@ -163,6 +217,8 @@ Public Class AssetJobsTests
             Find(Of Button)(frm, "btnAdd").PerformClick()
 
             Dim objFirst As FinancialStandard = Assert.Single(Assets(Of FinancialStandard))
+            Assert.Equal("40101010", objFirst.GICSCode)
+            Assert.True(objFirst.Listed)
             Assert.Equal(40D, CDec(objFirst.OwnershipTable(objPartner.ID)))
             Assert.Equal(222D, Balance(objFirst.AccountNumber, #8/31/2023#))
             Assert.Equal(-222D, objBank(#8/31/2023#))
@@ -170,10 +226,10 @@ Public Class AssetJobsTests
             Assert.Equal(TransactionType.CashPayment, objPurchase.Type)
             Assert.Equal(objFirst.ID, objPurchase.AdditionalInfoID)
 
-            ' A second lot of the same code, through "Add More ABC", as a journal.
+            ' A second lot of the same code, through "Add More NAB", as a journal.
             SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objFirst)
             ClickLink(Find(Of LinkLabel)(frm, "LnkAddMore"))
-            Assert.Equal("ABC", Find(Of TextBox)(frm, "txtCode").Text)
+            Assert.Equal("NAB", Find(Of TextBox)(frm, "txtCode").Text)
             Find(Of DateControl)(frm, "dtePurchase").DateValue = #9/1/2023#
             Find(Of DecimalTextBox)(frm, "dtxNumberOfUnits").Text = "50"
             Find(Of CurrencyBox)(frm, "cbxCostPerUnit").DecimalValue = 3D
@@ -191,7 +247,837 @@ Public Class AssetJobsTests
             SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objSecond)
             Assert.Contains("3.00", Find(Of TextBox)(frm, "txtRevalHistory").Text)
             Assert.Contains("50", Find(Of Panel)(frm, "pnlOwnership").Controls(0).Text)
+
+            ' Details edited and saved: the name alone posts nothing new.
+            Find(Of TextBox)(frm, "txtName").Text = "Abc Limited"
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnSave").PerformClick()
+            Assert.Equal("Abc Limited", CType(objEntity.AssetCollection.GetObjectById(objSecond.ID), FinancialStandard).Name)
+            Assert.Equal(2, objEntity.TransactionCollection.Items.Count)
         End Using
+    End Sub
+
+    ''' <summary>A1: a dividend reinvestment purchase records the dividend through FrmDividend.</summary>
+    <Fact>
+    Public Sub A1_DividendReinvestmentPurchaseIsRecordedAsAReinvestedDividend()
+        Using frm As New FrmAddManageFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cmbPurchaseType").SelectedItem = FinancialStandardPurchaseType.DividendReinvestment.ToString
+            Find(Of TextBox)(frm, "txtCode").Text = "CBA"
+            Find(Of TextBox)(frm, "txtShortName").Text = "CBA"
+            Find(Of DateControl)(frm, "dtePurchase").DateValue = #10/2/2023#
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnits").Text = "60"
+            Find(Of CurrencyBox)(frm, "cbxCostPerUnit").DecimalValue = 2.5D
+            WhenShown(Of FrmDividend)(Sub(frmDividend)
+                                          Find(Of CheckBox)(frmDividend, "chkDetailsLater").Checked = True
+                                          Find(Of CurrencyBox)(frmDividend, "cbxAmountReceived").DecimalValue = 150D
+                                          Find(Of AccountLine)(frmDividend, "aclDetailsLaterAccount").AccountNumber = "41020"
+                                          Find(Of Button)(frmDividend, "btnProcess").PerformClick()
+                                      End Sub)
+            ' "enter the details", "Create Transaction?", "recorded successfully", no business card.
+            AnswerDialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.No)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+
+        Dim objLot As FinancialStandard = Assert.Single(Assets(Of FinancialStandard))
+        Assert.Equal(FinancialStandardPurchaseType.DividendReinvestment, objLot.PurchaseType)
+        Assert.Equal(150D, Balance(objLot.AccountNumber, #10/31/2023#))
+        Assert.Equal(150D, Balance("41020", #10/31/2023#))
+        Dim objDividend As Dividend = Assert.Single(objEntity.DividendCollection.Items.Cast(Of Dividend))
+        Assert.True(objDividend.IsReinvestment)
+        Assert.Contains(objLot.ID, objDividend.AssetIDs.Cast(Of String))
+        Assert.Equal(0D, objBank(#10/31/2023#))
+    End Sub
+
+    ''' <summary>A1: a short sale (negative units) and the closing of part of it.</summary>
+    <Fact>
+    Public Sub A1_ShortSaleIsOpenedAndPartlyClosedWithItsProfit()
+        Using frm As New FrmAddManageFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of TextBox)(frm, "txtCode").Text = "XYZ"
+            Find(Of TextBox)(frm, "txtShortName").Text = "XYZ"
+            Find(Of DateControl)(frm, "dtePurchase").DateValue = #8/1/2023#
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnits").Text = "-100"
+            Find(Of CurrencyBox)(frm, "cbxCostPerUnit").DecimalValue = 5D
+            Assert.Equal(-500D, Find(Of CurrencyBox)(frm, "cbxCapitalisedCost").DecimalValue)
+            Find(Of ComboBox)(frm, "cmbTransactionToGenerate").SelectedItem = TransactionType.CashPayment
+            ' "Establish short position?", "Transaction Processed", no business card.
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK, DialogResult.No)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Dim objShort As FinancialStandard = Assert.Single(Assets(Of FinancialStandard))
+            Assert.Equal(AssetStatus.Short, objShort.Status)
+            Assert.Equal(-500D, Balance(objShort.AccountNumber, #8/31/2023#))
+            Assert.Equal(500D, objBank(#8/31/2023#))
+
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objShort)
+            Dim btnClose As Button = Find(Of Button)(frm, "btnCloseShortPosition")
+            Assert.True(btnClose.Visible)
+            WhenShown(Of FrmCloseShortPosition)(Sub(frmClose)
+                                                    Find(Of DateControl)(frmClose, "dclDateOfTransaction").DateValue = #9/1/2023#
+                                                    Find(Of CurrencyBox)(frmClose, "cbxCostPerUnit").DecimalValue = 4D
+                                                    Find(Of AccountLine)(frmClose, "aclIncomeAccount").AccountNumber = "46000"
+                                                    ' More units than are short: refused.
+                                                    Find(Of DecimalTextBox)(frmClose, "dtxNumberOfUnits").Text = "150"
+                                                    Find(Of Button)(frmClose, "btnProcess").PerformClick()
+                                                    Find(Of DecimalTextBox)(frmClose, "dtxNumberOfUnits").Text = "40"
+                                                    Assert.Equal(40D, Find(Of CurrencyBox)(frmClose, "cbxProfitOrLoss").DecimalValue)
+                                                    Find(Of Button)(frmClose, "btnProcess").PerformClick()
+                                                End Sub)
+            ' "Too many units", then "Processed".
+            AnswerDialogs(DialogResult.OK, DialogResult.OK)
+            btnClose.PerformClick()
+        End Using
+
+        Assert.Contains("Too many units", lstCaptions)
+        Dim objClosed As FinancialStandard = Assets(Of FinancialStandard).Single
+        Assert.Equal(-60D, objClosed.NumberOfUnitsOwned(#9/30/2023#))
+        Assert.Single(objClosed.ShortPositionClosingCollection)
+        Assert.Equal(-300D, Balance(objClosed.AccountNumber, #9/30/2023#))
+        Assert.Equal(340D, objBank(#9/30/2023#))
+        Assert.Equal(40D, Balance("46000", #9/30/2023#))
+    End Sub
+
+    ''' <summary>
+    ''' The asset-class screen's way of defining a class in a free slot: the slot's type, name and
+    ''' GL account.
+    ''' </summary>
+    Private Function DefineClass(ByVal argNumber As String, ByVal argName As String, ByVal argType As AssetClassType) As AssetClass
+        Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber(argNumber)
+        objClass.AssetClassType = argType
+        objClass.Name = argName
+        objClass.Undefined = False
+        objEntity.AccountCollection.GetAccount(objClass.GLAccountNumber).Activate()
+        Return objClass
+    End Function
+
+    Private Sub FillDerivative(ByVal argForm As Form, ByVal argAction As String, ByVal argPutCall As String, ByVal argCode As String, ByVal argPremium As Decimal)
+        Find(Of Button)(argForm, "btnAddNew").PerformClick()
+        Find(Of ComboBox)(argForm, "cmbUnderlyingAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+        Find(Of TextBox)(argForm, "txtUnderlyingCodeOrShortname").Text = "NAB"
+        Find(Of ComboBox)(argForm, "cmbAction").SelectedItem = argAction
+        Find(Of ComboBox)(argForm, "cmbPutCall").SelectedItem = argPutCall
+        Find(Of TextBox)(argForm, "txtDerivativeCode").Text = argCode
+        Find(Of DateControl)(argForm, "dctDateTakenWritten").DateValue = #8/1/2023#
+        Find(Of DateControl)(argForm, "dctExpiryDate").DateValue = #12/21/2023#
+        Find(Of CurrencyBox)(argForm, "ctxStrikePrice").DecimalValue = 30D
+        Find(Of DecimalTextBox)(argForm, "dtxNumberOfContracts").Text = "2"
+        Find(Of CurrencyBox)(argForm, "ctxTotalPremium").DecimalValue = argPremium
+        Find(Of ComboBox)(argForm, "cmbTransactionToGenerate").SelectedIndex = 2
+    End Sub
+
+    ''' <summary>A2: Manage > Add or Manage Assets > Financial Assets > a derivative class.</summary>
+    <Fact>
+    Public Sub A2_OptionsTakenAndWrittenPostTheirPremiums()
+        DefineClass("504", "Options", AssetClassType.DerivativeFinancial)
+        Using frm As New FrmAddManageFinancialDerivative
+            frm.AssetClassNumber = "504"
+            frm.Show()
+            ' A call taken, paid from the bank; first without its code, which the form refuses.
+            FillDerivative(frm, "Take", "CALL", "", 200D)
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Empty(Assets(Of FinancialDerivative))
+            Assert.Equal("No derivative code entered", lstCaptions.Last)
+            Find(Of TextBox)(frm, "txtDerivativeCode").Text = "NABC30"
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+
+            ' The call as the tree shows it.
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), Assets(Of FinancialDerivative).Single)
+            Assert.Equal("NAB", Find(Of TextBox)(frm, "txtUnderlyingCodeOrShortname").Text)
+            Assert.Equal(30D, Find(Of CurrencyBox)(frm, "ctxStrikePrice").DecimalValue)
+
+            ' A put written, the premium received into the bank less brokerage and its tax.
+            FillDerivative(frm, "Write", "PUT", "NABP30", 300D)
+            Find(Of CurrencyBox)(frm, "ctxBrokerage").DecimalValue = 20D
+            Find(Of ComboBox)(frm, "cmbTaxOnBrokerage").SelectedItem = objGST
+            Find(Of AccountLine)(frm, "aclIncome").AccountNumber = "46000"
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+
+        Assert.Equal({"Transaction posted", "Transaction posted"}, lstCaptions.Skip(1).ToArray)
+        Dim objCall As FinancialDerivative = Assets(Of FinancialDerivative).Single(Function(d) d.Code = "NABC30")
+        Dim objPut As FinancialDerivative = Assets(Of FinancialDerivative).Single(Function(d) d.Code = "NABP30")
+        Assert.Equal(DerivativeAction.Take, objCall.DerivativeAction)
+        Assert.Equal(DerivativeType.PUT, objPut.DerivativeTypeCallOrPut)
+        Assert.Equal(#12/21/2023#, objPut.ExpiryDate)
+        Assert.Equal(200D, Balance(objCall.AccountNumber, #8/31/2023#))
+        Assert.Equal(300D, Balance("46000", #8/31/2023#) + 20D)
+        Assert.Equal(-200D + 300D - 22D, objBank(#8/31/2023#))
+    End Sub
+
+    Private Sub FillPhysical(ByVal argForm As Form, ByVal argShortName As String, ByVal argDate As Date, ByVal argPrice As Decimal, ByVal argCosts As Decimal)
+        Find(Of Button)(argForm, "btnAddNew").PerformClick()
+        Find(Of TextBox)(argForm, "_UclShortName").Text = argShortName
+        Find(Of DateControl)(argForm, "dctAcquisitionDate").DateValue = argDate
+        Find(Of CurrencyBox)(argForm, "cbxPurchasePrice").DecimalValue = argPrice
+        Find(Of CurrencyBox)(argForm, "cbxCostOfAcq").DecimalValue = argCosts
+        Find(Of ComboBox)(argForm, "cbxTransactionToGenerate").SelectedItem = "CashPayment"
+    End Sub
+
+    Private Function AddPhysical(ByVal argShortName As String, ByVal argPrice As Decimal) As PhysicalAsset
+        Using frm As New FrmAddManagePhysicalStandard
+            frm.AssetClassNumber = "001"
+            frm.Show()
+            FillPhysical(frm, argShortName, #8/1/2023#, argPrice, 0D)
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+        Return Assets(Of PhysicalAsset).Single(Function(a) a.ShortName = argShortName)
+    End Function
+
+    ''' <summary>A3: Manage > Add or Manage Assets > Physical Assets > 001 - Property.</summary>
+    <Fact>
+    Public Sub A3_PhysicalAssetAndItsImprovementArePurchasedOwnedAndInsured()
+        Dim objInsurer As New Company("Insurer Ltd", "Insurer Ltd")
+        objEntity.BusinessCardCollection.Add(objInsurer)
+        Using frm As New FrmAddManagePhysicalStandard
+            frm.AssetClassNumber = "001"
+            frm.Show()
+            FillPhysical(frm, "", #8/1/2023#, 300000D, 5000D)
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Equal("Value Not Supplied Error", lstCaptions.Last)
+
+            Find(Of TextBox)(frm, "_UclShortName").Text = "Flat"
+            Dim lstOwners As List(Of AllocationPercentageLine) = Find(Of Panel)(frm, "PnlOwnsershipTable").Controls.Cast(Of AllocationPercentageLine).ToList
+            Find(Of DecimalTextBox)(lstOwners(0), "vtxPercentage").Text = "50"
+            Find(Of DecimalTextBox)(lstOwners(1), "vtxPercentage").Text = "50"
+            Find(Of BusinessCardLine)(frm, "BusinessCardLine2").Card = objInsurer
+            Find(Of CurrencyBox)(frm, "_CuBxInsuredValue").DecimalValue = 350000D
+            Find(Of DateControl)(frm, "_DCPolicyRenewalDate").DateValue = #8/1/2024#
+            ' "Confirm Addition", "Transaction Processed".
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Dim objFlat As PhysicalAsset = Assets(Of PhysicalAsset).Single
+            Assert.Equal(305000D, Balance(objFlat.AccountNumber, #8/31/2023#))
+            Assert.Equal(-305000D, objBank(#8/31/2023#))
+            Assert.Equal(50D, objFlat.GetOwnershipPercentage(objPartner.ID))
+            Assert.Equal(#8/1/2024#, objFlat.ReminderRecord.ReminderDate)
+            Assert.NotNull(objEntity.AccountCollection.GetAccount(objFlat.AccumulatedDepreciationAccountNumber))
+
+            ' An improvement of the flat, its parent picked from the class's assets.
+            FillPhysical(frm, "Kitchen", #9/1/2023#, 20000D, 0D)
+            Find(Of RadioButton)(frm, "_RBttnImpYes").Checked = True
+            WhenShown(Of FrmAssetPicker)(Sub(frmPicker)
+                                             SelectNodeByText(Find(Of TreeView)(frmPicker, "trvCards"), "Flat")
+                                             Find(Of Button)(frmPicker, "btnUseSelected").PerformClick()
+                                         End Sub)
+            ClickLink(Find(Of LinkLabel)(frm, "_LnkBrowse"))
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Dim objKitchen As PhysicalAsset = Assets(Of PhysicalAsset).Single(Function(a) a.ShortName = "Kitchen")
+            Assert.Equal(objFlat.ID, objKitchen.ImprovementParentID)
+            Assert.Same(objKitchen, objFlat.DirectImprovements.Cast(Of PhysicalAsset).Single)
+            Assert.Equal(325000D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("001").GLAccountNumber, #9/30/2023#))
+
+            ' The flat as the tree shows it, with its revaluation history.
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objFlat)
+            Assert.Contains("305,000.00", Find(Of TextBox)(frm, "txtRevalHistory").Text)
+            Assert.Equal("Insurer Ltd", Find(Of BusinessCardLine)(frm, "BusinessCardLine2").Card.CardName)
+        End Using
+    End Sub
+
+    ''' <summary>Opens the physical-asset screen of class 001 with argAsset selected.</summary>
+    Private Function OpenPhysical(ByVal argAsset As PhysicalAsset) As FrmAddManagePhysicalStandard
+        Dim frm As New FrmAddManagePhysicalStandard
+        frm.AssetClassNumber = "001"
+        frm.Show()
+        SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), argAsset)
+        Return frm
+    End Function
+
+    ''' <summary>A4: the physical asset's "Add partial payment" link.</summary>
+    <Fact>
+    Public Sub A4_PartialPaymentsOfAPurchaseArePostedToTheAsset()
+        Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
+        Using frm As FrmAddManagePhysicalStandard = OpenPhysical(objFlat)
+            WhenShown(Of FrmAddPartialPayment)(Sub(frmPayments)
+                                                   Find(Of Button)(frmPayments, "btnAddNew").PerformClick()
+                                                   ' A payment dated before the entity was formed is refused.
+                                                   Find(Of DateControl)(frmPayments, "_DCPayment").DateValue = #12/1/2019#
+                                                   Find(Of CurrencyBox)(frmPayments, "_CrbxPurPrice").DecimalValue = 50000D
+                                                   Find(Of Button)(frmPayments, "btnAdd").PerformClick()
+                                                   Find(Of DateControl)(frmPayments, "_DCPayment").DateValue = #10/2/2023#
+                                                   Find(Of Button)(frmPayments, "btnAdd").PerformClick()
+                                                   Find(Of Button)(frmPayments, "btnAddNew").PerformClick()
+                                                   Find(Of DateControl)(frmPayments, "_DCPayment").DateValue = #11/1/2023#
+                                                   Find(Of CurrencyBox)(frmPayments, "_CrbxPurPrice").DecimalValue = 20000D
+                                                   Find(Of CurrencyBox)(frmPayments, "_CrBxCostOfAcq").DecimalValue = 1000D
+                                                   Find(Of ComboBox)(frmPayments, "_CbxTranToGenerate").SelectedItem = TransactionType.CashPayment
+                                                   Find(Of Button)(frmPayments, "btnAdd").PerformClick()
+                                                   Assert.Equal(3, Find(Of TreeView)(frmPayments, "trvItems").Nodes(0).Nodes.Count)
+                                                   Find(Of Button)(frmPayments, "btnExit").PerformClick()
+                                               End Sub)
+            ' "Invalid Date Supplied Error", then "Transaction Processed" twice.
+            AnswerDialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK)
+            ClickLink(Find(Of LinkLabel)(frm, "lnkLblAddPartialPayment"))
+        End Using
+
+        Assert.Equal("Invalid Date Supplied Error", lstCaptions(2))
+        Assert.Equal(3, objFlat.PartialPayments.FullTable.Count)
+        Assert.Equal(171000D, Balance(objFlat.AccountNumber, #11/30/2023#))
+        Assert.Equal(-171000D, objBank(#11/30/2023#))
+        Dim objJournal As Transaction = objEntity.TransactionCollection.Items.Cast(Of Transaction).Single(Function(t) t.DateMarked = #10/2/2023#)
+        Assert.Equal(TransactionType.GeneralJournal, objJournal.Type)
+    End Sub
+
+    ''' <summary>A5: the physical asset's tenant links.</summary>
+    <Fact>
+    Public Sub A5_TenantsOfAPropertyAreKeptWithTheirRent()
+        Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
+        Dim objAnn As New Individual With {.CardName = "Ann Tenant", .Firstname = "Ann", .Surname = "Tenant"}
+        Dim objBob As New Individual With {.CardName = "Bob Tenant", .Firstname = "Bob", .Surname = "Tenant"}
+        objEntity.BusinessCardCollection.Add(objAnn)
+        objEntity.BusinessCardCollection.Add(objBob)
+        Using frm As FrmAddManagePhysicalStandard = OpenPhysical(objFlat)
+            For Each objTenant As Individual In {objAnn, objBob}
+                Dim objCard As Individual = objTenant
+                WhenShown(Of FrmTenant)(Sub(frmTenant)
+                                            Find(Of DateControl)(frmTenant, "dclRentStartDate").DateValue = #9/1/2023#
+                                            Find(Of DateControl)(frmTenant, "dclRentReviewDate").DateValue = #9/1/2024#
+                                            Find(Of ComboBox)(frmTenant, "cboRentPayable").SelectedItem = "Weekly"
+                                            Find(Of CurrencyBox)(frmTenant, "cbxAmountPayable").DecimalValue = 250D
+                                            ' Without a card the tenant is refused.
+                                            Find(Of Button)(frmTenant, "btnSave").PerformClick()
+                                            Find(Of BusinessCardLine)(frmTenant, "bclTenant").Card = objCard
+                                            Find(Of Button)(frmTenant, "btnSave").PerformClick()
+                                        End Sub)
+                ' "Business Card Not Selected Error", "Tenant Information was Saved."
+                AnswerDialogs(DialogResult.OK, DialogResult.OK)
+                ClickLink(Find(Of LinkLabel)(frm, "LinkLabel6"))
+            Next
+            Assert.Equal(2, Find(Of ListBox)(frm, "LBxTenants").Items.Count)
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnSave").PerformClick()
+        End Using
+
+        Assert.Equal("Business Card Not Selected Error", lstCaptions(2))
+        Assert.Equal({"Ann Tenant", "Bob Tenant"}, objFlat.TenantCollection.Cast(Of AssetTenant).Select(Function(t) t.Card.CardName).ToArray)
+        Dim objRent As AssetTenant = objFlat.TenantCollection.Cast(Of AssetTenant).First
+        Assert.Equal(AssetRentPayable.Weekly, objRent.RentPayable)
+        Assert.Equal(13035D, objRent.AnnualRent)
+        Assert.Equal(objFlat.ID, objRent.AssetID)
+    End Sub
+
+    Private Sub AddScheduleItem(ByVal argForm As Form, ByVal argDescription As String, ByVal argCost As Decimal, ByVal argLife As Decimal, ByVal argRate As Decimal, ByVal argMethod As String)
+        Find(Of TextBox)(argForm, "txtDescription").Text = argDescription
+        Find(Of CurrencyBox)(argForm, "cbxCost").DecimalValue = argCost
+        Find(Of DecimalTextBox)(argForm, "dtxEffectiveLife").Text = argLife.ToString(CultureInfo.InvariantCulture)
+        Find(Of DecimalTextBox)(argForm, "dtxRate").Text = argRate.ToString(CultureInfo.InvariantCulture)
+        Find(Of ComboBox)(argForm, "cmbMethod").SelectedItem = argMethod
+        Find(Of Button)(argForm, "btnAddItem").PerformClick()
+    End Sub
+
+    ''' <summary>Gives argAsset a depreciation schedule through the physical asset's link.</summary>
+    Private Sub ScheduleDepreciation(ByVal argAsset As PhysicalAsset)
+        Using frm As FrmAddManagePhysicalStandard = OpenPhysical(argAsset)
+            Find(Of CheckBox)(frm, "chkDepreciationReqd").Checked = True
+            WhenShown(Of FrmAddManageDepreciationSchedule)(Sub(frmSchedule)
+                                                               ' An item without a cost is refused.
+                                                               AddScheduleItem(frmSchedule, "Carpet", 0D, 10D, 10D, "Prime Cost")
+                                                               AddScheduleItem(frmSchedule, "Carpet", 8000D, 10D, 10D, "Prime Cost")
+                                                               AddScheduleItem(frmSchedule, "Oven", 4000D, 8D, 25D, "Diminishing Value")
+                                                               Find(Of Button)(frmSchedule, "btnSave").PerformClick()
+                                                           End Sub)
+            AnswerDialogs(DialogResult.OK)
+            ClickLink(Find(Of LinkLabel)(frm, "LnkLblDpSchReqd"))
+            Find(Of Button)(frm, "btnSave").PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>A6: the physical asset's depreciation-schedule link.</summary>
+    <Fact>
+    Public Sub A6_DepreciationScheduleIsSetUpFromTheAssetScreen()
+        Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
+        ScheduleDepreciation(objFlat)
+
+        Assert.Equal("No cost", lstCaptions(2))
+        Dim objSaved As PhysicalAsset = CType(objEntity.AssetCollection.GetObjectById(objFlat.ID), PhysicalAsset)
+        Assert.True(objSaved.DepreciationRequired)
+        Assert.Equal({"Carpet", "Oven"}, objSaved.DepreciationSchedule.Items.Cast(Of DepreciationItem).Select(Function(i) i.Description).ToArray)
+        Assert.All(objSaved.DepreciationSchedule.Items.Cast(Of DepreciationItem), Sub(i) Assert.Equal(objFlat.ID, i.AssetID))
+    End Sub
+
+    ''' <summary>Buys a lot of argCode (class 501) through the asset screen, paid from the bank.</summary>
+    Private Function BuyShares(ByVal argCode As String, ByVal argDate As Date, ByVal argUnits As Decimal, ByVal argCost As Decimal) As FinancialStandard
+        Using frm As New FrmAddManageFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of TextBox)(frm, "txtCode").Text = argCode
+            Find(Of TextBox)(frm, "txtShortName").Text = argCode
+            Find(Of DateControl)(frm, "dtePurchase").DateValue = argDate
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnits").Text = argUnits.ToString(CultureInfo.InvariantCulture)
+            Find(Of CurrencyBox)(frm, "cbxCostPerUnit").DecimalValue = argCost
+            Find(Of ComboBox)(frm, "cmbTransactionToGenerate").SelectedItem = TransactionType.CashPayment
+            AnswerDialogs(DialogResult.OK, DialogResult.No)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+        Return Assets(Of FinancialStandard).Last
+    End Function
+
+    Private Function Rule(ByVal argName As String) As CapitalGainRule
+        Return objEntity.CapitalGainRuleCollection.Items.Cast(Of CapitalGainRule).First(Function(r) r.NameOfMethod = argName)
+    End Function
+
+    ''' <summary>A7: Manage > Sell Assets > Financial Assets > 501 - Australian Shares.</summary>
+    <Fact>
+    Public Sub A7_SaleOfTwoLotsPostsTheProceedsAndTheTaxableAndDiscountedGains()
+        Dim objOld As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objNew As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Using frm As New FrmSellFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cmbAssetCodes").SelectedItem = "NAB"
+            Find(Of DateControl)(frm, "dclSaleDate").DateValue = #10/2/2023#
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnitsSold").Text = "120"
+            Find(Of CurrencyBox)(frm, "cbxSalePrice").DecimalValue = 4D
+            Find(Of CurrencyBox)(frm, "ctxCostOfSale").DecimalValue = 30D
+            Dim lstLines As List(Of SaleDisplayLine) = Find(Of Panel)(frm, "pnlLines").Controls.Cast(Of SaleDisplayLine).ToList
+            Assert.Equal(2, lstLines.Count)
+            Dim objOldLine As SaleDisplayLine = lstLines.Single(Function(l) l.AssetID = objOld.ID)
+            Dim objNewLine As SaleDisplayLine = lstLines.Single(Function(l) l.AssetID = objNew.ID)
+            Find(Of ComboBox)(objOldLine, "cmbRuleApplied").SelectedItem = Rule("Discount Method")
+            Find(Of ComboBox)(objNewLine, "cmbRuleApplied").SelectedItem = Rule("Other Method")
+            ' More units on a line than the lot holds: the line is set back to the lot's holding.
+            AnswerDialogs(DialogResult.OK)
+            Find(Of DecimalTextBox)(objOldLine, "dtxNumberOfUnitsSoldOnLine").Text = "160"
+            Assert.Equal(100D, objOldLine.NumberOfUnitsSold)
+            Find(Of DecimalTextBox)(objNewLine, "dtxNumberOfUnitsSoldOnLine").Text = "20"
+            Assert.Equal(190D, Find(Of CurrencyBox)(frm, "cbxProfitTotal").DecimalValue)
+            ' "Process?", "Transaction Created".
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnProcess").PerformClick()
+        End Using
+
+        Assert.Equal("Too many units", lstCaptions(4))
+        Dim objSale As SaleRecord = Assert.Single(objEntity.SaleRecordCollection.Items.Cast(Of SaleRecord))
+        Assert.Equal(0D, objOld.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(AssetStatus.Sold, objOld.Status)
+        Assert.Equal(30D, objNew.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(90D, Balance(objNew.AccountNumber, #10/31/2023#))
+        Assert.Equal(0D, Balance(objOld.AccountNumber, #10/31/2023#))
+        Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("501")
+        Assert.Equal(87.5D + 15D, Balance(objClass.CapitalGainTaxableAccountNumber, #10/31/2023#))
+        Assert.Equal(87.5D, Balance(objClass.CapitalGainNonTaxableAccountNumber, #10/31/2023#))
+        Assert.Equal(-200D - 150D + 450D, objBank(#10/31/2023#))
+        Assert.Equal(objSale.TransactionID, objEntity.TransactionCollection.Items.Cast(Of Transaction).Last.ID)
+    End Sub
+
+    ''' <summary>A7: a bought option is sold through the same screen (its derivative class).</summary>
+    <Fact>
+    Public Sub A7_BoughtOptionIsSoldAndAWrittenOneIsNotOffered()
+        DefineClass("504", "Options", AssetClassType.DerivativeFinancial)
+        Using frm As New FrmAddManageFinancialDerivative
+            frm.AssetClassNumber = "504"
+            frm.Show()
+            FillDerivative(frm, "Take", "CALL", "NABC30", 200D)
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            FillDerivative(frm, "Write", "CALL", "NABC35", 300D)
+            Find(Of AccountLine)(frm, "aclIncome").AccountNumber = "46000"
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+        Dim objCall As FinancialDerivative = Assets(Of FinancialDerivative).Single(Function(d) d.Code = "NABC30")
+
+        Using frm As New FrmSellFinancialStandard
+            frm.AssetClassNumber = "504"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cmbAssetCodes").SelectedItem = "NABC35"
+            Assert.Empty(Find(Of Panel)(frm, "pnlLines").Controls)
+            Find(Of ComboBox)(frm, "cmbAssetCodes").SelectedItem = "NABC30"
+            Find(Of DateControl)(frm, "dclSaleDate").DateValue = #10/2/2023#
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnitsSold").Text = "1"
+            Find(Of CurrencyBox)(frm, "cbxSalePrice").DecimalValue = 150D
+            Find(Of DecimalTextBox)(Find(Of Panel)(frm, "pnlLines").Controls(0), "dtxNumberOfUnitsSoldOnLine").Text = "1"
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnProcess").PerformClick()
+        End Using
+
+        Assert.Equal(1D, objCall.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(100D, Balance(objCall.AccountNumber, #10/31/2023#))
+        Assert.Equal(50D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("504").CapitalGainTaxableAccountNumber, #10/31/2023#))
+        Assert.Equal(-200D + 300D + 150D, objBank(#10/31/2023#))
+    End Sub
+
+    ''' <summary>A8: Manage > Sell Assets > Physical Assets > 001 - Property.</summary>
+    <Fact>
+    Public Sub A8_PropertyIsSoldWithItsImprovement()
+        Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
+        Dim objKitchen As PhysicalAsset = AddPhysical("Kitchen", 20000D)
+        objKitchen.ImprovementParentID = objFlat.ID
+        Using frm As New FrmSellPhysicalStandard
+            frm.AssetClassNumber = "001"
+            frm.Show()
+            Find(Of Button)(frm, "btnSell").PerformClick()
+            Find(Of ComboBox)(frm, "cmbSaleAsset").SelectedItem = objFlat
+            Assert.Equal(120000D, Find(Of CurrencyBox)(frm, "curTotalCost").DecimalValue)
+            Find(Of DateControl)(frm, "dteSaleDate").DateValue = #6/1/2024#
+            Find(Of CurrencyBox)(frm, "curSalePrice").DecimalValue = 151000D
+            Find(Of CurrencyBox)(frm, "curCostSale").DecimalValue = 1000D
+            ClickLink(Find(Of LinkLabel)(frm, "lnkWDVAllocation"))
+            Find(Of ComboBox)(frm, "cmbDiscountMethod").SelectedItem = Rule("Other Method")
+            ' No bank account chosen: refused.
+            Find(Of ComboBox)(frm, "cmbBankAccount").SelectedIndex = 0
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAddSale").PerformClick()
+            Assert.Equal("Input Required", lstCaptions.Last)
+            Find(Of ComboBox)(frm, "cmbBankAccount").SelectedItem = objBank
+            ' "Sale Confirmation", "Sale Processed Successfully".
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnAddSale").PerformClick()
+        End Using
+
+        Assert.Equal(AssetStatus.Sold, objFlat.Status)
+        Assert.Equal(AssetStatus.Sold, objKitchen.Status)
+        Assert.Equal(0D, Balance(objFlat.AccountNumber, #6/30/2024#))
+        Assert.Equal(0D, Balance(objKitchen.AccountNumber, #6/30/2024#))
+        Assert.Equal(-120000D + 150000D, objBank(#6/30/2024#))
+        Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("001")
+        Assert.Equal(30000D, Balance(objClass.CapitalGainTaxableAccountNumber, #6/30/2024#))
+        Assert.Equal(30000D, Assert.Single(objEntity.SaleRecordCollection.Items.Cast(Of SaleRecord)).CapGainLossTaxable)
+    End Sub
+
+    ''' <summary>A9: Manage > Asset Revaluations.</summary>
+    <Fact>
+    Public Sub A9_ManualRevaluationsReachEveryLotOfTheCodeAndThePhysicalAsset()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
+        Using frm As New FrmAssetRevaluation
+            frm.Show()
+            Dim trvValuation As TreeView = Find(Of TreeView)(frm, "TrvValuation")
+            ' The code held no units on the date: refused.
+            SelectAssetNode(trvValuation, objFirst)
+            Find(Of Button)(frm, "BtnAddNew").PerformClick()
+            Find(Of MonthCalendar)(frm, "MctSelectedDates").SelectionStart = #7/15/2022#
+            Find(Of CurrencyBox)(frm, "CtxValue").DecimalValue = 2.5D
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "BtnAdd").PerformClick()
+            Assert.Equal("Revaluation Failed", lstCaptions.Last)
+
+            SelectAssetNode(trvValuation, objFirst)
+            Find(Of Button)(frm, "BtnAddNew").PerformClick()
+            Find(Of MonthCalendar)(frm, "MctSelectedDates").SelectionStart = #12/29/2023#
+            Find(Of CurrencyBox)(frm, "CtxValue").DecimalValue = 2.75D
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "BtnAdd").PerformClick()
+
+            SelectAssetNode(trvValuation, objFlat)
+            Find(Of Button)(frm, "BtnAddNew").PerformClick()
+            Find(Of MonthCalendar)(frm, "MctSelectedDates").SelectionStart = #12/29/2023#
+            Find(Of CurrencyBox)(frm, "CtxValue").DecimalValue = 120000D
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "BtnAdd").PerformClick()
+            ' The new revaluations are in the tree under their assets.
+            SelectAssetNode(trvValuation, objSecond.GetValueOn(#12/29/2023#))
+        End Using
+
+        Assert.Equal({"Revaluation Failed", "Successfully Revalued", "Successfully Revalued"}, lstCaptions.Skip(6).ToArray)
+        Assert.Equal(2.75D, objFirst.GetValueOn(#12/31/2023#).NewValue)
+        Assert.Equal(2.75D, objSecond.GetValueOn(#12/31/2023#).NewValue)
+        Assert.Equal(2D, objFirst.GetValueOn(#12/28/2023#).NewValue)
+        Assert.Equal(120000D, objFlat.GetValueOn(#12/31/2023#).NewValue)
+    End Sub
+
+    ''' <summary>
+    ''' The main window as the program starts it: the licence check refuses the expired trial (its
+    ''' message answered, its screen closed), and the menu bar an open entity gets.
+    ''' </summary>
+    Private Function ShowMain() As FrmMain
+        Dim frmMain As New FrmMain
+        AnswerDialogs(DialogResult.OK)
+        ' The program starts in the machine's culture; the entity's comes with the entity.
+        Threading.Thread.CurrentThread.CurrentCulture = objOldCulture
+        frmMain.Show()
+        Threading.Thread.CurrentThread.CurrentCulture = objEntity.CultureInfo
+        For Each frmChild As Form In frmMain.MdiChildren
+            frmChild.Close()
+        Next
+        frmMain.Menu = New ManageInvestMenu(frmMain)
+        Return frmMain
+    End Function
+
+    Private Shared Sub MenuClick(ByVal argMain As FrmMain, ByVal argItem As String)
+        Dim mnuMain As ManageInvestMenu = CType(argMain.Menu, ManageInvestMenu)
+        Dim itmItem As MenuItem = CType(GetType(ManageInvestMenu).GetField("_" & argItem, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mnuMain), MenuItem)
+        mnuMain.MenuClicked(itmItem, EventArgs.Empty)
+    End Sub
+
+    Private Shared Function Page(Of T As Form)(ByVal argMain As FrmMain) As T
+        Return argMain.MdiChildren.OfType(Of T).Single(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>A10: Manage > Mark to Market (the wizard).</summary>
+    <Fact>
+    Public Sub A10_MarkToMarketPostsTheChangeInValueSplitBetweenTheInvestors()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        For Each objLot As FinancialStandard In {objFirst, objSecond}
+            objLot.RevaluationCollection.AddRevaluation(New Revaluation(#12/29/2023#, objLot, 2.75D, Nothing))
+        Next
+        Dim frmMain As FrmMain = ShowMain()
+        Try
+            ' The wizard runs with the home screen as the only window open.
+            Dim frmHome As New Form With {.MdiParent = frmMain}
+            frmHome.Show()
+            MenuClick(frmMain, "itmMarkToMarket")
+            Find(Of Button)(Page(Of FrmMarkToMarketIntro)(frmMain), "btnNext").PerformClick()
+            Dim frmOne As FrmMarkToMarketPageOne = Page(Of FrmMarkToMarketPageOne)(frmMain)
+            Find(Of DateControl)(frmOne, "dteStartDate").DateValue = #7/1/2023#
+            Find(Of DateControl)(frmOne, "dteEndDate").DateValue = Today.AddDays(1)
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frmOne, "btnNext").PerformClick()
+            Assert.Equal("Mark to Market", lstCaptions.Last)
+            Find(Of DateControl)(frmOne, "dteEndDate").DateValue = #12/31/2023#
+            Find(Of Button)(frmOne, "btnNext").PerformClick()
+            Find(Of Button)(Page(Of FrmMarkToMarketPageTwo)(frmMain), "btnNext").PerformClick()
+            Dim frmThree As FrmMarkToMarketPageThree = Page(Of FrmMarkToMarketPageThree)(frmMain)
+            Dim lstSplit As List(Of InvestorSplitLine) = Find(Of Panel)(frmThree, "pnlInvestors").Controls.Cast(Of InvestorSplitLine).ToList
+            ' Each share is counted as the user leaves its box.
+            For Each objLine As InvestorSplitLine In lstSplit
+                Dim dtxShare As DecimalTextBox = Find(Of DecimalTextBox)(objLine, "decPercentage")
+                dtxShare.Text = If(objLine.Tag Is objPartner, "40", "60")
+                GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dtxShare, New Object() {EventArgs.Empty})
+            Next
+            Find(Of Button)(frmThree, "btnNext").PerformClick()
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(Page(Of FrmMarkToMarketPageFour)(frmMain), "btnNext").PerformClick()
+        Finally
+            frmMain.Dispose()
+        End Try
+
+        Assert.Equal("Mark to Market", lstCaptions.Last)
+        Dim objRecord As MarkToMarketRecord = Assert.Single(objEntity.MarkToMarketCollection.Items.Cast(Of MarkToMarketRecord))
+        Assert.Equal(62.5D, objRecord.TotalSummaryChangeValue)
+        Dim objJournal As Transaction = CType(objEntity.TransactionCollection.GetObjectById(objRecord.TransactionID), Transaction)
+        Assert.Equal(#12/31/2023#, objJournal.DateMarked)
+        Dim strProfit As String = CStr(objEntity.AccountReferences("SHRPROF-INV"))
+        Assert.Equal(25D, Math.Abs(Balance(strProfit & "-" & objPartner.ID, #12/31/2023#)))
+        Assert.Equal(37.5D, Math.Abs(Balance(strProfit & "-" & objEntity.CardID, #12/31/2023#)))
+        Assert.Equal(62.5D, Math.Abs(Balance(objEntity.AssetClassCollection.GetByTypeNumber("501").IncreaseInMarketValueAssetAccountNumber, #12/31/2023#)))
+    End Sub
+
+    ''' <summary>A11: Manage > Depreciation Processing.</summary>
+    <Fact>
+    Public Sub A11_DepreciationIsProcessedForTheScheduleAndPostedToTheLedger()
+        Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
+        ScheduleDepreciation(objFlat)
+        Dim decExpense As Decimal
+        Using frm As New FrmProcessDepreciation
+            frm.Show()
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            Assert.True(trvItems.Enabled AndAlso Find(Of Button)(frm, "btnExit").Visible)
+            SelectAssetNode(trvItems, objFlat)
+            Dim uclItems As UclDepreciationItems = Find(Of Panel)(frm, "PnlShowGround").Controls.OfType(Of UclDepreciationItems).Single
+            Assert.Equal(2, Find(Of Panel)(uclItems, "PnlShowGround").Controls.Count)
+            ' A date after the financial period is refused.
+            Find(Of DateControl)(uclItems, "_DcPerformDepTo").DateValue = #7/1/2024#
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(uclItems, "BttnProcess").PerformClick()
+            Assert.Equal("Invalid Date Supplied", lstCaptions.Last)
+            Find(Of DateControl)(uclItems, "_DcPerformDepTo").DateValue = #12/31/2023#
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(uclItems, "BttnProcess").PerformClick()
+            decExpense = Find(Of CurrencyBox)(uclItems, "CurrBxTotalDepExpense").DecimalValue
+        End Using
+
+        Assert.Equal("Process Transaction", lstCaptions.Last)
+        Dim objCarpet As DepreciationItem = objFlat.DepreciationSchedule.Items.Cast(Of DepreciationItem).First
+        Assert.Equal(#12/31/2023#, objCarpet.DepreciatedThroughToDate)
+        ' Prime cost: 8,000 x 10% x 153 days / 365.
+        Assert.Equal(335.34D, Decimal.Round(objCarpet.Cost - objCarpet.OpeningAdjustableValue, 2))
+        Assert.True(decExpense > 335.34D)
+        Dim objJournal As Transaction = objEntity.TransactionCollection.Items.Cast(Of Transaction).Single(Function(t) t.AdditionalInfoType = AdditionalInfoType.Depreciation)
+        Assert.Equal(#12/31/2023#, objJournal.DateMarked)
+        Assert.Equal(decExpense, Balance("53000", #12/31/2023#))
+        Assert.Equal(decExpense, Math.Abs(Balance(objFlat.AccumulatedDepreciationAccountNumber, #12/31/2023#)))
+    End Sub
+
+    ''' <summary>A12: Manage > Corporate Actions > Bonus Units.</summary>
+    <Fact>
+    Public Sub A12_BonusUnitsAreSharedBetweenTheLotsAndLowerTheirCostBase()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Using frm As New FrmBonusUnits
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #10/2/2023#
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnitsReceived").Text = "30"
+            ' No code chosen: refused.
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Equal("No Asset Code Selected", lstCaptions.Last)
+            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            Assert.Equal(2, Find(Of Panel)(frm, "pnlLines").Controls.Count)
+            AnswerDialogs(DialogResult.Yes)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+
+        Dim objBonus As BonusUnitsRecord = Assert.Single(objEntity.BonusUnitsCollection.Items.Cast(Of BonusUnitsRecord))
+        Assert.Equal(2, objBonus.InnerLines.Count)
+        Assert.Equal(120D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(60D, objSecond.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(100D, objFirst.NumberOfUnitsOwned(#10/1/2023#))
+        Assert.Equal(200D, Decimal.Round(objFirst.CostBasePerUnit * 120D, 2))
+        Assert.Equal(2.5D, Decimal.Round(objSecond.CostBasePerUnit, 6))
+        ' Nothing is posted: the lots' accounts keep their cost.
+        Assert.Equal(2, objEntity.TransactionCollection.Items.Count)
+    End Sub
+
+    ''' <summary>A13: Manage > Corporate Actions > Scrip for Scrip.</summary>
+    <Fact>
+    Public Sub A13_ScripForScripRollsEachLotIntoTheNewCodeAndMovesItsCost()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Using frm As New FrmScripForScrip
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            ' No class chosen: refused (and the entry starts again).
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Equal("No Asset Class Selected", lstCaptions.Last)
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objClass
+            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #10/2/2023#
+            Find(Of RadioButton)(frm, "radRatio").Checked = True
+            Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "2"
+            Find(Of ComboBox)(frm, "cboNewAssetClass").SelectedItem = objClass
+            Find(Of TextBox)(frm, "txtNewName").Text = "Westpac"
+            Find(Of TextBox)(frm, "txtNewShortName").Text = "WBC"
+            Find(Of TextBox)(frm, "txtNewCode").Text = "WBC"
+            Assert.Equal(2, Find(Of Panel)(frm, "pnlLines").Controls.Count)
+            ' "Proceed?", "General Journal Processed."
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+
+        Assert.Equal("General Journal Processed.", lstCaptions.Last)
+        Dim lstNew As List(Of FinancialStandard) = Assets(Of FinancialStandard).Where(Function(a) a.Code = "WBC").ToList
+        Assert.Equal(2, lstNew.Count)
+        Assert.Equal(75D, lstNew.Sum(Function(a) a.NumberOfUnitsOwned(#10/31/2023#)))
+        Assert.Equal(0D, objFirst.NumberOfUnitsOwned(#10/31/2023#) + objSecond.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(0D, Balance(objFirst.AccountNumber, #10/31/2023#) + Balance(objSecond.AccountNumber, #10/31/2023#))
+        Assert.Equal(350D, lstNew.Sum(Function(a) Balance(a.AccountNumber, #10/31/2023#)))
+        Dim objRecord As ScripForScripRecord = Assert.Single(objEntity.ScripForScripCollection.Items.Cast(Of ScripForScripRecord))
+        Assert.Equal(#10/2/2023#, CType(objEntity.TransactionCollection.GetObjectById(objRecord.TransactionID), Transaction).DateMarked)
+    End Sub
+
+    ''' <summary>A14: Manage > Corporate Actions > Split / Consolidation.</summary>
+    <Fact>
+    Public Sub A14_SplitMultipliesEachLotsUnitsAndDividesItsCostBase()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Using frm As New FrmSplitConsolidation
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #10/2/2023#
+            ' A negative ratio is refused and set back to zero.
+            AnswerDialogs(DialogResult.OK)
+            Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "-2"
+            Assert.Equal("Negative Amount", lstCaptions.Last)
+            Assert.Empty(Find(Of Panel)(frm, "pnlLines").Controls)
+            ' A ratio of 1:0.5 splits each unit in two.
+            Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "0.5"
+            Assert.Equal(2, Find(Of Panel)(frm, "pnlLines").Controls.Count)
+            AnswerDialogs(DialogResult.Yes)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+
+        Assert.Single(objEntity.SplitConsolidationCollection.Items)
+        Assert.Equal(200D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(100D, objSecond.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(100D, objFirst.NumberOfUnitsOwned(#10/1/2023#))
+        Assert.Equal(1D, objFirst.CostBasePerUnit)
+        Assert.Equal(1.5D, objSecond.CostBasePerUnit)
+        Assert.Equal(350D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("501").GLAccountNumber, #10/31/2023#))
+    End Sub
+
+    ''' <summary>A15: Manage > Corporate Actions > Demerger.</summary>
+    <Fact>
+    Public Sub A15_DemergerMovesPartOfEachLotsCostToTheNewShares()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Using frm As New FrmDemerger
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of DateControl)(frm, "dteDemerger").DateValue = #10/2/2023#
+            Find(Of ComboBox)(frm, "cmbAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Dim cmbAsset As ComboBox = Find(Of ComboBox)(frm, "cmbAsset")
+            cmbAsset.SelectedItem = cmbAsset.Items.OfType(Of FinancialBlock).Single(Function(b) b.Code = "NAB")
+            Find(Of TextBox)(frm, "txtCode").Text = "NABX"
+            Find(Of TextBox)(frm, "txtName").Text = "NAB Spin-off"
+            Find(Of DecimalTextBox)(frm, "txtUnitsReceived").Text = "30"
+            ' Without the new shares' share of the value (VDEP): refused.
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnProcess").PerformClick()
+            Assert.Equal("Demerger Details", lstCaptions.Last)
+            Find(Of DecimalTextBox)(frm, "txtVDEP").Text = "20"
+            ' "Demerger Confirmation", "Transactions Processed".
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnProcess").PerformClick()
+        End Using
+
+        Assert.Equal("Transactions Processed", lstCaptions.Last)
+        Dim objRecord As DemergerRecord = Assert.Single(objEntity.DemergerCollection.Items.Cast(Of DemergerRecord))
+        Assert.Equal(2, objRecord.InnerLines.Count)
+        Dim lstNew As List(Of FinancialStandard) = Assets(Of FinancialStandard).Where(Function(a) a.Code = "NABX").ToList
+        Assert.Equal(30D, lstNew.Sum(Function(a) a.NumberOfUnitsOwned(#10/31/2023#)))
+        Assert.Equal(70D, lstNew.Sum(Function(a) Balance(a.AccountNumber, #10/31/2023#)))
+        Assert.Equal(160D, Balance(objFirst.AccountNumber, #10/31/2023#))
+        Assert.Equal(120D, Balance(objSecond.AccountNumber, #10/31/2023#))
+        ' The old lots keep their units; their cost base per unit carries the rest of the cost.
+        Assert.Equal(100D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(1.6D, objFirst.CostBasePerUnit)
+        Assert.Equal(2.4D, objSecond.CostBasePerUnit)
+    End Sub
+
+    ''' <summary>A16: Manage > Corporate Actions > Capital Return.</summary>
+    <Fact>
+    Public Sub A16_CapitalReturnIsPaidIntoTheBankAndLowersEachLotsCostBase()
+        Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        Using frm As New FrmCapitalReturn
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #10/2/2023#
+            Find(Of RadioButton)(frm, "radRepaymentPerUnit").Checked = True
+            Find(Of CurrencyBox)(frm, "cbxReturnPerUnit").DecimalValue = 0.3D
+            Assert.Equal(2, Find(Of Panel)(frm, "pnlLines").Controls.Count)
+            ' No bank account for the money returned: refused.
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Equal("No Bank Account Selected", lstCaptions.Last)
+            Find(Of ComboBox)(frm, "cboBanks").SelectedItem = objBank
+            ' "Proceed?", "Transaction Processed."
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+
+        Assert.Equal("Transaction Processed.", lstCaptions.Last)
+        Dim objRecord As CapitalReturnRecord = Assert.Single(objEntity.CapitalReturnCollection.Items.Cast(Of CapitalReturnRecord))
+        Assert.Equal(2, objRecord.Lines.Count)
+        Assert.Equal(1.7D, objFirst.CostBasePerUnit)
+        Assert.Equal(2.7D, objSecond.CostBasePerUnit)
+        Assert.Equal(170D, Balance(objFirst.AccountNumber, #10/31/2023#))
+        Assert.Equal(135D, Balance(objSecond.AccountNumber, #10/31/2023#))
+        Assert.Equal(-350D + 45D, objBank(#10/31/2023#))
     End Sub
 
 End Class
