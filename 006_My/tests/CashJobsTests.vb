@@ -524,9 +524,12 @@ Public Class CashJobsTests
     ''' </summary>
     Private Function ShowMain() As FrmMain
         Dim frmMain As New FrmMain
+        ' The program starts before any entity is opened, in the machine's culture.
+        Threading.Thread.CurrentThread.CurrentCulture = cltBefore
         Using dlg As New Dialogs(DialogResult.OK)
             frmMain.Show()
         End Using
+        Threading.Thread.CurrentThread.CurrentCulture = objEntity.CultureInfo
         For Each frmChild As Form In frmMain.MdiChildren
             frmChild.Close()
         Next
