@@ -44,8 +44,8 @@ Public Class DateControl
             If Not Value = Date.MinValue Then
                 ' Each assignment fires that field's TextChanged, so DateChanged can be raised for
                 ' intermediate dates. Going from 31/01/2020 to 28/02/2021 raises 28/01/2020, then
-                ' 28/02/2020, then 28/02/2021. A two-digit day or month also moves focus to the
-                ' next field.
+                ' 28/02/2020, then 28/02/2021. Focus moves on only from a field the user types in,
+                ' so a date set from code takes no focus from the control being typed in.
                 vtxDay.Text = CStr(Value.Day)
                 vtxMonth.Text = CStr(Value.Month)
                 vtxYear.Text = CStr(Value.Year)
@@ -168,7 +168,7 @@ Public Class DateControl
             Dim intFocusIndex As Integer = ControlsInOrder.IndexOf(vtxDay)
             ' Focus stays put when this field is last in pattern order. It also stays when
             ' UpdateUI has not run: the list is then empty, and IndexOf's -1 equals Count - 1.
-            If Not intFocusIndex = colControlsInOrder.Count - 1 Then
+            If Not intFocusIndex = colControlsInOrder.Count - 1 AndAlso vtxDay.Focused Then
                 Dim cntControl As Control = ControlsInOrder.Item(intFocusIndex + 1)
                 cntControl.Focus()
             End If
@@ -188,7 +188,7 @@ Public Class DateControl
                 Exit Sub
             End Try
             Dim intFocusIndex As Integer = ControlsInOrder.IndexOf(vtxMonth)
-            If Not intFocusIndex = colControlsInOrder.Count - 1 Then
+            If Not intFocusIndex = colControlsInOrder.Count - 1 AndAlso vtxMonth.Focused Then
                 Dim cntControl As Control = ControlsInOrder.Item(intFocusIndex + 1)
                 cntControl.Focus()
             End If
@@ -201,7 +201,7 @@ Public Class DateControl
         ' The year has no range check, and four digits only move focus on.
         If vtxYear.Text.Trim.Length = 4 Then
             Dim intFocusIndex As Integer = ControlsInOrder.IndexOf(vtxYear)
-            If Not intFocusIndex = colControlsInOrder.Count - 1 Then
+            If Not intFocusIndex = colControlsInOrder.Count - 1 AndAlso vtxYear.Focused Then
                 Dim cntControl As Control = ControlsInOrder.Item(intFocusIndex + 1)
                 cntControl.Focus()
             End If

@@ -67,7 +67,8 @@ Partial Public Class FrmAddManageFinancialDerivative
                 cmbUnderlyingExchange.SelectedItem = ExchangeAssetObj
             End If
 
-            cmbChartAction.SelectedItem = .DerivativeAction
+            ' The chart's combo holds the action names, as cmbAction does.
+            cmbChartAction.SelectedItem = .DerivativeAction.ToString
             Me.ctxTotalPremium.DecimalValue = .PremiumPaidOrReceived
             Dim TaxPremiumObj As ConsumptionTax = GlobalValues.CurrentEntity.ConsumptionTaxCollection.GetObjectById(.TaxIdOnPremiumPaidOrReceived)
             If Not TaxPremiumObj Is Nothing Then

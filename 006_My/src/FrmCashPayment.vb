@@ -87,8 +87,8 @@ Public Class FrmCashPayment
         End Get
         Set(ByVal Value As FormMode)
             ' Add hides the navigation buttons, disables the tree so the selection cannot change
-            ' during entry, and clears grpMain. Edit does the reverse and locks grpMain. View
-            ' changes no controls, so callers set grpMain.Enabled themselves.
+            ' during entry, and clears grpMain. View does the reverse and locks grpMain; code that
+            ' shows a payment enables grpMain again.
             Select Case Value
                 Case FormMode.Add
                     btnProcess.Visible = True
@@ -105,7 +105,7 @@ Public Class FrmCashPayment
 
                     Utilities.ClearControls(grpMain)
                     grpMain.Enabled = True
-                Case FormMode.Edit
+                Case FormMode.View
                     btnProcess.Visible = False
                     btnCancel.Visible = False
                     chkSaveTemplate.Visible = False
@@ -120,7 +120,6 @@ Public Class FrmCashPayment
 
                     grpMain.Enabled = False
 
-                Case FormMode.View
             End Select
             ' Stored after the controls are switched, so code that reads Mode during the switch
             ' still sees the old mode.

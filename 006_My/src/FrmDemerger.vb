@@ -179,6 +179,8 @@ Public Class FrmDemerger
             Dim selFinancialStandard As FinancialStandard
             'Create as many controls as there are assets
             pnlDetails.Controls.Clear()
+            ' The rows show each parcel's units on the demerger date.
+            lblNumUnits.Text = "Number of Units as at " & dteDemerger.DateValue.ToString("d", GlobalValues.CurrentEntity.CultureInfo)
             selAssetClass = DirectCast(cmbAssetClass.SelectedItem, AssetClass)
 
             Dim lngXPos As Integer = 0
@@ -192,20 +194,20 @@ Public Class FrmDemerger
                         cntControl.Location = New Point(lngXPos, lngYPos)
                         cntControl.lblOrigCode.Text = selFinancialStandard.Code
                         cntControl.lblOrigShortName.Text = selFinancialStandard.ToString
-                        cntControl.txtOrigUnits.Text = selFinancialStandard(selFinancialStandard.PurchaseDate).ToString
+                        cntControl.txtOrigUnits.Text = selFinancialStandard(dteDemerger.DateValue).ToString
                         cntControl.txtOrigCurrentCost.DecimalValue = selFinancialStandard.CostBasePerUnit
                         ' The preview uses the same split as btnProcess_Click. A change to one
                         ' formula needs the same change in the other, or the preview and the
                         ' stored lines will disagree.
-                        Dim OldUnits As Decimal = selFinancialStandard(selFinancialStandard.PurchaseDate) - (selFinancialStandard(selFinancialStandard.PurchaseDate) * (CDec(txtVDEP.Text) / 100))
+                        Dim OldUnits As Decimal = selFinancialStandard(dteDemerger.DateValue) - (selFinancialStandard(dteDemerger.DateValue) * (CDec(txtVDEP.Text) / 100))
                         Dim OldTotalCost As Decimal = OldUnits * selFinancialStandard.CostBasePerUnit
-                        cntControl.txtCostAfterDemerger.DecimalValue = OldTotalCost / selFinancialStandard(selFinancialStandard.PurchaseDate)
+                        cntControl.txtCostAfterDemerger.DecimalValue = OldTotalCost / selFinancialStandard(dteDemerger.DateValue)
                         cntControl.lblNewCode.Text = txtCode.Text
                         ' This divides by the block's units on the demerger date, so a block with
                         ' none there throws on every field change that reaches this branch.
-                        Dim UnitRatio As Decimal = selFinancialStandard(selFinancialStandard.PurchaseDate) / selFinancialBlock(dteDemerger.DateValue)
+                        Dim UnitRatio As Decimal = selFinancialStandard(dteDemerger.DateValue) / selFinancialBlock(dteDemerger.DateValue)
                         cntControl.txtNewUnits.Text = (UnitRatio * CDec(txtUnitsReceived.Text)).ToString
-                        Dim NewUnits As Decimal = selFinancialStandard(selFinancialStandard.PurchaseDate) * (CDec(txtVDEP.Text) / 100)
+                        Dim NewUnits As Decimal = selFinancialStandard(dteDemerger.DateValue) * (CDec(txtVDEP.Text) / 100)
                         Dim NewCost As Decimal = NewUnits * selFinancialStandard.CostBasePerUnit
                         cntControl.txtNewCost.DecimalValue = NewCost / CDec(cntControl.txtNewUnits.Text)
                         pnlDetails.Controls.Add(cntControl)
@@ -344,25 +346,27 @@ Public Class FrmDemerger
                             'If Chosen Financial Block <> demerging financial block then ignore. Call ONLY for Values of demerging financial block.
                             If selBlocks.Code = DirectCast(cmbAsset.SelectedItem, FinancialBlock).Code Then
                                 'Value of demerging asset as a proportion of the demerged asset
-                                NewCostPerUnit = selAssets(selAssets.PurchaseDate) * selAssets.CostBasePerUnit * (CDec(txtVDEP.Text) / 100)
+                                NewCostPerUnit = selAssets(dteDemerger.DateValue) * selAssets.CostBasePerUnit * (CDec(txtVDEP.Text) / 100)
                                 newAsset = New FinancialStandard(DirectCast(cmbNewAssetClass.SelectedItem, AssetClass).Number, True)
                                 newAsset.Code = txtCode.Text
                                 newAsset.Name = txtName.Text
                                 newAsset.ShortName = txtShortName.Text
                                 newAsset.PurchaseDate = selAssets.PurchaseDate
                                 ' Each parcel gets a share of the units received, in proportion to
-                                ' its units against the whole block on the demerger date. Example:
+                                ' its units against the whole block, both on the demerger date (a
+                                ' parcel's units then can differ from those bought, e.g. after a
+                                ' sale, bonus or split). Example:
                                 ' a 1,000-unit parcel in a 4,000-unit block with 2,000 units
                                 ' received gets 500. If the block holds no units on that date,
                                 ' this Decimal division throws.
-                                NewUnitRatio = selAssets(selAssets.PurchaseDate) / selBlocks(dteDemerger.DateValue)
+                                NewUnitRatio = selAssets(dteDemerger.DateValue) / selBlocks(dteDemerger.DateValue)
                                 newAsset(newAsset.PurchaseDate) = NewUnitRatio * CDec(txtUnitsReceived.Text)
                                 newAsset.NumberOfUnitsPurchased = newAsset(newAsset.PurchaseDate)
                                 ' NewUnitRatio is reused here for the VDEP share of the parcel's
                                 ' units, which is 250 in the example. The new cost base is then
                                 ' 250 × 2.00 / 500 = 1.00 per unit. A parcel given zero new units
                                 ' makes the division below throw.
-                                NewUnitRatio = selAssets(selAssets.PurchaseDate) * (CDec(txtVDEP.Text) / 100)
+                                NewUnitRatio = selAssets(dteDemerger.DateValue) * (CDec(txtVDEP.Text) / 100)
                                 NewCostPerUnit = NewUnitRatio * selAssets.CostBasePerUnit
                                 newAsset.CostBasePerUnit = NewCostPerUnit / newAsset(newAsset.PurchaseDate)
                                 If TypeOf (cmbExchange.SelectedItem) Is Exchange Then   'if not "None"
@@ -395,7 +399,7 @@ Public Class FrmDemerger
                                 GlobalValues.CurrentEntity.AccountCollection.Add(newAccount)
 
                                 'Calculate new cost per unit of demerging asset
-                                NewCostPerUnit = selAssets(selAssets.PurchaseDate) * selAssets.CostBasePerUnit * (CDec(txtVDEP.Text) / 100)
+                                NewCostPerUnit = selAssets(dteDemerger.DateValue) * selAssets.CostBasePerUnit * (CDec(txtVDEP.Text) / 100)
                                 newLineItemCredit = New LineItem(selAssets.AccountNumber, _
                                                                     NewCostPerUnit, LineItemType.Credit, Nothing, "", "", False, False)
                                 newLineItemDebit = New LineItem(newAsset.AccountNumber, _
@@ -438,7 +442,7 @@ Public Class FrmDemerger
                                 saveInnerLine.TransactionID = newTransaction.ID
                                 saveInnerLine.FromAssetID = selAssets.ID
                                 saveInnerLine.FromCostBasePerUnit = selAssets.CostBasePerUnit
-                                saveInnerLine.FromNumberOfUnits = selAssets(selAssets.PurchaseDate)
+                                saveInnerLine.FromNumberOfUnits = selAssets(dteDemerger.DateValue)
                                 saveInnerLine.FromAssetCode = selAssets.Code
                                 saveInnerLine.FromAssetDisplay = selAssets.ToString
                                 saveInnerLine.ToCostBasePerUnit = newAsset.CostBasePerUnit
@@ -448,9 +452,9 @@ Public Class FrmDemerger
                                 ' TotalCost holds the units left after the VDEP share, not a cost.
                                 ' In the example that is 1,000 − 250 = 750, giving 750 × 2.00 /
                                 ' 1,000 = 1.50 per unit after the demerger.
-                                TotalCost = selAssets(selAssets.PurchaseDate) - (selAssets(selAssets.PurchaseDate) * (CDec(txtVDEP.Text) / 100))
+                                TotalCost = selAssets(dteDemerger.DateValue) - (selAssets(dteDemerger.DateValue) * (CDec(txtVDEP.Text) / 100))
                                 NewCostPerUnit = TotalCost * selAssets.CostBasePerUnit
-                                saveInnerLine.CostAfterDemerger = NewCostPerUnit / selAssets(selAssets.PurchaseDate)
+                                saveInnerLine.CostAfterDemerger = NewCostPerUnit / selAssets(dteDemerger.DateValue)
                                 saveDemerger.InnerLines.Add(saveInnerLine)
 
                                 ' The original parcel keeps its unit count; only its cost base per unit

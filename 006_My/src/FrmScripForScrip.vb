@@ -315,13 +315,13 @@ Public Class FrmScripForScrip
             newRecord.TransactionID = newTransaction.ID
             GlobalValues.CurrentEntity.ScripForScripCollection.Add(newRecord)
 
-        End If
+            ' Cleared only after a completed add, as the other corporate-action forms do; when
+            ' validation fails or the confirmation is declined the entries stay in Add mode.
+            Utilities.ClearControls(grpMain)
+            Mode = FormMode.View
+            DrawTree()
 
-        ' Reached after a completed add and also when validation fails; a declined confirmation
-        ' exits earlier and leaves the form in Add mode.
-        Utilities.ClearControls(grpMain)
-        Mode = FormMode.View
-        DrawTree()
+        End If
 
     End Sub
 

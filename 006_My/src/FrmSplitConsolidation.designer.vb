@@ -356,7 +356,7 @@ Partial Class FrmSplitConsolidation
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(183, 31)
         Me.Label9.TabIndex = 11
-        Me.Label9.Text = "For a Consolidation, enter a Ratio that is less than 1, such as 1:2"
+        Me.Label9.Text = "For a Consolidation, enter a Ratio that is more than 1, such as 1:2"
         '
         'Label4
         '
@@ -373,7 +373,7 @@ Partial Class FrmSplitConsolidation
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(170, 32)
         Me.Label8.TabIndex = 10
-        Me.Label8.Text = "For a Split, enter a Ratio that is more than 1, such as 1:0.5"
+        Me.Label8.Text = "For a Split, enter a Ratio that is less than 1, such as 1:0.5"
         '
         'Label5
         '

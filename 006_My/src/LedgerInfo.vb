@@ -208,10 +208,9 @@ Public Class LedgerInfo
         Dim l_row As DataRow
 
 
-        ' Values are copied by column position, so the first table in LedgerSet must list its
-        ' columns in the same order.
+        ' Values are copied in the order of LedgerSet's first table (date, type, id, details, DR, CR).
         For Each l_row In l_dataTable.CreateDataTable(argAccountNumber, argStartDate, argEndDate, argIncludeReversals).Rows
-            returnDataSet.Tables(0).Rows.Add(l_row.ItemArray)
+            returnDataSet.Tables(0).Rows.Add(l_row("Date"), l_row("Type"), l_row("ID"), l_row("Details"), l_row("DR"), l_row("CR"))
         Next
 
         Return returnDataSet

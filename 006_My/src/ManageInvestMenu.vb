@@ -223,12 +223,25 @@ Public Class ManageInvestMenu
 
 
     ''' <summary>
+    ''' Under Mono a maximized child window makes the main form show a copy of this menu, with the
+    ''' child's window menu in front: a copied item stands for the item at the same place here.
+    ''' </summary>
+    Private Function OriginalItem(ByVal argItem As MenuItem) As MenuItem
+        If TypeOf argItem.Parent Is MenuItem Then Return OriginalItem(CType(argItem.Parent, MenuItem)).MenuItems(argItem.Index)
+        For Each objItem As MenuItem In Me.MenuItems
+            If objItem.Text = argItem.Text Then Return objItem
+        Next
+        Return argItem
+    End Function
+
+    ''' <summary>
     ''' Single handler for every static menu item. Select Case True runs the first Case whose item
     ''' is the sender, compared by reference. Each item therefore needs its own Case here as well as
     ''' an AddHandler in initialiseMenuItems. An item wired up without a Case falls through to Case
     ''' Else.
     ''' </summary>
     Public Sub MenuClicked(ByVal sender As Object, ByVal e As EventArgs)
+        sender = OriginalItem(CType(sender, MenuItem))
         'Switch Directive
         Select Case True
             Case itmSelect.Equals(sender)

@@ -390,8 +390,19 @@ Public Class AssetJobsTests
             SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), Assets(Of FinancialDerivative).Single)
             Assert.Equal("NAB", Find(Of TextBox)(frm, "txtUnderlyingCodeOrShortname").Text)
             Assert.Equal(30D, Find(Of CurrencyBox)(frm, "ctxStrikePrice").DecimalValue)
+            ' Its pay-off chart: the chart's action follows the call's.
+            Dim tbpPayoff As TabPage = Find(Of TabPage)(frm, "tbpPayoff")
+            CType(tbpPayoff.Parent, TabControl).SelectedTab = tbpPayoff
+            Assert.Equal("Take", Find(Of ComboBox)(frm, "cmbChartAction").SelectedItem)
+            Find(Of CurrencyBox)(frm, "ctxChartPremium").DecimalValue = 0.2D
+            Find(Of CurrencyBox)(frm, "ctxChartStrikePrice").DecimalValue = 30D
+            Find(Of TextBox)(frm, "txtChartSeriesName").Text = "Long call"
+            Find(Of Button)(frm, "btnDrawNew").PerformClick()
+            Assert.True(Find(Of NumericUpDown)(frm, "nudXMax").Value > 30D)
 
-            ' A put written, the premium received into the bank less brokerage and its tax.
+            ' A put written, the premium received into the bank less brokerage and its tax. (The
+            ' form counts the chart's fields as part of the record, so Add New asks to save: No.)
+            AnswerDialogs(DialogResult.No)
             FillDerivative(frm, "Write", "PUT", "NABP30", 300D)
             Find(Of CurrencyBox)(frm, "ctxBrokerage").DecimalValue = 20D
             Find(Of ComboBox)(frm, "cmbTaxOnBrokerage").SelectedItem = objGST
@@ -400,7 +411,7 @@ Public Class AssetJobsTests
             Find(Of Button)(frm, "btnAdd").PerformClick()
         End Using
 
-        Assert.Equal({"Transaction posted", "Transaction posted"}, lstCaptions.Skip(1).ToArray)
+        Assert.Equal({"Transaction posted", "Save?", "Transaction posted"}, lstCaptions.Skip(1).ToArray)
         Dim objCall As FinancialDerivative = Assets(Of FinancialDerivative).Single(Function(d) d.Code = "NABC30")
         Dim objPut As FinancialDerivative = Assets(Of FinancialDerivative).Single(Function(d) d.Code = "NABP30")
         Assert.Equal(DerivativeAction.Take, objCall.DerivativeAction)
@@ -461,8 +472,20 @@ Public Class AssetJobsTests
             Assert.Equal(#8/1/2024#, objFlat.ReminderRecord.ReminderDate)
             Assert.NotNull(objEntity.AccountCollection.GetAccount(objFlat.AccumulatedDepreciationAccountNumber))
 
-            ' An improvement of the flat, its parent picked from the class's assets.
-            FillPhysical(frm, "Kitchen", #9/1/2023#, 20000D, 0D)
+            ' An improvement of the flat, its parent picked from the class's assets. Its date is
+            ' typed: the install date follows it and takes no keystrokes from it.
+            FillPhysical(frm, "Kitchen", Date.MinValue, 20000D, 0D)
+            Dim dctAcquired As DateControl = Find(Of DateControl)(frm, "dctAcquisitionDate")
+            For Each strBox As String In {"vtxDay", "vtxMonth", "vtxYear"}
+                Dim vtxBox As ValidText = Find(Of ValidText)(dctAcquired, strBox)
+                vtxBox.Focus()
+                For Each chrTyped As Char In If(strBox = "vtxDay", "1", If(strBox = "vtxMonth", "11", "2023"))
+                    Assert.True(vtxBox.Focused)
+                    vtxBox.Text &= chrTyped
+                Next
+            Next
+            Assert.Equal(#11/1/2023#, dctAcquired.DateValue)
+            Assert.Equal(#11/1/2023#, Find(Of DateControl)(frm, "dctInstallAndReadyForUse").DateValue)
             Find(Of RadioButton)(frm, "_RBttnImpYes").Checked = True
             WhenShown(Of FrmAssetPicker)(Sub(frmPicker)
                                              SelectNodeByText(Find(Of TreeView)(frmPicker, "trvCards"), "Flat")
@@ -474,7 +497,7 @@ Public Class AssetJobsTests
             Dim objKitchen As PhysicalAsset = Assets(Of PhysicalAsset).Single(Function(a) a.ShortName = "Kitchen")
             Assert.Equal(objFlat.ID, objKitchen.ImprovementParentID)
             Assert.Same(objKitchen, objFlat.DirectImprovements.Cast(Of PhysicalAsset).Single)
-            Assert.Equal(325000D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("001").GLAccountNumber, #9/30/2023#))
+            Assert.Equal(325000D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("001").GLAccountNumber, #11/30/2023#))
 
             ' The flat as the tree shows it, with its revaluation history.
             SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objFlat)
@@ -943,14 +966,16 @@ Public Class AssetJobsTests
         Using frm As New FrmScripForScrip
             frm.Show()
             Find(Of Button)(frm, "btnAddNew").PerformClick()
-            ' No class chosen: refused (and the entry starts again).
-            AnswerDialogs(DialogResult.OK)
-            Find(Of Button)(frm, "btnAdd").PerformClick()
-            Assert.Equal("No Asset Class Selected", lstCaptions.Last)
-            Find(Of Button)(frm, "btnAddNew").PerformClick()
             Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("501")
             Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objClass
             Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            ' No date yet: refused, and what was entered stays for the user to finish.
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Equal("Date Error", lstCaptions.Last)
+            Assert.Same(objClass, Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem)
+            Assert.Equal("NAB", Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem)
+            Assert.Empty(objEntity.ScripForScripCollection.Items)
             Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #10/2/2023#
             Find(Of RadioButton)(frm, "radRatio").Checked = True
             Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "2"
@@ -1012,6 +1037,18 @@ Public Class AssetJobsTests
     Public Sub A15_DemergerMovesPartOfEachLotsCostToTheNewShares()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
+        ' A 1:2 consolidation first, so each lot holds fewer units than it was bought with.
+        Using frm As New FrmSplitConsolidation
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #9/15/2023#
+            Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "2"
+            AnswerDialogs(DialogResult.Yes)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+        Assert.Equal(50D, objFirst.NumberOfUnitsOwned(#10/1/2023#))
         Using frm As New FrmDemerger
             frm.Show()
             Find(Of Button)(frm, "btnAddNew").PerformClick()
@@ -1040,10 +1077,12 @@ Public Class AssetJobsTests
         Assert.Equal(70D, lstNew.Sum(Function(a) Balance(a.AccountNumber, #10/31/2023#)))
         Assert.Equal(160D, Balance(objFirst.AccountNumber, #10/31/2023#))
         Assert.Equal(120D, Balance(objSecond.AccountNumber, #10/31/2023#))
-        ' The old lots keep their units; their cost base per unit carries the rest of the cost.
-        Assert.Equal(100D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
-        Assert.Equal(1.6D, objFirst.CostBasePerUnit)
-        Assert.Equal(2.4D, objSecond.CostBasePerUnit)
+        ' Each lot's share follows the units it holds on the day (50 and 25 of 75): 20 and 10
+        ' new shares. The old lots keep their units; their cost base per unit carries the rest.
+        Assert.Equal(New Decimal() {10D, 20D}, lstNew.Select(Function(a) Decimal.Round(a.NumberOfUnitsOwned(#10/31/2023#), 6)).OrderBy(Function(d) d).ToArray)
+        Assert.Equal(50D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(3.2D, objFirst.CostBasePerUnit)
+        Assert.Equal(4.8D, objSecond.CostBasePerUnit)
     End Sub
 
     ''' <summary>A16: Manage > Corporate Actions > Capital Return.</summary>

@@ -586,6 +586,9 @@ Public Class CashJobsTests
             End Using
             Assert.Equal("Interest on the term deposit", objReceipt.Memo)
             frmReceipt.Close()
+            ' Coming back to the reporter redraws its tree: the receipt is selected again.
+            Application.DoEvents()
+            trvTransactions.SelectedNode = trvTransactions.Nodes(0)
 
             ' Print: the report viewer shows the receipt's two lines.
             Find(Of Button)(frm, "btnPrint").PerformClick()
@@ -593,6 +596,8 @@ Public Class CashJobsTests
             Dim tabReport As TabControl = CType(Find(Of Control)(frmView, "crvViewer").Controls(0), TabControl)
             Assert.EndsWith("(2)", tabReport.TabPages(1).Text)
             frmView.Close()
+            Application.DoEvents()
+            trvTransactions.SelectedNode = trvTransactions.Nodes(0)
 
             Using dlg As New Dialogs(DialogResult.Yes)
                 Find(Of Button)(frm, "btnReverse").PerformClick()

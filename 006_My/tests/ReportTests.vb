@@ -143,7 +143,7 @@ Public Class ReportTests
     <Fact>
     Public Sub LedgerShowsTheOpeningBalanceThePeriodsLinesAndTheClosingBalance()
         Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "First dividend")
-        Posted(TransactionType.CashReceipt, #9/15/2023#, objBank.GLAccountNumber, "41010", 40D, "Second dividend")
+        Dim objSecond As Transaction = Posted(TransactionType.CashReceipt, #9/15/2023#, objBank.GLAccountNumber, "41010", 40D, "Second dividend")
         Posted(TransactionType.CashPayment, #9/20/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
 
         Dim objSet As LedgerSet = LedgerInfo.CreateDataSet(objBank.GLAccountNumber, #9/1/2023#, #9/30/2023#, True)
@@ -153,6 +153,7 @@ Public Class ReportTests
         Assert.Equal("Starting Balance", colRows(0)("Details"))
         Assert.Equal(Money(100D), colRows(0)("DR"))
         Assert.Equal(Money(40D), colRows(1)("DR"))
+        Assert.Equal(New Object() {objSecond.ID, "CashReceipt"}, New Object() {colRows(1)("id"), colRows(1)("type")})
         Assert.Equal(Money(10D), colRows(2)("CR"))
         Assert.Equal("Ending Balance", colRows(3)("Details"))
         Assert.Equal(Money(130D), colRows(3)("DR"))

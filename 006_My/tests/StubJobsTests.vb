@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Reflection
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' Backup and restore of the entity folder as a zip (S10, S11), written and read through
@@ -77,14 +78,14 @@ End Class
 ''' <summary>
 ''' The jobs that call web services or fixed web addresses, through the program's proxies and the
 ''' settings and proxy of App.config: ticker lists (W1), share prices and watch-list quotes (W2),
-''' exchange rates (W3), error reports (O4) and online activation, which is refused (E2).
+''' the currency converter (W3), error reports (O4) and online activation, which is refused (E2).
 ''' </summary>
 Public Class WebServiceJobsTests
-    Implements IClassFixture(Of WebServicesFixture)
+    Implements IClassFixture(Of WebServicesFixture), IClassFixture(Of RunnerFilesFixture)
 
     Private ReadOnly objEntity As Entity
 
-    Public Sub New(ByVal argFixture As WebServicesFixture)
+    Public Sub New(ByVal argFixture As WebServicesFixture, ByVal argFiles As RunnerFilesFixture)
         objEntity = New Entity
         objEntity.Name = "Web Test"
         objEntity.CultureInfo = New Globalization.CultureInfo("en-AU")
@@ -117,11 +118,13 @@ Public Class WebServiceJobsTests
         ManageInvestRegistry.FilesPath = Path.Combine(Path.GetTempPath(), "TickerLists-" & Guid.NewGuid.ToString("N"))
         Try
             Directory.CreateDirectory(ManageInvestRegistry.FilesPath)
-            File.WriteAllText(Path.Combine(ManageInvestRegistry.FilesPath, "defaultcodelist.csv"), FrmMain.ReadPageContents("http://www.ticker-lists.example/sharedata/defaultcodelist.csv"))
-            File.WriteAllText(Path.Combine(ManageInvestRegistry.FilesPath, "codesNYSE.txt"), FrmMain.ReadPageContents("http://www.ticker-lists.example/sharedata/codesNYSE.txt"))
 
-            ExchangesUtility.RefreshCodes()
+            ' As opening an entity starts it: the lists are missing, so all four are downloaded.
+            Using frmMain As New FrmMain
+                GetType(FrmMain).GetMethod("StartCheckingFiles", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frmMain, Nothing)
+            End Using
 
+            Assert.Equal(4, Directory.GetFiles(ManageInvestRegistry.FilesPath).Length)
             Assert.Contains("BHP", objAsx.KnownCodes.Cast(Of String))
             Assert.DoesNotContain("VOD", objAsx.KnownCodes.Cast(Of String))
             Assert.Contains("IBM", objNyse.KnownCodes.Cast(Of String))
@@ -154,16 +157,28 @@ Public Class WebServiceJobsTests
     End Sub
 
     <Fact>
-    Public Sub ExchangeRatesComeAsDatesAndRatesAfterAStatus()
-        Dim objResult As Object() = New ForeignExchangeService.ForeignExchange().GetForeignExchangeList(New Object() {"SERVICE_USER", "SERVICE_PASSWORD", "GBP", "AUD"})
-        Dim arrDates As Object() = CType(objResult(0), Object())
-        Dim arrRates As Object() = CType(objResult(1), Object())
+    Public Sub CurrencyConverterConvertsTheLinkedAmountAtTheDaysRate()
+        ' Ctrl+F in an amount box opens the converter with that amount.
+        Dim cbxAmount As New CurrencyBox
+        cbxAmount.DecimalValue = 100D
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(cbxAmount, New Object() {New KeyEventArgs(Keys.Control Or Keys.F)})
+        Using frm As FrmForeignExchange = Application.OpenForms.OfType(Of FrmForeignExchange).Single
+            Dim cmbFrom As ComboBox = Find(Of ComboBox)(frm, "cmbConvertFrom")
+            Find(Of ComboBox)(frm, "cmbConvertTo").SelectedItem = Find(Of ComboBox)(frm, "cmbConvertTo").Items.Cast(Of String).First(Function(c) c.StartsWith("AUD"))
+            Find(Of DateControl)(frm, "dteConversion").DateValue = #12/10/2026#
+            AnswerNextDialog(DialogResult.OK)
+            Find(Of Button)(frm, "btnCalculate").PerformClick()
+            Assert.Equal(0D, CDec(Find(Of Control)(frm, "dtxDirectExchangeRate").Text))
 
-        Assert.Equal("True", arrDates(0).ToString)
-        Dim intIndex As Integer = Array.IndexOf(arrDates, "12/10/2026")
-        Assert.True(intIndex > 0)
-        ' AUD for one GBP on that day.
-        Assert.Equal(1.739995D, CDec(arrRates(intIndex)))
+            cmbFrom.SelectedItem = cmbFrom.Items.Cast(Of String).First(Function(c) c.StartsWith("GBP"))
+            Find(Of Button)(frm, "btnCalculate").PerformClick()
+            ' AUD for one GBP on that day: 1.739995.
+            Assert.Equal(1.74D, CDec(Find(Of Control)(frm, "dtxDirectExchangeRate").Text))
+            Assert.Equal(174D, CDec(Find(Of Control)(frm, "dtxInSelectedBaseCurrency").Text))
+            Assert.StartsWith("100.00 GBP in AUD on ", Find(Of Label)(frm, "lblConversionResult").Text)
+            Find(Of Button)(frm, "btnOk").PerformClick()
+        End Using
+        Assert.Equal(174D, cbxAmount.DecimalValue)
     End Sub
 
     <Fact>
