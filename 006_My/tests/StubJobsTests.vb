@@ -47,6 +47,11 @@ End Class
 Public Class WebServicesFixture
 
     Public Sub New()
+        ' Under the test runner the web proxy and connection limit of App.config are missed when a
+        ' screen's SOAP call is the first web request of the run (the program itself finds them either
+        ' way), so they are taken up here.
+        Dim objProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Dim intLimit As Integer = Net.ServicePointManager.DefaultConnectionLimit
         If Answers() Then Return
         Dim objFolder As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While objFolder IsNot Nothing AndAlso Not File.Exists(Path.Combine(objFolder.FullName, "stubs", "WebServices", "start-server.sh"))
