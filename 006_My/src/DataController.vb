@@ -472,7 +472,7 @@ Public Class DataController
                     Case DialogResult.Yes
 
                         For Each l_template As Template In GlobalValues.CurrentEntity.TemplateCollection.Items
-                            If l_template.IsScheduled = True Then
+                            If l_template.IsScheduled = True AndAlso l_template.DatesToProcess.Count > 0 Then
                                 Dim l_currentProcessedDate As DateTime
                                 l_currentProcessedDate = CDate(l_template.DatesToProcess(0))
                                 Do
@@ -507,6 +507,7 @@ Public Class DataController
                                         l_template.DatesToProcess.Remove(l_currentProcessedDate)
                                     End If
 
+                                    If l_template.DatesToProcess.Count = 0 Then Exit Do
                                     l_currentProcessedDate = CDate(l_template.DatesToProcess(0))
 
                                 Loop While l_currentProcessedDate < Date.Today.Date AndAlso Date.Today.Date <= l_template.ScheduleEnd
@@ -520,12 +521,13 @@ Public Class DataController
                     Case DialogResult.Cancel
                         If MessageBox.Show("Cancelling will permanently remove scheduling of those transactions for those dates." & vbNewLine & vbNewLine & "Are you sure you wish to cancel?", "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes Then
                             For Each l_template As Template In GlobalValues.CurrentEntity.TemplateCollection.Items
-                                If l_template.IsScheduled = True Then
+                                If l_template.IsScheduled = True AndAlso l_template.DatesToProcess.Count > 0 Then
                                     Dim l_pendingDate_d As DateTime
                                     l_pendingDate_d = CDate(l_template.DatesToProcess(0))
                                     Do
                                         ' delete the record from the template object
                                         If l_pendingDate_d < Date.Today.Date AndAlso Date.Today.Date <= l_template.ScheduleEnd Then l_template.DatesToProcess.Remove(l_pendingDate_d)
+                                        If l_template.DatesToProcess.Count = 0 Then Exit Do
                                         l_pendingDate_d = CDate(l_template.DatesToProcess(0))
                                     Loop While l_pendingDate_d < Date.Today.Date AndAlso Date.Today.Date <= l_template.ScheduleEnd
                                 End If

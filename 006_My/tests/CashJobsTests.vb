@@ -59,38 +59,6 @@ Public Class CashJobsTests
         Threading.Thread.CurrentThread.CurrentCulture = cltBefore
     End Sub
 
-    ''' <summary>
-    ''' Answers the modal dialogs the code under test opens, in turn, and keeps their captions: an
-    ''' answer is a DialogResult or an Action(Of Form) that works the dialog; Cancel once they run out.
-    ''' </summary>
-    Private Class Dialogs
-        Implements IDisposable
-        Private ReadOnly colSeen As New List(Of Form)
-        Public ReadOnly Seen As New List(Of String)
-        Private ReadOnly tmrAnswer As New Timer
-        Public Sub New(ByVal ParamArray argAnswers() As Object)
-            tmrAnswer.Interval = 50
-            AddHandler tmrAnswer.Tick, Sub()
-                                           For Each frmOpen As Form In Application.OpenForms
-                                               If frmOpen.Modal AndAlso Not colSeen.Contains(frmOpen) Then
-                                                   colSeen.Add(frmOpen)
-                                                   Seen.Add(frmOpen.Text)
-                                                   Dim objAnswer As Object = If(Seen.Count <= argAnswers.Length, argAnswers(Seen.Count - 1), DialogResult.Cancel)
-                                                   If TypeOf objAnswer Is DialogResult Then
-                                                       frmOpen.DialogResult = CType(objAnswer, DialogResult)
-                                                   Else
-                                                       CType(objAnswer, Action(Of Form))(frmOpen)
-                                                   End If
-                                                   Exit For
-                                               End If
-                                           Next
-                                       End Sub
-            tmrAnswer.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmrAnswer.Stop()
-        End Sub
-    End Class
 
     Private Function Account(ByVal argNumber As String) As Account
         Return objEntity.AccountCollection.GetAccount(argNumber)
@@ -121,7 +89,7 @@ Public Class CashJobsTests
             Find(Of ComboBox)(frm, "cmbReceiptType").SelectedItem = "Interest"
             Find(Of TextBox)(frm, "txtMemo").Text = "Interest and other"
             ' An empty amount is refused first.
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Empty Cash Receipt"}, dlg.Seen)
             End Using
@@ -129,7 +97,7 @@ Public Class CashJobsTests
             Find(Of CurrencyBox)(frm, "cbxTotalIncTax").DecimalValue = 150D
             FillLines(frm, "43000", 100D, "46000", 50D)
 
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Please confirm"}, dlg.Seen)
             End Using
@@ -164,7 +132,7 @@ Public Class CashJobsTests
             Using dlg As New Dialogs(DialogResult.Yes, New Action(Of Form)(Sub(frmName)
                                                                              Find(Of TextBox)(frmName, "txtTemplateName").Text = "Monthly fees"
                                                                              Find(Of Button)(frmName, "btnOK").PerformClick()
-                                                                         End Sub))
+                                                                         End Sub)) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Please confirm", "Save as Template"}, dlg.Seen)
             End Using
@@ -190,12 +158,12 @@ Public Class CashJobsTests
             Find(Of ComboBox)(frm, "cboTransferFrom").SelectedItem = Bank(0)
             Find(Of ComboBox)(frm, "cboTransferTo").SelectedItem = Bank(1)
             Find(Of DateControl)(frm, "dtcTransferDate").DateValue = datStart.AddDays(5)
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnTransfer").PerformClick()
                 Assert.Equal({"Zero Amount"}, dlg.Seen)
             End Using
             Find(Of CurrencyBox)(frm, "ctxAmount").DecimalValue = 75D
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnTransfer").PerformClick()
                 Assert.Equal({"Transfer complete"}, dlg.Seen)
             End Using
@@ -215,12 +183,12 @@ Public Class CashJobsTests
             Find(Of TextBox)(frm, "txtFinancialInstitutionName").Text = "Third Bank"
             Find(Of TextBox)(frm, "txtAccountName").Text = "Term deposit"
             Find(Of TextBox)(frm, "txtAccountNumber").Text = "333"
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnAdd").PerformClick()
                 Assert.Equal({"No Branch Name Entered."}, dlg.Seen)
             End Using
             Find(Of TextBox)(frm, "txtBranch").Text = "City"
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnAdd").PerformClick()
                 Assert.Equal({"Add Card?"}, dlg.Seen)
             End Using
@@ -239,7 +207,7 @@ Public Class CashJobsTests
 
             ' Remove: the bank account goes with its ledger account.
             lstBanks.SelectedIndex = 2
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRemove").PerformClick()
                 Assert.Equal({"Please Confirm"}, dlg.Seen)
             End Using
@@ -299,7 +267,7 @@ Public Class CashJobsTests
             Find(Of DateControl)(frm, "dctDate").DateValue = datPaid
             Find(Of ComboBox)(frm, "cmbBankAccount").SelectedItem = Bank(0)
             Find(Of CurrencyBox)(frm, "cbxTotalIncTax").DecimalValue = 70D
-            Using dlg As New Dialogs(actWorkDividend, DialogResult.OK, DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(actWorkDividend, DialogResult.OK, DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of ComboBox)(frm, "cmbReceiptType").SelectedItem = "Dividend"
                 Assert.Equal({"Dividend", "No Asset Class Selected", "Create Transaction?", "Dividend successful"}, dlg.Seen)
             End Using
@@ -330,7 +298,7 @@ Public Class CashJobsTests
             Find(Of CheckBox)(frm, "chkDetailsLater").Checked = True
             Find(Of CurrencyBox)(frm, "cbxAmountReceived").DecimalValue = 70D
             Find(Of AccountLine)(frm, "aclDetailsLaterAccount").AccountNumber = "46000"
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
             End Using
         End Using
@@ -350,7 +318,7 @@ Public Class CashJobsTests
             CType(pnlComponents.Controls(0), ComponentLineControl).Amount = 50D
             CType(pnlComponents.Controls(1), ComponentLineControl).IncomeAccountNumber = "42040"
             CType(pnlComponents.Controls(1), ComponentLineControl).Amount = 10D
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Allocation Mismatch"}, dlg.Seen)
             End Using
@@ -360,7 +328,7 @@ Public Class CashJobsTests
             ctlCredit.LiabilityAccountNumber = "24030"
             ctlCredit.IncomeAccountNumber = "41010"
             ctlCredit.Amount = 30D
-            Using dlg As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Update successful.", "Success", "Entry Processed"}, dlg.Seen)
             End Using
@@ -399,12 +367,12 @@ Public Class CashJobsTests
             Find(Of TextBox)(frm, "txtMemo").Text = "Fees paid by the bank"
             Find(Of CurrencyBox)(frm, "cbxTotalIncTax").DecimalValue = 120D
             FillJournalLines(frm, "52000", 100D, 0D, "51000", 20D, 0D, Bank(0).GLAccountNumber, 0D, 110D)
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Unbalanced Transaction."}, dlg.Seen)
             End Using
             FillJournalLines(frm, "52000", 100D, 0D, "51000", 20D, 0D, Bank(0).GLAccountNumber, 0D, 120D)
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Please confirm"}, dlg.Seen)
             End Using
@@ -416,7 +384,7 @@ Public Class CashJobsTests
             ' Reverse it from the list of journals.
             Dim trvJournals As TreeView = Find(Of TreeView)(frm, "trvJournals")
             trvJournals.SelectedNode = trvJournals.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Tag Is objJournal)
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnReverse").PerformClick()
                 Assert.Equal({"Reverse?"}, dlg.Seen)
             End Using
@@ -445,7 +413,7 @@ Public Class CashJobsTests
             actFill(colEntries(1), "43000", 0D, 40D)
             ' No account: this entry is refused and stays on the screen.
             actFill(colEntries(2), "", 5D, 0D)
-            Using dlg As New Dialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Incorrectly filled entry", "Confirm", "Summary Entry Errors", "Processing Complete"}, dlg.Seen)
             End Using
@@ -482,12 +450,12 @@ Public Class CashJobsTests
             Find(Of DateControl)(frm, "dteStart").DateValue = datFirst
             Find(Of DateControl)(frm, "dteEnd").DateValue = Today.AddDays(60)
             Find(Of TextBox)(frm, "txtFreqNum").Text = "1"
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnSaveTemplate").PerformClick()
                 Assert.Equal({"Save Template", "Fields Not Filled"}, dlg.Seen)
             End Using
             Find(Of ComboBox)(frm, "cmbFreqPeriod").SelectedItem = "Quarters"
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnSaveTemplate").PerformClick()
                 Assert.Equal({"Save Template", "Saved"}, dlg.Seen)
             End Using
@@ -498,7 +466,7 @@ Public Class CashJobsTests
             Find(Of Button)(frm, "btnLoad").PerformClick()
             Dim frmJournal As FrmGeneralJournal = Application.OpenForms.OfType(Of FrmGeneralJournal).Single
             Find(Of DateControl)(frmJournal, "dctDate").DateValue = datStart.AddDays(3)
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.No)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.No) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmJournal, "btnProcess").PerformClick()
                 Assert.Equal({"Please confirm", "Save Template"}, dlg.Seen)
             End Using
@@ -507,7 +475,7 @@ Public Class CashJobsTests
         Assert.Equal("Monthly fee", Assert.Single(objEntity.TransactionCollection.Items.Cast(Of Transaction)).Memo)
 
         ' The scheduled dates that have passed are posted, those in the current period.
-        Using dlg As New Dialogs(DialogResult.Yes)
+        Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
             DataController.ScheduledTransactions()
             Assert.Equal({"Scheduled Transactions"}, dlg.Seen)
         End Using
@@ -526,7 +494,7 @@ Public Class CashJobsTests
         Dim frmMain As New FrmMain
         ' The program starts before any entity is opened, in the machine's culture.
         Threading.Thread.CurrentThread.CurrentCulture = cltBefore
-        Using dlg As New Dialogs(DialogResult.OK)
+        Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
             frmMain.Show()
         End Using
         Threading.Thread.CurrentThread.CurrentCulture = objEntity.CultureInfo
@@ -569,7 +537,7 @@ Public Class CashJobsTests
             Assert.Same(objReceipt, Assert.Single(trvTransactions.Nodes.Cast(Of TreeNode)).Tag)
             Assert.Equal(2, trvTransactions.Nodes(0).Nodes.Count)
 
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnReverse").PerformClick()
                 Assert.Equal({"No Transaction Selected."}, dlg.Seen)
             End Using
@@ -580,7 +548,7 @@ Public Class CashJobsTests
             Dim frmReceipt As FrmCashReceipt = frmMain.MdiChildren.OfType(Of FrmCashReceipt).Single
             Assert.Equal(objReceipt.ID, Find(Of TextBox)(frmReceipt, "txtReceiptID").Text)
             Find(Of TextBox)(frmReceipt, "txtMemo").Text = "Interest on the term deposit"
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmReceipt, "btnSave").PerformClick()
                 Assert.Equal({"Cash Receipt Saved"}, dlg.Seen)
             End Using
@@ -599,7 +567,7 @@ Public Class CashJobsTests
             Application.DoEvents()
             trvTransactions.SelectedNode = trvTransactions.Nodes(0)
 
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnReverse").PerformClick()
                 Assert.Equal({"Reverse?"}, dlg.Seen)
             End Using
@@ -650,7 +618,7 @@ Public Class CashJobsTests
                             Find(Of Button)(frmAccount, "btnSave").PerformClick()
                         End Sub))
                 End Sub)
-            Using dlg As New Dialogs(actAdd, DialogResult.OK, DialogResult.OK)
+            Using dlg As New Dialogs(actAdd, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 ClickLink(Find(Of LinkLabel)(frm, "lnkAddAccount"))
                 Assert.Equal({"Add New Account", "Invalid Account Number.", "Account Added."}, dlg.Seen)
             End Using
@@ -665,14 +633,14 @@ Public Class CashJobsTests
                     Find(Of TextBox)(frmAccount, "txtAccountName").Text = "Audit and Accounting Fees"
                     frmAccount.BeginInvoke(New MethodInvoker(Sub() Find(Of Button)(frmAccount, "btnSave").PerformClick()))
                 End Sub)
-            Using dlg As New Dialogs(actEdit, DialogResult.OK)
+            Using dlg As New Dialogs(actEdit, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 ClickLink(Find(Of LinkLabel)(frm, "lnkEditAccount"))
                 Assert.Equal({"Edit Account", "Account Modified."}, dlg.Seen)
             End Using
             Assert.EndsWith(": Audit and Accounting Fees", SelectAccount(frm, "57100").Text)
 
             ' Print the structure with balances.
-            Using dlg As New Dialogs(DialogResult.No, DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.No, DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 ClickLink(Find(Of LinkLabel)(frm, "lnkPrintAccountStructure"))
                 Assert.Equal({"Include Inactive?", "Include Balances?"}, dlg.Seen)
             End Using
@@ -683,7 +651,7 @@ Public Class CashJobsTests
 
             ' Remove: gone from the chart, and its number can be used again.
             SelectAccount(frm, "57100")
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 ClickLink(Find(Of LinkLabel)(frm, "lnkRemove"))
                 Assert.Equal({"Are you sure?"}, dlg.Seen)
             End Using
@@ -702,7 +670,7 @@ Public Class CashJobsTests
         Using frm As New FrmGeneralLedger
             frm.Show()
             SelectAccount(frm, "50000")
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "Button1").PerformClick()
                 Assert.Equal({"Summary account selected"}, dlg.Seen)
             End Using
@@ -719,7 +687,7 @@ Public Class CashJobsTests
                     frmView.Close()
                     frmLedger.Close()
                 End Sub)
-            Using dlg As New Dialogs(actLedger)
+            Using dlg As New Dialogs(actLedger) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "Button1").PerformClick()
                 Assert.Equal({"Ledger Window"}, dlg.Seen)
             End Using
@@ -758,7 +726,7 @@ Public Class CashJobsTests
             SetOpening(colLines, Bank(0).GLAccountNumber, "ctxDR", 1000D)
             SetOpening(colLines, "25000", "ctxCR", 400D)
             SetOpening(colLines, strCapital, "ctxCR", 500D)
-            Using dlg As New Dialogs(DialogResult.OK, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Find(Of Button)(frm, "btnSave").PerformClick()
                 Assert.Equal({"Unbalanced Transaction", "Save Opening Balances"}, dlg.Seen)
@@ -769,7 +737,7 @@ Public Class CashJobsTests
         ' Opened again, the screen shows what was saved; completed, it posts one transaction.
         Using frm As New FrmOpeningBalances
             Dim colLines As List(Of LoadOpeningBalanceLine)
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 frm.Show()
                 colLines = OpeningLines(frm)
                 Application.DoEvents()
@@ -777,7 +745,7 @@ Public Class CashJobsTests
             End Using
             Assert.Equal(400D, Find(Of CurrencyBox)(colLines.Single(Function(l) l.AccountNumber = "25000"), "ctxCR").DecimalValue)
             SetOpening(colLines, strCapital, "ctxCR", 600D)
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Proceed?", "Processed."}, dlg.Seen)
             End Using
@@ -801,19 +769,19 @@ Public Class CashJobsTests
             Dim ctlDividends As AccountReferenceLine = colLines.Single(Function(l) CStr(Find(Of Label)(l, "lblReferenceName").Tag) = "DVR-REC")
             Find(Of AccountLine)(ctlDividends, "aclAccount").Account = Account("46000")
             ' Leaving with the change unsaved asks first; Cancel stays.
-            Using dlg As New Dialogs(DialogResult.Cancel)
+            Using dlg As New Dialogs(DialogResult.Cancel) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnExit").PerformClick()
                 Assert.Equal({"Save Changes?"}, dlg.Seen)
             End Using
             Assert.Equal("41010", objEntity.AccountReferences("DVR-REC"))
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnSave").PerformClick()
                 Assert.Equal({"Saved."}, dlg.Seen)
             End Using
             Assert.Equal("46000", objEntity.AccountReferences("DVR-REC"))
             Assert.Equal("34000", objEntity.AccountReferences("PRFLOSS"))
 
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRefreshFromFile").PerformClick()
                 Assert.Equal({"Please Confirm"}, dlg.Seen)
             End Using
@@ -832,7 +800,7 @@ Public Class CashJobsTests
                              Find(Of RichTextBox)(frm, "rtbText").Text = argText
                              Find(Of Button)(frm, "btnAdd").PerformClick()
                          End Sub
-            Using dlg As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 actAdd("1", "", "Basis of preparation")
                 Find(Of TextBox)(frm, "txtShortName").Text = "Basis"
                 Find(Of Button)(frm, "btnAdd").PerformClick()
@@ -854,7 +822,7 @@ Public Class CashJobsTests
 
             ' Remove it: the account it was attached to loses it too.
             trvItems.SelectedNode = trvItems.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Tag Is objFees)
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRemove").PerformClick()
                 Assert.Equal({"Confirm Remove Note"}, dlg.Seen)
             End Using
@@ -898,7 +866,7 @@ Public Class CashJobsTests
             Dim frmOne As FrmRolloverPageOne = WaitForChild(Of FrmRolloverPageOne)(frmMain)
             Assert.Equal(datEnd.AddDays(1), Find(Of DateControl)(frmOne, "dtcNextPeriodStart").DateValue)
             Find(Of DateControl)(frmOne, "dtcNextPeriodEnd").DateValue = datEnd.AddDays(1)
-            Using dlg As New Dialogs(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmOne, "btnNext").PerformClick()
                 Assert.Equal({"Invalid date range"}, dlg.Seen)
             End Using
@@ -910,7 +878,7 @@ Public Class CashJobsTests
             Dim decAvailable As Decimal = frmTwo.TotalAvailableForDistribution
             Assert.InRange(decAvailable, 1D, 379D)
             Dim frmThree As FrmRolloverPageThree
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmTwo, "btnNext").PerformClick()
                 frmThree = WaitForChild(Of FrmRolloverPageThree)(frmMain)
                 Assert.Equal({"Process?"}, dlg.Seen)
@@ -919,12 +887,12 @@ Public Class CashJobsTests
             Assert.Equal(strInvestorProfit, ctlInvestor.AccountNumber)
             ctlInvestor.PercentageAmount = 1D
             Dim frmFour As FrmRolloverPageFour
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmThree, "btnNext").PerformClick()
                 frmFour = WaitForChild(Of FrmRolloverPageFour)(frmMain)
                 Assert.Equal({"Profits allocated"}, dlg.Seen)
             End Using
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmFour, "btnComplete").PerformClick()
                 Assert.Equal({"Process final rollover", "Rollover complete"}, dlg.Seen)
             End Using
@@ -944,7 +912,7 @@ Public Class CashJobsTests
             MenuItemNamed(frmMain.Menu.MenuItems, "Rollover Reversals").PerformClick()
             Dim frmReverse As FrmReverseEndOfPeriod = WaitForChild(Of FrmReverseEndOfPeriod)(frmMain)
             Dim ctlRollover As ReverseEndOfPeriodRolloverLine = Find(Of Panel)(frmReverse, "pnlRollovers").Controls.OfType(Of ReverseEndOfPeriodRolloverLine).Single
-            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(ctlRollover, "btnReverse").PerformClick()
                 Assert.Equal({"Reverse rollover", "Rollover reversed", "No rollovers to reverse"}, dlg.Seen)
             End Using
@@ -972,7 +940,7 @@ Public Class CashJobsTests
             Find(Of Button)(WaitForChild(Of FrmRolloverPageOne)(frmMain), "btnNext").PerformClick()
             Dim frmTwo As FrmRolloverPageTwo = WaitForChild(Of FrmRolloverPageTwo)(frmMain)
             Assert.Equal(-150D, frmTwo.TotalAvailableForDistribution)
-            Using dlg As New Dialogs(DialogResult.Yes)
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmTwo, "btnNext").PerformClick()
                 WaitForChild(Of FrmRolloverPageThree)(frmMain)
                 Assert.Equal({"Process?"}, dlg.Seen)
@@ -1011,7 +979,7 @@ Public Class CashJobsTests
             Assert.Equal(3, colLines.Count)
 
             ' The statement's interest line is ticked; its other line matches nothing.
-            Using dlg As New Dialogs(ChooseFile(strStatement), DialogResult.OK)
+            Using dlg As New Dialogs(ChooseFile(strStatement), DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnUpload").PerformClick()
                 Assert.Equal("Unmatched Line Items", dlg.Seen.Last)
             End Using

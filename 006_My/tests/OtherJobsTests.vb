@@ -18,11 +18,7 @@ Public Class RunnerFilesFixture
         Dim strShipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "files")
         If Directory.Exists(strRunnerFiles) Then Return
         blnCopied = True
-        For Each strFile As String In Directory.GetFiles(strShipped, "*", SearchOption.AllDirectories)
-            Dim strTarget As String = Path.Combine(strRunnerFiles, strFile.Substring(strShipped.Length + 1))
-            Directory.CreateDirectory(Path.GetDirectoryName(strTarget))
-            File.Copy(strFile, strTarget)
-        Next
+        CopyFolder(strShipped, strRunnerFiles)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -130,39 +126,6 @@ Public Class OtherJobsTests
         End While
     End Sub
 
-    ''' <summary>
-    ''' Answers the modal dialogs the code under test opens, in turn, and keeps their captions and
-    ''' texts: an answer is a DialogResult or an Action(Of Form) that works the dialog; OK once they
-    ''' run out.
-    ''' </summary>
-    Friend Class Dialogs
-        Implements IDisposable
-        Private ReadOnly colSeen As New List(Of Form)
-        Public ReadOnly Seen As New List(Of String)
-        Private ReadOnly tmrAnswer As New Timer
-        Public Sub New(ByVal ParamArray argAnswers() As Object)
-            tmrAnswer.Interval = 50
-            AddHandler tmrAnswer.Tick, Sub()
-                                           For Each frmOpen As Form In Application.OpenForms
-                                               If frmOpen.Modal AndAlso frmOpen.Visible AndAlso Not colSeen.Contains(frmOpen) Then
-                                                   colSeen.Add(frmOpen)
-                                                   Seen.Add(frmOpen.Text)
-                                                   Dim objAnswer As Object = If(Seen.Count <= argAnswers.Length, argAnswers(Seen.Count - 1), DialogResult.OK)
-                                                   If TypeOf objAnswer Is DialogResult Then
-                                                       frmOpen.DialogResult = CType(objAnswer, DialogResult)
-                                                   Else
-                                                       CType(objAnswer, Action(Of Form))(frmOpen)
-                                                   End If
-                                                   Exit For
-                                               End If
-                                           Next
-                                       End Sub
-            tmrAnswer.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmrAnswer.Stop()
-        End Sub
-    End Class
 
     Friend Shared Function Invoke(ByVal argObject As Object, ByVal argMethod As String, ByVal ParamArray argArguments() As Object) As Object
         Return argObject.GetType().GetMethod(argMethod, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(argObject, argArguments)

@@ -23,19 +23,10 @@ Public Class StartJobsFixture
         Dim strShipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "files")
         If Not Directory.Exists(strRunnerFiles) Then
             blnCopied = True
-            For Each strFile As String In Directory.GetFiles(strShipped, "*", SearchOption.AllDirectories)
-                Dim strTarget As String = Path.Combine(strRunnerFiles, strFile.Substring(strShipped.Length + 1))
-                Directory.CreateDirectory(Path.GetDirectoryName(strTarget))
-                File.Copy(strFile, strTarget)
-            Next
+            CopyFolder(strShipped, strRunnerFiles)
         End If
         ManageInvestRegistry.FilesPath = Path.Combine(Folder, "files")
-        Directory.CreateDirectory(ManageInvestRegistry.FilesPath)
-        For Each strFile As String In Directory.GetFiles(strShipped, "*", SearchOption.AllDirectories)
-            Dim strTarget As String = Path.Combine(ManageInvestRegistry.FilesPath, strFile.Substring(strShipped.Length + 1))
-            Directory.CreateDirectory(Path.GetDirectoryName(strTarget))
-            File.Copy(strFile, strTarget)
-        Next
+        CopyFolder(strShipped, ManageInvestRegistry.FilesPath)
         GlobalValues.EntityRegistryFileName = Path.Combine(ManageInvestRegistry.FilesPath, "entities.data")
         GlobalValues.CurrentEntity = Nothing
         Main = New FrmMain
@@ -105,33 +96,11 @@ Public Class StartJobsTests
     ''' Action(Of Form) that works the dialog. Returns the dialogs' captions.
     ''' </summary>
     Friend Shared Function Answering(ByVal argAnswers As Object(), ByVal argAction As Action) As List(Of String)
-        ' Forms already open (the dialog being worked, when called from an answer) are not its.
-        Dim colSeen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim lstCaptions As New List(Of String)
-        Dim tmrAnswer As New Timer With {.Interval = 50}
-        AddHandler tmrAnswer.Tick, Sub()
-                                       For Each frmOpen As Form In Application.OpenForms
-                                           If frmOpen.Modal AndAlso frmOpen.Visible AndAlso Not colSeen.Contains(frmOpen) Then
-                                               colSeen.Add(frmOpen)
-                                               lstCaptions.Add(frmOpen.Text)
-                                               Dim objAnswer As Object = If(lstCaptions.Count <= argAnswers.Length, argAnswers(lstCaptions.Count - 1), DialogResult.Cancel)
-                                               If TypeOf objAnswer Is DialogResult Then
-                                                   frmOpen.DialogResult = CType(objAnswer, DialogResult)
-                                               Else
-                                                   CType(objAnswer, Action(Of Form))(frmOpen)
-                                               End If
-                                               Exit For
-                                           End If
-                                       Next
-                                   End Sub
-        tmrAnswer.Start()
-        Try
+        Using dlg As New Dialogs(argAnswers) With {.Otherwise = DialogResult.Cancel}
             argAction()
             Pump(Function() False, 300)
-        Finally
-            tmrAnswer.Stop()
-        End Try
-        Return lstCaptions
+            Return dlg.Seen
+        End Using
     End Function
 
     Private Shared Sub Pump(ByVal argUntil As Func(Of Boolean), Optional ByVal argMilliseconds As Integer = 20000)
@@ -593,6 +562,19 @@ Public Class StartJobsTests
         objTemplate.ScheduleEnd = Today.AddMonths(3)
         objTemplate.DatesToProcess = New ArrayList From {Today.AddDays(-14), Today.AddDays(-7), Today.AddDays(7)}
         objEntity.TemplateCollection.Add(objTemplate)
+        ' A second schedule whose only date is due: processing it leaves it no dates.
+        Dim objLast As New Template
+        objLast.Name = "Last rent"
+        objLast.Type = TransactionType.CashReceipt
+        objLast.PaymentReceiptJournalType = "Direct Credit"
+        objLast.Memo = "Rent"
+        objLast.BankAccountID = objBank.ID
+        objLast.AddLineItem(New LineItem(objBank.GLAccountNumber, 50D, LineItemType.Debit, Nothing, "", "", False, True))
+        objLast.AddLineItem(New LineItem("46000", 50D, LineItemType.Credit))
+        objLast.IsScheduled = True
+        objLast.ScheduleEnd = Today.AddDays(1)
+        objLast.DatesToProcess = New ArrayList From {Today.AddDays(-3)}
+        objEntity.TemplateCollection.Add(objLast)
         Dim intBefore As Integer = objEntity.TransactionCollection.Items.Count
         Dim decBank As Decimal = objBank(Today)
 
@@ -600,8 +582,9 @@ Public Class StartJobsTests
         Dim lstSeen As List(Of String) = Answering({DialogResult.Cancel, DialogResult.No, DialogResult.Yes}, Sub() DataController.ScheduledTransactions())
 
         Assert.Equal({"Scheduled Transactions", "Warning", "Scheduled Transactions"}, lstSeen)
-        Assert.Equal(intBefore + 2, objEntity.TransactionCollection.Items.Count)
-        Assert.Equal(decBank + 600D, objBank(Today))
+        Assert.Equal(intBefore + 3, objEntity.TransactionCollection.Items.Count)
+        Assert.Equal(decBank + 650D, objBank(Today))
+        Assert.Empty(objLast.DatesToProcess)
         Assert.Equal({Today.AddDays(7)}, objTemplate.DatesToProcess.Cast(Of Date))
         Assert.Equal(Today.AddDays(-7), objTemplate.LastProcessedDate)
     End Sub

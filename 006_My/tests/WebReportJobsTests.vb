@@ -12,29 +12,6 @@ Public Class WebReportJobsTests
     Public Sub New(ByVal argFixture As WebServicesFixture)
     End Sub
 
-    ''' <summary>Answers the modal dialogs the screen opens, in turn, and keeps their captions.</summary>
-    Private Class Answers
-        Implements IDisposable
-        Public ReadOnly Seen As New List(Of String)
-        Private ReadOnly colSeen As New List(Of Form)
-        Private ReadOnly tmrAnswer As New Timer With {.Interval = 50}
-        Public Sub New(ByVal ParamArray argAnswers() As DialogResult)
-            AddHandler tmrAnswer.Tick, Sub()
-                                           For Each frmOpen As Form In Application.OpenForms
-                                               If frmOpen.Modal AndAlso Not colSeen.Contains(frmOpen) Then
-                                                   colSeen.Add(frmOpen)
-                                                   Seen.Add(frmOpen.Text)
-                                                   frmOpen.DialogResult = If(Seen.Count <= argAnswers.Length, argAnswers(Seen.Count - 1), DialogResult.Cancel)
-                                                   Exit For
-                                               End If
-                                           Next
-                                       End Sub
-            tmrAnswer.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmrAnswer.Stop()
-        End Sub
-    End Class
 
     ''' <summary>An entity with a bank account, a share class and the accounts its postings use, kept in a folder of its own.</summary>
     Private Shared Function NewEntity(ByVal argName As String) As Entity
@@ -99,13 +76,13 @@ Public Class WebReportJobsTests
             frm.Show()
             Find(Of DateControl)(frm, "DctFrom").DateValue = #12/10/2026#
             Find(Of DateControl)(frm, "DctTo").DateValue = #12/1/2026#
-            Using dlg As New Answers(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRevalueBetweenDates").PerformClick()
                 Assert.Equal({"Invalid Date Range"}, dlg.Seen)
             End Using
             Find(Of DateControl)(frm, "DctFrom").DateValue = #12/1/2026#
             Find(Of DateControl)(frm, "DctTo").DateValue = #12/10/2026#
-            Using dlg As New Answers(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRevalueBetweenDates").PerformClick()
                 Assert.Equal({"Confirm Revaluation", "Revaluation Successful"}, dlg.Seen)
             End Using
@@ -121,7 +98,7 @@ Public Class WebReportJobsTests
             Assert.Empty(objUnlisted.RevaluationCollection.GetAll())
 
             Find(Of MonthCalendar)(frm, "MctSelectedDates").SetDate(#12/11/2026#)
-            Using dlg As New Answers(DialogResult.Yes, DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRevalueForGivenDate").PerformClick()
                 Assert.Equal({"Confirm Revaluation", "Successfully Revalued"}, dlg.Seen)
             End Using
@@ -165,14 +142,14 @@ Public Class WebReportJobsTests
             Find(Of CheckBox)(frm, "chkProfitAndLoss").Checked = True
             Find(Of CheckBox)(frm, "chkCashFlowReport").Checked = True
             Find(Of CheckBox)(frm, "ChkViewScreen").Checked = False
-            Using dlg As New Answers(DialogResult.OK)
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnGenerateReports").PerformClick()
                 Assert.Equal({"No Display Option Selected"}, dlg.Seen)
             End Using
             Find(Of CheckBox)(frm, "ChkViewScreen").Checked = True
             Find(Of CheckBox)(frm, "ChkExportFiles").Checked = True
             Find(Of TextBox)(frm, "TxtFileDestination").Text = strExport
-            Using dlg As New Answers()
+            Using dlg As New Dialogs() With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnGenerateReports").PerformClick()
                 Assert.Empty(dlg.Seen)
             End Using
