@@ -453,6 +453,15 @@ Public Class StartJobsTests
         WaitForSave()
         Assert.Contains(Controller.LoadEntity(New EntityDefinition("x", strFile)).BusinessCardCollection.Items.Cast(Of BusinessCard), Function(c) c.CardName = "Broker Ltd")
 
+        ' With the home screen maximized Mono shows a copy of the menu; its Save saves as well.
+        Child(Of FrmMainMenu)().WindowState = FormWindowState.Maximized
+        Dim mnuShown As MainMenu = CType(GetType(Form).GetProperty("ActiveMenu", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frmMain), MainMenu)
+        Assert.NotSame(frmMain.Menu, mnuShown)
+        Dim itmSave As MenuItem = CType(GetType(ManageInvestMenu).GetField("_itmSave", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frmMain.Menu), MenuItem)
+        Dim itmShownFile As MenuItem = mnuShown.MenuItems.Cast(Of MenuItem).First(Function(i) i.Text = CType(itmSave.Parent, MenuItem).Text)
+        Assert.Equal({"Saved."}, Answering({DialogResult.OK}, Sub() itmShownFile.MenuItems(itmSave.Index).PerformClick()))
+        WaitForSave()
+
         ' Save as: the entity goes on in the new file, which has what was entered.
         Dim strAs As String = Path.Combine(NewFolder(), "Copy of sample.minv")
         objEntity.BusinessCardCollection.Add(New Company("Registry Ltd", "Registry Ltd"))

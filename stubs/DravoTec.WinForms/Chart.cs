@@ -609,9 +609,15 @@ namespace DravoTec.WinForms
         // Extensions are not licensed in this copy: every extension is answered with the Design licence bit.
         LicenseTypes IContainerX.CheckExtension(string name, out string copy) { copy = null; return LicenseTypes.Design; }
 
-        // The binary persistence of the chart core is not part of this stand-in.
-        IPersistBase IContainerX.CreateBinaryReader(Stream stream) { throw new NotSupportedException(); }
-        IPersistBase IContainerX.CreateBinaryWriter(Stream stream) { throw new NotSupportedException(); }
+        // Binary persistence is handed on to the design-time part's persisters (part 002), where it is loaded.
+        IPersistBase IContainerX.CreateBinaryReader(Stream stream) { return BinaryPersistence("DravoTec.Designer.BinaryPersister", stream); }
+        IPersistBase IContainerX.CreateBinaryWriter(Stream stream) { return BinaryPersistence("DravoTec.Designer.BinarySerializer", stream); }
+        static IPersistBase BinaryPersistence(string typeName, Stream stream)
+        {
+            Type type = Type.GetType(typeName + ", DravoTec.Designer");
+            if (type == null) throw new NotSupportedException();
+            return (IPersistBase)Activator.CreateInstance(type, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.NonPublic, null, new object[] { stream }, null);
+        }
         Font IContainerX.DefaultFont() { return Font; }
         IGalleryType IContainerX.GetGalleryObj(Gallery gallery)
         {
