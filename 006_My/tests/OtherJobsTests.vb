@@ -834,10 +834,15 @@ Public Class OtherJobsTests
                 mnuMain.MenuClicked(MenuItemOf(mnuMain, "itmContents"), EventArgs.Empty)
                 Assert.Equal({"Help Not Available"}, dlg.Seen)
             End Using
-            Using dlg As New Dialogs()
+            Dim strVersion As String = Nothing
+            Using dlg As New Dialogs(New Action(Of Form)(Sub(frmAbout)
+                                                             strVersion = Find(Of Label)(frmAbout, "lblVersion").Text
+                                                             frmAbout.DialogResult = DialogResult.OK
+                                                         End Sub))
                 mnuMain.MenuClicked(MenuItemOf(mnuMain, "itmAbout"), EventArgs.Empty)
-                Assert.StartsWith("About ", Assert.Single(dlg.Seen))
+                Assert.Equal({"About Manage Invest"}, dlg.Seen)
             End Using
+            Assert.Equal("Version 2.0.0.75", strVersion)
         End Using
     End Sub
 
