@@ -383,7 +383,7 @@ Public Class FrmDemerger
                                 newAsset.OwnershipTable = selAssets.OwnershipTable
                                 addedAsset = DirectCast(GlobalValues.CurrentEntity.AssetCollection.Add(newAsset), FinancialStandard)
                                 addedAsset.RevaluationCollection.AssetID = addedAsset.ID
-                                addedAsset.RevaluationCollection.AddRevaluation(New Revaluation(addedAsset.PurchaseDate, addedAsset, addedAsset.CostPerUnit, Nothing))
+                                addedAsset.RevaluationCollection.AddRevaluation(New Revaluation(addedAsset.PurchaseDate, addedAsset, addedAsset.CostBasePerUnit, Nothing))
                                 ' The account number is the new class's GL account number, " - "
                                 ' and the new asset's ID. For example, 1200 and ID 57 give "1200 -
                                 ' 57".

@@ -121,17 +121,17 @@ Public Class FrmMarkToMarketPageFour
         For Each MarkToMarketLine In objMarkToMarketRecord.AssetLines
             'Find the gain/loss account number 
             Dim objAssetClass As AssetClass = GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(MarkToMarketLine.AssetClassNumber)
-            ' Every inner line of one asset class credits this same account.
+            ' Every inner line of one asset class debits this same account.
             Dim strAccount As String = objAssetClass.IncreaseInMarketValueAssetAccountNumber
 
             For Each InnerLine As MarkToMarketInnerLine In MarkToMarketLine.InnerLines
-                ' Only exact zeros are skipped; a negative change goes in as a credit with a
+                ' Only exact zeros are skipped; a negative change goes in as a debit with a
                 ' negative amount.
                 If InnerLine.ChangeValue = 0 Then
                     'Ignore this line as there is no change value
                 Else
                     'Add this line to the lineitemcollection for the transaction
-                    objLineItem = New LineItem(strAccount, InnerLine.ChangeValue, LineItemType.Credit, Nothing, "", "", False, False)
+                    objLineItem = New LineItem(strAccount, InnerLine.ChangeValue, LineItemType.Debit, Nothing, "", "", False, False)
 
                     Me.objTransaction.LineItems.Add(objLineItem)
 
@@ -145,10 +145,10 @@ Public Class FrmMarkToMarketPageFour
             If investorLine.Amount = 0 Then
                 'Ignore this line as there is no change value
             Else
-                'Create the debit into the investor's gain/loss capital account
+                'Create the credit into the investor's gain/loss capital account
                 strGainLossAccount = CType(GlobalValues.CurrentEntity.AccountReferences("SHRPROF-INV"), String)
                 strGainLossAccount &= "-" & investorLine.Investor.ID
-                objLineItem = New LineItem(strGainLossAccount, investorLine.Amount, LineItemType.Debit, Nothing, "", "", False, False)
+                objLineItem = New LineItem(strGainLossAccount, investorLine.Amount, LineItemType.Credit, Nothing, "", "", False, False)
 
                 Me.objTransaction.LineItems.Add(objLineItem)
 

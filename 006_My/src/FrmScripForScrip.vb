@@ -276,6 +276,7 @@ Public Class FrmScripForScrip
                 ' account.
                 fsAddedAsset = GlobalValues.CurrentEntity.AssetCollection.Add(fsNewAsset)
 
+                fsAddedAsset.RevaluationCollection.AssetID = fsAddedAsset.ID
                 ' Adds a revaluation built from the new asset's purchase date and cost per unit.
                 fsAddedAsset.RevaluationCollection.AddRevaluation(New Revaluation(fsAddedAsset.PurchaseDate, fsAddedAsset, fsAddedAsset.CostPerUnit, Nothing))
 

@@ -699,7 +699,7 @@ Partial Public Class RestoreBackup
     Public Sub CreateNewEntityWhileOneIsOpen()
 
         'Prepare the open entities.
-        Dim entdef As New EntityDefinition(Me.SelectedMinvFile.Name, Me.SelectedMinvFile.FullName)
+        Dim entdef As New EntityDefinition(System.IO.Path.GetFileNameWithoutExtension(Me.SelectedMinvFile.Name), Me.SelectedMinvFile.FullName)
         ' The entity is loaded before the registry is touched, so a load failure leaves the
         ' registry unchanged.
         Dim ent As Entity = Controller.LoadEntity(entdef)

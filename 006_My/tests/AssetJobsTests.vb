@@ -885,9 +885,10 @@ Public Class AssetJobsTests
         Dim objJournal As Transaction = CType(objEntity.TransactionCollection.GetObjectById(objRecord.TransactionID), Transaction)
         Assert.Equal(#12/31/2023#, objJournal.DateMarked)
         Dim strProfit As String = CStr(objEntity.AccountReferences("SHRPROF-INV"))
-        Assert.Equal(25D, Math.Abs(Balance(strProfit & "-" & objPartner.ID, #12/31/2023#)))
-        Assert.Equal(37.5D, Math.Abs(Balance(strProfit & "-" & objEntity.CardID, #12/31/2023#)))
-        Assert.Equal(62.5D, Math.Abs(Balance(objEntity.AssetClassCollection.GetByTypeNumber("501").IncreaseInMarketValueAssetAccountNumber, #12/31/2023#)))
+        ' The gain raises the investors' share of profit and the class's increase in market value.
+        Assert.Equal(25D, Balance(strProfit & "-" & objPartner.ID, #12/31/2023#))
+        Assert.Equal(37.5D, Balance(strProfit & "-" & objEntity.CardID, #12/31/2023#))
+        Assert.Equal(62.5D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("501").IncreaseInMarketValueAssetAccountNumber, #12/31/2023#))
     End Sub
 
     ''' <summary>A11: Manage > Depreciation Processing.</summary>
@@ -996,6 +997,8 @@ Public Class AssetJobsTests
         Assert.Equal(0D, objFirst.NumberOfUnitsOwned(#10/31/2023#) + objSecond.NumberOfUnitsOwned(#10/31/2023#))
         Assert.Equal(0D, Balance(objFirst.AccountNumber, #10/31/2023#) + Balance(objSecond.AccountNumber, #10/31/2023#))
         Assert.Equal(350D, lstNew.Sum(Function(a) Balance(a.AccountNumber, #10/31/2023#)))
+        ' Each new lot is valued at its cost per unit (200 for 50 units, 150 for 25).
+        Assert.Equal({4D, 6D}, lstNew.Select(Function(a) a.GetValueOn(#10/31/2023#).NewValue).OrderBy(Function(d) d).ToArray)
         Dim objRecord As ScripForScripRecord = Assert.Single(objEntity.ScripForScripCollection.Items.Cast(Of ScripForScripRecord))
         Assert.Equal(#10/2/2023#, CType(objEntity.TransactionCollection.GetObjectById(objRecord.TransactionID), Transaction).DateMarked)
     End Sub
@@ -1080,6 +1083,8 @@ Public Class AssetJobsTests
         ' Each lot's share follows the units it holds on the day (50 and 25 of 75): 20 and 10
         ' new shares. The old lots keep their units; their cost base per unit carries the rest.
         Assert.Equal(New Decimal() {10D, 20D}, lstNew.Select(Function(a) Decimal.Round(a.NumberOfUnitsOwned(#10/31/2023#), 6)).OrderBy(Function(d) d).ToArray)
+        ' The new shares are valued at their cost base per unit: 40 for 20 and 30 for 10.
+        Assert.Equal(New Decimal() {2D, 3D}, lstNew.Select(Function(a) Decimal.Round(a.GetValueOn(#10/31/2023#).NewValue, 6)).OrderBy(Function(d) d).ToArray)
         Assert.Equal(50D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
         Assert.Equal(3.2D, objFirst.CostBasePerUnit)
         Assert.Equal(4.8D, objSecond.CostBasePerUnit)

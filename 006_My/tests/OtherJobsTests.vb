@@ -802,6 +802,9 @@ Public Class OtherJobsTests
             GlobalValues.EntityRegistry = New EntityRegistry
             GlobalValues.EntityRegistryFileName = Path.Combine(NewFolder(), "entities.data")
             Dim strTarget As String = NewFolder()
+            Dim strRestored As String = Path.Combine(strTarget, "Other Jobs")
+            ' The entity is listed already, where the backup is restored to.
+            GlobalValues.EntityRegistry.Add(New EntityDefinition("Other Jobs", Path.Combine(strRestored, "Other Jobs.minv")))
             Dim objRestore As New RestoreBackup
             objRestore.FrmSelectEntityRef = New FrmSelectEntity
             objRestore.ZipToRestoreFrom = strZip
@@ -812,7 +815,6 @@ Public Class OtherJobsTests
                 Assert.Equal({"Confirm Location"}, dlg.Seen)
             End Using
 
-            Dim strRestored As String = Path.Combine(strTarget, "Other Jobs")
             Assert.Equal("signed", File.ReadAllText(Path.Combine(strRestored, "Attachments", "contract.txt")))
             Assert.False(File.Exists(Path.Combine(strRestored, "Attachments", "draft.txt")))
             Assert.NotSame(objEntity, GlobalValues.CurrentEntity)
