@@ -733,6 +733,8 @@ Public Class OtherJobsTests
     Public Sub CapitalGainRuleIsAddedAndThenChangedFromTheTree()
         Using frm As New FrmCapitalGainsRulesAndCalculationsEditor
             frm.Show()
+            Assert.Equal({"Capital Gains Calculation Rules", "Save", "Add New", "Ownership Length (days)"},
+                         {frm.Text, Find(Of Button)(frm, "btnSave").Text, Find(Of Button)(frm, "btnAddNew").Text, Find(Of GroupBox)(frm, "GroupBox8").Text})
             Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
             Dim intRules As Integer = objEntity.CapitalGainRuleCollection.Items.Count
             Find(Of Button)(frm, "btnAddNew").PerformClick()
@@ -979,6 +981,8 @@ Public Class OtherJobsTests
         ' The screen an unhandled error opens (My.MyApplication.DisplayError), on this thread.
         Dim frmSend As New FrmSendErrorInfo("<ErrorReport><Message>" & strMarker & "</Message></ErrorReport>")
         frmSend.Show()
+        Assert.Equal({"Send Error Report", "Send", "Exit", "Show Report"},
+                     {frmSend.Text, Find(Of Button)(frmSend, "btnSend").Text, Find(Of Button)(frmSend, "btnExitWithoutSend").Text, Find(Of LinkLabel)(frmSend, "LnkLblShowReport").Text})
         Using dlg As New Dialogs()
             Find(Of Button)(frmSend, "btnSend").PerformClick()
             Assert.Equal({"Error"}, dlg.Seen)
