@@ -74,11 +74,16 @@ Imports Microsoft.Office.Interop
                             ' below.
                             If Not myLineItem.AssetIDList Is Nothing AndAlso myLineItem.AssetIDList.Count > 0 Then
                                 ' Each matching asset on the line adds its own share of the line
-                                ' amount; for the unweighted filters that share is the whole
-                                ' amount.
+                                ' amount: a financial asset its units on the transaction date over
+                                ' those of all the line's assets (the whole amount when they hold
+                                ' none), a physical asset the whole amount. A dividend line naming
+                                ' two lots of a block so counts once.
+                                Dim myUnitCount As Decimal = TotalNumberOfUnits(myLineItem.AssetIDList, myTransaction.DateMarked)
                                 For Each myAssetID In myLineItem.AssetIDList
                                     myAsset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(myAssetID)
                                     If Not myAsset Is Nothing Then
+                                        Dim myShare As Decimal = myLineItem.Amount
+                                        If TypeOf myAsset Is FinancialBase AndAlso myUnitCount <> 0 Then myShare = myLineItem.Amount * CType(myAsset, FinancialBase).NumberOfUnitsOwned(myTransaction.DateMarked) / myUnitCount
                                         ' Filters are tried in a fixed order for each asset, and
                                         ' the first that matches wins: class, allocation category,
                                         ' sector, asset ID, class with code, investor, fund
@@ -89,43 +94,43 @@ Imports Microsoft.Office.Interop
                                         ' handles it.
                                         If argAssetClassNumber.Trim.Length > 0 AndAlso argAssetCode.Trim.Length = 0 AndAlso myAsset.AssetClassNumber.Equals(argAssetClassNumber) Then
                                             If myIncomeLine = True Then
-                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                             End If
                                             If myExpenseLine = True Then
-                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                             End If
                                         ElseIf argAssetAllocationCategoryName.Trim.Length > 0 AndAlso myAsset.AssetAllocationTable.FullTable.ContainsKey(argAssetAllocationCategoryName) AndAlso myAsset.AssetAllocationTable.GetUnit(argAssetAllocationCategoryName).Percentage <> 0 Then
                                             ' Percentages are whole numbers, so 40 becomes 0.4 and
                                             ' a 500 line adds 200.
                                             myFraction = myAsset.AssetAllocationTable.GetUnit(argAssetAllocationCategoryName).Percentage / 100
                                             If myIncomeLine = True Then
-                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount * myFraction)
+                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare * myFraction)
                                             End If
                                             If myExpenseLine = True Then
-                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount * myFraction)
+                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare * myFraction)
                                             End If
                                         ElseIf argGICSSectorNumber.Trim.Length > 0 AndAlso TypeOf myAsset Is FinancialStandard AndAlso CType(myAsset, FinancialStandard).GICSCode.StartsWith(argGICSSectorNumber) Then
                                             If myIncomeLine = True Then
-                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                             End If
                                             If myExpenseLine = True Then
-                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                             End If
                                         ElseIf argAssetID.Trim.Length > 0 AndAlso myAsset.ID.Equals(argAssetID) Then
                                             If myIncomeLine = True Then
-                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                             End If
                                             If myExpenseLine = True Then
-                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                             End If
                                         ElseIf argAssetClassNumber.Trim.Length > 0 AndAlso argAssetCode.Trim.Length > 0 Then
                                             If TypeOf myAsset Is FinancialBase Then
                                                 If myAsset.AssetClassNumber.Equals(argAssetClassNumber) AndAlso CType(myAsset, FinancialBase).Code.Equals(argAssetCode) Then
                                                     If myIncomeLine = True Then
-                                                        myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                        myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                                     End If
                                                     If myExpenseLine = True Then
-                                                        myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                        myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                                     End If
                                                 End If
                                             End If
@@ -136,36 +141,36 @@ Imports Microsoft.Office.Interop
                                             ' the account.
                                             myFraction2 = myAsset.GetOwnershipPercentage(argInvestorID) / 100
                                             If myIncomeLine = True Then
-                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount * myFraction2)
+                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare * myFraction2)
                                             End If
                                             If myExpenseLine = True Then
-                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount * myFraction2)
+                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare * myFraction2)
                                             End If
                                         ElseIf argFundManagerID.Trim.Length > 0 Then
                                             If Not myAsset.FundManagerID Is Nothing AndAlso myAsset.FundManagerID.Equals(argFundManagerID) Then
                                                 If myIncomeLine = True Then
-                                                    myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                    myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                                 End If
                                                 If myExpenseLine = True Then
-                                                    myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                    myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                                 End If
                                             End If
                                         ElseIf argAdvisorID.Trim.Length > 0 Then
                                             If Not myAsset.AdvisorID Is Nothing AndAlso myAsset.AdvisorID.Equals(argAdvisorID) Then
                                                 If myIncomeLine = True Then
-                                                    myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                    myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                                 End If
                                                 If myExpenseLine = True Then
-                                                    myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                    myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                                 End If
                                             End If
                                         ElseIf argBrokerID.Trim.Length > 0 Then
                                             If Not myAsset.BrokerID Is Nothing AndAlso myAsset.BrokerID.Equals(argBrokerID) Then
                                                 If myIncomeLine = True Then
-                                                    myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myLineItem.Amount)
+                                                    myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare)
                                                 End If
                                                 If myExpenseLine = True Then
-                                                    myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myLineItem.Amount)
+                                                    myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare)
                                                 End If
                                             End If
                                         End If

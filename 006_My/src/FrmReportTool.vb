@@ -516,6 +516,8 @@ Public Class FrmReportTool
                     'restore current entity to original value
                     'This is needed when the user selected current entity and it was modified in this thread
                     GlobalValues.CurrentEntity = _selectedEntity
+                    Application.CurrentCulture = _selectedEntity.CultureInfo
+                    Thread.CurrentThread.CurrentCulture = _selectedEntity.CultureInfo
                     ' Length is used as a Boolean, so any nonzero length counts as True. The three
                     ' branches cover both lists, failures only, and empty data only.
                     If ReportFailed AndAlso StrNoRecordReports.ToString.Trim.Length Then

@@ -1132,10 +1132,10 @@ Public Class FrmSellPhysicalStandard
                     objItemnLine.OwnerControl = objLine
                     objItemnLine.lblDepreciationName.Text = objDepItem.Name
                     objItemnLine.curCost.DecimalValue = objDepItem.Cost
-                    ' Accumulated depreciation shown here is only this year's depreciation. For
-                    ' example, cost 10,000 with 1,500 this year shows a WDV of 8,500.
-                    objItemnLine.curAccumulatedDepreciation.DecimalValue = objDepItem.DepreciationSoFarThisYear
-                    objItemnLine.curWDV.DecimalValue = objDepItem.Cost - objDepItem.DepreciationSoFarThisYear
+                    ' Accumulated depreciation is all that was claimed on the item, as for the asset:
+                    ' cost 10,000 with an adjustable value of 8,500 shows 1,500 and a WDV of 8,500.
+                    objItemnLine.curAccumulatedDepreciation.DecimalValue = objDepItem.Cost - objDepItem.OpeningAdjustableValue
+                    objItemnLine.curWDV.DecimalValue = objDepItem.OpeningAdjustableValue
                     objItemnLine.dteDepreciatedTo.DateValue = objDepItem.DepreciatedThroughToDate
                     objItemnLine.Location = New System.Drawing.Point(XPos, YPos)
                     pnlAssetDetails.Controls.Add(objItemnLine)
@@ -1191,8 +1191,8 @@ Public Class FrmSellPhysicalStandard
                             objItemnLine.OwnerControl = objLine
                             objItemnLine.lblDepreciationName.Text = objDepItem.Name
                             objItemnLine.curCost.DecimalValue = objDepItem.Cost
-                            objItemnLine.curAccumulatedDepreciation.DecimalValue = objDepItem.DepreciationSoFarThisYear
-                            objItemnLine.curWDV.DecimalValue = objDepItem.Cost - objDepItem.DepreciationSoFarThisYear
+                            objItemnLine.curAccumulatedDepreciation.DecimalValue = objDepItem.Cost - objDepItem.OpeningAdjustableValue
+                            objItemnLine.curWDV.DecimalValue = objDepItem.OpeningAdjustableValue
                             objItemnLine.dteDepreciatedTo.DateValue = objDepItem.DepreciatedThroughToDate
                             objItemnLine.Location = New System.Drawing.Point(XPos, YPos)
                             pnlAssetDetails.Controls.Add(objItemnLine)

@@ -738,6 +738,16 @@ Public Class AssetJobsTests
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         Dim objKitchen As PhysicalAsset = AddPhysical("Kitchen", 20000D)
         objKitchen.ImprovementParentID = objFlat.ID
+        ' The flat's carpet and oven are depreciated to the sale date first.
+        ScheduleDepreciation(objFlat)
+        Using frm As New FrmProcessDepreciation
+            frm.Show()
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objFlat)
+            Dim uclItems As UclDepreciationItems = Find(Of Panel)(frm, "PnlShowGround").Controls.OfType(Of UclDepreciationItems).Single
+            Find(Of DateControl)(uclItems, "_DcPerformDepTo").DateValue = #6/1/2024#
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(uclItems, "BttnProcess").PerformClick()
+        End Using
         Using frm As New FrmSellPhysicalStandard
             frm.AssetClassNumber = "001"
             frm.Show()
@@ -767,7 +777,14 @@ Public Class AssetJobsTests
         Assert.Equal(-120000D + 150000D, objBank(#6/30/2024#))
         Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("001")
         Assert.Equal(30000D, Balance(objClass.CapitalGainTaxableAccountNumber, #6/30/2024#))
-        Assert.Equal(30000D, Assert.Single(objEntity.SaleRecordCollection.Items.Cast(Of SaleRecord)).CapGainLossTaxable)
+        Dim objRecord As SaleRecord = Assert.Single(objEntity.SaleRecordCollection.Items.Cast(Of SaleRecord))
+        Assert.Equal(30000D, objRecord.CapGainLossTaxable)
+        ' Each item's accumulated depreciation is all that was claimed on it (the prime-cost carpet
+        ' 670.68, the oven 838.36), together the flat's 1,509.04.
+        Dim colItems As List(Of DepreciationItemInnerLine) = objRecord.InnerLines.OfType(Of DepreciationItemInnerLine).ToList
+        Assert.Equal({670.68D, 838.36D}, colItems.Select(Function(i) i.AccumulatedDepreciation))
+        Assert.Equal({7329.32D, 3161.64D}, colItems.Select(Function(i) i.WrittenDownValue))
+        Assert.Equal(Decimal.Round(objFlat.AccumulatedDepreciation, 2), colItems.Sum(Function(i) i.AccumulatedDepreciation))
     End Sub
 
     ''' <summary>A9: Manage > Asset Revaluations.</summary>

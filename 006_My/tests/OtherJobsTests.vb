@@ -298,6 +298,15 @@ Public Class OtherJobsTests
             Assert.Equal("4.0077 %", Txt(ctlNet, "lblFinalAmount"))
             Assert.Contains(Find(Of Panel)(frm, "pnlCalculationDetails").Controls.OfType(Of Label), Function(l) l.Text.EndsWith("is: $ 20,835.00"))
 
+            ' CBA alone: its dividend and the dividend reinvested, whose line names both lots and
+            ' counts once, 420 on a cost base of 10,019.95 + 210.
+            Find(Of ComboBox)(frm, "cmbPrimarySelection").SelectedItem = "Asset"
+            Dim cmbAssets As ComboBox = Find(Of ComboBox)(frm, "cmbSecondarySelection")
+            cmbAssets.SelectedItem = cmbAssets.Items.Cast(Of Object).Single(Function(i) i.ToString = "CBA")
+            Find(Of Button)(frm, "btnCalculate").PerformClick()
+            ctlNet = Find(Of Panel)(frm, "pnlCalculationDetails").Controls.OfType(Of YieldAnalysisLineControl).Single(Function(l) Txt(l, "lblHeaderText") = "Net Total")
+            Assert.Equal({"$ 420.00", "4.1056 %"}, {Txt(ctlNet, "lblSummaryAmount"), Txt(ctlNet, "lblFinalAmount")})
+
             Find(Of ComboBox)(frm, "cmbPrimarySelection").SelectedIndex = 0
             Using dlg As New Dialogs()
                 Find(Of Button)(frm, "btnCalculate").PerformClick()
@@ -319,13 +328,14 @@ Public Class OtherJobsTests
                 Find(Of Button)(frm, "btnShowGraph").PerformClick()
                 Assert.Equal({"No Assets Selected"}, dlg.Seen)
             End Using
-            For Each strCode As String In {"BHP", "WBC"}
+            For Each strCode As String In {"BHP", "CBA", "WBC"}
                 lstItems.SetSelected(lstItems.Items.Cast(Of Object).ToList.FindIndex(Function(i) i.ToString = strCode), True)
             Next
             Find(Of Button)(frm, "btnShowGraph").PerformClick()
 
-            ' BHP: 150 on 4,020; WBC: 80 + 185 on the 1,005 still held.
-            Assert.Equal({"BHP = 0.0373", "WBC = 0.2637"}, Points(chtAnalysis))
+            ' BHP: 150 on 4,020; CBA: 210 + the 210 reinvested, once, on 10,229.95; WBC: 80 + 185 on
+            ' the 1,005 still held.
+            Assert.Equal({"BHP = 0.0373", "CBA = 0.0411", "WBC = 0.2637"}, Points(chtAnalysis))
         End Using
     End Sub
 

@@ -28,20 +28,20 @@ Public Class ReportTests
         frmProgress = New FrmReportProgress("Report test")
     End Sub
 
-    Private Function Posted(ByVal argType As TransactionType, ByVal argDate As Date, ByVal argDebitAccount As String, ByVal argCreditAccount As String, ByVal argAmount As Decimal, ByVal argMemo As String, Optional ByVal argAsset As Asset = Nothing) As Transaction
+    Private Function Posted(ByVal argType As TransactionType, ByVal argDate As Date, ByVal argDebitAccount As String, ByVal argCreditAccount As String, ByVal argAmount As Decimal, ByVal argMemo As String, ByVal ParamArray argAssets() As Asset) As Transaction
         Dim objTransaction As New Transaction
         objTransaction.DateCreated = argDate
         objTransaction.DateMarked = argDate
         objTransaction.Type = argType
         objTransaction.Memo = argMemo
         objTransaction.AddLineItem(New LineItem(argDebitAccount, argAmount, LineItemType.Debit))
-        objTransaction.AddLineItem(New LineItem(argCreditAccount, argAmount, LineItemType.Credit, If(argAsset Is Nothing, Nothing, New ArrayList From {argAsset.ID})))
+        objTransaction.AddLineItem(New LineItem(argCreditAccount, argAmount, LineItemType.Credit, If(argAssets.Length = 0, Nothing, New ArrayList(argAssets.Select(Function(a) a.ID).ToArray))))
         Assert.True(objTransaction.Process())
         Return objTransaction
     End Function
 
-    ''' <summary>Adds a share holding and pays for it from the bank, as the import of a purchase does.</summary>
-    Private Function BuyShares(ByVal argCode As String, ByVal argUnits As Decimal, ByVal argPrice As Decimal, ByVal argBrokerage As Decimal, ByVal argDate As Date) As FinancialStandard
+    ''' <summary>Adds a share holding and pays for it from the bank (unless argPaid is False), as the import of a purchase does.</summary>
+    Private Function BuyShares(ByVal argCode As String, ByVal argUnits As Decimal, ByVal argPrice As Decimal, ByVal argBrokerage As Decimal, ByVal argDate As Date, Optional ByVal argPaid As Boolean = True) As FinancialStandard
         Dim objShare As New FinancialStandard("501", True)
         objShare.Code = argCode
         objShare.Name = argCode
@@ -58,7 +58,7 @@ Public Class ReportTests
         objShare.RevaluationCollection.AddRevaluation(New Revaluation(argDate, objShare, argPrice, Nothing))
         objShare.AccountNumber = "13000 - " & objShare.ID
         objEntity.AccountCollection.Add(New Account(objShare.AccountNumber, "", objShare.ToString, AccountType.Asset, False, Nothing, objShare, Nothing, objEntity.AccountCollection.GetAccount("13000"), True, False))
-        Assert.True(AssetPurchaseHelper.CreatePurchaseTransaction(TransactionType.CashPayment, objShare, objBank, False))
+        If argPaid Then Assert.True(AssetPurchaseHelper.CreatePurchaseTransaction(TransactionType.CashPayment, objShare, objBank, False))
         Return objShare
     End Function
 
@@ -195,14 +195,17 @@ Public Class ReportTests
         Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
         objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 2.5D, Nothing))
         Posted(TransactionType.CashReceipt, #11/15/2023#, objBank.GLAccountNumber, "41010", 11D, "Dividend", objShare)
+        ' A dividend of 30 reinvested in 12 more units; its line names both lots and counts once.
+        Dim objDrp As FinancialStandard = BuyShares("ABC", 12D, 2.5D, 0D, #12/15/2023#, False)
+        Posted(TransactionType.CashReceipt, #12/15/2023#, objDrp.AccountNumber, "41010", 30D, "Dividend reinvested", objShare, objDrp)
 
         Dim objSet As AssetYieldSet = AssetYieldInfo.CreateDataSet("ALL", "ALL", False, #7/1/2023#, #12/31/2023#, frmProgress, False, objEntity)
 
-        Dim objRow As DataRow = objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) "ABC".Equals(r("AssetCode")))
+        Dim objRow As DataRow = objSet.Tables(0).Rows.Cast(Of DataRow).First(Function(r) "ABC".Equals(r("AssetCode")))
         Assert.Equal(Money(220D), objRow("CostTotalAsset"))
         Assert.Equal(Money(250D), objRow("MarketTotalAsset"))
-        Assert.Equal(Money(11D), objRow("IncomeAsset"))
-        Assert.Equal(Utilities.FormatNumber(5D, 4, True) & " %", objRow("YieldByCostFullTotal"))
+        Assert.Equal(Money(41D), objRow("IncomeBlockTotal"))
+        Assert.Equal(Utilities.FormatNumber(16.4D, 4, True) & " %", objRow("YieldByCostFullTotal"))
     End Sub
 
     <Fact>

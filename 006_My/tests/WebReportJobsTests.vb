@@ -116,6 +116,7 @@ Public Class WebReportJobsTests
         Dim colDefinitions As New List(Of EntityDefinition)
         For Each decFee As Decimal In {10D, 25D}
             Dim objEntity As Entity = NewEntity("Batch " & decFee)
+            If decFee = 10D Then objEntity.CultureInfo = New Globalization.CultureInfo("en-GB")
             Dim objBank As BankAccount = CType(objEntity.BankAccountCollection.Items(0), BankAccount)
             Dim objFee As New Transaction
             objFee.DateCreated = #9/1/2026#
@@ -132,6 +133,8 @@ Public Class WebReportJobsTests
         GlobalValues.EntityRegistry = New EntityRegistry
         colDefinitions.ForEach(Sub(d) GlobalValues.EntityRegistry.Add(d))
         Dim strExport As String = NewFolder()
+        ' The open entity's culture, as opening it sets it.
+        Threading.Thread.CurrentThread.CurrentCulture = GlobalValues.CurrentEntity.CultureInfo
 
         Using frm As New FrmReportTool
             frm.Show()
@@ -156,6 +159,8 @@ Public Class WebReportJobsTests
         End Using
 
         GlobalValues.EntityRegistry = objRegistry
+        ' Loading the other entity, of the United Kingdom, for the run leaves the culture the open one's.
+        Assert.Equal("en-AU", Threading.Thread.CurrentThread.CurrentCulture.Name)
         Dim colViews As List(Of FrmReportView) = Application.OpenForms.OfType(Of FrmReportView).ToList
         Assert.Equal(2, colViews.Count)
         colViews.ForEach(Sub(f) f.Close())
