@@ -158,6 +158,8 @@ namespace DravoTec.WinForms.DataProviders
 			set
 			{
 				dataSource = value;
+				UnhookDataProvider();
+				dataProvider = null;
 				AttachDataSource(dataSource);
 			}
 		}
@@ -198,8 +200,8 @@ namespace DravoTec.WinForms.DataProviders
 		}
 		private void AttachDataSource(object source, Chart chart)
 		{
-			// An already detected provider is kept, so assigning a new DataSource after the first
-			// detection still reads from the provider detected for the first source.
+			// An already detected provider is kept; the DataSource setter drops it, so a new source
+			// is detected again.
 			if (source == null || dataProvider != null)
 			{
 				return;

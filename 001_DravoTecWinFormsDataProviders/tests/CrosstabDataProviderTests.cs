@@ -46,6 +46,19 @@ namespace DravoTec.WinForms.DataProviders.Tests
         }
 
         [Fact]
+        public void ANewDataSourceIsRead()
+        {
+            Chart chart = Bind(Table("2020", "Bonds", 10.0), Year, Product, Sales);
+            CrosstabDataProvider provider = (CrosstabDataProvider)chart.DataSource;
+
+            provider.DataSource = Table("2020", "Stocks", 20.0, "2020", "Gold", 30.0);
+            chart.DataSource = provider;
+
+            Assert.Equal(new[] { "Stocks", "Gold" }, new[] { chart.Series[0].Text, chart.Series[1].Text });
+            Assert.Equal(30.0, chart.Data.Y[1, 0]);
+        }
+
+        [Fact]
         public void ARowWithoutItsRowHeadingRaises()
         {
             DataTable t = Table("2020", "Bonds", 10.0);

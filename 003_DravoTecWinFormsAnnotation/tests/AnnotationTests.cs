@@ -117,6 +117,9 @@ namespace DravoTec.WinForms.Annotation.Tests
             AnnotationObject created = null;
             a.ObjectCreated += (s, e) => created = e.Object;
             a.NewObjectType = typeof(AnnotationCircle);
+            using Form form = new Form { Controls = { chart } };
+            form.Show();
+            Application.DoEvents();
 
             chart.Drag(50, 40, 130, 100);
 
@@ -148,6 +151,12 @@ namespace DravoTec.WinForms.Annotation.Tests
 
             chart.Drag(20, 20, 20, 20);
             Assert.Equal(0, a.SelectionList.Count);
+
+            AnnotationText text = new AnnotationText("Note");
+            a.List.Add(text);
+            text.ObjectBounds = new Rectangle(250, 200, 80, 30);
+            chart.Drag(249, 215, 259, 225);
+            Assert.Equal(new Rectangle(260, 210, 80, 30), text.ObjectBounds);
         }
 
         [Fact]

@@ -1112,10 +1112,8 @@ namespace DravoTec.WinForms.CategBar
 		private void HoverCat(DravoTec.WinForms.Internal.IGraphicsEx gcx, Category category,
 			Internal.PainterItemStates states)
 		{
-			// The selected category is never repainted as hovered; this indexes categories with
-			// activeIndex, so it relies on activeIndex being a valid index whenever a category is
-			// hovered.
-			if (category == null || category == categories[activeIndex])
+			// The selected category is never repainted as hovered.
+			if (category == null || category == SelectedCategory)
 				return;
 
 			if (!category.Visible)

@@ -17,6 +17,7 @@ namespace DravoTec.WinForms.CategBar.Tests
                 OnMouseDown(new MouseEventArgs(MouseButtons.Left, 1, x, y, 0));
                 OnMouseUp(new MouseEventArgs(MouseButtons.Left, 1, x, y, 0));
             }
+            public void Move(int x, int y) { OnMouseMove(new MouseEventArgs(MouseButtons.None, 0, x, y, 0)); }
             public Bitmap Draw()
             {
                 Bitmap bmp = new Bitmap(Width, Height);
@@ -81,6 +82,8 @@ namespace DravoTec.WinForms.CategBar.Tests
             chart.Draw();
             Point header = new Point(bar.PaintRectangle.X + 30, bar.PaintRectangle.Y + 20);
 
+            chart.Move(header.X, header.Y);
+            Assert.Same(Cursors.Hand, chart.Cursor);
             chart.Click(header.X, header.Y);
             Assert.True(bar.Categories[0].Active);
             Assert.Equal(0, bar.SelectedIndex);

@@ -77,6 +77,8 @@ namespace DravoTec.WinForms
     public class SeriesAttributes : PointAttributes, IRequiresAmbient
     {
         IAmbient ambient;
+        // The name the data source gives the series (each binding sets it again); an unset Text falls back to it.
+        internal string BoundText;
         public SeriesAttributes() { Border = new BorderAttributes(); Line = new LineAttributes(); }
         public SeriesAttributes(IAmbient ambient, int index) : this() { this.ambient = ambient; OriginalPosition = index; Series = index; }
 
@@ -85,7 +87,7 @@ namespace DravoTec.WinForms
             object v = base.GetAttribute(code, false);
             if (v != null || !fallback) return v;
             if (code == AttributeCode.Color && ambient != null) return ambient.GetDefaultSeriesColor(OriginalPosition);
-            if (code == AttributeCode.Text) return "Series " + (Series + 1);
+            if (code == AttributeCode.Text) return BoundText ?? "Series " + (Series + 1);
             return base.GetAttribute(code, true);
         }
 

@@ -123,7 +123,7 @@ namespace DravoTec.WinForms
                 else if (label == null && (c == TypeCode.String || c == TypeCode.DateTime)) label = pd;
             }
             data.Series = values.Count;
-            for (int s = 0; s < values.Count; s++) if (!Series[s].ShouldSerializeText()) Series[s].Text = values[s].DisplayName;
+            for (int s = 0; s < values.Count; s++) Series[s].BoundText = values[s].DisplayName;
             p.Position = -1;
             int n = 0;
             while (p.MoveNext())
@@ -177,12 +177,21 @@ namespace DravoTec.WinForms
             }
             data.Series = series; data.Points = points;
             PropertyDescriptorCollection cols = ex.PostColumnItems();
-            for (int i = 0; i < cols.Count && i < Series.Count; i++) if (!Series[i].ShouldSerializeText()) Series[i].Text = cols[i].DisplayName;
+            for (int i = 0; i < cols.Count && i < Series.Count; i++) Series[i].BoundText = cols[i].DisplayName;
             return true;
         }
 
         #region layout and painting
+        // A repaint asked for while the chart is painting (an extension's paint refreshing the window) is left to that paint.
+        bool painting;
+        public override void Refresh() { if (!painting) base.Refresh(); }
         protected override void OnPaint(PaintEventArgs e)
+        {
+            painting = true;
+            try { PaintChart(e); } finally { painting = false; }
+        }
+
+        void PaintChart(PaintEventArgs e)
         {
             Graphics g = e.Graphics;
             Rectangle r = ClientRectangle;

@@ -43,11 +43,11 @@ namespace DravoTec.WinForms
     public enum StdAttr { Color, Border, BorderColor, BorderStyle, BorderWidth, Pattern, Visible, Enable, Attach, Link }
     public enum FieldUsage { NotUsed = 0, Value, XValue, FromValue, Label, Series, Point }
 
-    // Low four bits: cursor index of the hit; the other bits say what a drag does.
+    // Low four bits: cursor index of the hit; the other bits say what a drag does. Drag is a move with the move cursor.
     [Flags]
     public enum HitFlag
     {
-        NoHit = 0, HitNone = 0, Move = 0x10, Select = 0x20, Resize = 0x40, Drag = 0x80, SizeUp = 0x100, SizeDown = 0x200,
+        NoHit = 0, HitNone = 0, Move = 0x10, Select = 0x20, Resize = 0x40, Drag = Move | 1, SizeUp = 0x100, SizeDown = 0x200,
         SizeLeft = 0x400, SizeRight = 0x800, Focus = 0x1000, Lock = 0x2000, Modify = 0x4000, Activate = 0x8000, Capture = 0x10000,
         Create = 0x20000, Multi = 0x40000, EditText = 0x80001, SizeVertex = 0x100041,
         HitStartArrow = Resize | SizeUp | SizeLeft | 4, HitEndArrow = Resize | SizeDown | SizeRight | 4
