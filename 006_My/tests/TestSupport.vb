@@ -21,18 +21,11 @@ Friend Module TestSupport
     ''' Answers the next modal dialog (a message box) that the code under test opens.
     ''' </summary>
     Friend Sub AnswerNextDialog(ByVal argAnswer As DialogResult)
-        Dim tmrAnswer As New System.Windows.Forms.Timer
-        tmrAnswer.Interval = 50
-        AddHandler tmrAnswer.Tick, Sub()
-                                       For Each frmOpen As Form In Application.OpenForms
-                                           If frmOpen.Modal Then
-                                               tmrAnswer.Stop()
-                                               frmOpen.DialogResult = argAnswer
-                                               Exit For
-                                           End If
-                                       Next
-                                   End Sub
-        tmrAnswer.Start()
+        Dim dlgNext As Dialogs = Nothing
+        dlgNext = New Dialogs(New Action(Of Form)(Sub(frmOpen)
+                                                      frmOpen.DialogResult = argAnswer
+                                                      dlgNext.Dispose()
+                                                  End Sub))
     End Sub
 
     ''' <summary>
