@@ -789,11 +789,11 @@ Imports Microsoft.Office.Interop
                 myOwnershipPercentage = myAsset.GetOwnershipPercentage(argInvestorID) / 100
                 GatherAssetAmount += mySpecificVariable * myOwnershipPercentage
             ElseIf argFundManagerID.Trim.Length > 0 Then
-                GatherAssetAmount += mySpecificVariable
+                If argFundManagerID.Equals(myAsset.FundManagerID) Then GatherAssetAmount += mySpecificVariable
             ElseIf argAdvisorID.Trim.Length > 0 Then
-                GatherAssetAmount += mySpecificVariable
+                If argAdvisorID.Equals(myAsset.AdvisorID) Then GatherAssetAmount += mySpecificVariable
             ElseIf argBrokerID.Trim.Length > 0 Then
-                GatherAssetAmount += mySpecificVariable
+                If argBrokerID.Equals(myAsset.BrokerID) Then GatherAssetAmount += mySpecificVariable
             ElseIf argAssetClassNumber.Trim.Length = 0 AndAlso argAssetAllocationCategoryName.Trim.Length = 0 AndAlso argGICSSectorNumber.Trim.Length = 0 AndAlso argAssetID.Trim.Length = 0 AndAlso argAssetCode.Trim.Length = 0 AndAlso argInvestorID.Trim.Length = 0 Then
                 GatherAssetAmount += mySpecificVariable
             End If

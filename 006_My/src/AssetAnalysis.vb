@@ -283,10 +283,9 @@ Imports Microsoft.VisualBasic
         'goes through all the transactions
         For Each Txn As Transaction In GlobalValues.CurrentEntity.TransactionCollection.Items
             'checks if it is within the date range for the analysis and discards those outside the range
-            If Txn.DateMarked < DateFrom OrElse Txn.DateMarked > DateTo OrElse Txn.Reversed Then Continue For
+            If Txn.DateMarked < DateFrom OrElse Txn.DateMarked > DateTo OrElse Txn.Reversed OrElse Txn.IsProductOfReversal Then Continue For
 
-            ' Both date bounds are inclusive. Only Reversed transactions are skipped here.
-            ' Transactions produced by a reversal are counted.
+            ' Both date bounds are inclusive.
             For Each LI As LineItem In Txn.LineItems.Items
                 'Gets the Expense accounts to exclude those that do not meet the criteria.
                 Dim Acc As Account = GlobalValues.CurrentEntity.AccountCollection.GetAccount(LI.AccountNumber)

@@ -464,8 +464,8 @@ Public Class FrmYieldAnalysis
         ' that tells the helpers which basis to use.
         If radMarketValue.Checked Then oValueOnDate = dclMarktetValueOn.DateValue
 
-        Dim arrLineResults As ArrayList = AnalysisHelper.GatherLines(dclStartDate.DateValue, dclEndDate.DateValue, oValueOnDate, oAssetClassSelected, oAssetAllocationSelected, oGICSSelected, oAssetSelected, oFinancialBlockSelected, oInvestorSelected, oFundManagerSelected, oBrokerSelected, oAdvisorSelected, oBusinessCardSelected)
-        oAmount = AnalysisHelper.GatherAssetAmount(dclStartDate.DateValue, dclEndDate.DateValue, oValueOnDate, oAssetClassSelected, oAssetAllocationSelected, oGICSSelected, oAssetSelected, oFinancialBlockSelected, oInvestorSelected, oFundManagerSelected, oBrokerSelected, oAdvisorSelected)
+        Dim arrLineResults As ArrayList = AnalysisHelper.GatherLines(dclStartDate.DateValue, dclEndDate.DateValue, oValueOnDate, oAssetClassSelected, oAssetAllocationSelected, oGICSSelected, oAssetSelected, oFinancialBlockSelected, oInvestorSelected, oFundManagerSelected, oAdvisorSelected, oBrokerSelected, oBusinessCardSelected)
+        oAmount = AnalysisHelper.GatherAssetAmount(dclStartDate.DateValue, dclEndDate.DateValue, oValueOnDate, oAssetClassSelected, oAssetAllocationSelected, oGICSSelected, oAssetSelected, oFinancialBlockSelected, oInvestorSelected, oFundManagerSelected, oAdvisorSelected, oBrokerSelected)
         ' The asset amount becomes index 2, and btnCalculate_Click reads indexes 0 and 1 as the
         ' income and expense tables, so the list from GatherLines must hold exactly those two.
         arrLineResults.Add(oAmount)

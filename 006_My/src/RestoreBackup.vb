@@ -716,6 +716,8 @@ Partial Public Class RestoreBackup
                 ' neither Add nor Update runs.
                 If enti.FullPath.Equals(entdef.FullPath) Then Exit For
                 userReallyWantsToReplace = True
+                ' Update finds the listed entry by its ID, so the new definition takes it.
+                entdef.IdNo = enti.IdNo
             End If
 
         Next enti

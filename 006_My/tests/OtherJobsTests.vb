@@ -307,6 +307,22 @@ Public Class OtherJobsTests
             ctlNet = Find(Of Panel)(frm, "pnlCalculationDetails").Controls.OfType(Of YieldAnalysisLineControl).Single(Function(l) Txt(l, "lblHeaderText") = "Net Total")
             Assert.Equal({"$ 420.00", "4.1056 %"}, {Txt(ctlNet, "lblSummaryAmount"), Txt(ctlNet, "lblFinalAmount")})
 
+            ' CBA's broker, set on both its lots, gives the same lines.
+            Dim objBroker As New Company("Harbour Broking", "Harbour Broking")
+            objBroker.IsBroker = True
+            objEntity.BusinessCardCollection.Add(objBroker)
+            For Each objLot As FinancialBase In objEntity.AssetCollection.Items.OfType(Of FinancialBase).Where(Function(a) a.Code = "CBA")
+                objLot.BrokerID = objBroker.ID
+            Next
+            Find(Of ComboBox)(frm, "cmbPrimarySelection").SelectedItem = "Broker"
+            cmbAssets.SelectedItem = objBroker
+            Using dlg As New Dialogs()
+                Find(Of Button)(frm, "btnCalculate").PerformClick()
+                Assert.Empty(dlg.Seen)
+            End Using
+            ctlNet = Find(Of Panel)(frm, "pnlCalculationDetails").Controls.OfType(Of YieldAnalysisLineControl).Single(Function(l) Txt(l, "lblHeaderText") = "Net Total")
+            Assert.Equal({"$ 420.00", "4.1056 %"}, {Txt(ctlNet, "lblSummaryAmount"), Txt(ctlNet, "lblFinalAmount")})
+
             Find(Of ComboBox)(frm, "cmbPrimarySelection").SelectedIndex = 0
             Using dlg As New Dialogs()
                 Find(Of Button)(frm, "btnCalculate").PerformClick()
@@ -815,8 +831,8 @@ Public Class OtherJobsTests
             GlobalValues.EntityRegistryFileName = Path.Combine(NewFolder(), "entities.data")
             Dim strTarget As String = NewFolder()
             Dim strRestored As String = Path.Combine(strTarget, "Other Jobs")
-            ' The entity is listed already, where the backup is restored to.
-            GlobalValues.EntityRegistry.Add(New EntityDefinition("Other Jobs", Path.Combine(strRestored, "Other Jobs.minv")))
+            ' The entity is listed already, in another folder: its entry takes the restored path.
+            GlobalValues.EntityRegistry.Add(New EntityDefinition("Other Jobs", Path.Combine(NewFolder(), "Other Jobs.minv")))
             Dim objRestore As New RestoreBackup
             objRestore.FrmSelectEntityRef = New FrmSelectEntity
             objRestore.ZipToRestoreFrom = strZip

@@ -213,6 +213,13 @@ Public Class ReportTests
         Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
         objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 2.5D, Nothing))
         Posted(TransactionType.CashReceipt, #11/15/2023#, objBank.GLAccountNumber, "41010", 11D, "Dividend", objShare)
+        ' A fee on ABC, reversed, is no expense.
+        Dim objFee As New Transaction
+        objFee.DateMarked = #11/20/2023#
+        objFee.Type = TransactionType.CashPayment
+        objFee.AddLineItem(New LineItem("51000", 5D, LineItemType.Debit, New ArrayList({objShare.ID})))
+        objFee.AddLineItem(New LineItem(objBank.GLAccountNumber, 5D, LineItemType.Credit))
+        Assert.True(objFee.Process() AndAlso objFee.Reverse(False))
 
         Dim objSet As AssetPerformanceSet = AssetPerformanceInfo.CreateDataSet("ALL", "ALL", False, #7/1/2023#, #12/31/2023#, frmProgress, False, False, objEntity)
 
@@ -220,6 +227,7 @@ Public Class ReportTests
         Assert.Equal(Money(250D), objRow("MktEndAsset"))
         Assert.Equal(Money(11D), objRow("IncomeBlock"))
         Assert.Equal(Money(30D), objRow("IncreaseInValueAsset"))
+        Assert.Equal(Money(0D), objRow("ExpenseBlock"))
         Assert.Equal(Money(11D), objRow("NetEarningsFull"))
     End Sub
 
