@@ -116,6 +116,7 @@ Partial Public Class FrmDefineTarget
             ' undo the saved values.
             Controller.SaveCurrentEntity(False)
 
+            Chart1.Data.Clear()
             Chart1.LegendBox.Visible = True
             Chart1.LegendBox.Dock = DravoTec.WinForms.DockArea.Right
             Chart1.Data.Series = 1

@@ -423,9 +423,16 @@ Public Class OtherJobsTests
 
     <Fact>
     Public Sub AllocationTargetsAreSavedOnlyWhenTheyAddUpTo100()
+        ' Three earlier targets, drawn as three slices on opening, give way to two.
+        objEntity.AssetAllocationTable.GetUnit("Property").PlannedPercentage = 20
+        objEntity.AssetAllocationTable.GetUnit("Fixed Interest").PlannedPercentage = 40
+        objEntity.AssetAllocationTable.GetUnit("International Shares").PlannedPercentage = 40
         Using frm As New FrmDefineTarget
             frm.Show()
             Dim pnlRows As Panel = Find(Of Panel)(frm, "pnlAssetCategory")
+            For Each strLabel As String In {"Property", "Fixed Interest", "International Shares"}
+                SetRow(pnlRows, strLabel, "0")
+            Next
             SetRow(pnlRows, "Australian Shares", "70")
             SetRow(pnlRows, "Cash", "40")
             ' The total row, at 110, is refused.

@@ -533,13 +533,13 @@ namespace DravoTec.WinForms
             }
         }
 
-        // Legend items: the points of a pie, otherwise the series.
+        // Legend items: the points of a pie that hold a value, otherwise the series.
         List<KeyValuePair<string, Color>> LegendItems()
         {
             List<KeyValuePair<string, Color>> items = new List<KeyValuePair<string, Color>>();
             Data d = data.Effective;
             if (IsPie(AllSeries.Gallery))
-                for (int p = 0; p < d.Points; p++) items.Add(new KeyValuePair<string, Color>(AxisX.Labels[p] ?? d.Labels[p] ?? (p + 1).ToString(Culture), PointColor(p)));
+                for (int p = 0; p < d.Points; p++) { if (d.Y[0, p] != Data.Hidden) items.Add(new KeyValuePair<string, Color>(AxisX.Labels[p] ?? d.Labels[p] ?? (p + 1).ToString(Culture), PointColor(p))); }
             else
                 for (int s = 0; s < d.Series; s++) if (SeriesVisible(s)) items.Add(new KeyValuePair<string, Color>(s < Series.Count ? Series[s].Text : "", SeriesColor(s)));
             return items;
