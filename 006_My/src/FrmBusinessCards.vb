@@ -198,33 +198,39 @@ Public Class FrmBusinessCards
         Return True
     End Function
 
-    ''' <summary>
-    ''' Offers to save a changed record: Yes saves it, No drops the changes. False when the user
-    ''' cancels.
-    ''' </summary>
-    Private Function SaveOrDropChanges() As Boolean
-        If Not FormState Is Nothing AndAlso Not FormState.Equals(ControlState(grpMain)) Then
-            Dim drsResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & ControlChars.NewLine & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            If drsResult = DialogResult.Yes Then
-                RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
-                SaveChanges()
-                AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
-            ElseIf drsResult = DialogResult.No Then
-                Me.FormState = Nothing
-            ElseIf drsResult = DialogResult.Cancel Then
-                Return False
+    Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        If Not FormState Is Nothing Then
+            If Not FormState.Equals(ControlState(grpMain)) Then
+                Dim drsResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & ControlChars.NewLine & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+                If drsResult = DialogResult.Yes Then
+                    RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                    SaveChanges()
+                    AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                ElseIf drsResult = DialogResult.No Then
+                    Me.FormState = Nothing
+                ElseIf drsResult = DialogResult.Cancel Then
+                    Exit Sub
+                End If
             End If
         End If
-        Return True
-    End Function
-
-    Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        If Not SaveOrDropChanges() Then Exit Sub
         Me.Close()
     End Sub
 
     Private Sub btnAddNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
-        If Not SaveOrDropChanges() Then Exit Sub
+        If Not FormState Is Nothing Then
+            If Not FormState.Equals(ControlState(grpMain)) Then
+                Dim drsResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & ControlChars.NewLine & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+                If drsResult = DialogResult.Yes Then
+                    RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                    SaveChanges()
+                    AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                ElseIf drsResult = DialogResult.No Then
+                    Me.FormState = Nothing
+                ElseIf drsResult = DialogResult.Cancel Then
+                    Exit Sub
+                End If
+            End If
+        End If
         Mode = FormMode.Add
         objCurrentCard = Nothing
         txtCardName.Focus()
@@ -298,13 +304,24 @@ Public Class FrmBusinessCards
     End Sub
 
     Private Sub trvCards_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvCards.AfterSelect
-        If Not SaveOrDropChanges() Then
-            If Not SelectedNode Is Nothing Then
-                RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
-                trvCards.SelectedNode = SelectedNode
-                AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+        If Not FormState Is Nothing Then
+            If Not FormState.Equals(ControlState(grpMain)) Then
+                Dim drsResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & ControlChars.NewLine & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+                If drsResult = DialogResult.Yes Then
+                    RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                    SaveChanges()
+                    AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                ElseIf drsResult = DialogResult.No Then
+                    Me.FormState = Nothing
+                ElseIf drsResult = DialogResult.Cancel Then
+                    If Not SelectedNode Is Nothing Then
+                        RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                        trvCards.SelectedNode = SelectedNode
+                        AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                    End If
+                    Exit Sub
+                End If
             End If
-            Exit Sub
         End If
 
         objCurrentCard = Nothing

@@ -1020,17 +1020,23 @@ Public Class AssetJobsTests
         Assert.Equal(#10/2/2023#, CType(objEntity.TransactionCollection.GetObjectById(objRecord.TransactionID), Transaction).DateMarked)
     End Sub
 
+    ''' <summary>Split / Consolidation opened on a new event for NAB on argDate.</summary>
+    Private Function NewNabSplit(ByVal argDate As Date) As FrmSplitConsolidation
+        Dim frm As New FrmSplitConsolidation
+        frm.Show()
+        Find(Of Button)(frm, "btnAddNew").PerformClick()
+        Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+        Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+        Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = argDate
+        Return frm
+    End Function
+
     ''' <summary>A14: Manage > Corporate Actions > Split / Consolidation.</summary>
     <Fact>
     Public Sub A14_SplitMultipliesEachLotsUnitsAndDividesItsCostBase()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
-        Using frm As New FrmSplitConsolidation
-            frm.Show()
-            Find(Of Button)(frm, "btnAddNew").PerformClick()
-            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
-            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
-            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #10/2/2023#
+        Using frm As FrmSplitConsolidation = NewNabSplit(#10/2/2023#)
             ' A negative ratio is refused and set back to zero.
             AnswerDialogs(DialogResult.OK)
             Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "-2"
@@ -1058,12 +1064,7 @@ Public Class AssetJobsTests
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         ' A 1:2 consolidation first, so each lot holds fewer units than it was bought with.
-        Using frm As New FrmSplitConsolidation
-            frm.Show()
-            Find(Of Button)(frm, "btnAddNew").PerformClick()
-            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
-            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
-            Find(Of DateControl)(frm, "dclDateOfEvent").DateValue = #9/15/2023#
+        Using frm As FrmSplitConsolidation = NewNabSplit(#9/15/2023#)
             Find(Of DecimalTextBox)(frm, "dtxRatio").Text = "2"
             AnswerDialogs(DialogResult.Yes)
             Find(Of Button)(frm, "btnAdd").PerformClick()

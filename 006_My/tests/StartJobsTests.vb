@@ -552,6 +552,23 @@ Public Class StartJobsTests
 
     ' ---- E10, E11 ------------------------------------------------------------------------------
 
+    ''' <summary>A rent received into argBank by direct credit, scheduled on argDates until argEnd, added to argEntity.</summary>
+    Private Shared Function ScheduledRent(ByVal argEntity As Entity, ByVal argBank As BankAccount, ByVal argName As String, ByVal argAmount As Decimal, ByVal argEnd As Date, ByVal ParamArray argDates() As Date) As Template
+        Dim objTemplate As New Template
+        objTemplate.Name = argName
+        objTemplate.Type = TransactionType.CashReceipt
+        objTemplate.PaymentReceiptJournalType = "Direct Credit"
+        objTemplate.Memo = "Rent"
+        objTemplate.BankAccountID = argBank.ID
+        objTemplate.AddLineItem(New LineItem(argBank.GLAccountNumber, argAmount, LineItemType.Debit, Nothing, "", "", False, True))
+        objTemplate.AddLineItem(New LineItem("46000", argAmount, LineItemType.Credit))
+        objTemplate.IsScheduled = True
+        objTemplate.ScheduleEnd = argEnd
+        objTemplate.DatesToProcess = New ArrayList(argDates)
+        argEntity.TemplateCollection.Add(objTemplate)
+        Return objTemplate
+    End Function
+
     <Fact>
     Public Sub E10_DueScheduledTransactionsAreOfferedAndPostedOnYes()
         Dim objEntity As Entity = Controller.LoadEntity(SampleCopy(arrSamples(2), "Scheduled"))
@@ -559,31 +576,9 @@ Public Class StartJobsTests
         objEntity.StartOfPeriod = Today.AddMonths(-6)
         objEntity.EndOfPeriod = Today.AddMonths(6)
         Dim objBank As BankAccount = CType(objEntity.BankAccountCollection.Items(0), BankAccount)
-        Dim objTemplate As New Template
-        objTemplate.Name = "Rent received"
-        objTemplate.Type = TransactionType.CashReceipt
-        objTemplate.PaymentReceiptJournalType = "Direct Credit"
-        objTemplate.Memo = "Rent"
-        objTemplate.BankAccountID = objBank.ID
-        objTemplate.AddLineItem(New LineItem(objBank.GLAccountNumber, 300D, LineItemType.Debit, Nothing, "", "", False, True))
-        objTemplate.AddLineItem(New LineItem("46000", 300D, LineItemType.Credit))
-        objTemplate.IsScheduled = True
-        objTemplate.ScheduleEnd = Today.AddMonths(3)
-        objTemplate.DatesToProcess = New ArrayList From {Today.AddDays(-14), Today.AddDays(-7), Today.AddDays(7)}
-        objEntity.TemplateCollection.Add(objTemplate)
+        Dim objTemplate As Template = ScheduledRent(objEntity, objBank, "Rent received", 300D, Today.AddMonths(3), Today.AddDays(-14), Today.AddDays(-7), Today.AddDays(7))
         ' A second schedule whose only date is due: processing it leaves it no dates.
-        Dim objLast As New Template
-        objLast.Name = "Last rent"
-        objLast.Type = TransactionType.CashReceipt
-        objLast.PaymentReceiptJournalType = "Direct Credit"
-        objLast.Memo = "Rent"
-        objLast.BankAccountID = objBank.ID
-        objLast.AddLineItem(New LineItem(objBank.GLAccountNumber, 50D, LineItemType.Debit, Nothing, "", "", False, True))
-        objLast.AddLineItem(New LineItem("46000", 50D, LineItemType.Credit))
-        objLast.IsScheduled = True
-        objLast.ScheduleEnd = Today.AddDays(1)
-        objLast.DatesToProcess = New ArrayList From {Today.AddDays(-3)}
-        objEntity.TemplateCollection.Add(objLast)
+        Dim objLast As Template = ScheduledRent(objEntity, objBank, "Last rent", 50D, Today.AddDays(1), Today.AddDays(-3))
         Dim intBefore As Integer = objEntity.TransactionCollection.Items.Count
         Dim decBank As Decimal = objBank(Today)
 
