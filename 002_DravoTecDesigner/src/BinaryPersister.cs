@@ -488,7 +488,7 @@ namespace DravoTec.Designer
 			}
 			else
 			{
-				type = null;
+				type = typeof(object);
 				ctype = TypeCode.Object;
 			}
 
