@@ -284,6 +284,8 @@ namespace DravoTec.Designer
 						binaryWriter.Write (string.Empty);      // assembly name
 				}
 				string namespace1 = type.Namespace;
+				if (namespace1 == null)
+					namespace1 = string.Empty;
 				binaryWriter.Write (namespace1);
 				// This leaves the type name with its leading dot, for example ".Axis" from
 				// "DravoTec.Designer.Axis".
