@@ -742,7 +742,11 @@ namespace DravoTec.Designer
                     {
                         if (actionMap == null)
                         {
-                            actionMap = extensionActionMap;
+                            actionMap = new System.Collections.Specialized.StringDictionary();
+                            foreach (string key in extensionActionMap.Keys)
+                            {
+                                actionMap.Add(key, extensionActionMap[key]);
+                            }
                         }
                         else
                         {
