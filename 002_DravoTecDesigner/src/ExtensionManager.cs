@@ -777,8 +777,7 @@ namespace DravoTec.Designer
 		{
 			int n = 0;
 			// Selects the first checked item, or the first item when none is checked. An empty
-			// list would make setting index 0 throw, but DoLaunch never shows the dialog with zero
-			// subkeys.
+			// list, as when every subkey is for the other platform, selects nothing.
 			int selected = 0;
 			foreach (ExtensionItem itemtemp in m_extensionList.Items)
 			{
@@ -790,8 +789,11 @@ namespace DravoTec.Designer
 
 				n++;
 			}
-			m_extensionList.SelectedIndex = selected;
-			OnSelectionChanged(this, EventArgs.Empty);
+			if (m_extensionList.Items.Count > 0)
+			{
+				m_extensionList.SelectedIndex = selected;
+				OnSelectionChanged(this, EventArgs.Empty);
+			}
 
 			if (this.m_checkForNew)
 			{
