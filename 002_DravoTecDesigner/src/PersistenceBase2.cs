@@ -76,12 +76,12 @@ namespace DravoTec.Designer
 				ns += ".";
 				curAsm = type.Assembly;
 				initAsm = curAsm;
-				collst = new Stack();
 			}
 
 			Flags = PersFlags.KeepOldValues | PersFlags.User;
 			this.ptrs = new Stack();
 			this.ids = new ArrayList();
+			this.collst = new Stack();
 		}
 
 
