@@ -240,11 +240,11 @@ namespace DravoTec.Designer
 			{
 				// The element name is the path prefix plus the upper-cased name, for example
 				// "<AXISCOLOR>Red</AXISCOLOR>".
-				WriteLineInd( string.Format(culture, "<{2}{0}>{1}</{2}{0}>", name.ToUpper(culture), SecurityElement.Escape(value.ToString()), path));
+				WriteLineInd( string.Format(culture, "<{2}{0}>{1}</{2}{0}>", name.ToUpper(culture), SecurityElement.Escape(Convert.ToString(value, culture)), path));
 			} 
 			else 
 			{
-				WriteLineInd( string.Format(culture, "{0}", SecurityElement.Escape(value.ToString())));
+				WriteLineInd( string.Format(culture, "{0}", SecurityElement.Escape(Convert.ToString(value, culture))));
 			}
 
 			return true;
