@@ -39,6 +39,7 @@ namespace DravoTec.WinForms.Annotation {
 		internal StringAlignment VerticalAlign;
 		private IUIObject uiObject;
 		private string currentIndexText;
+		private bool painting;
 
 		protected abstract void IntPaint(IGraphicsEx gx, bool hitTest, Rectangle r);
 
@@ -280,7 +281,7 @@ namespace DravoTec.WinForms.Annotation {
 		}
 		
 		public void Refresh() {
-			if (AttachModeValue != AttachMode.None)
+			if (AttachModeValue != AttachMode.None && Container != null)
 				TryScale(new Point(0, 0), new Point(0, 0));
 			Invalidate();
 		}
@@ -688,8 +689,11 @@ namespace DravoTec.WinForms.Annotation {
 
 			// While a drag is still uncommitted, the shape is painted at SavedBounds and the
 			// pending bounds are shown as an outline.
-			if (!LogicalBounds.Equals(SavedBounds))
+			if (!LogicalBounds.Equals(SavedBounds)) {
+				painting = true;
 				DrawReversibleOutline(gx);
+				painting = false;
+			}
 
 			if (objectSet)
 				gx.CurrentObject = previousObject;
@@ -708,10 +712,11 @@ namespace DravoTec.WinForms.Annotation {
 			if (AnnotationGeometry.HasNoArea(visibleRect))
 				return;
 
-			// On Windows 6 and later, the window is repainted and a plain rectangle is drawn in
-			// place of the XOR screen lines.
+			// On Windows 6 and later, the window is repainted, unless this is its paint, and a
+			// plain rectangle is drawn in place of the XOR screen lines.
 			if (Environment.OSVersion.Version.Major >= 6) {
-				window.Refresh();
+				if (!painting)
+					window.Refresh();
 				g.DrawRectangle(Pens.Black, rc);
 				return;
 			}
