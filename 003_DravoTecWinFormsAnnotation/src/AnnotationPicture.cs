@@ -162,7 +162,8 @@ namespace DravoTec.WinForms.Annotation
 			set {
 				// Assigning a new picture disposes the old image, so a caller must not keep using
 				// an image it has replaced.
-				DisposePicture();
+				if (!ReferenceEquals(value, picture))
+					DisposePicture();
 				picture = value;
 				if (value == null)
 					return;
