@@ -173,26 +173,22 @@ namespace DravoTec.WinForms.Annotation {
 		
 		internal override void FlipBounds(bool vertical, int magnitude) {
 			int i;
-			Point center;
 			Rectangle r;
 
 			base.FlipBounds(vertical, magnitude);
-			center = Point.Empty;
-			// A non-negative magnitude is the mirror line for both axes. A negative one mirrors
-			// about half the width or height of the bounds.
-			if (magnitude >= 0)
-				center.X = center.Y = magnitude;
-			else {
+			// As for the bounds, a non-negative magnitude is twice the mirror line, so a vertex
+			// goes to magnitude minus its place. A negative one mirrors about the middle of the
+			// bounds.
+			if (magnitude < 0) {
 				r = this.LogicalBounds;
-				center.X = r.Width / 2;
-				center.Y = r.Height / 2;
+				magnitude = vertical ? r.Top + r.Bottom : r.Left + r.Right;
 			}
 			
 			for (i = 0; i < this.vertexCount; i++) {
 				if (vertical)
-					this.vertices[i].Y = center.Y - (this.vertices[i].Y - center.Y);
+					this.vertices[i].Y = magnitude - this.vertices[i].Y;
 				else
-					this.vertices[i].X = center.X - (this.vertices[i].X - center.X);
+					this.vertices[i].X = magnitude - this.vertices[i].X;
 			}
 		}
 		
