@@ -19,6 +19,7 @@ namespace DravoTec.WinForms.Annotation
 		internal StringAlignment Align2;
 		internal bool SizePending;
 		private DrawTextStyles tst;
+		private bool fontScaled;
 
 		public AnnotationText()
 		{
@@ -323,7 +324,11 @@ namespace DravoTec.WinForms.Annotation
 					// is 8 px. This only runs when np.Y is greater than pp.Y.
 					Font font2 = new Font(font1.FontFamily, (((font1.SizeInPoints * 96.0F) / 72.0F) * pp.Y) / np.Y, font1.Style, GraphicsUnit.Pixel, font1.GdiCharSet, font1.GdiVerticalFont);
 					// The font in use before scaling is kept so that ResetBounds can put it back.
-					this.PreviousFont = this.TextFont;
+					if (!this.fontScaled)
+					{
+						this.PreviousFont = this.TextFont;
+						this.fontScaled = true;
+					}
 					this.TextFont = font2;
 				}
 			}
@@ -333,10 +338,11 @@ namespace DravoTec.WinForms.Annotation
 		internal override void ResetBounds()
 		{
 			base.ResetBounds();
-			if (this.PreviousFont != null)
+			if (this.fontScaled)
 			{
 				this.TextFont = this.PreviousFont;
 				this.PreviousFont = null;
+				this.fontScaled = false;
 			}
 		}
 
