@@ -220,9 +220,9 @@ namespace DravoTec.WinForms.CategBar
 				// This is null when the client does not handle mouse input itself, so callers must
 				// check it before use.
 				mouseHandler = value as IDockableBarMouse;
-				// The new value is dereferenced at once, so assigning null throws here. By then
-				// the old client has already been deactivated and the field overwritten.
-				client.Category = this;
+				// A null value detaches the client, so there is nothing to link back.
+				if (client != null)
+					client.Category = this;
 				// The new client is re-activated only when an old one was replaced on the selected
 				// category. A first assignment, or one to an unselected category, leaves
 				// activation to the bar.
@@ -776,8 +776,8 @@ namespace DravoTec.WinForms.CategBar
 		IEnumerator IEnumerable.GetEnumerator()
 		{
 			// A hosted control exposes no bar items. Enumerating a category whose client is this
-			// class yields null rather than an empty enumerator.
-			return null;
+			// class yields an empty enumerator.
+			return new object[0].GetEnumerator();
 		} // IEnumerable.GetEnumerator
 
 		Category ICategory.Category
