@@ -319,7 +319,14 @@ namespace DravoTec.WinForms.CategBar
 		{
 			set
 			{
-				SetSelectedIndex( value, false, false );
+				// -1 clears the selection.
+				if (value == -1)
+				{
+					activeIndex = -1;
+					Redraw();
+				}
+				else
+					SetSelectedIndex( value, false, false );
 			}
 
 			get
@@ -1316,8 +1323,8 @@ namespace DravoTec.WinForms.CategBar
 		{
 			int nTotal = categories.Count;
 
-			// Only the upper bound is checked; the index must not be negative.
-			if (index >= nTotal)
+			// Indexes outside the collection are ignored.
+			if (index < 0 || index >= nTotal)
 				return;
 
 			Category catSelected = categories[index];
@@ -1631,7 +1638,7 @@ namespace DravoTec.WinForms.CategBar
 			{
 				// Relies on categories being stored in top-to-bottom order: once y is above a
 				// category's top, no later category can match.
-				if (y < category.index)
+				if (category.Visible && y < category.index)
 					return null;
 
 				if (category.Visible && HitTestCat(category, x, y, ref area))
