@@ -77,11 +77,12 @@ namespace DravoTec.WinForms.CategBar {
 			Clear all sub-items.
 		*/
 		public void Clear() {
-			itemList.Clear();
+		    // Clearing resets the owning list's selection, even when this collection is a
+		    // child item set, whenever an owning list is set. The reset reads the selected item,
+		    // so it comes first, as in RemoveAt; on an emptied list the read adds blank items.
+		    if (categoryList != null) categoryList.SelectedIndex = -1;
 
-		    // Clearing always resets the owning list's selection, even when this collection is a
-		    // child item set, so categoryList must be non-null here.
-		    categoryList.SelectedIndex = -1;
+			itemList.Clear();
 		}
 
 
