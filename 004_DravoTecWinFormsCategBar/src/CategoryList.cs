@@ -136,7 +136,7 @@ namespace DravoTec.WinForms.CategBar
 			set
 			{
 				categoryPaint.interGap = value;
-				this.UpdateLayout(true, true, true);
+				this.UpdateLayout(true, categoryBar != null, true);
 			}
 		}
 
