@@ -156,9 +156,9 @@ namespace DravoTec.WinForms.Financial
 			// added.
 			double closeTime = (int)lastDate + IntraDay.CustomMarketCloseTime;
 			double remaining = closeTime - lastDate;
-			// If the last date is already past the close, remaining is negative, extra becomes
-			// negative and pointCount ends up smaller than points.
-			int extra = (int)Math.Round(remaining / IntraDay.Step, 0);
+			// If the last date is already past the close, remaining is negative and no slots are
+			// added.
+			int extra = Math.Max(0, (int)Math.Round(remaining / IntraDay.Step, 0));
 			pointCount = points + extra;
 
 			IDataEx target = CloseValues;
