@@ -17,7 +17,7 @@ namespace DravoTec.WinForms.Financial
 		#endregion
 		private static double[]
 			Intervals = {
-			356,
+			365,
 			90,     // Qtr
 			30,     // Month
 			7,      // Week
@@ -110,7 +110,7 @@ namespace DravoTec.WinForms.Financial
 		}
 		internal double Step {
 			get {
-				// The enum is offset by one against the table: Year (1) maps to index 0 (356
+				// The enum is offset by one against the table: Year (1) maps to index 0 (365
 				// days); values below 1 or past the table give a step of 0.
 				int compressionEnum = (int)Interval - 1;
 				if (compressionEnum < 0)
