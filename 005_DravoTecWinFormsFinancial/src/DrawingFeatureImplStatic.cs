@@ -117,8 +117,8 @@ namespace DravoTec.WinForms.Financial
 
             highPixY = AttachedAnalytical.PriceAxis.ValueToPixel(max);
             lowPixY = AttachedAnalytical.PriceAxis.ValueToPixel(min);
-            highPixX = AttachedAnalytical.XAxis.ValueToPixel(iMax);
-            lowPixX = AttachedAnalytical.XAxis.ValueToPixel(iMin);
+            highPixX = AttachedAnalytical.XAxis.ValueToPixel(iMax + 1);
+            lowPixX = AttachedAnalytical.XAxis.ValueToPixel(iMin + 1);
         }
 
         #endregion
