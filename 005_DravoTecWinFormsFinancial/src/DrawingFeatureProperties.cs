@@ -118,7 +118,7 @@ namespace DravoTec.WinForms.Financial
         /// bounding data points.
         /// </remarks>
         [Editor("DravoTec.WinForms.Financial.Editors.ExternalEditor", typeof(UITypeEditor))]
-        [DefaultValue(DrawSeries.CustomPrice)]
+        [DefaultValue(DrawSeries.ClosePrice)]
         public DrawSeries DrawSeries
         {
             get
