@@ -243,7 +243,7 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		static double[] m_aTan = new double[]
 			{
-				0.1007845609029,
+				0.1316524975874,
 				0.2679491924311,
 				0.3394542588634,
 				0.4931454260313,
@@ -645,7 +645,7 @@ namespace DravoTec.WinForms.Financial
 			while (dd <= maxdd)
 			{
 				x = AttachedAnalytical.XAxis.ValueToPixel(dd);
-				if (dd > right)
+				if (x > right)
 					break;
 				gx.DrawLine(pen, x, y1, x, y2);
 				if (!t)
