@@ -45,10 +45,9 @@ namespace DravoTec.WinForms.Financial
             if (attached)
             {
                 obj.Attach(this.Analytical);
+                // Refresh runs only when the drawing was attached to a chart.
+                FinancialExtension.AttachedChart.Refresh();
             }
-            // Refresh runs even when nothing was attached, so adding while detached throws here
-            // because FinancialExtension is null; the item stays in the list anyway.
-            FinancialExtension.AttachedChart.Refresh();
         }
 
         /// <summary>
@@ -217,18 +216,19 @@ namespace DravoTec.WinForms.Financial
         internal void PaintAll(IGraphicsEx graphics, Rectangle clipRect, bool detectCollisions, int detectCollisionsIndex, int cachedCollisionsCount)
         {
             Rectangle clip;
-            Region oldClipRgn;
+            Region oldClipRgn, paneClipRgn;
 
             if (IsEmpty)
                 return;
 
             clip = this.Analytical.PriceAxis.Pane.BoundingRectangle;
             oldClipRgn = graphics.Clip;
-            graphics.Clip = new Region(clip);
-            // The new pane region is replaced by its complement with the previous clip, so the
-            // prior clip takes part in the final region.
+            paneClipRgn = new Region(clip);
+            // The pane region is intersected with the previous clip before it is set, as the
+            // Clip getter hands back a copy.
             if (oldClipRgn != null)
-                graphics.Clip.Complement(oldClipRgn);
+                paneClipRgn.Intersect(oldClipRgn);
+            graphics.Clip = paneClipRgn;
 
             foreach (DrawingFeature d in this)
             {
