@@ -256,8 +256,11 @@ namespace DravoTec.WinForms.Financial
 			Commands.Detach();
 			Commands = null;
             // Renderer is created only when attached to a Chart, so detaching from any other
-            // container gives a null reference here.
-            Renderer.RestoreCompactFormula();
+            // container finds it null here.
+            if (Renderer != null)
+            {
+                Renderer.RestoreCompactFormula();
+            }
             Renderer = null;
 			
 			AttachedChart = null;
@@ -623,9 +626,8 @@ namespace DravoTec.WinForms.Financial
 					Renderer.SetCulture(value);
 				}
 				
-				// A null value throws here, after CultureOverride is already set to null and the
-				// renderer has been updated.
-				CurrencySymbol = CultureOverride.NumberFormat.CurrencySymbol;
+				// A null value takes the symbol from the chart's or the thread's culture.
+				CurrencySymbol = Culture.NumberFormat.CurrencySymbol;
 
                 // A new LocalizedResources is created instead of changing the culture on the old
                 // one; the old one is not disposed here.
