@@ -457,8 +457,8 @@ namespace DravoTec.WinForms.Financial {
 
 					// The trend flips when pos is a multiple of SurfaceIndex * 0.3 truncated to
 					// int; with SurfaceIndex 20 that is every 6 points. A SurfaceIndex below 4
-					// truncates to 0 and the modulo throws DivideByZeroException.
-					if ( this.pos % (int ) ( SurfaceIndex * 0.3 ) == 0 ) {
+					// truncates to 0, so the step is kept at least 1.
+					if ( this.pos % Math.Max ( 1, (int ) ( SurfaceIndex * 0.3 ) ) == 0 ) {
 						even = false;
 					}
 				} else {
@@ -468,7 +468,7 @@ namespace DravoTec.WinForms.Financial {
 					h = c + s2;
 					l = this.close - s2;
 
-					if ( this.pos % (int ) ( SurfaceIndex * 0.3 ) == 0 ) {
+					if ( this.pos % Math.Max ( 1, (int ) ( SurfaceIndex * 0.3 ) ) == 0 ) {
 						even = true;
 					}
 				}
