@@ -167,9 +167,9 @@ namespace DravoTec.WinForms.Financial.Internal
 
 		private void SetupPals(int paletteIdx)
 		{
-			// Only slots 0 to 3 are applied; slot 4, NoValue and anything higher leave the chart
-			// palette untouched.
-			if (paletteIdx < 0 || paletteIdx > 3)
+			// Only the built-in slots from the first half of the palette list are applied; NoValue
+			// and anything higher leave the chart palette untouched.
+			if (paletteIdx < 0 || paletteIdx >= m_paletteList.Length / 2)
 			{
 				return;
 			}
