@@ -116,7 +116,8 @@ namespace DravoTec.WinForms.Financial
 				if (value)
 					Refresh();
 				else {
-					_financial.ResetAnalytics();
+					if (_financial != null)
+						_financial.ResetAnalytics();
 					ApplySettings(true);
 				}
 			}
