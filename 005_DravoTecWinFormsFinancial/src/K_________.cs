@@ -88,14 +88,15 @@ namespace DravoTec.WinForms.Financial
 			{
 				return m_height;
 			}
-			// Any size change clears every element's cached width so it is measured again on the
-			// next draw.
+			// Any size change clears every non-drawer element's cached width so it is measured
+			// again on the next draw.
 			set
 			{
 				m_height=value;
 				foreach (TextAdornment adornment in List)
 				{
-					adornment.ResetMeasuredWidth = true;
+					if (!adornment.HasDrawer)
+						adornment.ResetMeasuredWidth = true;
 				}
 			}
 		}
@@ -114,7 +115,8 @@ namespace DravoTec.WinForms.Financial
 				m_width=value;
 				foreach (TextAdornment adornment in List)
 				{
-					adornment.ResetMeasuredWidth = true;
+					if (!adornment.HasDrawer)
+						adornment.ResetMeasuredWidth = true;
 				}
 			}
 		}
@@ -199,7 +201,7 @@ namespace DravoTec.WinForms.Financial
 			studyLabels = new Bitmap(this.Width, this.Height, g);
 			sg = Graphics.FromImage(studyLabels);
 			// The clip keeps element drawing inside the strip bounds.
-			sg.Clip = new Region(new Rectangle(0, 0, m_width, m_height));
+			sg.SetClip(new Rectangle(0, 0, m_width, m_height));
 			rct = new Rectangle(left, top, this.Width, this.Height);
 			AdornmentPainter.Draw(sg, rct, m_chart, this.PositiveBrush);
 			foreach (TextAdornment adornment in List)
@@ -209,6 +211,7 @@ namespace DravoTec.WinForms.Financial
 				adornment.Draw(sg, rct.Width, rct.Height, ref cur_left, this.Font, this.PositiveBrush, this.NegativeBrush);
 			}
 			g.DrawImage(studyLabels, rct);
+			sg.Dispose();
 			studyLabels.Dispose();
 		}
 	}	// AdornmentCollection
@@ -453,11 +456,12 @@ namespace DravoTec.WinForms.Financial
 					}
 					if (fontStyle!=font.Style)
 					{
-						// Disposes the style-adjusted font before replacing it so only one derived
-						// font is alive.
+						// Disposes the style-adjusted font once its replacement is built so only one
+						// derived font is kept.
+						System.Drawing.Font styledFont=new System.Drawing.Font(font, fontStyle);
 						if (removeModifiedFont)
 							font.Dispose();
-						font=new System.Drawing.Font(font, fontStyle);
+						font=styledFont;
 						removeModifiedFont=true;
 					}
 				}
