@@ -37,6 +37,7 @@ namespace DravoTec.WinForms.Financial {
 			int prevIndex = 0, skipped = 0;
 			// Leading blanks are skipped so the reference starts at the first real price.
 			while (prevIndex < period && prices[pricesRowIdx, prevIndex] == 1e108) {
+				results[resultsRowIdx, prevIndex] = 1e108;
 				skipped ++;
 				prevIndex ++;
 			}
