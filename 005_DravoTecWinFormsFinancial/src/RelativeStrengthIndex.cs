@@ -127,7 +127,6 @@ namespace DravoTec.WinForms.Financial
 				if(srcArray[srcSeries, i] == InvalidValue)
 				{
 					destArray[destSeries, i] = InvalidValue;
-					k++;
 				}
 				else
 				{
