@@ -93,14 +93,22 @@ namespace DravoTec.WinForms.Financial
         {
             get
             {
-                // No IsActive check is made before FindPointIndex, so a null gallery throws here.
-                // A date that is not found gives an index of -1, which goes on to the points
-                // indexer.
-                return this[this.gallery.FindPointIndex( datetime )];
+                // While the gallery is missing or inactive, or the date is not found,
+                // reads return null and writes are silently ignored.
+                int index = FindDate( datetime );
+                if ( index != -1 )
+                {
+                    return this[index];
+                }
+                return null;
             }
             set
             {
-                this[this.gallery.FindPointIndex( datetime )] = value;
+                int index = FindDate( datetime );
+                if ( index != -1 )
+                {
+                    this[index] = value;
+                }
             }
         }
 
