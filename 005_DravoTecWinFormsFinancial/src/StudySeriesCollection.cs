@@ -76,16 +76,16 @@ namespace DravoTec.WinForms.Financial
         }
 
         /// <summary>
-        /// Starts from series[index] but writes to array slots from 0, ignoring the usual
-        /// target-offset meaning of index. Example: with 3 series and index 1, series 1 and 2 go to
-        /// slots 0 and 1. Items are attributes objects, not StudySeries.
+        /// Copies every series to array slots starting at index, the usual target-offset meaning.
+        /// Example: with 3 series and index 1, series 0, 1 and 2 go to slots 1, 2 and 3. Items are
+        /// attributes objects, not StudySeries.
         /// </summary>
         void ICollection.CopyTo(Array array, int index)
         {
-            position = index;
-            for (int num = 0; num < series.Length - index; num++)
+            position = 0;
+            for (int num = 0; num < series.Length; num++)
             {
-                array.SetValue(Current, num);
+                array.SetValue(Current, index + num);
                 MoveNext();
             }
             // Resets the shared position so that a later enumeration starts fresh.
@@ -128,10 +128,11 @@ namespace DravoTec.WinForms.Financial
         }
 
         /// <summary>
-        /// Returns this rather than a new enumerator, so the position is not reset here.
+        /// Returns this rather than a new enumerator, so the shared position is reset here.
         /// </summary>
         IEnumerator IEnumerable.GetEnumerator()
         {
+            Reset();
             return this;
         }
 
