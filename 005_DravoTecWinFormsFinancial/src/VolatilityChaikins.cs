@@ -153,6 +153,9 @@ namespace DravoTec.WinForms.Financial
                     dest[mode, ix] = ( ema[0, ix] - ema[0, pastValueIx] ) / ema[0, pastValueIx] * 100;
             }
 
+            if( pastValueIx == -1 )
+                pastValueIx = ix;
+
             for( ; ix < count; ++ix )
             {
                 if( ema[0, ix] == 1e108 )
