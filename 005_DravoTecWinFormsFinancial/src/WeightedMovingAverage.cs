@@ -102,7 +102,7 @@ namespace DravoTec.WinForms.Financial
 			}
 			set
 			{
-				base.Periods = value;
+				base.Periods = m_isDefaultWeights ? value : Math.Min( value, m_weights.Length );
 				// Only the generated linear weights are rebuilt, so a custom weight array keeps
 				// its length even when Periods changes.
 				if( m_isDefaultWeights && value > 0 )
