@@ -700,7 +700,8 @@ namespace DravoTec.WinForms.CategBar
 						}
 					}
 
-					current.Client.Paint( grmGfx, rcChild, brush );
+					if (current.Client != null)
+						current.Client.Paint( grmGfx, rcChild, brush );
 
 					grmGfx.Clip = oldClip;
 					region.Dispose();
@@ -1178,7 +1179,7 @@ namespace DravoTec.WinForms.CategBar
 				{
 					Category category = categories[i];
 
-					if (category.Active)
+					if (category.Active && category.Client != null)
 						category.Client.Painter = value;
 				}
 
@@ -1414,7 +1415,8 @@ namespace DravoTec.WinForms.CategBar
 			rect.Inflate(-nBorderBottomGap, -nBorderBottomGap);
 			rect = categoryBarPainter.AdjustRect(Internal.PainterRect.Child, rect);
 			category.bounds = rect;
-			category.Client.Bounds = rect;
+			if (category.Client != null)
+				category.Client.Bounds = rect;
 		}
 
 		// Calculate the item heights.
