@@ -165,7 +165,7 @@ namespace DravoTec.WinForms.CategBar
 			// Draw the big icon, if any
 			//
 			if(categoryBar.ImageBig == null || cat.Picture == -1 ||
-				((states & PainterItemStates.Current) != 0 && (cat.Client.Flags & CategoryFlags.PaintIcon) != 0))
+				((states & PainterItemStates.Current) != 0 && cat.Client != null && (cat.Client.Flags & CategoryFlags.PaintIcon) != 0))
 			{
 				icoWidth = BorderGap;
 			}
