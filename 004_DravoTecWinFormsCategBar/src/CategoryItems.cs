@@ -131,7 +131,7 @@ namespace DravoTec.WinForms.CategBar {
 		public void RemoveAt(int index) {
 			// The selection is reset only when it equals the removed index. A selection after the
 			// removed item still points at its old position, so it then refers to the next item.
-			if (categoryList.SelectedIndex == index) categoryList.SelectedIndex = -1;
+			if (categoryList != null && categoryList.SelectedIndex == index) categoryList.SelectedIndex = -1;
 
 			itemList.RemoveAt(index);
 		}
