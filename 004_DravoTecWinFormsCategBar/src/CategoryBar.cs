@@ -1628,7 +1628,7 @@ namespace DravoTec.WinForms.CategBar
 
 			// The category hit last time is tested first, to save a full scan as the mouse moves
 			// within one category.
-			if (catActive != null && HitTestCat(catActive, x, y, ref area))
+			if (catActive != null && catActive.Visible && HitTestCat(catActive, x, y, ref area))
 			{
 				nIndex = nCaptureIndex;
 				return catActive;
