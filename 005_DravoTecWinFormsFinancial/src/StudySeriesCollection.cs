@@ -94,10 +94,10 @@ namespace DravoTec.WinForms.Financial
 
         public void CopyTo(SeriesAttributes[] items, int index)
         {
-            position = index;
-            for (int num = 0; num < series.Length - index; num++)
+            position = 0;
+            for (int num = 0; num < series.Length; num++)
             {
-                items[num] = (SeriesAttributes)Current;
+                items[index + num] = (SeriesAttributes)Current;
                 MoveNext();
             }
             Reset();
