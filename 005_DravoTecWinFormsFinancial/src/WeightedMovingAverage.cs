@@ -66,6 +66,9 @@ namespace DravoTec.WinForms.Financial
 		internal override void SerializeStudy( bool storing, DravoTec.WinForms.Internal.IPersistBase archive )
 		{
             base.SerializeStudy( storing, archive );
+			// The weights are not stored, so default weights are rebuilt for a loaded period.
+			if( !storing && m_isDefaultWeights && base.Periods > 0 )
+				createWeights();
 		}
   
 		/// <summary>
