@@ -55,8 +55,8 @@ namespace DravoTec.WinForms.Financial
 			bool zeroBasedXValues)
 		{
 			int currentXValueIndex;
-			// 1e108 means no total has been obtained yet, so nothing is carried forward.
-			double lastIndicatorValuesObtained = 1e108;
+			// The total starts at zero at the first complete point.
+			double lastIndicatorValuesObtained = 0.0;
 			if (currentLowValues == null || !currentLowValues.HasData)
 			{
 				for (currentXValueIndex = 0; currentXValueIndex < maxRow; ++currentXValueIndex)
@@ -65,15 +65,10 @@ namespace DravoTec.WinForms.Financial
 				}
 				return;
 			}
-			lastIndicatorValuesObtained = 1e108;
-			// The total starts at zero at the first point.
-			yValues[outRow, 0] = 0.0;
 			for (currentXValueIndex = 0; currentXValueIndex < maxRow; ++currentXValueIndex)
 			{
-				// Each point starts from the previous obtained total. Until one exists, the point
-				// keeps whatever is already in that row, which for point 0 is the zero set above.
-				if (lastIndicatorValuesObtained != 1e108)
-					yValues[outRow, currentXValueIndex] = lastIndicatorValuesObtained;
+				// Each point starts from the previous obtained total.
+				yValues[outRow, currentXValueIndex] = lastIndicatorValuesObtained;
 				if (
 					currentLowValues[lowRow, currentXValueIndex] == 1e108 ||
 					currentLowValues[highRow, currentXValueIndex] == 1e108 ||
