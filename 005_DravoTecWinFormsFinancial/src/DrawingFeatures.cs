@@ -644,7 +644,7 @@ namespace DravoTec.WinForms.Financial
 			dd = (int)mindd;
 			while (dd <= maxdd)
 			{
-				x = AttachedAnalytical.XAxis.ValueToPixel(dd);
+				x = AttachedAnalytical.XAxis.ValueToPixel(dd + 1);
 				if (x > right)
 					break;
 				gx.DrawLine(pen, x, y1, x, y2);
