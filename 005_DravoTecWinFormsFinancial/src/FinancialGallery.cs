@@ -413,7 +413,7 @@ namespace DravoTec.WinForms.Financial
                 Rectangle bitmapRect = new Rectangle(x, (int)(plotArea.Top - textSize.Height - 1), xFill - x, (int)(textSize.Height + 1));
                 Bitmap overlayBitmap = new Bitmap(bitmapRect.Width, bitmapRect.Height, gDC);
                 Graphics overlayGraphics = Graphics.FromImage(overlayBitmap);
-                overlayGraphics.Clip = new Region(new Rectangle(0, 0, bitmapRect.Width, bitmapRect.Height));
+                overlayGraphics.SetClip(new Rectangle(0, 0, bitmapRect.Width, bitmapRect.Height));
                 Internal.AdornmentPainter.Draw(overlayGraphics, bitmapRect, OwnerChart.AttachedChart);
                 // The text is drawn only if it ends inside the plot area's right edge. The
                 // background is still repainted either way.
