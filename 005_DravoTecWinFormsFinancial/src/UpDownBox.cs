@@ -196,6 +196,7 @@ namespace DravoTec.WinForms.Financial {
                 int Left = rect.Left;
                 DrawLabel(finalLabel, graphics, serieslabelFont, rect.Width, ref Left, rect, brush);
             }
+            graphics.Dispose();
 		}
         private int m_lastValue = -1;
 	}
