@@ -76,13 +76,25 @@ namespace DravoTec.Designer.Tests
 
 				IComponent[] added = ExtensionManager.Launch(new Resolver("DravoTec.WinForms.Financial", typeof(IPersistBase).Assembly),
 					null, typeof(IPersistBase), true);
-				timer.Dispose();
 
 				// Mono's registry gives subkey names in lower case.
 				Assert.Equal(new[] { "Annotation", "Financial" }, listed, StringComparer.OrdinalIgnoreCase);
 				Assert.Empty(added);
 				using (RegistryKey financial = product.Key.OpenSubKey(@"Extensions\Financial"))
 					Assert.Equal("True", financial.GetValue("Use"));
+
+				// With every extension for the other platform, the list is shown empty.
+				using (RegistryKey extensions = product.Key.OpenSubKey("Extensions", true))
+				{
+					AddExtension(extensions, "Annotation", "WebForms", false);
+					AddExtension(extensions, "Financial", "WebForms", true);
+				}
+				listed.Clear();
+				added = ExtensionManager.Launch(new Resolver("x", null), null, typeof(IPersistBase), true);
+				timer.Dispose();
+
+				Assert.Empty(listed);
+				Assert.Empty(added);
 			}
 		}
 

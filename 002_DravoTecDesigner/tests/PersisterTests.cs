@@ -1,6 +1,8 @@
 using System.Drawing;
+using System.Globalization;
 using System.IO;
 using System.Text;
+using System.Threading;
 using DravoTec.WinForms.Internal;
 using Xunit;
 
@@ -41,23 +43,37 @@ namespace DravoTec.Designer.Tests
 			Assert.Equal(new[] { 2, 5 }, loaded.HiddenSeries);
 		}
 
-		[Fact]
-		public void XmlSavesAChartsSettingsAndReadsThemBack()
+		[Theory]
+		[InlineData(false)]
+		[InlineData(true)]
+		public void XmlSavesAChartsSettingsAndReadsThemBack(bool cultureOfItsOwn)
 		{
-			ChartSettings saved = Sample();
-			MemoryStream stream = new MemoryStream();
-			IPersistBase writer = new XmlStreamPersister(stream, null);
-			writer.Start(saved, "CHART", PersFlags.None);
-			((IPersistable)saved).Serialize(true, writer);
-			writer.Dispose();
+			// Persisters given a culture write and read numbers in it, not in the thread's ("150,5").
+			CultureInfo culture = cultureOfItsOwn ? CultureInfo.InvariantCulture : null;
+			CultureInfo threadCulture = Thread.CurrentThread.CurrentCulture;
+			if (cultureOfItsOwn)
+				Thread.CurrentThread.CurrentCulture = new CultureInfo("de-DE");
+			try
+			{
+				ChartSettings saved = Sample();
+				MemoryStream stream = new MemoryStream();
+				IPersistBase writer = new XmlStreamPersister(stream, culture);
+				writer.Start(saved, "CHART", PersFlags.None);
+				((IPersistable)saved).Serialize(true, writer);
+				writer.Dispose();
 
-			ChartSettings loaded = new ChartSettings();
-			IPersistBase reader = new XmlPersister(new MemoryStream(stream.ToArray()), loaded, null);
-			Assert.True(reader.Start(loaded, "CHART", PersFlags.None));
-			((IPersistable)loaded).Serialize(false, reader);
-			reader.Dispose();
+				ChartSettings loaded = new ChartSettings();
+				IPersistBase reader = new XmlPersister(new MemoryStream(stream.ToArray()), loaded, culture);
+				Assert.True(reader.Start(loaded, "CHART", PersFlags.None));
+				((IPersistable)loaded).Serialize(false, reader);
+				reader.Dispose();
 
-			AssertSame(saved, loaded);
+				AssertSame(saved, loaded);
+			}
+			finally
+			{
+				Thread.CurrentThread.CurrentCulture = threadCulture;
+			}
 		}
 
 		[Fact]

@@ -25,7 +25,12 @@ namespace DravoTec.Designer.Tests
 					chart.SetValue("Gallery", "Pie");
 					chart.SetValue("BackColor", "#c80a141e");
 					using (RegistryKey axis = chart.CreateSubKey("AxisY"))
+					{
 						axis.SetValue("Max", 150.5.ToString(CultureInfo.CurrentCulture));
+						// An object's key may name its type and the assembly that holds it.
+						axis.SetValue("type", typeof(Axis).FullName);
+						axis.SetValue("assembly", typeof(Axis).Assembly.FullName);
+					}
 				}
 
 				ChartSettings loaded = new ChartSettings();
