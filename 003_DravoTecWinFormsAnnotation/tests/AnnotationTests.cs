@@ -220,6 +220,51 @@ namespace DravoTec.WinForms.Annotation.Tests
             Assert.Equal(new Rectangle(55, 45, 30, 40), new Rectangle(r1.Left, r1.Top, r1.Width, r1.Height));
             Run(a, AnnCommandID.Delete);
             Assert.Equal(new[] { r2 }, a.List.Cast<AnnotationObject>());
+
+            // A polygon's vertices are mirrored in place, also inside a group.
+            AnnotationPolygon p = new AnnotationPolygon(new[] { new Point(250, 150), new Point(311, 160), new Point(270, 201) });
+            p.Color = Color.Orange;
+            a.List.Add(p);
+            chart.Drag(270, 170, 270, 170);
+            Run(a, AnnCommandID.FlipHorizontal);
+            Assert.Equal(new[] { new Point(250, 201), new Point(311, 191), new Point(270, 150) }, p.Vertices.Cast<Point>());
+            ShiftClick(a, chart, 160, 110);
+            Run(a, AnnCommandID.Group);
+            Run(a, AnnCommandID.FlipVertical);
+            Assert.Equal(new[] { new Point(211, 201), new Point(150, 191), new Point(191, 150) }, p.Vertices.Cast<Point>());
+            Assert.Equal(new Rectangle(271, 100, 40, 30), r2.ObjectBounds);
+        }
+
+        [Fact]
+        public void AnObjectOutsideAChartCanBeRefreshedOrGivenItsPictureAgain()
+        {
+            AnnotationRectangle r = new AnnotationRectangle();
+            r.Attach(1.0, 2.0);
+            r.Refresh();
+
+            Bitmap bmp = new Bitmap(30, 20);
+            AnnotationPicture picture = new AnnotationPicture(bmp);
+            picture.Picture = picture.Picture;
+            Assert.Equal(30, picture.Picture.Width);
+        }
+
+        [Fact]
+        public void PrintingAtALowerResolutionLeavesTheTextAsItWas()
+        {
+            TestChart chart = new TestChart();
+            Annotations a = Attached(chart);
+            AnnotationText text = new AnnotationText("Note");
+            a.List.Add(text);
+            text.ObjectBounds = new Rectangle(100, 60, 120, 40);
+            Bitmap before = chart.Draw();
+
+            using (GraphicsEx gx = new GraphicsEx(Graphics.FromImage(new Bitmap(200, 150))))
+                ((IPaintX)a).PaintAfter(gx, new Rectangle(0, 0, 200, 150), true, 48, 48);
+
+            Bitmap after = chart.Draw();
+            for (int x = 100; x < 220; x++)
+                for (int y = 60; y < 100; y++)
+                    Assert.Equal(before.GetPixel(x, y), after.GetPixel(x, y));
         }
 
         [Fact]
