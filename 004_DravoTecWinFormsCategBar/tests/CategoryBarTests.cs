@@ -70,6 +70,14 @@ namespace DravoTec.WinForms.CategBar.Tests
             Rectangle open = ((ICategory)bar.Categories[0].Client).Bounds;
             Assert.True(bar.PaintRectangle.Contains(open) && open.Height > 0);
             Assert.True(HasInk(bmp, new Rectangle(open.X, open.Y, open.Width, 16)));
+
+            // The open category keeps its place and icon when its client is detached.
+            bar.ImageBig = new Bitmap(64, 32);
+            bar.Categories[0].Picture = 1;
+            bar.Categories[0].Client = null;
+            bar.Style = style;
+            chart.Draw();
+            Assert.True(bar.Categories[0].Active);
         }
 
         [Fact]
@@ -92,6 +100,13 @@ namespace DravoTec.WinForms.CategBar.Tests
 
             chart.Click(header.X, header.Y);
             Assert.False(bar.Categories[0].Active);
+
+            // The next category moves up into the place of a hidden one and takes its clicks.
+            bar.Categories[0].Visible = false;
+            chart.Draw();
+            chart.Click(header.X, header.Y);
+            Assert.False(bar.Categories[0].Active);
+            Assert.True(bar.Categories[1].Active);
         }
 
         [Fact]
@@ -106,6 +121,10 @@ namespace DravoTec.WinForms.CategBar.Tests
             Assert.True(bar.Categories[1].Active);
             Assert.False(bar.Categories[0].Active);
             Assert.Same(bar.Categories[1], bar.SelectedCategory);
+
+            bar.SelectedIndex = -1;
+            Assert.Equal(-1, bar.SelectedIndex);
+            Assert.Null(bar.SelectedCategory);
         }
 
         [Fact]
@@ -129,6 +148,16 @@ namespace DravoTec.WinForms.CategBar.Tests
             chart.Click(r.X + 27, r.Y + row + row / 2);
             Assert.True(list.Items[1].Checked);
             Assert.Equal(CategoryEvent.Check, events[1].CategoryEvent);
+
+            // A hidden category keeps its old top, below the categories that move up past it.
+            Category third = bar.Categories.Add(); third.Group = 0; third.Client = List("Fibonacci");
+            chart.Draw();
+            bar.Categories[1].Visible = false;
+            bar.SelectedIndex = 2;
+            chart.Draw();
+            r = ((ICategory)third.Client).Bounds;
+            chart.Click(r.X + 25, r.Y + row / 2);
+            Assert.Equal(0, ((CategoryList)third.Client).SelectedIndex);
         }
 
         [Fact]
@@ -142,6 +171,16 @@ namespace DravoTec.WinForms.CategBar.Tests
             list.Items.RemoveAt(1);
             Assert.Equal(-1, list.SelectedIndex);
             Assert.Equal(2, list.Items.Count);
+            list.SelectedIndex = 1;
+            list.Items.Clear();
+            Assert.Equal(0, list.Items.Count);
+
+            CategoryItems loose = new CategoryItems();
+            loose.Add();
+            loose.RemoveAt(0);
+            loose.Add();
+            loose.Clear();
+            Assert.Equal(0, loose.Count);
         }
     }
 }
