@@ -30,6 +30,11 @@ namespace DravoTec.WinForms.Financial.Tests
             // Weights 1, 2, 3 on the oldest to the newest value of the window.
             new WeightedMovingAverage(3).CalculateWithPeriods(src, 0, r, 4, 5, true, 3);
             Equal(r, 4, 2, 3, 28 / 6.0, 40 / 6.0, 52 / 6.0);
+            // More periods than given weights keep to the weights.
+            WeightedMovingAverage custom = new WeightedMovingAverage(new[] { 1, 2 });
+            custom.Periods = 3;
+            custom.CalculateWithPeriods(src, 0, r, 6, 5, true, custom.Periods);
+            Equal(r, 6, 2, 10 / 3.0, 16 / 3.0, 22 / 3.0, 28 / 3.0);
 
             // Period 4: a 2-point average of the prices, then a 3-point average of that.
             TriangularMovingAverage.CalculateSimple(Rows(new double[] { 1, 2, 3, 4, 5, 6 }), 0, r, 5, 6, false, 4);
@@ -73,6 +78,11 @@ namespace DravoTec.WinForms.Financial.Tests
             // Price minus the 2-period average taken 2 points earlier.
             DetrendedPriceOscillator.CalculateDetrendedPriceOscillator(p, 0, r, 4, 5, false, 2);
             Equal(r, 4, H, H, H, 0.5, 3.5);
+
+            // A leading gap is blanked over the earlier results in row 1.
+            DataArray gap = Rows(new double[] { H, 10, 11, 12 }, new double[] { 1, 1, 1, 1 });
+            Momentum.CalculateMomentum(gap, 0, gap, 1, 4, false, 1);
+            Equal(gap, 1, H, H, 110, 1200 / 11.0);
         }
 
         [Fact]
@@ -83,6 +93,9 @@ namespace DravoTec.WinForms.Financial.Tests
             // Gains and losses of the last 2 changes: 2/1, 3/1, 3/2.
             RelativeStrengthIndex.CalculateRsi(Rows(new double[] { 1, 3, 2, 5, 3 }), 0, r, 0, 5, false, 2);
             Equal(r, 0, H, H, 100 - 100 / 3.0, 75, 60);
+            // Across a gap the window holds the change over it, +3, and then -2.
+            RelativeStrengthIndex.CalculateRsi(Rows(new double[] { 1, 3, 2, H, 5, 3 }), 0, r, 7, 6, false, 2);
+            Equal(r, 7, H, H, 100 - 100 / 3.0, H, 75, 60);
 
             // Short period 1 (the prices), long period 3, signal period 3.
             MACD.CalculateMacd(Rows(new double[] { 2, 4, 6, 8 }), 0, r, 1, 2, 3, 4, true, 3, 1, 3);
@@ -178,6 +191,10 @@ namespace DravoTec.WinForms.Financial.Tests
             // Close location 1, 0, -1, 0 times the volume, summed; the study passes the high row first.
             AccumulationDistribution.CalculateAccumulationDistribution(src, 0, 1, 4, 3, r, 8, 4, false);
             Equal(r, 8, 100, 100, -50, -50);
+            // After a leading gap the total starts at zero.
+            DataArray gap = Rows(new double[] { H, 11, 12 }, new double[] { H, 9, 10 }, new double[] { H, 11, 11 }, new double[] { H, 100, 200 });
+            AccumulationDistribution.CalculateAccumulationDistribution(gap, 0, 1, 2, 3, r, 12, 3, false);
+            Equal(r, 12, H, 100, 100);
             ChaikinOscillator.CalculateChaikinOscillator(src, 0, 1, 4, 3, r, 9, 4, true, 1, 3);
             Equal(r, 9, 0, 0, -75, -37.5);
 
