@@ -1,3 +1,4 @@
+using System.Globalization;
 using DravoTec.WinForms;
 using DravoTec.WinForms.Internal;
 using DravoTec.WinForms.Financial.Internal;
@@ -91,6 +92,34 @@ namespace DravoTec.WinForms.Financial.Tests
 
             fin.Compression.Enabled = false;
             Assert.Equal(8, prices.ValueCount);
+        }
+
+        [Fact]
+        public void IntraDayKeepsPointsPastTheMarketClose()
+        {
+            // Settings not yet given to a chart only store their values.
+            new IntraDaySettings().Enabled = false;
+
+            // Half-hourly closes at 4:00, 4:30 and 5:00 PM, the last one after the 4:30 PM close.
+            Financial fin = Attached(new double[] { 10, 11, 12 });
+            for (int p = 0; p < 3; p++)
+                fin.AttachedChart.Data.X[0, p] = 40000 + (32 + p) / 48.0;
+            fin.IntraDayOptions.Enabled = true;
+            IFinancialSeries prices = fin.Renderer;
+            Assert.Equal(3, prices.ValueCount);
+            Equal(prices.Values, 0, 10, 11, 12);
+        }
+
+        [Fact]
+        public void SetUpBeforeAttaching()
+        {
+            Financial fin = new Financial();
+            fin.Gallery.Analytical.Drawings.Add(new TrendLine());
+            Assert.Single(fin.Gallery.Analytical.Drawings);
+
+            // No culture of its own: the thread's culture is used.
+            fin.Culture = null;
+            Assert.Equal(CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol, fin.CurrencySymbol);
         }
     }
 }

@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Drawing;
 using DravoTec.WinForms;
 using Xunit;
 using static DravoTec.WinForms.Financial.Tests.Rig;
@@ -92,6 +93,25 @@ namespace DravoTec.WinForms.Financial.Tests
             Assert.Equal(PriceDisplay.HighLowClose, hlc.PriceDisplay);
             hlc.Configure();
             Assert.Equal(Gallery.HighLow, hlc.HighPriceSeries.Gallery);
+        }
+
+        [Fact]
+        public void PriceTitleKeepsFixedWidthMarks()
+        {
+            int drawnWidth = -1;
+            using (Bitmap bitmap = new Bitmap(300, 20))
+            using (Graphics g = Graphics.FromImage(bitmap))
+            using (Font font = new Font(FontFamily.GenericSansSerif, 8))
+            {
+                AdornmentCollection strip = new AdornmentCollection(font, Color.White, Color.Black, new Chart());
+                strip.Height = 20;
+                // A legend mark of fixed width.
+                strip.Add(new TextAdornment(8, (gr, bounds, back, text, f, s, a) => drawnWidth = bounds.Width));
+                // The pane was resized after the strip was built.
+                strip.Width = 300;
+                strip.Draw(g, 0, 0);
+            }
+            Assert.Equal(8, drawnWidth);
         }
     }
 }
