@@ -7,7 +7,7 @@ namespace DravoTec.Designer
 	/// Reads settings from registry subkeys. Each child is a subkey name, and values and attributes
 	/// are both registry values of the current key.
 	/// </summary>
-	internal sealed class RegistryPersister: PersistenceBase2
+	internal sealed class RegistryPersister: ElementPersistenceBase
 	{
 		RegistryKey registryKey;
 

@@ -16,7 +16,7 @@ namespace DravoTec.Designer
 	/// Reads settings from a loaded XML document. The current node tracks the element whose
 	/// children are being read, and EncodeObject/ReleaseObject move it down and back up.
 	/// </summary>
-	sealed internal class XmlPersister: PersistenceBase2, IPersistBase
+	sealed internal class XmlPersister: ElementPersistenceBase, IPersistBase
 	{
 		private XmlDocument xmlDocument;
 		private XmlNode current;

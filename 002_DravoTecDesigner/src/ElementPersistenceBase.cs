@@ -8,7 +8,7 @@ using DravoTec.WinForms.Internal;
 
 namespace DravoTec.Designer
 {
-	internal abstract class PersistenceBase2 : IPersistBase
+	internal abstract class ElementPersistenceBase : IPersistBase
 	{
 		/// <summary>
 		/// Current assembly.
@@ -53,7 +53,7 @@ namespace DravoTec.Designer
 		protected abstract IEnumerable EnumerateChildren();
 		#endregion
 
-		protected PersistenceBase2() : this(null, null)
+		protected ElementPersistenceBase() : this(null, null)
 		{			
 		}
 
@@ -62,7 +62,7 @@ namespace DravoTec.Designer
 		/// </summary>
 		/// <param name="element">Element.</param>
 		/// <param name="culture">Culture.</param>
-		protected PersistenceBase2(object element, CultureInfo culture)
+		protected ElementPersistenceBase(object element, CultureInfo culture)
 		{
 			if (culture == null) 
 				this.culture = CultureInfo.CurrentCulture; 			
