@@ -146,7 +146,7 @@ namespace DravoTec.Designer
 				else
 					return false;
 			else
-				DateTimeHelper.a(lastRes, out value);
+				DateTimeHelper.ParseBoolean(lastRes, out value);
 
 			return true;
 		}
@@ -287,7 +287,7 @@ namespace DravoTec.Designer
 				else
 					return false;
 
-			value = DateTimeHelper.b(lastRes);
+			value = DateTimeHelper.ParseColor(lastRes);
 			return true;
 		}
 
@@ -309,7 +309,7 @@ namespace DravoTec.Designer
 				else
 					return false;
 
-			value = DateTimeHelper.a(lastRes);
+			value = DateTimeHelper.ParsePoint(lastRes);
 			return true;
 		}
 

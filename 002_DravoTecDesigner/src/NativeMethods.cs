@@ -59,7 +59,7 @@ namespace DravoTec.Designer
 		/// <summary>
 		/// The color lightened toward white; it keeps weight/255 of its distance from white.
 		/// </summary>
-		internal static Color a(Color color, int weight)
+		internal static Color Lighten(Color color, int weight)
 		{
 			return Color.FromArgb(255 - (255 - color.R) * weight / 255,
 				255 - (255 - color.G) * weight / 255,
@@ -99,13 +99,13 @@ namespace DravoTec.Designer
 	internal static class DateTimeHelper
 	{
 		/// <summary>A persisted boolean: "True"/"False" (any case) or "1"/"0".</summary>
-		internal static void a(string text, out bool value)
+		internal static void ParseBoolean(string text, out bool value)
 		{
 			value = string.Compare(text, bool.TrueString, true, CultureInfo.InvariantCulture) == 0 || text == "1";
 		}
 
 		/// <summary>A persisted point: its first two integers, as in "{X=3,Y=4}" or "3, 4".</summary>
-		internal static Point a(string text)
+		internal static Point ParsePoint(string text)
 		{
 			MatchCollection numbers = Regex.Matches(text, @"-?\d+");
 			if (numbers.Count < 2)
@@ -114,7 +114,7 @@ namespace DravoTec.Designer
 		}
 
 		/// <summary>A persisted color: a color name, "#AARRGGBB" or an HTML color such as "#RRGGBB".</summary>
-		internal static Color b(string text)
+		internal static Color ParseColor(string text)
 		{
 			if (!text.StartsWith("#"))
 				return Color.FromName(text);

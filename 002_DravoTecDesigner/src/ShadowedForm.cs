@@ -34,7 +34,7 @@ namespace DravoTec.Designer
 		{
 			get
 			{
-				return NativeMethods.a(SystemColors.Highlight,64);
+				return NativeMethods.Lighten(SystemColors.Highlight,64);
 			}
 		}
 		int CaptionHeight
