@@ -16,9 +16,9 @@ namespace DravoTec.Designer
 		private BinaryReader m_reader;
 		private ObjectRegistry m_context;
 
-        private string m_ns, m_new_ns;
-		private string m_key;
-		private Assembly m_objectas;
+        private string m_savedAssemblyName, m_namespace;
+		private string m_savedNamespace;
+		private Assembly m_assembly;
 		private bool m_java;
 
 		public BinaryPersister(Stream stream)
@@ -124,19 +124,19 @@ namespace DravoTec.Designer
 
 			// first get number of font names
 			((IPersistBase)this).Serialize(name, ref count, 1);
-			string[] onames = new string[count];
+			string[] fontNames = new string[count];
 
 			for (int i = 0; i < count; i++)
 			{
 				string obj = null;
 				Serialize(name, ref obj);
-				onames[i] = obj;
+				fontNames[i] = obj;
 			}
 
 			((IPersistBase)this).Serialize(name, ref emSize, 8f);
 			forStyle = (FontStyle)ReadEnum(name, forStyle, FontStyle.Regular);
 
-			val = new Font(onames[0], emSize, forStyle, GraphicsUnit.Point);
+			val = new Font(fontNames[0], emSize, forStyle, GraphicsUnit.Point);
 			this.m_context.SetObject((object)val, refHashCode);
 
 			return true;
@@ -194,8 +194,8 @@ namespace DravoTec.Designer
 				if (mark[i] != iname[i])
 					return false;
 
-			m_objectas = obj.GetType().Assembly;
-			m_new_ns = obj.GetType().Namespace;
+			m_assembly = obj.GetType().Assembly;
+			m_namespace = obj.GetType().Namespace;
 
 			ushort version = m_reader.ReadUInt16();
 			m_reader.ReadInt32();
@@ -211,8 +211,8 @@ namespace DravoTec.Designer
                 m_java = false;
             }
 
-			m_ns = m_reader.ReadString();
-			m_key = m_reader.ReadString();
+			m_savedAssemblyName = m_reader.ReadString();
+			m_savedNamespace = m_reader.ReadString();
 
 			return true;
 		}
@@ -272,7 +272,7 @@ namespace DravoTec.Designer
 			{
 				if (obj == null)
 				{
-					type = m_objectas.GetType(m_new_ns + "." + name);
+					type = m_assembly.GetType(m_namespace + "." + name);
 				}
 				else
 				{
@@ -281,58 +281,58 @@ namespace DravoTec.Designer
 
 				if (type == null)
 				{
-					Diag.WriteLine(String.Format("Serializing: Type is null {0}.{1}", m_new_ns, name));
+					Diag.WriteLine(String.Format("Serializing: Type is null {0}.{1}", m_namespace, name));
 				}
 			}
 			else
 			{
 				// get assembly of the type
 				long asHashCode = m_reader.ReadInt64();
-				Assembly as_me = (Assembly)m_context.GetObject(asHashCode);
+				Assembly assembly = (Assembly)m_context.GetObject(asHashCode);
 
-				if (as_me == null)
+				if (assembly == null)
 				{
 					string asName = m_reader.ReadString();
 
-					if (asName.Length == 0 || asName == m_ns)
+					if (asName.Length == 0 || asName == m_savedAssemblyName)
 					{
-						as_me = m_objectas;
+						assembly = m_assembly;
 					}
 					else
 					{
-						as_me = TypeResolver.LoadAssembly(asName, (this.flags & PersFlags.FullName) != 0);
+						assembly = TypeResolver.LoadAssembly(asName, (this.flags & PersFlags.FullName) != 0);
 					}
 
-					m_context.SetObject(as_me, asHashCode);
+					m_context.SetObject(assembly, asHashCode);
 				}
 
-				string off_name = m_reader.ReadString();
-				string on_name = m_reader.ReadString();
+				string typeNamespace = m_reader.ReadString();
+				string typeName = m_reader.ReadString();
 
-                if (as_me != m_objectas)
+                if (assembly != m_assembly)
 				{
-					off_name = TypeResolver.GetStringValue(off_name);
+					typeNamespace = TypeResolver.GetStringValue(typeNamespace);
 				}
 				else
 				{
-					off_name = off_name.Replace(m_key, m_new_ns);
+					typeNamespace = typeNamespace.Replace(m_savedNamespace, m_namespace);
 				}
 
 				if (m_java)
 				{
-					type = TypeResolver.ResolveTypeOrDefault(type, obj, as_me, on_name, off_name);
+					type = TypeResolver.ResolveTypeOrDefault(type, obj, assembly, typeName, typeNamespace);
 				}
 				else
 				{
-					string full_name = off_name + on_name;
-					type = as_me.GetType(full_name);
+					string full_name = typeNamespace + typeName;
+					type = assembly.GetType(full_name);
 
 					if (type == null)
 					{
 						if (obj == null)
 						{
 							// try find the first one that match the name
-							Type[] types = as_me.GetTypes();
+							Type[] types = assembly.GetTypes();
 
 							for (int i=0; i < types.Length; i++)
 							{
@@ -354,7 +354,7 @@ namespace DravoTec.Designer
 
 				if (type == null)
 				{
-					Diag.WriteLine(String.Format("Serializing: Type is null {0}{1}", off_name, on_name));
+					Diag.WriteLine(String.Format("Serializing: Type is null {0}{1}", typeNamespace, typeName));
 				}
 			}
 
@@ -629,7 +629,7 @@ namespace DravoTec.Designer
                     callback = this.createObjectDelegate;
                 }
 
-				result = TypeResolver.CreateSerializedObject(type, callback, this.m_objectas);
+				result = TypeResolver.CreateSerializedObject(type, callback, this.m_assembly);
 
 				if (result == null)
 				{

@@ -283,14 +283,14 @@ namespace DravoTec.Designer
 					else
 						binaryWriter.Write (string.Empty);      // assembly name
 				}
-				string namespace1 = type.Namespace;
-				if (namespace1 == null)
-					namespace1 = string.Empty;
-				binaryWriter.Write (namespace1);
+				string typeNamespace = type.Namespace;
+				if (typeNamespace == null)
+					typeNamespace = string.Empty;
+				binaryWriter.Write (typeNamespace);
 				// This leaves the type name with its leading dot, for example ".Axis" from
 				// "DravoTec.Designer.Axis".
-				string namespace2 = type.FullName.Substring (namespace1.Length);
-				binaryWriter.Write (namespace2);
+				string typeName = type.FullName.Substring (typeNamespace.Length);
+				binaryWriter.Write (typeName);
 			}
 			return firstTime;
 		}
