@@ -28,18 +28,18 @@ namespace DravoTec.Designer
 		/// <summary>
 		/// Assemblies stack.
 		/// </summary>
-		Stack collst;
+		Stack assemblyStack;
 
 		PersFlags Flags;
 		int FileContents;
 		int FileVersion;
-		EventHandler des;
+		EventHandler createObjectDelegate;
 
-		PersistenceSerializer intObj;
+		PersistenceSerializer resetter;
 		CultureInfo culture;
 
 		string elementPath;
-		Stack ptrs;
+		Stack openElements;
 		ArrayList ids;
 
 		#region Abstract methods
@@ -79,9 +79,9 @@ namespace DravoTec.Designer
 			}
 
 			Flags = PersFlags.KeepOldValues | PersFlags.User;
-			this.ptrs = new Stack();
+			this.openElements = new Stack();
 			this.ids = new ArrayList();
-			this.collst = new Stack();
+			this.assemblyStack = new Stack();
 		}
 
 
@@ -101,7 +101,7 @@ namespace DravoTec.Designer
 		/// </summary>
 		public virtual void FlushElements()
 		{
-			foreach (object elem in this.ptrs)
+			foreach (object elem in this.openElements)
 			{
 				if (elem != null)
 					FinishItem(elem);
@@ -454,8 +454,8 @@ namespace DravoTec.Designer
 
 		EventHandler IPersistBase.CreateObjectDelegate
 		{
-			get { return des; }
-			set { des = value; }
+			get { return createObjectDelegate; }
+			set { createObjectDelegate = value; }
 		}
 
 		/// <summary>
@@ -474,7 +474,7 @@ namespace DravoTec.Designer
 				elem = EncodeObject(res);
 				if (elem != null)
 				{
-					this.ptrs.Push(elem);
+					this.openElements.Push(elem);
 					return true;
 				}
 			}
@@ -487,7 +487,7 @@ namespace DravoTec.Designer
 		/// </summary>
 		public void CloseElement()
 		{
-			ReleaseObject(ptrs.Pop());
+			ReleaseObject(openElements.Pop());
 		}
 
 		#region no collection
@@ -507,8 +507,8 @@ namespace DravoTec.Designer
 			IListPersist l = elem as IListPersist;
 			if (l != null)
 			{
-				string[] playsName;
-				int n = l.GetIndexes(out playsName);
+				string[] indexNames;
+				int n = l.GetIndexes(out indexNames);
 				int[] indices = new int[n];
 
 				foreach (object o2 in EnumerateChildren())
@@ -519,9 +519,9 @@ namespace DravoTec.Designer
 
 					o = EncodeObject(o2);
 					int dimProbe = 0;
-					for (int pindex = 0; pindex < playsName.Length; pindex++)
+					for (int pindex = 0; pindex < indexNames.Length; pindex++)
 					{
-						tmp = GetAttribute(playsName[pindex]);
+						tmp = GetAttribute(indexNames[pindex]);
 						if (tmp == null)
 							break;
 						indices[dimProbe++] = int.Parse(tmp, culture);
@@ -572,7 +572,7 @@ namespace DravoTec.Designer
 				else
 				{
 					if (tIndex != null)
-						value = TypeResolver.CreateSerializedObject(tIndex, des, initAsm);
+						value = TypeResolver.CreateSerializedObject(tIndex, createObjectDelegate, initAsm);
 					value = GenericSerialize(null, value, null, itemFlags);
 				}
 
@@ -594,16 +594,16 @@ namespace DravoTec.Designer
 			int maxIndex = -1;
 			int item;
 			object value;
-			ArrayList ar;
-			ArrayList test;
+			ArrayList values;
+			ArrayList indexes;
 
 			Array arr = elem as Array;
 			if (arr == null)
 				return elem;
 
 			Type t = arr.GetType().GetElementType();
-			ar = new ArrayList();
-			test = new ArrayList();
+			values = new ArrayList();
+			indexes = new ArrayList();
 
 			foreach (object current in EnumerateChildren())
 			{
@@ -625,7 +625,7 @@ namespace DravoTec.Designer
 				if (item > maxIndex)
 					maxIndex = item;
 
-				test.Add(item);
+				indexes.Add(item);
 				value = null;
 
 				if (TypeResolver.IsSimpleType(t))
@@ -639,11 +639,11 @@ namespace DravoTec.Designer
 					if (item < arr.Length)
 						value = arr.GetValue(item);
 					if (value == null)
-						value = TypeResolver.CreateSerializedObject(t, des, initAsm);
+						value = TypeResolver.CreateSerializedObject(t, createObjectDelegate, initAsm);
 					value = GenericSerialize(null, value, null, ObjFlags.NoName);
 				}
 
-				ar.Add(value);
+				values.Add(value);
 				ReleaseObject(itemElem);
 			}
 
@@ -656,9 +656,9 @@ namespace DravoTec.Designer
 			}
 
 			int i = 0;
-			foreach (object current in ar)
+			foreach (object current in values)
 			{
-				arr.SetValue(current, (int)test[i]);
+				arr.SetValue(current, (int)indexes[i]);
 				i++;
 			}
 
@@ -694,9 +694,9 @@ namespace DravoTec.Designer
 						p = value as IPersistable;
 						if (p != null)
 						{
-							if (intObj == null)
-								intObj = new PersistenceSerializer(PersFlags.None);
-							p.Serialize(false, intObj);
+							if (resetter == null)
+								resetter = new PersistenceSerializer(PersFlags.None);
+							p.Serialize(false, resetter);
 						}
 					}
 
@@ -715,7 +715,7 @@ namespace DravoTec.Designer
 				string asmName = GetAttribute("assembly");
 				if (oType != null && asmName != null)
 				{
-					collst.Push(curAsm);
+					assemblyStack.Push(curAsm);
 					curAsm = TypeResolver.LoadAssembly(asmName, (Flags & PersFlags.FullName) != 0);
 					asmPushed = true;
 
@@ -735,7 +735,7 @@ namespace DravoTec.Designer
 					type = TypeResolver.ResolveType(curAsm, oType);
 					if (type != null)
 					{
-						value = TypeResolver.CreateSerializedObject(type, des, initAsm);
+						value = TypeResolver.CreateSerializedObject(type, createObjectDelegate, initAsm);
 						decode = (value != null);
 					}
 				}
@@ -772,7 +772,7 @@ namespace DravoTec.Designer
 				CloseElement();
 
 			if (asmPushed == true)
-				curAsm = (Assembly)collst.Pop();
+				curAsm = (Assembly)assemblyStack.Pop();
 
 			ids.Add(value);
 			return value;
