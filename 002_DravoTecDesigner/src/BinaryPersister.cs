@@ -137,7 +137,7 @@ namespace DravoTec.Designer
 			forStyle = (FontStyle)ReadEnum(name, forStyle, FontStyle.Regular);
 
 			val = new Font(fontNames[0], emSize, forStyle, GraphicsUnit.Point);
-			this.m_context.SetObject((object)val, refHashCode);
+			this.m_context.SetObject(val, refHashCode);
 
 			return true;
 		}
@@ -425,7 +425,7 @@ namespace DravoTec.Designer
 					if (list != null)
 					{
 						// IList
-						index = (int[])Serialize((string)null, (object)null, (string)null, ObjFlags.Array);
+						index = (int[])Serialize(null, null, null, ObjFlags.Array);
 
 						if (index == null)
 						{
@@ -447,7 +447,7 @@ namespace DravoTec.Designer
 
 				if (read)
 				{
-					val = SerializeObject((string)null, val, tc, false, itemFlags);
+					val = SerializeObject(null, val, tc, false, itemFlags);
 
 					if (!reuse)
 					{
@@ -530,7 +530,7 @@ namespace DravoTec.Designer
 					val = arr.GetValue(i);
 				}
 
-				object rec = SerializeObject((string)null, val, TypeCode.Empty, true, itemFlags);
+				object rec = SerializeObject(null, val, TypeCode.Empty, true, itemFlags);
 
 				carr.SetValue(rec, i);
 			}
@@ -665,7 +665,7 @@ namespace DravoTec.Designer
 
 					while (m_reader.ReadByte() != 0)
 					{
-						object item = Serialize(index.ToString(this.culture), (object)null, (string)null, ObjFlags.None);
+						object item = Serialize(index.ToString(this.culture), null, null, ObjFlags.None);
 						TypeResolver.AddToCollection(result, item);
 						index += 2;
 					}
@@ -700,19 +700,19 @@ namespace DravoTec.Designer
 					case 0:
 						bool found;
 						long refHashCode;
-						Type type = FindType(obj, (string)null, out found, out refHashCode);
-						object ev = SerializeObject(name, (object)null, TypeCode.Empty, true, flags);
+						Type type = FindType(obj, null, out found, out refHashCode);
+						object ev = SerializeObject(name, null, TypeCode.Empty, true, flags);
 
 						return Enum.ToObject(type, ev);
 					case 1:
-						return SerializeObject(name, obj, (string)null, ObjFlags.None, 0);
+						return SerializeObject(name, obj, null, ObjFlags.None, 0);
 					case 3:
-						return SerializeArray((Array)null, ObjFlags.None);
+						return SerializeArray(null, ObjFlags.None);
 					case 4:
 						return SerializePoint();
 				}
 
-				return Serialize(name, obj, (string)null, flags);
+				return Serialize(name, obj, null, flags);
 			}
 
 			switch (code)

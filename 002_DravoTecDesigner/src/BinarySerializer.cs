@@ -162,7 +162,7 @@ namespace DravoTec.Designer
 				((IPersistBase)this).Serialize (field, ref version, 1);
 				Serialize (field, ref name);
 				((IPersistBase)this).Serialize (field, ref size, 8f);
-				WriteEnum (field, (Enum)style, (Enum)FontStyle.Regular);
+				WriteEnum (field, style, FontStyle.Regular);
 			}
 			return true;
 		}
