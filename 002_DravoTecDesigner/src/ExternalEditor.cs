@@ -474,8 +474,7 @@ namespace DravoTec.Designer
             items.Add("Schemes4.Black & Blue 1");
             // When the current value is not one of the entries, "Default" is preselected.
             this.initialIndex = 0;
-            int num2 = items.Count;
-            for (int index = 0; index < num2; index++)
+            for (int index = 0; index < items.Count; index++)
             {
                 if ((string)items[index] == (string)value)
                 {
@@ -518,25 +517,24 @@ namespace DravoTec.Designer
         protected override object SetItems(object editValue, object[] value)
         {
 
-            Type type1 = this.collType;
-            MethodInfo methodInfo = type1.GetMethod("Clear");
+            MethodInfo clearMethod = this.collType.GetMethod("Clear");
             // The collection is cleared and refilled in the edited order, so the result holds
             // exactly the items from the dialog.
-            methodInfo.Invoke(editValue, new object[0]);
-            MethodInfo method2 = type1.GetMethod("Add");
+            clearMethod.Invoke(editValue, new object[0]);
+            MethodInfo addMethod = this.collType.GetMethod("Add");
             object[] objArray = new object[1];
             for (int index = 0; index < value.Length; ++index)
             {
                 objArray[0] = value[index];
-                method2.Invoke(editValue, objArray);
+                addMethod.Invoke(editValue, objArray);
             }
 
             // ordering
-            int typeName = this.collType.FullName.LastIndexOf('.');
+            int lastDot = this.collType.FullName.LastIndexOf('.');
             // EndEdit is looked up on the Internal.ICollectionEditable interface in the
             // collection's namespace, so a collection in "DravoTec.WinForms" uses
             // "DravoTec.WinForms.Internal.ICollectionEditable".
-            string orderTypeName = string.Format("{0}.Internal.ICollectionEditable", this.collType.FullName.Substring(0, typeName));
+            string orderTypeName = string.Format("{0}.Internal.ICollectionEditable", this.collType.FullName.Substring(0, lastDot));
             DesignerUtilities.InvokeInterfaceMethod(editValue, orderTypeName, "EndEdit", new object[0]);
 
             if (Context != null)
