@@ -108,9 +108,8 @@ namespace DravoTec.Designer
 			}
 			catch (Exception e)
 			{
-				System.Globalization.CultureInfo enUS = System.Globalization.CultureInfo.CurrentCulture;
 				MessageBox.Show(
-					String.Format(enUS, "Can not read extension information from the registry.\n{0}", e.Message),
+					String.Format(CultureInfo.CurrentCulture, "Can not read extension information from the registry.\n{0}", e.Message),
 					"Error ...", 
 					MessageBoxButtons.OK,
 					MessageBoxIcon.Error);
@@ -222,9 +221,8 @@ namespace DravoTec.Designer
 						}
 						catch (Exception e)
 						{
-							System.Globalization.CultureInfo enUS = System.Globalization.CultureInfo.CurrentCulture;
 							MessageBox.Show(
-								String.Format(enUS, "Can not load extension: {0}\n{1}", info.Name, e.Message),
+								String.Format(CultureInfo.CurrentCulture, "Can not load extension: {0}\n{1}", info.Name, e.Message),
 								"Error ...",
 								MessageBoxButtons.OK,
 								MessageBoxIcon.Error);
@@ -503,12 +501,11 @@ namespace DravoTec.Designer
 		#endregion
 
 		#region Methods:Private:non-visual:MergeNames
-		string MergeNames(string className, string s2)
+		string MergeNames(string className, string segment)
 		{
-			System.Globalization.CultureInfo enUS = System.Globalization.CultureInfo.InvariantCulture;
 			// Builds "DravoTec.{segment}.{name}"; for segment "WinForms" and name "Gauge" this
 			// gives "DravoTec.WinForms.Gauge". The same form serves both assembly and class names.
-			return String.Format(enUS, "DravoTec.{0}.{1}", s2, className);
+			return String.Format(CultureInfo.InvariantCulture, "DravoTec.{0}.{1}", segment, className);
 		}
 		#endregion
 
