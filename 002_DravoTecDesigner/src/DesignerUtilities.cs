@@ -145,33 +145,33 @@ namespace DravoTec.Designer
 		{
 			ReplacePropertyNamed(name, component, dictionary, null, PropertyCopyOptions.RemoveOriginal);
 		}
-		public static void ReplacePropertyNamed(string name, object component, IDictionary dictionary, string name2, PropertyCopyOptions overview)
+		public static void ReplacePropertyNamed(string name, object component, IDictionary dictionary, string newName, PropertyCopyOptions options)
 		{
-			ReplacePropertyDescriptor(name, component, dictionary, name2, overview, null);
+			ReplacePropertyDescriptor(name, component, dictionary, newName, options, null);
 		}
 		/// <summary>
-		/// Rebuilds the descriptor under name2, or under name when name2 is null. The extra
+		/// Rebuilds the descriptor under newName, or under name when newName is null. The extra
 		/// attributes are used only with KeepDescriptorAttributes, and they are appended after the
 		/// descriptor's own.
 		/// </summary>
-		public static void ReplacePropertyDescriptor(string name, object component, IDictionary dictionary, string name2, PropertyCopyOptions overview, Attribute[] _attrs)
+		public static void ReplacePropertyDescriptor(string name, object component, IDictionary dictionary, string newName, PropertyCopyOptions options, Attribute[] extraAttributes)
 		{
 			PropertyDescriptor descriptor = (PropertyDescriptor)dictionary[name];
 			Type t = component.GetType();
 
-			if (name2 == null)
+			if (newName == null)
 			{
-				name2 = name;
+				newName = name;
 			}
-			PropertyInfo prop = t.GetProperty(name2);
+			PropertyInfo prop = t.GetProperty(newName);
 
 			Attribute[] all;
-			if ((overview & PropertyCopyOptions.KeepDescriptorAttributes) != 0)
+			if ((options & PropertyCopyOptions.KeepDescriptorAttributes) != 0)
 			{
 				int i = 0;
-				if (_attrs != null)
+				if (extraAttributes != null)
 				{
-					i = _attrs.Length;
+					i = extraAttributes.Length;
 				}
 
 				System.ComponentModel.AttributeCollection attrs = descriptor.Attributes;
@@ -181,7 +181,7 @@ namespace DravoTec.Designer
 
 				if (i != 0)
 				{
-					_attrs.CopyTo(all, index);
+					extraAttributes.CopyTo(all, index);
 				}
 			}
 			else
@@ -193,7 +193,7 @@ namespace DravoTec.Designer
 				attrs2.CopyTo(all, 0);
 			}
 
-			if ((overview & PropertyCopyOptions.MakeBrowsable) != 0)
+			if ((options & PropertyCopyOptions.MakeBrowsable) != 0)
 			{
 				// Only the first existing BrowsableAttribute is replaced. If there is none, none
 				// is added.
@@ -208,16 +208,16 @@ namespace DravoTec.Designer
 				}
 			}
 
-			descriptor = TypeDescriptor.CreateProperty(component.GetType(), name2, prop.PropertyType, all);
+			descriptor = TypeDescriptor.CreateProperty(component.GetType(), newName, prop.PropertyType, all);
 
-			if (name2 != name)
+			if (newName != name)
 			{
 				// A renamed entry keeps the original unless RemoveOriginal is set.
-				if ((overview & PropertyCopyOptions.RemoveOriginal) != 0)
+				if ((options & PropertyCopyOptions.RemoveOriginal) != 0)
 				{
 					dictionary.Remove(name);
 				}
-				dictionary[name2] = descriptor;
+				dictionary[newName] = descriptor;
 			}
 			else
 			{
