@@ -58,8 +58,8 @@ namespace DravoTec.WinForms.Annotation {
 		/// flips its direction.
 		/// </summary>
 		protected override void IntPaint(IGraphicsEx gx, bool hitTest, Rectangle r) {
-			// The caps are set on the shared outline pen and never cleared, so a cap set to null
-			// later stays on the pen.
+			// The caps are set on the outline pen, which each paint and hit test creates anew, so
+			// a cap set to null draws no head.
 			if (endCap != null)
 				OutlinePen.CustomEndCap = (CustomLineCap) endCap.arrowCap;
 			if (startCap != null)

@@ -449,8 +449,8 @@ namespace DravoTec.WinForms.Annotation
             isDirty = true;
 
             ResetSelection(true);
-            // CanEditSelection has ensured exactly one selected object; this cast throws when that
-            // object is not an AnnotationGroup.
+            // CanEditSelection has ensured exactly one selected object, and only a group answers
+            // it.
             AnnotationGroup selGroup = (AnnotationGroup)Selection[0];
             ClearActiveObject();
 
