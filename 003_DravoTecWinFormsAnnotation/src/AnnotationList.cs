@@ -14,7 +14,7 @@ namespace DravoTec.WinForms.Annotation
         internal Type ObjectType;
         internal Color ObjectColor;
         internal Color BorderColor;
-        internal bool IsMoving;
+        internal bool UIEnabled;
         internal Point DragOrigin;
         internal Point LastPoint;
         internal HitFlag HitState;
@@ -53,7 +53,7 @@ namespace DravoTec.WinForms.Annotation
             Selection = new SelectionList(annotations);
             sbounds = Rectangle.Empty;
             AttachingMode = AttachMode.Point;
-            IsMoving = false;
+            UIEnabled = false;
         }
 
         public AnnotationList()
@@ -277,7 +277,7 @@ namespace DravoTec.WinForms.Annotation
             if (paintBefore)
                 return;
 
-            if (IsMoving && !offscreen)
+            if (UIEnabled && !offscreen)
             {
                 foreach (AnnotationObject selected in Selection)
                 {

@@ -105,7 +105,7 @@ namespace DravoTec.WinForms.Annotation
 			}
 			p.Serialize("DefaultFillColor", ref list.ObjectColor);
 			p.Serialize("DefaultBorderColor", ref list.BorderColor);
-			p.Serialize("Enabled", ref list.IsMoving, false);
+			p.Serialize("Enabled", ref list.UIEnabled, false);
 			toolbar.SerializeToolBar(get, p);
 			// Restoring the caller's version must come after every nested Serialize call,
 			// including the toolbar's, or those calls would run under the caller's version.
@@ -170,7 +170,7 @@ namespace DravoTec.WinForms.Annotation
 			{
 				return false;
 			}
-			if (!list.IsMoving) 
+			if (!list.UIEnabled) 
 			{
 				return false;
 			}
@@ -222,7 +222,7 @@ namespace DravoTec.WinForms.Annotation
 		{
 			// With the UI disabled, a left press can still follow a hyperlink on the annotation
 			// under the pointer, and nothing else is handled.
-			if (!list.IsMoving) 
+			if (!list.UIEnabled) 
 			{
 				if (e.Button == MouseButtons.Left) 
 				{
@@ -264,7 +264,7 @@ namespace DravoTec.WinForms.Annotation
 		bool DravoTec.WinForms.Internal.IMouseX.MouseUp(MouseEventArgs e)
 		{
 			Keys keyData = Control.ModifierKeys;
-			if (!list.IsMoving) 
+			if (!list.UIEnabled) 
 			{
 				return false;
 			}
@@ -288,7 +288,7 @@ namespace DravoTec.WinForms.Annotation
 			AnnotationObject annotation = HitTest(e.X, e.Y);
 			// Annotations that can neither be moved nor resized behave as in disabled mode: only
 			// hyperlink detection runs, and a hit shows the hand cursor.
-			if (!list.IsMoving || ((annotation != null) && !annotation.AllowModify && !annotation.AllowMove)) 
+			if (!list.UIEnabled || ((annotation != null) && !annotation.AllowModify && !annotation.AllowMove)) 
 			{
 				if (!Edit_HyperlinkDetection(annotation, true)) 
 				{
@@ -482,7 +482,7 @@ namespace DravoTec.WinForms.Annotation
 			bool bControl = false;
 			Point point = Point.Empty;
 
-			if (!list.IsMoving) 
+			if (!list.UIEnabled) 
 			{
 				return false;
 			}
@@ -724,13 +724,13 @@ namespace DravoTec.WinForms.Annotation
 		{
 			get 
 			{
-				return list.IsMoving;
+				return list.UIEnabled;
 			}
 			set 
 			{
-				// EnableUI is stored in the list's IsMoving flag, and that flag gates every mouse
+				// EnableUI is stored in the list's UIEnabled flag, and that flag gates every mouse
 				// and keyboard handler.
-				list.IsMoving = value;
+				list.UIEnabled = value;
 				toolbar.UpdateCommandStates();
 			}
 		}
