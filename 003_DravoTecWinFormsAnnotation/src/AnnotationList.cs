@@ -549,7 +549,7 @@ namespace DravoTec.WinForms.Annotation
         /// Handles of selected objects are tested first, then all objects from last to first, so
         /// the topmost painted object wins.
         /// </summary>
-        internal AnnotationObject HitTest2(Point pt, ref HitFlag flags)
+        internal AnnotationObject HitTestHandlesFirst(Point pt, ref HitFlag flags)
         {
             AnnotationObject anno;
 
@@ -769,7 +769,7 @@ namespace DravoTec.WinForms.Annotation
             }
 
             AnnotationObject hit;
-            HitObject = hit = HitTest2(pt, ref HitState);
+            HitObject = hit = HitTestHandlesFirst(pt, ref HitState);
             if (hit == null)
             {
                 window.Cursor = Cursors.Arrow;

@@ -828,7 +828,7 @@ namespace DravoTec.WinForms.Annotation
 			HitFlag flags = HitFlag.NoHit;
 			// The hit flags computed by the list are discarded; only the object hit, or null when
 			// nothing is hit, is returned.
-			return List.HitTest2(new Point(x, y), ref flags);
+			return List.HitTestHandlesFirst(new Point(x, y), ref flags);
 		}
 		#endregion
 
