@@ -380,7 +380,7 @@ namespace DravoTec.WinForms.Annotation
         internal void SetSelectionSize(int x, int y, bool finish)
         {
             isDirty = true;
-            Selection.UpdateLayout(x, y, finish, true);
+            Selection.Move(x, y, finish, true);
         }
 
         internal bool DeleteSelection()
@@ -414,7 +414,7 @@ namespace DravoTec.WinForms.Annotation
         internal void SetSelectionSizeWithFlags(int x, int y, bool finish, HitFlag flags)
         {
             isDirty = true;
-            Selection.HitTestAll(x, y, finish, flags);
+            Selection.Resize(x, y, finish, flags);
         }
 
         internal void GroupSelection()
@@ -743,7 +743,7 @@ namespace DravoTec.WinForms.Annotation
                     // before updating, which suggests it is drawn in an erasing mode; the new
                     // outline is drawn afterwards.
                     if (hasDragged)
-                        Selection.RenderAll(g);
+                        Selection.DrawReversibleOutlines(g);
 
                     ComputeDragSize(ref size, pt, HitState, constrain);
 
@@ -752,7 +752,7 @@ namespace DravoTec.WinForms.Annotation
                     else
                         SetSelectionSizeWithFlags(size.Width, size.Height, false, HitState);
 
-                    Selection.RenderAll(g);
+                    Selection.DrawReversibleOutlines(g);
                 }
 
                 hasDragged = true;
@@ -807,7 +807,7 @@ namespace DravoTec.WinForms.Annotation
             {
                 using (GraphicsEx g = new GraphicsEx(Container.CreateGraphics()))
                 {
-                    Selection.RenderAll(g);
+                    Selection.DrawReversibleOutlines(g);
                 }
 
                 // Cancelling a move resets the offset to zero; cancelling a new shape's creation

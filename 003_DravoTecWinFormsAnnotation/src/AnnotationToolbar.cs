@@ -282,25 +282,25 @@ namespace DravoTec.WinForms.Annotation
                     // Each flip or rotate is bracketed by ResetSelection(true) and ResetSelection(false) on
                     // the list around the change to the selection.
                     this.annotations.List.ResetSelection(true);
-                    this.annotations.List.Selection.SetSelected(false, -1);
+                    this.annotations.List.Selection.FlipBounds(false, -1);
                     this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.FlipHorizontal:
                     this.annotations.List.ResetSelection(true);
-                    this.annotations.List.Selection.SetSelected(true, -1);
+                    this.annotations.List.Selection.FlipBounds(true, -1);
                     this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.RotateRight:
                     this.annotations.List.ResetSelection(true);
-                    this.annotations.List.Selection.MoveTo(true, Point.Empty);
+                    this.annotations.List.Selection.RotateBounds(true, Point.Empty);
                     this.annotations.List.ResetSelection(false);
                     return;
 
                 case AnnCommandID.RotateLeft:
                     this.annotations.List.ResetSelection(true);
-                    this.annotations.List.Selection.MoveTo(false, Point.Empty);
+                    this.annotations.List.Selection.RotateBounds(false, Point.Empty);
                     this.annotations.List.ResetSelection(false);
                     return;
 

@@ -55,21 +55,21 @@ namespace DravoTec.WinForms.Annotation
 			return bounds;
 		}
 
-		internal void UpdateLayout(int deltaX, int deltaY, bool evenLocation, bool evenSize)
+		internal void Move(int x, int y, bool commitChanges, bool reAttach)
 		{
 			foreach (AnnotationObject ao in this) {
-				ao.Move(deltaX, deltaY, evenLocation, evenSize);
+				ao.Move(x, y, commitChanges, reAttach);
 			}
 		}
 
-		internal void DrawAll(IGraphicsEx gx)
+		internal void Paint(IGraphicsEx gx)
 		{
 			foreach (AnnotationObject ao in this) {
 				ao.Paint(gx);
 			}
 		}
 
-		internal void RenderAll(IGraphicsEx gx)
+		internal void DrawReversibleOutlines(IGraphicsEx gx)
 		{
 			// A SecurityException raised while drawing the reversible outlines is swallowed, so
 			// the remaining items are not drawn and no error reaches the caller.
@@ -82,24 +82,24 @@ namespace DravoTec.WinForms.Annotation
 			}
 		}
 
-		internal void SetSelected(bool value, int depth)
+		internal void FlipBounds(bool horizontal, int axis)
 		{
 			foreach (AnnotationObject ao in this) {
-				ao.FlipBounds(value, depth);
+				ao.FlipBounds(horizontal, axis);
 			}
 		}
 
-		internal void MoveTo(bool absolute, Point deltaPoint)
+		internal void RotateBounds(bool clockWise, Point center)
 		{
 			foreach (AnnotationObject ao in this) {
-				ao.RotateBounds(absolute, deltaPoint);
+				ao.RotateBounds(clockWise, center);
 			}
 		}
 
-		internal void HitTestAll(int deltaX, int deltaY, bool limited, HitFlag hitFlag)
+		internal void Resize(int x, int y, bool commitChanges, HitFlag flags)
 		{
 			foreach (AnnotationObject ao in this) {
-				ao.Resize(deltaX, deltaY, limited, hitFlag);
+				ao.Resize(x, y, commitChanges, flags);
 			}
 		}
 
