@@ -13,10 +13,10 @@ namespace DravoTec.WinForms.Annotation
 		internal Font PreviousFont;
 		internal TextBox Editor;
 		internal string TextContent;
-		internal int Orientation2;
-		internal Color TextColor2;
-		internal StringAlignment LineAlignment2;
-		internal StringAlignment Align2;
+		internal int OrientationValue;
+		internal Color TextColorValue;
+		internal StringAlignment LineAlignmentValue;
+		internal StringAlignment AlignValue;
 		internal bool SizePending;
 		private DrawTextStyles tst;
 		private bool fontScaled;
@@ -25,11 +25,11 @@ namespace DravoTec.WinForms.Annotation
 		{
 			Editor = null;
 			tst = DrawTextStyles.WordWrap;
-			Orientation2 = 0;
-			Align2 = StringAlignment.Near;
-			LineAlignment2 = StringAlignment.Near;
+			OrientationValue = 0;
+			AlignValue = StringAlignment.Near;
+			LineAlignmentValue = StringAlignment.Near;
 			TextContent = "Text";
-			TextColor2 = Color.Black;
+			TextColorValue = Color.Black;
 			SizePending = false;
 		}
 
@@ -74,7 +74,7 @@ namespace DravoTec.WinForms.Annotation
 				size = sizeF.ToSize();
 				// Odd orientations (1 and 3) stand the text on its side, so the measured width and
 				// height trade places.
-				if ((this.Orientation2 & 1) != 1)
+				if ((this.OrientationValue & 1) != 1)
 				{
 					break;
 				}
@@ -102,12 +102,12 @@ namespace DravoTec.WinForms.Annotation
 
 			rect = TextRect;
 			// Center of the text rectangle, rounded up for odd sizes. The rectangle is moved so
-			// this point is the origin, turned 90 degrees once per quarter turn of Orientation2,
-			// then moved back.
+			// this point is the origin, turned 90 degrees once per quarter turn of
+			// OrientationValue, then moved back.
 			point = new Point((rect.Left + rect.Right + 1) / 2, (rect.Top + rect.Bottom + 1) / 2);
 			rect.Offset(-point.X, -point.Y);
 
-			for (int j = 0; j < this.Orientation2; j++)
+			for (int j = 0; j < this.OrientationValue; j++)
 			{
 				// One quarter turn about the origin: (x, y) becomes (-y, x). Left and right can
 				// come out swapped, so the result is normalized after the loop.
@@ -117,9 +117,9 @@ namespace DravoTec.WinForms.Annotation
 
 			rect = NormalizeRectangle(rect);
 
-			// Orientation2 counts quarter turns, and the angle is passed in tenths of a degree, so
-			// 1 gives 900 and 3 gives 2700.
-			DrawText drawString = new DrawText(TextColor2, this.Align2, this.LineAlignment2, this.tst, (Orientation2 * 900), true);
+			// OrientationValue counts quarter turns, and the angle is passed in tenths of a
+			// degree, so 1 gives 900 and 3 gives 2700.
+			DrawText drawString = new DrawText(TextColorValue, this.AlignValue, this.LineAlignmentValue, this.tst, (OrientationValue * 900), true);
 			drawString.DrawString(g, this.MyFont, this.TextContent, ref rect);
 			drawString.Dispose();
 		}
@@ -307,7 +307,7 @@ namespace DravoTec.WinForms.Annotation
 		{
 			// Adding 3 is the same as subtracting 1 modulo 4, so the value stays in 0..3 while
 			// turning the other way.
-			this.Orientation2 = (this.Orientation2 + (rotate ? 3 : 1)) % 4;
+			this.OrientationValue = (this.OrientationValue + (rotate ? 3 : 1)) % 4;
 			base.RotateBounds(rotate, center);
 		}
 
@@ -350,15 +350,15 @@ namespace DravoTec.WinForms.Annotation
 		{
 			base.Serialize(saving, pers);
 
-			pers.Serialize("Orientation", ref this.Orientation2, 0);
+			pers.Serialize("Orientation", ref this.OrientationValue, 0);
 
 			// The style is saved with WordWrap as its default, which matches the constructor.
 			tst = (DrawTextStyles)pers.Serialize("TextStyle", (Enum)tst, (Enum)DrawTextStyles.WordWrap);
 			pers.Serialize("Text", ref TextContent);
-			pers.Serialize("TextColor", ref TextColor2);
+			pers.Serialize("TextColor", ref TextColorValue);
 			pers.Serialize("Font", ref TextFont);
-			this.Align2 = (StringAlignment)pers.Serialize("Align", (Enum)this.Align2, (Enum)StringAlignment.Near);
-			this.LineAlignment2 = (StringAlignment)pers.Serialize("LineAlignment", (Enum)this.LineAlignment2, (Enum)StringAlignment.Near);
+			this.AlignValue = (StringAlignment)pers.Serialize("Align", (Enum)this.AlignValue, (Enum)StringAlignment.Near);
+			this.LineAlignmentValue = (StringAlignment)pers.Serialize("LineAlignment", (Enum)this.LineAlignmentValue, (Enum)StringAlignment.Near);
 		}
 
 		protected override void Dispose(bool disposing)
@@ -394,37 +394,37 @@ namespace DravoTec.WinForms.Annotation
 
 		public Color TextColor {
 			get {
-				return TextColor2;
+				return TextColorValue;
 			}
 			set {
-				TextColor2 = value;
+				TextColorValue = value;
 			}
 		}
 
 		public StringAlignment Align {
 			get {
-				return this.Align2;
+				return this.AlignValue;
 			}
 			set {
-				this.Align2 = value;
+				this.AlignValue = value;
 			}
 		}
 
 		public StringAlignment LineAlignment {
 			get {
-				return this.LineAlignment2;
+				return this.LineAlignmentValue;
 			}
 			set {
-				this.LineAlignment2 = value;
+				this.LineAlignmentValue = value;
 			}
 		}
 
 		public int Orientation {
 			get {
-				return this.Orientation2;
+				return this.OrientationValue;
 			}
 			set {
-				this.Orientation2 = value;
+				this.OrientationValue = value;
 			}
 		}
 
