@@ -79,7 +79,7 @@ namespace DravoTec.WinForms.Annotation
 
 		#region IPersitable
 
-		void DravoTec.WinForms.Internal.IPersistable.Serialize(bool get, DravoTec.WinForms.Internal.IPersistBase p)
+		void DravoTec.WinForms.Internal.IPersistable.Serialize(bool saving, DravoTec.WinForms.Internal.IPersistBase p)
 		{
 			int Build = 0;
 			int v = p.FileVersion;
@@ -106,13 +106,13 @@ namespace DravoTec.WinForms.Annotation
 			p.Serialize("DefaultFillColor", ref list.ObjectColor);
 			p.Serialize("DefaultBorderColor", ref list.BorderColor);
 			p.Serialize("Enabled", ref list.UIEnabled, false);
-			toolbar.SerializeToolBar(get, p);
+			toolbar.SerializeToolBar(saving, p);
 			// Restoring the caller's version must come after every nested Serialize call,
 			// including the toolbar's, or those calls would run under the caller's version.
 			p.FileVersion = v;
 			// A freshly loaded list does not yet point back to this extension; the back reference
 			// is set only on load, after the list has been replaced.
-			if (!get) 
+			if (!saving) 
 			{
 				((AnnotationListBase)list).Annotations = this;
 			}
@@ -192,26 +192,26 @@ namespace DravoTec.WinForms.Annotation
 		#endregion IExtensionX
 
 		#region IPaintX
-		bool DravoTec.WinForms.Internal.IPaintX.PaintBackground(DravoTec.WinForms.Internal.IGraphicsEx gs, Rectangle rcClient, bool clip, int moment, int modified)
+		bool DravoTec.WinForms.Internal.IPaintX.PaintBackground(DravoTec.WinForms.Internal.IGraphicsEx gx, Rectangle rcClient, bool offscreen, int dpiX, int dpiY)
 		{
 			return false;
 		}
 
-		bool DravoTec.WinForms.Internal.IPaintX.PaintBefore(DravoTec.WinForms.Internal.IGraphicsEx gs, Rectangle rcClient, bool only3D, int moment, int modified)
+		bool DravoTec.WinForms.Internal.IPaintX.PaintBefore(DravoTec.WinForms.Internal.IGraphicsEx gx, Rectangle rcClient, bool offscreen, int dpiX, int dpiY)
 		{
 			// Objects are painted in two passes, once before and once after the chart body, and
 			// the boolean tells the list which pass it is.
-			list.PaintObjects (gs, rcClient, only3D, true, moment, modified);
+			list.PaintObjects (gx, rcClient, offscreen, true, dpiX, dpiY);
 			return false;
 		}
 
-		bool DravoTec.WinForms.Internal.IPaintX.PaintAfter(DravoTec.WinForms.Internal.IGraphicsEx gs, Rectangle rcClient, bool inclusive, int moment, int modified)
+		bool DravoTec.WinForms.Internal.IPaintX.PaintAfter(DravoTec.WinForms.Internal.IGraphicsEx gx, Rectangle rcClient, bool offscreen, int dpiX, int dpiY)
 		{
-			list.PaintObjects (gs, rcClient, inclusive, false, moment, modified);
+			list.PaintObjects (gx, rcClient, offscreen, false, dpiX, dpiY);
 			return false;
 		}
 
-		bool DravoTec.WinForms.Internal.IPaintX.PaintRecalc(DravoTec.WinForms.Internal.IGraphicsEx gs, Rectangle rc, bool bFirstTime)
+		bool DravoTec.WinForms.Internal.IPaintX.PaintRecalc(DravoTec.WinForms.Internal.IGraphicsEx gx, Rectangle rc, bool bFirstTime)
 		{
 			return false;
 		}
