@@ -6,6 +6,6 @@ namespace DravoTec.WinForms.Annotation
 	/// </summary>
 	internal enum AnnotationMode
 	{
-		j,
+		Selection,
 	}
 }

@@ -427,7 +427,7 @@ namespace DravoTec.WinForms.Annotation
 			point.X = x;
 			point.Y = y;
 
-			toolbar.ShowContextMenu(point, AnnotationMode.j);
+			toolbar.ShowContextMenu(point, AnnotationMode.Selection);
 			toolbar.UpdateCommandStates();
 			return true;
 		}
