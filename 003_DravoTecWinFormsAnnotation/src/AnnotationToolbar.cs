@@ -192,7 +192,7 @@ namespace DravoTec.WinForms.Annotation
                 userCmd += e.nID2;
             }
             AnnotationCommandEventArgs args = new AnnotationCommandEventArgs(userCmd);
-            if (e.nID < 0x6500)
+            if (e.nID < (int) AnnCommandID.FirstCommand)
             {
                 this.annotations.OnUserCommand(args);
                 return false;
@@ -225,8 +225,8 @@ namespace DravoTec.WinForms.Annotation
                     if (e.nNotify == 0)
                     {
                         // The same handler serves both colour commands; the flag is true only for
-                        // 0x6509, the fill colour.
-                        this.annotations.List.SetPaletteColor(e.nID2, e.nID == 0x6509);
+                        // the fill colour.
+                        this.annotations.List.SetPaletteColor(e.nID2, annCmd == AnnCommandID.FillColor);
                     }
                     return;
 
@@ -311,8 +311,8 @@ namespace DravoTec.WinForms.Annotation
                 case AnnCommandID.Lock:
                 {
                     // The lock command's checked state picks which flags are applied: checked
-                    // gives 2, unchecked gives 3.
-                    AnnotationFlags mode = this.commands[0x651a].Checked ? ((AnnotationFlags) 2) : ((AnnotationFlags) 3);
+                    // allows Modify alone, unchecked Move and Modify.
+                    AnnotationFlags mode = this.commands[(int) AnnCommandID.Lock].Checked ? AnnotationFlags.Modify : (AnnotationFlags.Move | AnnotationFlags.Modify);
                     this.annotations.List.Selection.SetAttribute(StdAttr.Enable, 0, mode);
                     this.UpdateCommandStates();
                     return;
@@ -515,7 +515,7 @@ namespace DravoTec.WinForms.Annotation
             catch
             {
             }
-            this.commands[0x650d].Enabled = avail;
+            this.commands[(int) AnnCommandID.Paste].Enabled = avail;
             return avail;
         }
 
@@ -527,11 +527,11 @@ namespace DravoTec.WinForms.Annotation
             int nIndex = Array.IndexOf(this.objectTypes, this.annotations.List.ObjectType);
             if (nIndex >= 0)
             {
-                this.commands[0x6500 + nIndex].Checked = true;
+                this.commands[(int) AnnCommandID.FirstCommand + nIndex].Checked = true;
             }
-            // The flags start with bits 1 and 2 set and are ANDed with each selected object's
+            // The flags start with Move and Modify set and are ANDed with each selected object's
             // flags, so a bit stays set only if every object has it.
-            AnnotationFlags enabled = (AnnotationFlags) 3;
+            AnnotationFlags enabled = AnnotationFlags.Move | AnnotationFlags.Modify;
             bool selected = this.annotations.List.HasSelection();
             if (selected)
             {
@@ -547,26 +547,26 @@ namespace DravoTec.WinForms.Annotation
                     }
                 }
             }
-            int i = 0x650e;
+            int i = (int) AnnCommandID.BringToFront;
             while (i <= 0x6519)
             {
                 this.commands[i].Enabled = selected;
                 i++;
             }
-            i = 0x651b;
-            while (i <= 0x6520)
+            i = (int) AnnCommandID.Delete;
+            while (i <= (int) AnnCommandID.LoadPicture)
             {
                 this.commands[i].Enabled = selected;
                 i++;
             }
-            // 0x651b is already covered by the loop above; 0x651a, the lock command, is left out
-            // of both ranges, so it stays enabled.
-            this.commands[0x651b].Enabled = selected;
-            this.commands[0x650b].Enabled = selected;
-            this.commands[0x650c].Enabled = selected;
+            // Delete is already covered by the loop above; Lock is left out of both ranges, so it
+            // stays enabled.
+            this.commands[(int) AnnCommandID.Delete].Enabled = selected;
+            this.commands[(int) AnnCommandID.Cut].Enabled = selected;
+            this.commands[(int) AnnCommandID.Copy].Enabled = selected;
             bool canColor = (enabled & AnnotationFlags.Modify) != 0;
-            this.commands[0x6509].Enabled = canColor;
-            this.commands[0x650a].Enabled = canColor;
+            this.commands[(int) AnnCommandID.FillColor].Enabled = canColor;
+            this.commands[(int) AnnCommandID.BorderColor].Enabled = canColor;
             bool multiple = this.annotations.List.HasMultipleSelection();
             // With several objects selected the colour pickers keep their previous choice, since
             // the objects may differ.
@@ -594,12 +594,12 @@ namespace DravoTec.WinForms.Annotation
                     int fillIndex = Array.IndexOf<Color>(palette, fill);
                     if (fillIndex >= 0)
                     {
-                        this.commands[0x6509].SubCommands.SelectedIndex = fillIndex;
+                        this.commands[(int) AnnCommandID.FillColor].SubCommands.SelectedIndex = fillIndex;
                     }
                     int borderIndex = Array.IndexOf<Color>(palette, borderColour);
                     if (borderIndex >= 0)
                     {
-                        this.commands[0x650a].SubCommands.SelectedIndex = borderIndex;
+                        this.commands[(int) AnnCommandID.BorderColor].SubCommands.SelectedIndex = borderIndex;
                     }
                 }
             }
@@ -610,11 +610,11 @@ namespace DravoTec.WinForms.Annotation
                 return;
             }
             bool grouped = this.annotations.List.CanEditSelection();
-            this.commands[0x6510].Enabled = multiple;
-            this.commands[0x6511].Enabled = grouped;
-            this.commands[0x6510].Checked = grouped;
+            this.commands[(int) AnnCommandID.Group].Enabled = multiple;
+            this.commands[(int) AnnCommandID.Ungroup].Enabled = grouped;
+            this.commands[(int) AnnCommandID.Group].Checked = grouped;
             // The lock button shows as checked when any selected object has Move cleared.
-            this.commands[0x651a].Checked = (enabled & AnnotationFlags.Move) == 0;
+            this.commands[(int) AnnCommandID.Lock].Checked = (enabled & AnnotationFlags.Move) == 0;
             if (!multiple)
             {
                 AnnotationObject ao0 = this.annotations.List.Selection[0];
@@ -622,10 +622,10 @@ namespace DravoTec.WinForms.Annotation
                 // AttachedPosition is an offset from 0x6517, so its values must stay inside that
                 // run of command ids.
                 this.commands[0x6517 + position].Checked = true;
-                this.commands[0x651d].SubCommands.SelectedIndex = ao0.Border.Width - 1;
-                this.commands[0x651e].SubCommands.SelectedIndex = (int) ao0.Border.Style;
-                this.commands[0x651f].Enabled = ao0 is AnnotationText;
-                this.commands[0x6520].Enabled = ao0 is AnnotationPicture;
+                this.commands[(int) AnnCommandID.BorderWidth].SubCommands.SelectedIndex = ao0.Border.Width - 1;
+                this.commands[(int) AnnCommandID.BorderStyle].SubCommands.SelectedIndex = (int) ao0.Border.Style;
+                this.commands[(int) AnnCommandID.ChangeFont].Enabled = ao0 is AnnotationText;
+                this.commands[(int) AnnCommandID.LoadPicture].Enabled = ao0 is AnnotationPicture;
             }
             ((ICommandCollection) this.commands).OnCommandChange(null, -1, -1, -1, -1);
         }
