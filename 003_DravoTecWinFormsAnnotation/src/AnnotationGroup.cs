@@ -47,7 +47,7 @@ namespace DravoTec.WinForms.Annotation {
 					// The same flags a single object answers: select, move and modify as allowed.
 					HitFlag flags = HitFlag.Select;
 					if (AllowMove)
-						flags |= HitFlag.Move | (HitFlag)1;
+						flags |= HitFlag.Drag;
 					if (AllowModify)
 						flags |= HitFlag.Modify;
 					return flags;

@@ -579,7 +579,7 @@ namespace DravoTec.WinForms.Annotation
             bw = Container.CreateBinaryWriter(writer);
             // The selection is serialized into memory and placed on the clipboard; clipboard
             // failures are ignored, so a failed copy does nothing.
-            bw.Serialize("Selection", Selection, null, (ObjFlags)4);
+            bw.Serialize("Selection", Selection, null, ObjFlags.Collection);
 
             try {
                 Clipboard.SetDataObject(new ClipboardAnnotation(writer), false);
@@ -613,7 +613,7 @@ namespace DravoTec.WinForms.Annotation
 
             // Deserializing replaces the Selection instance, so its Annotations link has to be set
             // again.
-            Selection = (SelectionList)pread.Serialize("Selection", Selection, null, (ObjFlags)4);
+            Selection = (SelectionList)pread.Serialize("Selection", Selection, null, ObjFlags.Collection);
             Selection.Annotations = base.Annotations;
 
             foreach (AnnotationObject curObj in Selection)

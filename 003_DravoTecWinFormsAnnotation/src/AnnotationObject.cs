@@ -601,14 +601,14 @@ namespace DravoTec.WinForms.Annotation {
 			if (!hit)
 				return HitFlag.NoHit;
 
-			// Flag bits are built up as raw numbers: 32 always, 17 is added when moving is
-			// allowed, and 16384 is added when modifying is allowed.
-			uint flags = 32;
+			// A hit always selects; Drag is added when moving is allowed, and Modify when
+			// modifying is allowed.
+			HitFlag flags = HitFlag.Select;
 			if ((AllowFlags & AnnotationFlags.Move) == AnnotationFlags.Move)
-				flags |= 17;
+				flags |= HitFlag.Drag;
 			if ((AllowFlags & AnnotationFlags.Modify) == AnnotationFlags.Modify)
-				flags |= 16384;
-			return (HitFlag)(int)flags;
+				flags |= HitFlag.Modify;
+			return flags;
 		}
 
 		internal virtual HitFlag HitTestHandles(Point pt) {
@@ -1002,7 +1002,7 @@ namespace DravoTec.WinForms.Annotation {
 			if (AttachModeValue != AttachMode.None) {
 				if (!saving)
 					AttachValues = new double[0];
-				AttachValues = (double[])pers.Serialize("LogicalPosition", AttachValues, (string)null, (ObjFlags)32);
+				AttachValues = (double[])pers.Serialize("LogicalPosition", AttachValues, (string)null, ObjFlags.Array);
 			} else {
 				AttachValues = null;
 			}

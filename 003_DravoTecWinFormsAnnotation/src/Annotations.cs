@@ -101,7 +101,7 @@ namespace DravoTec.WinForms.Annotation
 			{
 				// On load this replaces the list instance, so any reference to the old list held
 				// elsewhere stops tracking this extension.
-				list = (AnnotationList)p.Serialize("List", list, null, (DravoTec.WinForms.Internal.ObjFlags)580);
+				list = (AnnotationList)p.Serialize("List", list, null, DravoTec.WinForms.Internal.ObjFlags.Collection | DravoTec.WinForms.Internal.ObjFlags.ItemType | DravoTec.WinForms.Internal.ObjFlags.External);
 			}
 			p.Serialize("DefaultFillColor", ref list.ObjectColor);
 			p.Serialize("DefaultBorderColor", ref list.BorderColor);
