@@ -61,9 +61,9 @@ namespace DravoTec.WinForms.Annotation {
 			// The caps are set on the outline pen, which each paint and hit test creates anew, so
 			// a cap set to null draws no head.
 			if (endCap != null)
-				OutlinePen.CustomEndCap = (CustomLineCap) endCap.arrowCap;
+				OutlinePen.CustomEndCap = endCap.arrowCap;
 			if (startCap != null)
-				OutlinePen.CustomStartCap = (CustomLineCap) startCap.arrowCap;
+				OutlinePen.CustomStartCap = startCap.arrowCap;
 			gx.DrawLine(OutlinePen, r.Left, r.Top, r.Right, r.Bottom);
 		}
 

@@ -383,7 +383,7 @@ namespace DravoTec.WinForms.Annotation {
 				m_arrowPos.Y = py;
 				UpdateArrow();
 			}
-			m_arrowCap = (SerializableArrowCap)pers.Serialize("ArrowCap",m_arrowCap,(string)null,ObjFlags.None);
+			m_arrowCap = (SerializableArrowCap)pers.Serialize("ArrowCap",m_arrowCap,null,ObjFlags.None);
 		}
 		
 		private struct CornerArc {

@@ -596,7 +596,7 @@ namespace DravoTec.WinForms.Annotation {
 			OutlinePen.Dispose();
 			OutlinePen = null;
 			bmp.Dispose();
-			((IDisposable)gx).Dispose();
+			gx.Dispose();
 
 			if (!hit)
 				return HitFlag.NoHit;
@@ -675,7 +675,7 @@ namespace DravoTec.WinForms.Annotation {
 			if ((LinkObject != null) || (uiObject != null) || OwnerCollection.HasEvent) {
 				currentIndexText = OwnerCollection.GetCurrentIndexText();
 				previousObject = gx.CurrentObject;
-				gx.CurrentObject = (uiObject != null) ? (object)uiObject : this;
+				gx.CurrentObject = (uiObject != null) ? uiObject : this;
 				objectSet = true;
 			}
 
@@ -1002,15 +1002,15 @@ namespace DravoTec.WinForms.Annotation {
 			if (AttachModeValue != AttachMode.None) {
 				if (!saving)
 					AttachValues = new double[0];
-				AttachValues = (double[])pers.Serialize("LogicalPosition", AttachValues, (string)null, ObjFlags.Array);
+				AttachValues = (double[])pers.Serialize("LogicalPosition", AttachValues, null, ObjFlags.Array);
 			} else {
 				AttachValues = null;
 			}
 
 			pers.Serialize("BackColor", ref FillColor);
-			BorderLine = (Line)pers.Serialize("Border", BorderLine, (string)null, default(ObjFlags));
+			BorderLine = (Line)pers.Serialize("Border", BorderLine, null, default(ObjFlags));
 			AllowFlags = (AnnotationFlags)pers.Serialize("Enable", AllowFlags, AnnotationFlags.Move | AnnotationFlags.Modify);
-			LinkObject = (Link)pers.Serialize("Link", LinkObject, (string)null, default(ObjFlags));
+			LinkObject = (Link)pers.Serialize("Link", LinkObject, null, default(ObjFlags));
 			pers.Serialize("Visible", ref IsVisible, true);
 			pers.Serialize("PaintBefore", ref PaintFirst, false);
 			pers.Serialize("PlotAreaOnly", ref IsPlotAreaOnly, false);

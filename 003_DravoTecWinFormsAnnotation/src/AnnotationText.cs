@@ -353,12 +353,12 @@ namespace DravoTec.WinForms.Annotation
 			pers.Serialize("Orientation", ref this.OrientationValue, 0);
 
 			// The style is saved with WordWrap as its default, which matches the constructor.
-			tst = (DrawTextStyles)pers.Serialize("TextStyle", (Enum)tst, (Enum)DrawTextStyles.WordWrap);
+			tst = (DrawTextStyles)pers.Serialize("TextStyle", tst, DrawTextStyles.WordWrap);
 			pers.Serialize("Text", ref TextContent);
 			pers.Serialize("TextColor", ref TextColorValue);
 			pers.Serialize("Font", ref TextFont);
-			this.AlignValue = (StringAlignment)pers.Serialize("Align", (Enum)this.AlignValue, (Enum)StringAlignment.Near);
-			this.LineAlignmentValue = (StringAlignment)pers.Serialize("LineAlignment", (Enum)this.LineAlignmentValue, (Enum)StringAlignment.Near);
+			this.AlignValue = (StringAlignment)pers.Serialize("Align", this.AlignValue, StringAlignment.Near);
+			this.LineAlignmentValue = (StringAlignment)pers.Serialize("LineAlignment", this.LineAlignmentValue, StringAlignment.Near);
 		}
 
 		protected override void Dispose(bool disposing)

@@ -114,7 +114,7 @@ namespace DravoTec.WinForms.Annotation
 			// is set only on load, after the list has been replaced.
 			if (!saving) 
 			{
-				((AnnotationListBase)list).Annotations = this;
+				list.Annotations = this;
 			}
 		}
 		#endregion IPersitable
@@ -805,11 +805,11 @@ namespace DravoTec.WinForms.Annotation
 		{
 			set 
 			{
-				((AnnotationListBase)List).isDirty = value;
+				List.isDirty = value;
 			}
 			get 
 			{
-				return ((AnnotationListBase)List).isDirty;
+				return List.isDirty;
 			}
 		}
 		#endregion
