@@ -24,8 +24,8 @@ namespace DravoTec.WinForms.Annotation
         private Rectangle dragBounds;
         private bool hasDragged;
         private bool initCapture;
-        private Rectangle drawing;
-        private Rectangle paint;
+        private Rectangle previousPlot;
+        private Rectangle previousPaint;
         private int _currentObjectIndex;
         internal SelectionList Selection;
         internal AnnotationObject ActiveObject;
@@ -126,17 +126,17 @@ namespace DravoTec.WinForms.Annotation
             Region oldClip = g.Clip;
             Region plotRegion = new Region(plotArea);
 
-            // paint holds the rectangle from the previous pass; while it is still empty (first
-            // pass) nothing counts as changed, so no object is re-anchored.
-            bool paintChanged = !paint.IsEmpty && !paintRect.Equals(paint);
-            bool plotChanged = !paint.IsEmpty && !plotArea.Equals(paint);
+            // previousPaint holds the rectangle from the previous pass; while it is still empty
+            // (first pass) nothing counts as changed, so no object is re-anchored.
+            bool paintChanged = !previousPaint.IsEmpty && !paintRect.Equals(previousPaint);
+            bool plotChanged = !previousPaint.IsEmpty && !plotArea.Equals(previousPaint);
 
             Rectangle scaledPaint = paintRect;
             Rectangle scaledPlot = plotArea;
             // The previous paint and plot rectangles are scaled the same way as the new ones, so
             // the size differences below compare like with like.
-            Rectangle scaledOldPaint = paint;
-            Rectangle scaledOldPlot = drawing;
+            Rectangle scaledOldPaint = previousPaint;
+            Rectangle scaledOldPlot = previousPlot;
             AnnotationGeometry.ScaleRectangle(ref scaledPaint, screenDpi, deviceDpi);
             AnnotationGeometry.ScaleRectangle(ref scaledPlot, screenDpi, deviceDpi);
             AnnotationGeometry.ScaleRectangle(ref scaledOldPaint, screenDpi, deviceDpi);
@@ -157,8 +157,9 @@ namespace DravoTec.WinForms.Annotation
                 {
                     clipRect = plotArea;
                     newArea = scaledPlot;
-                    // The plot rectangle is made relative to the paint origin, matching drawing,
-                    // which stores the previous plot area with the same offset removed.
+                    // The plot rectangle is made relative to the paint origin, matching
+                    // previousPlot, which stores the previous plot area with the same offset
+                    // removed.
                     newArea.Offset(-scaledPaint.X, -scaledPaint.Y);
                     oldArea = scaledOldPlot;
                 }
@@ -291,8 +292,8 @@ namespace DravoTec.WinForms.Annotation
             // The plot area and paint rectangle are kept for the next pass, to find resize deltas;
             // they are also saved through IPersistable.
             plotArea.Offset(-paintRect.X, -paintRect.Y);
-            drawing = plotArea;
-            paint = paintRect;
+            previousPlot = plotArea;
+            previousPaint = paintRect;
         }
 
         /// <summary>
@@ -870,8 +871,8 @@ namespace DravoTec.WinForms.Annotation
 
         void IPersistable.Serialize(bool saving, IPersistBase st)
         {
-            AnnotationGeometry.SerializeBounds(saving, st, "Paint", ref paint);
-            AnnotationGeometry.SerializeBounds(saving, st, "Draw", ref drawing);
+            AnnotationGeometry.SerializeBounds(saving, st, "Paint", ref previousPaint);
+            AnnotationGeometry.SerializeBounds(saving, st, "Draw", ref previousPlot);
         }
 
         protected override void OnClear()
