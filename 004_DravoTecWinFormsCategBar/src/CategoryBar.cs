@@ -425,11 +425,11 @@ namespace DravoTec.WinForms.CategBar
 				switch (style)
 				{
 					case CategoryBarStyle.Standard:
-						painter = new CategoryBarPainter3( this );
+						painter = new StandardCategoryBarPainter( this );
 						break;
 
 					case CategoryBarStyle.WinXP:
-						painter = new CategoryBarPainter2( this );
+						painter = new WinXPCategoryBarPainter( this );
 						break;
 
 					default:

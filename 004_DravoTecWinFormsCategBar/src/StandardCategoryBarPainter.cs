@@ -9,9 +9,9 @@ using AxisRect=DravoTec.WinForms.CategBar.Internal.PainterRect;
 namespace DravoTec.WinForms.CategBar
 {
 	// the painter used for the CategoryBar
-	internal sealed class CategoryBarPainter3 : ICategoryBarPainter, IAmbientNotification
+	internal sealed class StandardCategoryBarPainter : ICategoryBarPainter, IAmbientNotification
 	{
-		public CategoryBarPainter3(CategoryBar owner)
+		public StandardCategoryBarPainter(CategoryBar owner)
 		{
 			categoryBar = owner;
 			// Snapshot of the bar's colours taken before this painter changes anything, so

@@ -13,7 +13,7 @@ namespace DravoTec.WinForms.CategBar
 	/// Painter that gives the category bar rounded item faces, 32-pixel icons and single-pixel
 	/// separators, and restores the bar's look afterwards.
 	/// </summary>
-	internal sealed class CategoryBarPainter2 : ICategoryBarPainter, IAmbientNotification
+	internal sealed class WinXPCategoryBarPainter : ICategoryBarPainter, IAmbientNotification
 	{
 		internal const FontStyle BoldStyle = FontStyle.Bold;
 		internal const int TopGap = 1;
@@ -37,7 +37,7 @@ namespace DravoTec.WinForms.CategBar
 
 
 
-		public CategoryBarPainter2(CategoryBar cb)
+		public WinXPCategoryBarPainter(CategoryBar cb)
 		{
 			categoryBar = cb;
 
