@@ -4,7 +4,6 @@ using System.ComponentModel;
 using DravoTec.WinForms.CategBar.Internal;
 using DravoTec.WinForms.Internal;
 using System.Windows.Forms;
-using AxisRect=DravoTec.WinForms.CategBar.Internal.PainterRect;
 
 namespace DravoTec.WinForms.CategBar
 {
@@ -20,13 +19,13 @@ namespace DravoTec.WinForms.CategBar
 
 			categoryBar.stateFlags &= ~CategoryBar.StateFlags.OwnsBigImage;
 			categoryBar.stateFlags |= CategoryBar.StateFlags.SelectOnPress;
-			categoryBar.Border = (DockBorder)1;
+			categoryBar.Border = DockBorder.Internal;
 		}
 
 		private CategoryBar categoryBar;
 		ColorButton old;
 
-		Rectangle ICategoryBarPainter.PaintExternal(IGraphicsEx g, Rectangle clientRect, Size size, ColorButton colErr)
+		Rectangle ICategoryBarPainter.PaintExternal(IGraphicsEx g, Rectangle clientRect, Size size, ColorButton colors)
 		{
 			clientRect.Width += 1;
 			return clientRect;
@@ -80,16 +79,16 @@ namespace DravoTec.WinForms.CategBar
 			// frame, e.g. 16 + 2*1 + 2 = 20.
 			sizes.ItemHeight = height + 2*categoryBar.layoutMode + 2;
 		}
-		Rectangle ICategoryBarPainter.AdjustRect(AxisRect who, Rectangle rect)
+		Rectangle ICategoryBarPainter.AdjustRect(PainterRect who, Rectangle rect)
 		{
 			switch (who)
 			{
-				case AxisRect.ChildToBorder:
+				case PainterRect.ChildToBorder:
 					break;
-				case AxisRect.Scroll:
+				case PainterRect.Scroll:
 					rect.Y--;
 					break;
-				case AxisRect.Bottom:
+				case PainterRect.Bottom:
 					rect.Height++;
 					break;
 			}
@@ -130,12 +129,12 @@ namespace DravoTec.WinForms.CategBar
 
 		/// <summary>
 		/// Puts back the colours saved in the constructor and resets the border that the
-		/// constructor set to 1.
+		/// constructor set to Internal.
 		/// </summary>
 		void ICategoryBarPainter.RestoreCategoryBar()
 		{
 			ColorHelper.CopyButtonColors(categoryBar.Colors, old);
-			categoryBar.Border = (DockBorder)0;
+			categoryBar.Border = DockBorder.None;
 		}
 
 		void IAmbientNotification.UpdateColors(IAmbientDisplay source)
