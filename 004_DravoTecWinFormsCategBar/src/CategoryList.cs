@@ -711,7 +711,7 @@ namespace DravoTec.WinForms.CategBar
 				this.PaintItem(graphics, index, itemY, true, flags);
 			}
 			categoryPaint.EndPaint(graphics);
-			((IDisposable) graphics).Dispose();
+			graphics.Dispose();
 			// The row's y is stored so the highlight can later be removed at the same position
 			// without another hit test.
 			hoverIndex = index;
@@ -812,7 +812,7 @@ namespace DravoTec.WinForms.CategBar
 			categoryPaint.RecalcMultiHeight(items);
 			this.UpdateScrollBarVisibility();
 			if (invalidate)
-				this.InvalidateItem((CategoryItem) null, true, true, 0);
+				this.InvalidateItem(null, true, true, 0);
 		}
 
 		internal void RecalculateMetrics(bool force)

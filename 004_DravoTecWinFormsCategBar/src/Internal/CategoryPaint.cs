@@ -459,7 +459,7 @@ namespace DravoTec.WinForms.CategBar.Internal
 
 			// Example: a font 13.6 pixels high gives 13 + 2 = 15.
 			this.fontHeight = (int) font.GetHeight(dummy.Graphics) + 2;
-			((IDisposable)dummy).Dispose();
+			dummy.Dispose();
 
 			// Without the Icon flag or an icon painter the image is zero sized and icons take no
 			// space.
