@@ -100,7 +100,7 @@ namespace DravoTec.WinForms.CategBar
 			layoutMode = 1;
 			itemStyle = ItemState.Disabled;
 			catResBrush = ItemState.None;
-			baseFont = new Font( "Arial", 8f );
+			baseFont = new Font( defFontFamily, defFontSize );
 			titleFont = baseFont;
 			colBrush = new ColorButton();
 
@@ -113,9 +113,9 @@ namespace DravoTec.WinForms.CategBar
 
 			Style = defStyle;
 
-			base.Dock = 0;
+			base.Dock = DockArea.None;
 			base.AutoSize = true;
-			base.Border = 0;
+			base.Border = DockBorder.None;
 			base.ZOrder = 8;
 		}
 
