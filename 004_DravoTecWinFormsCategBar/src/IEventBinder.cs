@@ -3,11 +3,11 @@ using System;
 namespace DravoTec.WinForms.CategBar
 {
 	/// <summary>
-	/// Unbind takes no id, so it applies to whatever Bind registered.
+	/// Unbind takes no argument, so it applies to whatever Bind registered.
 	/// </summary>
 	internal interface IEventBinder
 	{
-		void Bind(int id, EventHandler handler);
+		void Bind(int time, EventHandler handler);
 
 		void Unbind();
 	}
