@@ -150,12 +150,12 @@ namespace DravoTec.WinForms.Financial
 
 		internal override void CalculateClose(IDataArrayEx source,int fieldHigh, int fieldLow,int fieldClose,IDataArrayEx study,int fieldOut, int count,bool force)
 		{
-			ComputeAverageTrueRange(source,fieldHigh,fieldLow,fieldClose,study,fieldOut,count,force,Periods);
+			ComputeWilliamsR(source,fieldHigh,fieldLow,fieldClose,study,fieldOut,count,force,Periods);
 		}
 
 
 
-		internal static void ComputeAverageTrueRange(IDataArrayEx source,int fieldHigh, int fieldLow,int fieldClose,IDataArrayEx study,int fieldOut, int count,bool force,int periods)
+		internal static void ComputeWilliamsR(IDataArrayEx source,int fieldHigh, int fieldLow,int fieldClose,IDataArrayEx study,int fieldOut, int count,bool force,int periods)
 		{
 			double min,max;
 			int uk,i,j;
@@ -268,11 +268,11 @@ namespace DravoTec.WinForms.Financial
 
 		internal override void CalculateClose(IDataArrayEx source,int fieldHigh, int fieldLow,int fieldClose,IDataArrayEx study,int fieldOut, int count,bool force)
 		{
-			ComputeAverageTrueRange(source,fieldHigh,fieldLow,fieldClose,study,fieldOut,count,force,Periods);
+			ComputeCommodityChannelIndex(source,fieldHigh,fieldLow,fieldClose,study,fieldOut,count,force,Periods);
 		}
 
 
-		internal static void ComputeAverageTrueRange(IDataArrayEx source,int fieldHigh, int fieldLow,int fieldClose,IDataArrayEx study,int fieldOut, int count,bool force,int periods)
+		internal static void ComputeCommodityChannelIndex(IDataArrayEx source,int fieldHigh, int fieldLow,int fieldClose,IDataArrayEx study,int fieldOut, int count,bool force,int periods)
 		{
 			double sum;
 			int uk,i,j;

@@ -150,14 +150,13 @@ namespace DravoTec.WinForms.Financial {
         internal override void CalculateCloseSeries(IDataArrayEx data, int closeSeries, int volumeSeries, IDataArrayEx result, int resultSeries, int count, bool showIncomplete) {
             int index = Chart.IndexOfSeries(Series.GetSeries(0));
 			int average = Chart.IndexOfSeries(Series.GetSeries(1));
-            CalculateNegativeVolumeIndex(data, closeSeries, volumeSeries, result, index, average, count, showIncomplete, startValue, periods);
+            CalculatePositiveVolumeIndex(data, closeSeries, volumeSeries, result, index, average, count, showIncomplete, startValue, periods);
 		}
 
 		/// <summary>
-		/// This hides the base wrapper so that calls through this class select the rising-volume
-		/// branch.
+		/// Takes the rising-volume branch of the loop shared with the negative volume index.
 		/// </summary>
-		internal static new void CalculateNegativeVolumeIndex(IDataArrayEx data, int closeSeries, int volumeSeries, IDataArrayEx result, int indexSeries, int averageSeries, int count, 
+		internal static void CalculatePositiveVolumeIndex(IDataArrayEx data, int closeSeries, int volumeSeries, IDataArrayEx result, int indexSeries, int averageSeries, int count, 
 			bool showIncomplete, double startValue, int periods) {
 				NegativeVolumeIndex.CalculateNegativeVolumeIndex (data, closeSeries, volumeSeries, result, indexSeries, averageSeries, count, showIncomplete, startValue, periods, false);
 		}

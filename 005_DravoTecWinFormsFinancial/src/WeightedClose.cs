@@ -15,9 +15,7 @@ namespace DravoTec.WinForms.Financial
 			int highSeries = Chart.OwnerChart.DataBindingSettings.HighSeries;
 			int lowSeries = Chart.OwnerChart.DataBindingSettings.LowSeries;
 			int closeSeries = Chart.OwnerChart.DataBindingSettings.CloseSeries;
-			// Resolves to this class's own static CalculateTypicalPrice, which hides the base
-			// version and applies the close weighting.
-			CalculateTypicalPrice(source, highSeries, lowSeries, closeSeries, results, resultSeries, count);
+			CalculateWeightedClose(source, highSeries, lowSeries, closeSeries, results, resultSeries, count);
 		}
 
 		/// <summary>
@@ -30,7 +28,7 @@ namespace DravoTec.WinForms.Financial
 		/// <param name="results">Calculation results</param>
 		/// <param name="resultSeries">Index of the calculation results series</param>
 		/// <param name="count">The amount of values to be calculated</param>
-		internal static void CalculateTypicalPrice (IDataArrayEx source, int highSeries, int lowSeries, int closeSeries, IDataArrayEx results, int resultSeries, int count)
+		internal static void CalculateWeightedClose (IDataArrayEx source, int highSeries, int lowSeries, int closeSeries, IDataArrayEx results, int resultSeries, int count)
 		{
 			// With no source data every result is set to the sentinel, so count points are always
 			// written.

@@ -126,13 +126,13 @@ namespace DravoTec.WinForms.Financial.Tests
             Equal(r, 0, 9, 10.5, 12, 11);
             TypicalPrice.CalculateTypicalPrice(hlc, 0, 1, 2, r, 1, 4);
             Equal(r, 1, 9, 32 / 3.0, 12, 11);
-            WeightedClose.CalculateTypicalPrice(hlc, 0, 1, 2, r, 2, 4);
+            WeightedClose.CalculateWeightedClose(hlc, 0, 1, 2, r, 2, 4);
             Equal(r, 2, 9, 10.75, 12, 11);
 
             // True ranges 2, 3, 4, 2.
             AverageTrueRange.ComputeAverageTrueRange(hlc, 0, 1, 2, r, 3, 4, false, 2);
             Equal(r, 3, H, 2.5, 3.5, 3);
-            WilliamsR.ComputeAverageTrueRange(hlc, 0, 1, 2, r, 4, 4, false, 2);
+            WilliamsR.ComputeWilliamsR(hlc, 0, 1, 2, r, 4, 4, false, 2);
             Equal(r, 4, H, -25, -40, -75);
 
             // %K and %D over 2 points; the study passes the high row first.
@@ -142,7 +142,7 @@ namespace DravoTec.WinForms.Financial.Tests
 
             // Typical prices 1, 2, 3, 7 against their 3-period average.
             double[] tp = { 1, 2, 3, 7 };
-            CommodityChannelIndex.ComputeAverageTrueRange(Rows(tp, tp, tp), 0, 1, 2, r, 7, 4, true, 3);
+            CommodityChannelIndex.ComputeCommodityChannelIndex(Rows(tp, tp, tp), 0, 1, 2, r, 7, 4, true, 3);
             Equal(r, 7, 0, 100 / 1.5, 100, 100);
 
             // Ranges 2, 4, 3: their 9-period average over its own 9-period average, summed over 2.
@@ -180,7 +180,7 @@ namespace DravoTec.WinForms.Financial.Tests
 
             NegativeVolumeIndex.CalculateNegativeVolumeIndex(src, 2, 3, r, 3, 4, 4, false, 1000, 2);
             Equal(r, 3, 1000, 1000, 1000 - 1000 / 11.0, 1000 - 1000 / 11.0);
-            PositiveVolumeIndex.CalculateNegativeVolumeIndex(src, 2, 3, r, 5, 6, 4, false, 1000, 2);
+            PositiveVolumeIndex.CalculatePositiveVolumeIndex(src, 2, 3, r, 5, 6, 4, false, 1000, 2);
             Equal(r, 5, 1000, 1100, 1100, 1320);
             Equal(r, 6, H, 1050, 1100, 1210);
 
