@@ -21,20 +21,20 @@ namespace DravoTec.WinForms.Financial
 		}
 
 		internal override void CalculateWithVolume(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow, 
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow, 
+			int lowRow, 
 			int closeRow,
 			int volumeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues)
+			int count,
+			bool showIncomplete)
 		{
-			CalculateAccumulationDistribution(currentLowValues,
-				lowRow, highRow, closeRow,
+			CalculateAccumulationDistribution(prices,
+				highRow, lowRow, closeRow,
 				volumeRow,
-				yValues, outRow, maxRow, zeroBasedXValues);
+				yValues, outRow, count, showIncomplete);
 		}
 
 		#region Members
@@ -44,36 +44,36 @@ namespace DravoTec.WinForms.Financial
 		/// and the total resumes from the last value obtained.
 		/// </summary>
 		internal static void CalculateAccumulationDistribution(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow, 
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow, 
+			int lowRow, 
 			int closeRow,
 			int volumeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues)
+			int count,
+			bool showIncomplete)
 		{
 			int currentXValueIndex;
 			// The total starts at zero at the first complete point.
 			double lastIndicatorValuesObtained = 0.0;
-			if (currentLowValues == null || !currentLowValues.HasData)
+			if (prices == null || !prices.HasData)
 			{
-				for (currentXValueIndex = 0; currentXValueIndex < maxRow; ++currentXValueIndex)
+				for (currentXValueIndex = 0; currentXValueIndex < count; ++currentXValueIndex)
 				{
 					yValues[outRow, currentXValueIndex] = 1e108;
 				}
 				return;
 			}
-			for (currentXValueIndex = 0; currentXValueIndex < maxRow; ++currentXValueIndex)
+			for (currentXValueIndex = 0; currentXValueIndex < count; ++currentXValueIndex)
 			{
 				// Each point starts from the previous obtained total.
 				yValues[outRow, currentXValueIndex] = lastIndicatorValuesObtained;
 				if (
-					currentLowValues[lowRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[highRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[closeRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[volumeRow, currentXValueIndex] == 1e108
+					prices[highRow, currentXValueIndex] == 1e108 ||
+					prices[lowRow, currentXValueIndex] == 1e108 ||
+					prices[closeRow, currentXValueIndex] == 1e108 ||
+					prices[volumeRow, currentXValueIndex] == 1e108
 					)
 				{
 					yValues[outRow, currentXValueIndex] = 1e108;
@@ -81,17 +81,17 @@ namespace DravoTec.WinForms.Financial
 				}
 				// When high equals low the divisor would be zero, so the point only carries the
 				// previous total forward and does not update the carried value.
-				if (currentLowValues[lowRow, currentXValueIndex] == currentLowValues[highRow, currentXValueIndex])
+				if (prices[highRow, currentXValueIndex] == prices[lowRow, currentXValueIndex])
 					continue;
 			    yValues[outRow, currentXValueIndex] =
 			        yValues[outRow, currentXValueIndex] +
-			        (currentLowValues[closeRow, currentXValueIndex] -
-			         currentLowValues[highRow, currentXValueIndex] -
-			         (currentLowValues[lowRow, currentXValueIndex] -
-			          currentLowValues[closeRow, currentXValueIndex]))/
-			        (currentLowValues[lowRow, currentXValueIndex] -
-			         currentLowValues[highRow, currentXValueIndex])*
-			        currentLowValues[volumeRow, currentXValueIndex];
+			        (prices[closeRow, currentXValueIndex] -
+			         prices[lowRow, currentXValueIndex] -
+			         (prices[highRow, currentXValueIndex] -
+			          prices[closeRow, currentXValueIndex]))/
+			        (prices[highRow, currentXValueIndex] -
+			         prices[lowRow, currentXValueIndex])*
+			        prices[volumeRow, currentXValueIndex];
 			    lastIndicatorValuesObtained = yValues[outRow, currentXValueIndex];
 			}
 		}

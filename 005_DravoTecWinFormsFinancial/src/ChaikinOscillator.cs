@@ -51,20 +51,20 @@ namespace DravoTec.WinForms.Financial
 		}
 
 		internal override void CalculateWithVolume(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow, 
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow, 
+			int lowRow, 
 			int closeRow,
 			int volumeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues)
+			int count,
+			bool showIncomplete)
 		{
-			CalculateChaikinOscillator(currentLowValues,
-				lowRow, highRow, closeRow,
+			CalculateChaikinOscillator(prices,
+				highRow, lowRow, closeRow,
 				volumeRow,
-				yValues, outRow, maxRow, zeroBasedXValues,
+				yValues, outRow, count, showIncomplete,
 				shortPeriod, longPeriod);
 		}
 		
@@ -112,34 +112,34 @@ namespace DravoTec.WinForms.Financial
 		/// long-period EMA.
 		/// </summary>
 		internal static void CalculateChaikinOscillator(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow, 
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow, 
+			int lowRow, 
 			int closeRow,
 			int volumeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues,
+			int count,
+			bool showIncomplete,
 			int shortPeriod, int longPeriod)
 		{
 			int i;
 			DravoTec.WinForms.Internal.IDataArrayEx tempYValues;
-			if (currentLowValues == null || !currentLowValues.HasData)
+			if (prices == null || !prices.HasData)
 			{
-				for (i = 0; i < maxRow; i++)
+				for (i = 0; i < count; i++)
 					yValues[outRow, i] = 1e108;
 				return;
 			}
 			// A two-row scratch array: row 0 holds the accumulation/distribution line and row 1
 			// its long EMA. The short EMA is written straight into outRow.
-			tempYValues = CompactedFinancialData.CreateDataArray(yValues.Data, 2, maxRow);
-			AccumulationDistribution.CalculateAccumulationDistribution(currentLowValues,
-				lowRow, highRow, closeRow, volumeRow,
-				tempYValues, 0, maxRow, zeroBasedXValues);
-			ExponentialMovingAverage.CalculateSimple(tempYValues, 0, yValues, outRow, maxRow, zeroBasedXValues, shortPeriod);
-			ExponentialMovingAverage.CalculateSimple(tempYValues, 0, tempYValues, 1, maxRow, zeroBasedXValues, longPeriod);
-			for (i = 0; i < maxRow; i++)
+			tempYValues = CompactedFinancialData.CreateDataArray(yValues.Data, 2, count);
+			AccumulationDistribution.CalculateAccumulationDistribution(prices,
+				highRow, lowRow, closeRow, volumeRow,
+				tempYValues, 0, count, showIncomplete);
+			ExponentialMovingAverage.CalculateSimple(tempYValues, 0, yValues, outRow, count, showIncomplete, shortPeriod);
+			ExponentialMovingAverage.CalculateSimple(tempYValues, 0, tempYValues, 1, count, showIncomplete, longPeriod);
+			for (i = 0; i < count; i++)
 			{
 				// If either EMA has no value at a point, the result has no value there. For
 				// example, 5.0 - 3.0 gives 2.0, while 5.0 - 1e108 gives 1e108.

@@ -17,15 +17,15 @@ namespace DravoTec.WinForms.Financial
 	public abstract class HighLowCloseVolumeStudy : HighLowCloseStudy
 	{
 		internal abstract void CalculateWithVolume(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow, 
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow, 
+			int lowRow, 
 			int closeRow,
 			int volumeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues);
+			int count,
+			bool showIncomplete);
 
 		/// <summary>
 		/// The volume row comes from the chart's data binding, so the study is valid only when that
@@ -39,21 +39,21 @@ namespace DravoTec.WinForms.Financial
 		}
 
 		internal override void CalculateClose(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow, 
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow, 
+			int lowRow, 
 			int closeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues)
+			int count,
+			bool showIncomplete)
 		{
 			// Passes the bound volume row to the derived calculation.
-			CalculateWithVolume(currentLowValues,
-				lowRow, highRow, closeRow,
+			CalculateWithVolume(prices,
+				highRow, lowRow, closeRow,
 				Chart.OwnerChart.DataBindingSettings.VolumeSeries,
-				yValues, outRow, maxRow, 
-				zeroBasedXValues);
+				yValues, outRow, count, 
+				showIncomplete);
 		}
 	}
 }

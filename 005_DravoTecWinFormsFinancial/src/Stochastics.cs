@@ -127,23 +127,23 @@ namespace DravoTec.WinForms.Financial
 		}
 
 		internal override void CalculateClose(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow,
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow,
+			int lowRow,
 			int closeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int outRow,
-			int maxRow,
-			bool zeroBasedXValues)
+			int count,
+			bool showIncomplete)
 		{
 			// Both output rows are looked up from this study's own two series, so outRow is not
 			// used.
 			int kIndicatorIndex = Chart.IndexOfSeries(Series.GetSeries(0));
 			int dIndicatorIndex = Chart.IndexOfSeries(Series.GetSeries(1));
 
-			Stochastics.CalculateStochastics(currentLowValues, lowRow, highRow, closeRow, 
+			Stochastics.CalculateStochastics(prices, highRow, lowRow, closeRow, 
 				yValues, kIndicatorIndex, dIndicatorIndex,
-				maxRow, zeroBasedXValues, 
+				count, showIncomplete, 
 				KPeriods, DPeriods);
 		}
 
@@ -191,21 +191,21 @@ namespace DravoTec.WinForms.Financial
 
 		/// <summary>
 		/// Fills the %K row of yValues, then writes %D as a simple moving average of that row over
-		/// dSeriesCount points. 1e108 marks a point with no value, both in the input and in the
+		/// dPeriodCount points. 1e108 marks a point with no value, both in the input and in the
 		/// output.
 		/// </summary>
 		internal static void CalculateStochastics(
-			DravoTec.WinForms.Internal.IDataArrayEx currentLowValues,
-			int lowRow,
+			DravoTec.WinForms.Internal.IDataArrayEx prices,
 			int highRow,
+			int lowRow,
 			int closeRow,
 			DravoTec.WinForms.Internal.IDataArrayEx yValues,
 			int kIndicatorIndex,
 			int dIndicatorIndex,
-			int maxRow,
-			bool zeroBasedXValues,
-			int kSeriesCount,
-			int dSeriesCount)
+			int count,
+			bool showIncomplete,
+			int kPeriodCount,
+			int dPeriodCount)
 		{
 			int	currentXValueIndex;
 			int	skippedPoints;
@@ -214,88 +214,88 @@ namespace DravoTec.WinForms.Financial
 			int	j;
 			// With no source data, only the %K row is blanked and the method returns before %D is
 			// computed.
-			if (currentLowValues == null || !currentLowValues.HasData)
+			if (prices == null || !prices.HasData)
 			{
-				for (currentXValueIndex = 0; currentXValueIndex < maxRow; ++currentXValueIndex)
+				for (currentXValueIndex = 0; currentXValueIndex < count; ++currentXValueIndex)
 					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
 				return;
 			}
 			// Warm-up phase. Each point with a missing high, low or close extends the warm-up by
-			// one, so it lasts until kSeriesCount - 1 usable points have been seen or maxRow is
+			// one, so it lasts until kPeriodCount - 1 usable points have been seen or count is
 			// reached.
 			skippedPoints = 0;
 			for (currentXValueIndex = 0; 
-				currentXValueIndex < kSeriesCount - 1 + skippedPoints && currentXValueIndex < maxRow; 
+				currentXValueIndex < kPeriodCount - 1 + skippedPoints && currentXValueIndex < count; 
 				++currentXValueIndex)
 			{
-				if (currentLowValues[highRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[lowRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[closeRow, currentXValueIndex] == 1e108)
+				if (prices[lowRow, currentXValueIndex] == 1e108 ||
+					prices[highRow, currentXValueIndex] == 1e108 ||
+					prices[closeRow, currentXValueIndex] == 1e108)
 				{
 					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
 					++skippedPoints;
 					continue;
 				}
-				minimumValueReceived = currentLowValues[highRow, currentXValueIndex];
-				maximumValueReceived = currentLowValues[lowRow, currentXValueIndex];
+				minimumValueReceived = prices[lowRow, currentXValueIndex];
+				maximumValueReceived = prices[highRow, currentXValueIndex];
 				// During warm-up the window covers every earlier point back to index 0, skipping
 				// points that lack a high or low.
 				for (j = 0; j <= currentXValueIndex; ++j)
 				{
-					if (currentLowValues[highRow, currentXValueIndex - j] == 1e108 ||
-						currentLowValues[lowRow, currentXValueIndex - j] == 1e108)
+					if (prices[lowRow, currentXValueIndex - j] == 1e108 ||
+						prices[highRow, currentXValueIndex - j] == 1e108)
 						continue;
 					minimumValueReceived = Math.Min(minimumValueReceived, 
-						currentLowValues[highRow, currentXValueIndex - j]);
+						prices[lowRow, currentXValueIndex - j]);
 					maximumValueReceived = Math.Max(maximumValueReceived,
-						currentLowValues[lowRow, currentXValueIndex - j]);
+						prices[highRow, currentXValueIndex - j]);
 				}
 				// A flat window would divide by zero, so it yields no value. Warm-up points also
-				// yield no value unless zeroBasedXValues is set.
-				if (maximumValueReceived == minimumValueReceived || !zeroBasedXValues)
+				// yield no value unless showIncomplete is set.
+				if (maximumValueReceived == minimumValueReceived || !showIncomplete)
 					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
 				else
 					yValues[kIndicatorIndex, currentXValueIndex] = 
-						(currentLowValues[closeRow, currentXValueIndex] - minimumValueReceived) / 
+						(prices[closeRow, currentXValueIndex] - minimumValueReceived) / 
 						(maximumValueReceived - minimumValueReceived) * 100.0;
 			}
-			// Steady phase. The window starts with kSeriesCount points and grows by one for each
-			// point inside it that lacks a high or low. So it always spans kSeriesCount usable
+			// Steady phase. The window starts with kPeriodCount points and grows by one for each
+			// point inside it that lacks a high or low. So it always spans kPeriodCount usable
 			// points, reading back past the skipped ones.
-			for (; currentXValueIndex < maxRow; ++currentXValueIndex)
+			for (; currentXValueIndex < count; ++currentXValueIndex)
 			{
-				if (currentLowValues[highRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[lowRow, currentXValueIndex] == 1e108 ||
-					currentLowValues[closeRow, currentXValueIndex] == 1e108)
+				if (prices[lowRow, currentXValueIndex] == 1e108 ||
+					prices[highRow, currentXValueIndex] == 1e108 ||
+					prices[closeRow, currentXValueIndex] == 1e108)
 				{
 					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
 					continue;
 				}
-				minimumValueReceived = currentLowValues[highRow, currentXValueIndex];
-				maximumValueReceived = currentLowValues[lowRow, currentXValueIndex];
+				minimumValueReceived = prices[lowRow, currentXValueIndex];
+				maximumValueReceived = prices[highRow, currentXValueIndex];
 				skippedPoints = 0;
-				for (j = 0; j < kSeriesCount + skippedPoints; ++j)
+				for (j = 0; j < kPeriodCount + skippedPoints; ++j)
 				{
-					if (currentLowValues[highRow, currentXValueIndex - j] == 1e108 ||
-						currentLowValues[lowRow, currentXValueIndex - j] == 1e108)
+					if (prices[lowRow, currentXValueIndex - j] == 1e108 ||
+						prices[highRow, currentXValueIndex - j] == 1e108)
 					{
 						++skippedPoints;
 						continue;
 					}
 					minimumValueReceived = Math.Min(minimumValueReceived, 
-						currentLowValues[highRow, currentXValueIndex - j]);
+						prices[lowRow, currentXValueIndex - j]);
 					maximumValueReceived = Math.Max(maximumValueReceived,
-						currentLowValues[lowRow, currentXValueIndex - j]);
+						prices[highRow, currentXValueIndex - j]);
 				}
 				if (maximumValueReceived == minimumValueReceived)
 					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
 				else
 					yValues[kIndicatorIndex, currentXValueIndex] = 
-						(currentLowValues[closeRow, currentXValueIndex] - minimumValueReceived) / 
+						(prices[closeRow, currentXValueIndex] - minimumValueReceived) / 
 						(maximumValueReceived - minimumValueReceived) * 100.0;
 			}
 			// %D is taken from the %K row, so %K must be complete before this call.
-			SimpleMovingAverage.CalculateSimple(yValues, kIndicatorIndex, yValues, dIndicatorIndex, maxRow, zeroBasedXValues, dSeriesCount);
+			SimpleMovingAverage.CalculateSimple(yValues, kIndicatorIndex, yValues, dIndicatorIndex, count, showIncomplete, dPeriodCount);
 		}
 
 		#endregion
