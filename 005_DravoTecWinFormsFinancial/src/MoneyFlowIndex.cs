@@ -82,7 +82,7 @@ namespace DravoTec.WinForms.Financial
 			{
 				for (i=0; i<count; i++)
 				{
-					results[idxR, i]=(double)1.0E+108;
+					results[idxR, i]=1.0E+108;
 				}
 				return;
 			}
@@ -98,14 +98,14 @@ namespace DravoTec.WinForms.Financial
 			{
 				// A gap in any of high, low, close or volume marks both flows missing and leaves
 				// TP at the last valid bar, so the next bar compares against it.
-				if ((data[idxH, i]==(double)1.0E+108) || (data[idxL, i]==(double)1.0E+108) ||
-					(data[idxC, i]==(double)1.0E+108) || (data[idxV, i]==(double)1.0E+108))
+				if ((data[idxH, i]==1.0E+108) || (data[idxL, i]==1.0E+108) ||
+					(data[idxC, i]==1.0E+108) || (data[idxV, i]==1.0E+108))
 				{
 					flows[1, i]=1.0E+108;
 					flows[2, i]=1.0E+108;
 					continue;
 				}
-				if (TP == (double)1.0E+108)
+				if (TP == 1.0E+108)
 				{
 					flows[1, i]=1.0E+108;
 					flows[2, i]=1.0E+108;
@@ -138,9 +138,9 @@ namespace DravoTec.WinForms.Financial
 			// point so the window holds periods-1 real flows before sliding.
 			for (i=0; (i < periods + skipped - 1) && (i < count); i++)
 			{
-				if ((flows[1, i]==(double)1.0E+108) || (flows[2, i]==(double)1.0E+108))
+				if ((flows[1, i]==1.0E+108) || (flows[2, i]==1.0E+108))
 				{
-					results[idxR, i]=(double)1.0E+108;
+					results[idxR, i]=1.0E+108;
 					skipped++;
 					continue;
 				}
@@ -148,16 +148,16 @@ namespace DravoTec.WinForms.Financial
 				// During warm-up a value is written only when allData is set; sumNeg of zero has
 				// no ratio and yields the marker.
 				if (!allData || (sumNeg==0))
-					results[idxR, i]=(double)1.0E+108;
+					results[idxR, i]=1.0E+108;
 				else
 				{
 					// Ratio r = sumPos/sumNeg maps to 100 - 100/(1+r); e.g. sumPos 300, sumNeg 100
 					// gives r 3 and 75.
 					results[idxR, i]=sumPos/sumNeg;
 					if (1+results[idxR, i]==0)
-						results[idxR, i]=(double)1.0E+108;
+						results[idxR, i]=1.0E+108;
 					else
-						results[idxR, i]=100-(double)100.0/(1+results[idxR, i]);
+						results[idxR, i]=100-100.0/(1+results[idxR, i]);
 				}
 			}
 
@@ -166,24 +166,24 @@ namespace DravoTec.WinForms.Financial
 			// at p so the next point again sums periods values.
 			for (; i<count; i++)
 			{
-				if ((flows[1, i]==(double)1.0E+108) || (flows[2, i]==(double)1.0E+108))
+				if ((flows[1, i]==1.0E+108) || (flows[2, i]==1.0E+108))
 				{
-					results[idxR, i]=(double)1.0E+108;
+					results[idxR, i]=1.0E+108;
 					continue;
 				}
 				// p skips missing points so only flows that were added are ever subtracted.
-				while ((p < count) && ((flows[1, p]==(double)1.0E+108) || (flows[2, p]==(double)1.0E+108)))
+				while ((p < count) && ((flows[1, p]==1.0E+108) || (flows[2, p]==1.0E+108)))
 					p++;
 				sumPos+=flows[1, i]; sumNeg+=flows[2, i];
 				if (sumNeg==0)
-					results[idxR, i]=(double)1.0E+108;
+					results[idxR, i]=1.0E+108;
 				else
 				{
 					results[idxR, i]=sumPos/sumNeg;
 					if (1+results[idxR, i]==0)
-						results[idxR, i]=(double)1.0E+108;
+						results[idxR, i]=1.0E+108;
 					else
-						results[idxR, i]=100-(double)100.0/(1+results[idxR, i]);
+						results[idxR, i]=100-100.0/(1+results[idxR, i]);
 				}
 				sumPos-=flows[1, p]; sumNeg-=flows[2, p];
 				p++;
