@@ -89,11 +89,11 @@ namespace DravoTec.WinForms.Financial
 		#region StandardStudy Members
 		internal override void CalculateValues (IDataArrayEx source, int sourceIndex, IDataArrayEx results, int resultIndex, int count, bool showIncomplete)
 		{
-			int sourceSeries = this.Chart.IndexOfSeries(Series.GetSeries(0));
-			int resultSeries1 = sourceSeries + 1;
-			// The upper band goes to the source series index and the lower band to the next index,
+			int upperSeries = this.Chart.IndexOfSeries(Series.GetSeries(0));
+			int lowerSeries = upperSeries + 1;
+			// The upper band goes to the study's first series and the lower band to the next index,
 			// so the two results are always adjacent.
-			CalculateBands(source, sourceIndex, results, sourceSeries, resultSeries1, count, ShowIncompleteResult, Periods, Deviations);
+			CalculateBands(source, sourceIndex, results, upperSeries, lowerSeries, count, ShowIncompleteResult, Periods, Deviations);
 		}
 
 		/// <summary>

@@ -86,11 +86,11 @@ namespace DravoTec.WinForms.Financial
 		#region StandardStudy Members
 		internal override void CalculateValues (IDataArrayEx source, int sourceIndex, IDataArrayEx results, int resultIndex, int count, bool showIncomplete)
 		{
-			int sourceSeries = this.Chart.IndexOfSeries(Series.GetSeries(0));
-			int resultSeries1 = sourceSeries + 1;
-			// The upper envelope goes to the source series index and the lower envelope to the
+			int upperSeries = this.Chart.IndexOfSeries(Series.GetSeries(0));
+			int lowerSeries = upperSeries + 1;
+			// The upper envelope goes to the study's first series and the lower envelope to the
 			// next index.
-			CalculateEnvelopes(source, sourceIndex, results, sourceSeries, resultSeries1, count, ShowIncompleteResult, Periods, Shift);
+			CalculateEnvelopes(source, sourceIndex, results, upperSeries, lowerSeries, count, ShowIncompleteResult, Periods, Shift);
 		}
 
 		/// <summary>
