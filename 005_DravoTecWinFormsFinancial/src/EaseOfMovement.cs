@@ -99,10 +99,10 @@ namespace DravoTec.WinForms.Financial
         {
             // Each sub-indicator is written to its own chart series row; the signal row also
             // serves as scratch for the raw values.
-            int sourceIndex1 = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.EaseOM));
-            int sourceIndex2 = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.MovingAverage));
+            int easeIndex = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.EaseOM));
+            int averageIndex = Chart.IndexOfSeries(Series.GetSeries((int)SubIndicator.MovingAverage));
             ComputeEaseOfMovement(high_low, volume_index, high_index, low_index, dest,
-                sourceIndex1, sourceIndex2, count, incremental,
+                easeIndex, averageIndex, count, incremental,
                 this.Periods, this.SignalPeriods);
         }
 
@@ -145,15 +145,15 @@ namespace DravoTec.WinForms.Financial
         #endregion
 
         #region EaseOfMovement
-        internal static void ComputeEaseOfMovement(IDataArrayEx source1, int volume_index, int index1, int index2,
-            IDataArrayEx dest, int sourceindex1, int sourceindex2, int count,
+        internal static void ComputeEaseOfMovement(IDataArrayEx source, int volume_index, int highIndex, int lowIndex,
+            IDataArrayEx dest, int easeIndex, int averageIndex, int count,
             bool incremental, int periods, int signalperiods)
         {
             // With no source data both outputs are marked missing.
-            if (source1==null || !source1.HasData)
+            if (source==null || !source.HasData)
             {
                 for (int i=0; i<count; i++)
-                    dest[sourceindex1, i] = dest[sourceindex2, i] = 1e108;
+                    dest[easeIndex, i] = dest[averageIndex, i] = 1e108;
                 return;
             }
 
@@ -164,10 +164,10 @@ namespace DravoTec.WinForms.Financial
             {
                 // Points with missing price or zero or missing volume are skipped; zero volume
                 // would divide by zero. They do not replace the previous high and low.
-                if (source1[index2,i]==1e108 || source1[index1,i]==1e108 ||
-                    source1[volume_index,i]==1e108 || source1[volume_index,i]==0)
+                if (source[lowIndex,i]==1e108 || source[highIndex,i]==1e108 ||
+                    source[volume_index,i]==1e108 || source[volume_index,i]==0)
 			    {
-                    dest[sourceindex2, i] = 1e108;
+                    dest[averageIndex, i] = 1e108;
                     continue;
 			    }
 
@@ -175,28 +175,28 @@ namespace DravoTec.WinForms.Financial
                 // its own.
                 if (dHigh == 1e108)
                 {
-                    dHigh = source1[index1, i];
-                    dLow = source1[index2, i];
-                    dest[sourceindex2, i] = 1e108;
+                    dHigh = source[highIndex, i];
+                    dLow = source[lowIndex, i];
+                    dest[averageIndex, i] = 1e108;
                     continue;
                 }
 
                 // Midpoint move: today's (high+low)/2 minus the previous usable point's. Example:
                 // high 12, low 10 after 10 and 8 gives 11-9 = 2.
-                value = (source1[index1, i] + source1[index2, i]) / 2 - (dHigh + dLow) / 2;
+                value = (source[highIndex, i] + source[lowIndex, i]) / 2 - (dHigh + dLow) / 2;
                 // Multiplied by the range and 10000 and divided by volume. Example: move 2, range
                 // 2, volume 40000 gives 2*2*10000/40000 = 1.
-                value = value * (source1[index1, i] - source1[index2, i]) * 10000 / source1[volume_index, i];
-                dest[sourceindex2, i] = value;
-                dHigh = source1[index1, i];
-                dLow = source1[index2, i];
+                value = value * (source[highIndex, i] - source[lowIndex, i]) * 10000 / source[volume_index, i];
+                dest[averageIndex, i] = value;
+                dHigh = source[highIndex, i];
+                dLow = source[lowIndex, i];
             }
 
             // Order matters: the raw values in the signal row are averaged into the main row
             // first, then the signal row is overwritten with the average of the main row.
-            SimpleMovingAverage.CalculateSimpleScaled(dest, sourceindex2, dest, sourceindex1, count, incremental,
+            SimpleMovingAverage.CalculateSimpleScaled(dest, averageIndex, dest, easeIndex, count, incremental,
                 periods, DefaultSmoothing);
-            SimpleMovingAverage.CalculateSimple(dest, sourceindex1, dest, sourceindex2, count, incremental,
+            SimpleMovingAverage.CalculateSimple(dest, easeIndex, dest, averageIndex, count, incremental,
                 signalperiods);
         }
         #endregion

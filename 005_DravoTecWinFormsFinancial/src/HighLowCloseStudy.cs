@@ -27,12 +27,12 @@ namespace DravoTec.WinForms.Financial
             return true;
         }
 
-        internal override void CalculateHighLowSeries(IDataArrayEx src1, int index1, int index2, 
+        internal override void CalculateHighLowSeries(IDataArrayEx source, int highIndex, int lowIndex, 
             IDataArrayEx dest, int mode, int count, bool incremental)
         {
             // The close row comes from the chart's binding settings; the high and low indexes pass
             // through in the same order.
-            CalculateClose(src1, index1, index2, Chart.OwnerChart.DataBindingSettings.CloseSeries, dest, mode, count, incremental);
+            CalculateClose(source, highIndex, lowIndex, Chart.OwnerChart.DataBindingSettings.CloseSeries, dest, mode, count, incremental);
         }
     }
 

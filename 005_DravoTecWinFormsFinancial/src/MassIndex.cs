@@ -33,12 +33,10 @@ namespace DravoTec.WinForms.Financial
             storage.Serialize("Periods", ref periods, DefaultPeriods);
         }
 
-        internal override void CalculateHighLowSeries(IDataArrayEx src1, int index1, int index2,
+        internal override void CalculateHighLowSeries(IDataArrayEx source, int highIndex, int lowIndex,
             IDataArrayEx dest, int mode, int count, bool incremental)
         {
-            // Argument order is high index first, then low; the range is source[index1] minus
-            // source[index2].
-            ComputeMassIndex(src1, index1, index2, dest, mode, count, incremental, Periods);
+            ComputeMassIndex(source, highIndex, lowIndex, dest, mode, count, incremental, Periods);
         }
 
         #region User Interface
@@ -63,14 +61,14 @@ namespace DravoTec.WinForms.Financial
         #endregion
 
         #region MassIndex
-        internal static void ComputeMassIndex(IDataArrayEx source1, int index1, int index2,
+        internal static void ComputeMassIndex(IDataArrayEx source, int highIndex, int lowIndex,
             IDataArrayEx dest, int mode,
             int count,
             bool incremental, int periods)
         {
             // With no source data every output point is marked missing with 1e108, the empty-value
             // marker used throughout.
-            if (source1==null || !source1.HasData) 
+            if (source==null || !source.HasData) 
             {
                 for (int i=0; i<count; i++)
                     dest[mode,i] = 1e108;
@@ -83,7 +81,7 @@ namespace DravoTec.WinForms.Financial
 
             for(int i=0; i<count; i++) 
             {
-                if (source1[index2,i]==1e108 || source1[index1,i]==1e108)
+                if (source[lowIndex,i]==1e108 || source[highIndex,i]==1e108)
                 {
                     dest[mode,i] = 1e108;
                     continue;
@@ -91,7 +89,7 @@ namespace DravoTec.WinForms.Financial
 
                 // The range is written into dest first so dest can serve as the input of the first
                 // average before being overwritten.
-                dest[mode,i] = source1[index1,i] - source1[index2,i];
+                dest[mode,i] = source[highIndex,i] - source[lowIndex,i];
             }
 
             ExponentialMovingAverage.CalculateSimple( dest, mode,

@@ -27,13 +27,13 @@ namespace DravoTec.WinForms.Financial
             return true;
         }
 
-        internal override void CalculateHighLowSeries(IDataArrayEx src1, int index1, int index2,
+        internal override void CalculateHighLowSeries(IDataArrayEx source, int highIndex, int lowIndex,
             IDataArrayEx dest, int mode, 
             int count,
             bool incremental)
         {
             // The volume row comes from the chart's binding settings rather than from the caller.
-            CalculateVolume(src1, Chart.OwnerChart.DataBindingSettings.VolumeSeries, index1, index2, dest, mode, count, incremental);
+            CalculateVolume(source, Chart.OwnerChart.DataBindingSettings.VolumeSeries, highIndex, lowIndex, dest, mode, count, incremental);
         }
     }
 
