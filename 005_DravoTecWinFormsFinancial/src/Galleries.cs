@@ -10,11 +10,11 @@ namespace DravoTec.WinForms.Financial {
 	[TypeConverter (typeof (ExpandableObjectConverter))]
 	public class Galleries : IPersistable {
 
-		Renko				rk;
-		ThreeLineBreak		vb;
-		PointAndFigure		vc;
-		Kagi				ki;
-		Analytical			an;
+		Renko				renko;
+		ThreeLineBreak		threeLineBreak;
+		PointAndFigure		pointAndFigure;
+		Kagi				kagi;
+		Analytical			analytical;
 
 		internal Gallery currentGallery;
 		internal Chart primaryChart;
@@ -23,11 +23,11 @@ namespace DravoTec.WinForms.Financial {
 		int BlockAttach;
 
 		public Galleries () {
-			rk = new Renko ();
-			vb = new ThreeLineBreak ();
-			vc = new PointAndFigure ();
-			this.ki = new Kagi ();
-			an = new Analytical ();
+			renko = new Renko ();
+			threeLineBreak = new ThreeLineBreak ();
+			pointAndFigure = new PointAndFigure ();
+			this.kagi = new Kagi ();
+			analytical = new Analytical ();
 
 			initAsyncUpdate = false;
 			this.currentGallery = Gallery.None;
@@ -71,7 +71,7 @@ namespace DravoTec.WinForms.Financial {
 		[NotifyParentProperty (true)][DesignerSerializationVisibility (DesignerSerializationVisibility.Content)]
 		public Renko Renko {
 			get {
-				return rk;
+				return renko;
 			}
 		}
 
@@ -82,7 +82,7 @@ namespace DravoTec.WinForms.Financial {
 		[NotifyParentProperty (true)]
 		public ThreeLineBreak ThreeLineBreak {
 			get {
-				return vb;
+				return threeLineBreak;
 			}
 		}
 
@@ -92,7 +92,7 @@ namespace DravoTec.WinForms.Financial {
 		[NotifyParentProperty (true)][DesignerSerializationVisibility (DesignerSerializationVisibility.Content)]
 		public PointAndFigure PointAndFigure {
 			get {
-				return vc;
+				return pointAndFigure;
 			}
 		}
 
@@ -103,7 +103,7 @@ namespace DravoTec.WinForms.Financial {
 		[DesignerSerializationVisibility (DesignerSerializationVisibility.Content)]
 		public Kagi Kagi {
 			get {
-				return this.ki;
+				return this.kagi;
 			}
 		}
 
@@ -114,7 +114,7 @@ namespace DravoTec.WinForms.Financial {
 		[DesignerSerializationVisibility (DesignerSerializationVisibility.Content)]
 		public Analytical Analytical {
 			get {
-				return an;
+				return analytical;
 			}
 		}
 
@@ -157,11 +157,11 @@ namespace DravoTec.WinForms.Financial {
 			// Deserialization may hand back new plot instances, so the fields are reassigned from
 			// the results.
 			if ( !skipPlots ) {
-				rk = (Renko)bParent.Serialize ("RenkoPlot", rk, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
-				vb = (ThreeLineBreak)bParent.Serialize ("ThreeLineBreakPlot", vb, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
-				vc = (PointAndFigure)bParent.Serialize ("PointAndFigurePlot", vc, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
-				this.ki = (Kagi)bParent.Serialize("Kagi", this.ki, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
-				this.an = (Analytical)bParent.Serialize("AnalyticalPlot", this.an, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
+				renko = (Renko)bParent.Serialize ("RenkoPlot", renko, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
+				threeLineBreak = (ThreeLineBreak)bParent.Serialize ("ThreeLineBreakPlot", threeLineBreak, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
+				pointAndFigure = (PointAndFigure)bParent.Serialize ("PointAndFigurePlot", pointAndFigure, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
+				this.kagi = (Kagi)bParent.Serialize("Kagi", this.kagi, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
+				this.analytical = (Analytical)bParent.Serialize("AnalyticalPlot", this.analytical, null, DravoTec.WinForms.Internal.ObjFlags.Serialized);
 			}
 		}
 
@@ -173,16 +173,16 @@ namespace DravoTec.WinForms.Financial {
 			// BlockAttach stops UpdateChartGallery from switching the chart while plots are only
 			// partly added; the gallery is applied once at the end.
 			BlockAttach ++;
-			plots.Add(rk);
-			plots.Add(vb);
-			plots.Add(vc);
-			plots.Add(this.ki);
-			plots.Add(this.an);
-			rk.AddToChart();
-			vb.AddToChart();
-			vc.AddToChart();
-			this.ki.AddToChart();
-			this.an.AddToChart();
+			plots.Add(renko);
+			plots.Add(threeLineBreak);
+			plots.Add(pointAndFigure);
+			plots.Add(this.kagi);
+			plots.Add(this.analytical);
+			renko.AddToChart();
+			threeLineBreak.AddToChart();
+			pointAndFigure.AddToChart();
+			this.kagi.AddToChart();
+			this.analytical.AddToChart();
 			BlockAttach --;
 			// With no gallery selected the chart keeps its own gallery instead of being forced to
 			// Lines.
@@ -197,16 +197,16 @@ namespace DravoTec.WinForms.Financial {
 		internal void RemovePlots ( ExtensionCollection plots ) {
 			// Plots leave the chart before they are taken out of the collection, the reverse of
 			// AddPlots.
-			rk.RemoveFromChart();
-			vb.RemoveFromChart();
-			vc.RemoveFromChart();
-			this.ki.RemoveFromChart();
-			this.an.RemoveFromChart();
-			plots.Remove(this.an);
-			plots.Remove(this.ki);
-			plots.Remove(rk);
-			plots.Remove(vc);
-			plots.Remove(vb);
+			renko.RemoveFromChart();
+			threeLineBreak.RemoveFromChart();
+			pointAndFigure.RemoveFromChart();
+			this.kagi.RemoveFromChart();
+			this.analytical.RemoveFromChart();
+			plots.Remove(this.analytical);
+			plots.Remove(this.kagi);
+			plots.Remove(renko);
+			plots.Remove(pointAndFigure);
+			plots.Remove(threeLineBreak);
 		}
 
 		/// <summary>
@@ -214,11 +214,11 @@ namespace DravoTec.WinForms.Financial {
 		/// </summary>
 		/// <param name="financial">Financial object.</param>
 		internal void Attach ( Financial financial ) {
-			rk.Attach ( financial );
-			vb.Attach ( financial );
-			vc.Attach ( financial );
-			this.ki.Attach(financial);
-			this.an.Attach(financial);
+			renko.Attach ( financial );
+			threeLineBreak.Attach ( financial );
+			pointAndFigure.Attach ( financial );
+			this.kagi.Attach(financial);
+			this.analytical.Attach(financial);
 			if ( financial != null ) {
 				this.Chart = financial.AttachedChart;
 			} else {
@@ -236,11 +236,11 @@ namespace DravoTec.WinForms.Financial {
 		/// Initializes the commands of the gallery objects.
 		/// </summary>
 		internal bool InitializePlotCommands ( Financial financial, CommandCollection commands ) {
-			rk.InitializeCommands ( financial, commands );
-			vb.InitializeCommands ( financial, commands );
-			vc.InitializeCommands ( financial, commands );
-			this.ki.InitializeCommands(financial, commands);
-			this.an.InitializeCommands(financial, commands);
+			renko.InitializeCommands ( financial, commands );
+			threeLineBreak.InitializeCommands ( financial, commands );
+			pointAndFigure.InitializeCommands ( financial, commands );
+			this.kagi.InitializeCommands(financial, commands);
+			this.analytical.InitializeCommands(financial, commands);
 			return false;
 		}
 
@@ -248,11 +248,11 @@ namespace DravoTec.WinForms.Financial {
 		/// Recalculate financial modules.
 		/// </summary>
 		internal void RecalculatePlots () { 
-			rk.RecalculateChart ();
-			vb.RecalculateChart ();
-			vc.RecalculateChart ();
-			this.ki.RecalculateChart();
-			this.an.RecalculateChart();
+			renko.RecalculateChart ();
+			threeLineBreak.RecalculateChart ();
+			pointAndFigure.RecalculateChart ();
+			this.kagi.RecalculateChart();
+			this.analytical.RecalculateChart();
 		}
 
 		/// <summary>
@@ -263,11 +263,11 @@ namespace DravoTec.WinForms.Financial {
 		internal void RestorePlots ( ExtensionCollection plots, Financial fin ) {
 			// Loaded plots replace the fields; a type missing from the collection leaves its field
 			// null.
-			this.an = plots.Find ( typeof ( Analytical ) ) as Analytical;
-			rk = plots.Find ( typeof ( Renko ) ) as Renko;
-			vb = plots.Find ( typeof ( ThreeLineBreak ) ) as ThreeLineBreak;
-			vc = plots.Find ( typeof ( PointAndFigure ) ) as PointAndFigure;
-			this.ki = plots.Find ( typeof ( Kagi ) ) as Kagi;
+			this.analytical = plots.Find ( typeof ( Analytical ) ) as Analytical;
+			renko = plots.Find ( typeof ( Renko ) ) as Renko;
+			threeLineBreak = plots.Find ( typeof ( ThreeLineBreak ) ) as ThreeLineBreak;
+			pointAndFigure = plots.Find ( typeof ( PointAndFigure ) ) as PointAndFigure;
+			this.kagi = plots.Find ( typeof ( Kagi ) ) as Kagi;
 			Attach ( fin );
 		}
 
@@ -276,11 +276,11 @@ namespace DravoTec.WinForms.Financial {
 		/// Notifies all the plots that the data has changed.
 		/// </summary>
 		internal void NotifyDataChanged () { 
-			rk.OnDataChanged ();
-			vb.OnDataChanged ();
-			vc.OnDataChanged ();
-			this.ki.OnDataChanged();
-			this.an.OnDataChanged();
+			renko.OnDataChanged ();
+			threeLineBreak.OnDataChanged ();
+			pointAndFigure.OnDataChanged ();
+			this.kagi.OnDataChanged();
+			this.analytical.OnDataChanged();
 		}
 
 		/// <summary>
@@ -303,28 +303,28 @@ namespace DravoTec.WinForms.Financial {
 				case Gallery.Analytical:
 					// Assigning only on change avoids reattaching the same attributes and
 					// redrawing.
-					if ( Chart.GalleryAttributes != this.an )
-						Chart.GalleryAttributes = this.an;
+					if ( Chart.GalleryAttributes != this.analytical )
+						Chart.GalleryAttributes = this.analytical;
 					break;
 
 				case Gallery.Renko:
-					if ( Chart.GalleryAttributes != rk )
-						Chart.GalleryAttributes = rk;
+					if ( Chart.GalleryAttributes != renko )
+						Chart.GalleryAttributes = renko;
 					break;
 
 				case Gallery.ThreeLineBreak:
-					if ( Chart.GalleryAttributes != vb )
-						Chart.GalleryAttributes = vb;
+					if ( Chart.GalleryAttributes != threeLineBreak )
+						Chart.GalleryAttributes = threeLineBreak;
 					break;
 
 				case Gallery.PointAndFigure:
-					if ( Chart.GalleryAttributes != vc )
-						Chart.GalleryAttributes = vc;
+					if ( Chart.GalleryAttributes != pointAndFigure )
+						Chart.GalleryAttributes = pointAndFigure;
 					break;
 
 				case Gallery.Kagi:
-					if ( Chart.GalleryAttributes != this.ki )
-						Chart.GalleryAttributes = this.ki;
+					if ( Chart.GalleryAttributes != this.kagi )
+						Chart.GalleryAttributes = this.kagi;
 					break;
 			} 
 			((IAmbient) Chart).ReloadLegendBox ();
