@@ -69,9 +69,9 @@ namespace DravoTec.WinForms.Financial
 				IDataArrayEx col = (IDataArrayEx)data.CloseValues;
 				for (int i = 0; i < data.ValueCount; i++)
 				{
-					if (StartIndex == -1 && ((IDataArray)col)[0, i] >= StartXValue)
+					if (StartIndex == -1 && col[0, i] >= StartXValue)
 						StartIndex = i;
-					if (EndIndex == -1 && ((IDataArray)col)[0, i] >= EndXValue)
+					if (EndIndex == -1 && col[0, i] >= EndXValue)
 						EndIndex = i;
 					if (StartIndex != -1 && EndIndex != -1)
 						break;
@@ -82,8 +82,8 @@ namespace DravoTec.WinForms.Financial
 				if (EndIndex == -1)
 					EndIndex = data.ValueCount - 1;
 
-				startX = ((IDataArray)col)[0, StartIndex];
-				endX = ((IDataArray)col)[0, EndIndex];
+				startX = col[0, StartIndex];
+				endX = col[0, EndIndex];
 			}
 			else
 			{
@@ -116,7 +116,7 @@ namespace DravoTec.WinForms.Financial
                 int index = start ? StartIndex : EndIndex;
                 IDataArrayEx values = (IDataArrayEx)((IFinancialSeries)AttachedAnalytical.OwnerChart.Renderer).Values;
                 int series = AttachedAnalytical.OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
-                value = ((IDataArray)values)[series, index];
+                value = values[series, index];
             }
 
             if (start)

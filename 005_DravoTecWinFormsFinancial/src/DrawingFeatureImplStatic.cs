@@ -101,7 +101,7 @@ namespace DravoTec.WinForms.Financial
 
 			for (int i = startIndex; i <= endIndex; i++)
 			{
-				double y1 = ((IDataArray)y)[Series, i];
+				double y1 = y[Series, i];
 
                 if (y1 > max)
                 {
