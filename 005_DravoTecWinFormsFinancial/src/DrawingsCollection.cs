@@ -190,13 +190,10 @@ namespace DravoTec.WinForms.Financial
         public void AddRange(DrawingFeature[] items)
         {
             int i;
-            DrawingFeature[] range;
 
-            range = items;
-            for (i = 0; i < range.Length; i++)
+            for (i = 0; i < items.Length; i++)
             {
-                DrawingFeature item = range[i];
-                this.Add(item);
+                this.Add(items[i]);
             }
         }
 
