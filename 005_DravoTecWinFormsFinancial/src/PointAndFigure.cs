@@ -688,27 +688,27 @@ namespace DravoTec.WinForms.Financial
 
 		protected internal override void AddNewPoint(double iniValue, double Value, bool bUseXValue, double xValue, int originalDataIndex, int pointIndex)
 		{
-			double num;
-			double num2;
+			double low;
+			double high;
 			base.AddNewPoint(iniValue, Value, bUseXValue, xValue, originalDataIndex, pointIndex);
 			// BoxesCount is indexed by the column index, which DrawOneBox later reads back through
 			// the current point.
 			BoxesCount[pointIndex] = currentBoxCount;
 			if (Value > iniValue) 
 			{
-				num2 = Value;
-				num = iniValue;
+				high = Value;
+				low = iniValue;
 			}
 			else 
 			{
-				num2 = iniValue;
-				num = Value;
+				high = iniValue;
+				low = Value;
 			}
 			// The lower bound is lowered by one box so the bottom box of the column stays within
 			// the visible range used by ScaleResize.
-			num -= calcBoxSize;
-			this.lowVisibleValue = System.Math.Min(this.lowVisibleValue, num);
-			this.highVisibleValue = System.Math.Max(this.highVisibleValue, num2);
+			low -= calcBoxSize;
+			this.lowVisibleValue = System.Math.Min(this.lowVisibleValue, low);
+			this.highVisibleValue = System.Math.Max(this.highVisibleValue, high);
 		}
 		#endregion Main Algorithm
 
@@ -764,22 +764,22 @@ namespace DravoTec.WinForms.Financial
 			pms.m_gx.DrawEllipse(pen, x, y, width, height);
 		}
 
-		internal void DrawCross(PaintMarkBase A_0, Rectangle A_1, Pen A_2, Pen A_3, int A_4)
+		internal void DrawCross(PaintMarkBase pms, Rectangle rect, Pen pen, Pen shadowPen, int offset)
 		{
 			// Shadow lines are offset to the right and down by the given offset.
-			if (!A_0.m_bDetecting && A_4 > 0)
+			if (!pms.m_bDetecting && offset > 0)
 			{
-				A_0.m_gx.DrawLine(A_3, A_1.Left + A_4, A_1.Top, A_1.Right + A_4, A_1.Bottom);
-				A_0.m_gx.DrawLine(A_3, A_1.Left + A_4, A_1.Bottom + A_4, A_1.Right + A_4, A_1.Top + A_4);
+				pms.m_gx.DrawLine(shadowPen, rect.Left + offset, rect.Top, rect.Right + offset, rect.Bottom);
+				pms.m_gx.DrawLine(shadowPen, rect.Left + offset, rect.Bottom + offset, rect.Right + offset, rect.Top + offset);
 			}
 			// Each diagonal is drawn three times, shifted one pixel at the ends, to make the cross
 			// look bold.
-			A_0.m_gx.DrawLine(A_2, A_1.Left, A_1.Top, A_1.Right, A_1.Bottom);
-			A_0.m_gx.DrawLine(A_2, A_1.Left - 1, A_1.Top, A_1.Right + 1, A_1.Bottom);
-			A_0.m_gx.DrawLine(A_2, A_1.Left + 1, A_1.Top, A_1.Right - 1, A_1.Bottom);
-			A_0.m_gx.DrawLine(A_2, A_1.Left, A_1.Bottom, A_1.Right, A_1.Top);
-			A_0.m_gx.DrawLine(A_2, A_1.Left - 1, A_1.Bottom, A_1.Right + 1, A_1.Top);
-			A_0.m_gx.DrawLine(A_2, A_1.Left + 1, A_1.Bottom, A_1.Right - 1, A_1.Top);
+			pms.m_gx.DrawLine(pen, rect.Left, rect.Top, rect.Right, rect.Bottom);
+			pms.m_gx.DrawLine(pen, rect.Left - 1, rect.Top, rect.Right + 1, rect.Bottom);
+			pms.m_gx.DrawLine(pen, rect.Left + 1, rect.Top, rect.Right - 1, rect.Bottom);
+			pms.m_gx.DrawLine(pen, rect.Left, rect.Bottom, rect.Right, rect.Top);
+			pms.m_gx.DrawLine(pen, rect.Left - 1, rect.Bottom, rect.Right + 1, rect.Top);
+			pms.m_gx.DrawLine(pen, rect.Left + 1, rect.Bottom, rect.Right - 1, rect.Top);
 		}
 
 		/// <summary>
@@ -806,31 +806,31 @@ namespace DravoTec.WinForms.Financial
 			}
 			Rectangle rectangle = new Rectangle(x, isUp ? yValue : yIni, nBarWidth, 0);
 			AxisY axisY = OwnerChart.AttachedChart.AxisY;
-			var num2 = axisY.PixelToValue(rectangle.Y);
+			var topValue = axisY.PixelToValue(rectangle.Y);
 			// Falling columns after the first start one box lower, since a reversal begins one box
 			// below where the rising column ended.
 			if (!isUp && pms.m_currentPoint > 0)
 			{
-				num2 -= this.calcBoxSize;
-				rectangle.Y = (int)axisY.ValueToPixel(num2);
+				topValue -= this.calcBoxSize;
+				rectangle.Y = (int)axisY.ValueToPixel(topValue);
 			}
 			int height = System.Math.Abs(yIni - yValue);
 			// The column height is split evenly into boxes; the leftover pixels are spread one per
 			// box from the top, e.g. 23 pixels over 4 boxes gives boxes of 5 with 3 spare pixels.
-			int num6 = height / boxes;
-			int remainder = height - num6 * boxes;
+			int pixelsPerBox = height / boxes;
+			int remainder = height - pixelsPerBox * boxes;
 			if (this.boxHeight == -1)
 			{
 				// When unzoomed and the first measured column is falling, its height is extended
 				// by one box before dividing so the cached height matches the shifted start.
 				if (!isUp && !OwnerChart.IsZoomed)
 				{
-					var num4 = num2 - this.calcBoxSize;
-					var num5 = (int)axisY.ValueToPixel(num4) - rectangle.Y;
-					num6 = (height + num5) / boxes;
+					var lowerValue = topValue - this.calcBoxSize;
+					var boxPixels = (int)axisY.ValueToPixel(lowerValue) - rectangle.Y;
+					pixelsPerBox = (height + boxPixels) / boxes;
 					remainder = 0;
 				}
-				this.boxHeight = num6;
+				this.boxHeight = pixelsPerBox;
 			}
 			rectangle.Height = this.boxHeight;
 			if (OwnerChart.IsZoomed)
@@ -847,7 +847,7 @@ namespace DravoTec.WinForms.Financial
 			}
 			rectangle.Inflate(-1, -1);
 			Pen pen = null;
-			int num8 = 0;
+			int offset = 0;
 			if (isUp)
 			{
 				// The series pen and shadows are used only for wide boxes or an explicitly set
@@ -857,7 +857,7 @@ namespace DravoTec.WinForms.Financial
 					pen = this.upPen;
 					if (this.drawShadows)
 					{
-						num8 = this.shadowOffset;
+						offset = this.shadowOffset;
 					}
 				}
 				else
@@ -870,14 +870,14 @@ namespace DravoTec.WinForms.Financial
 				pen = this.downPen;
 				if (this.drawShadows)
 				{
-					num8 = this.shadowOffset;
+					offset = this.shadowOffset;
 				}
 			}
 			else
 			{
 				pen = this.downThinPen;
 			}
-			bool flag = false;
+			bool disposePen = false;
 			if ((pms.m_modeHighlight & GalleryMode.Highlight) != 0)
 			{
 				var attributes = OwnerChart.Container.GetAttributesBase(isUp ? 0 : 1, pms.m_currentPoint, null);
@@ -887,16 +887,16 @@ namespace DravoTec.WinForms.Financial
 					// A dimmed or highlighted column gets its own pen without shadow; that pen is
 					// created here and disposed after drawing.
 					pen = new Pen(attributes.color, pen.Width);
-					num8 = 0;
-					flag = true;
+					offset = 0;
+					disposePen = true;
 				}
 				else
 				{
 					pms.m_highlightManager.ApplyHighlight(attributes);
 				}
 			}
-			int num9 = 0;
-			while (num9 < boxes)
+			int box = 0;
+			while (box < boxes)
 			{
 				int bottom = rectangle.Y + rectangle.Height;
 				Rectangle plotArea = OwnerChart.Container.PlotArea;
@@ -912,11 +912,11 @@ namespace DravoTec.WinForms.Financial
 				}
 				else if (isUp)
 				{
-					this.DrawCross(pms, rectangle, pen, this.upShadowPen, num8);
+					this.DrawCross(pms, rectangle, pen, this.upShadowPen, offset);
 				}
 				else
 				{
-					this.DrawCircle(pms, rectangle, pen, this.downShadowPen, num8);
+					this.DrawCircle(pms, rectangle, pen, this.downShadowPen, offset);
 				}
 				// Boxes are separated by a 2-pixel gap plus one spare pixel while the remainder
 				// lasts.
@@ -925,9 +925,9 @@ namespace DravoTec.WinForms.Financial
 				{
 					remainder--;
 				}
-				num9++;
+				box++;
 			}
-			if (flag && pen != null)
+			if (disposePen && pen != null)
 			{
 				pen.Dispose();
 			}
