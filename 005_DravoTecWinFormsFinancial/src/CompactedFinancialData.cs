@@ -239,19 +239,19 @@ namespace DravoTec.WinForms.Financial
 		/// Per-series compaction rule: low takes the minimum, high the maximum, open the first
 		/// value, volume the sum, and every other series, close included, the last value.
 		/// </summary>
-		double CompactBySeries(IDataArray A_0, int A_1, int A_2, int A_3)
+		double CompactBySeries(IDataArray array, int series, int first, int last)
 		{
 			double v;
-			if (A_1 == BindingSettings.LowSeries)
-				v = CompactFormulas.Min(A_0, A_1, A_2, A_3);
-			else if (A_1 == BindingSettings.HighSeries)
-				v = CompactFormulas.Max(A_0, A_1, A_2, A_3);
-			else if (A_1 == BindingSettings.OpenSeries)
-				v = CompactFormulas.First(A_0, A_1, A_2, A_3);
-			else if (A_1 == BindingSettings.VolumeSeries)
-				v = Sum(A_0, A_1, A_2, A_3);
+			if (series == BindingSettings.LowSeries)
+				v = CompactFormulas.Min(array, series, first, last);
+			else if (series == BindingSettings.HighSeries)
+				v = CompactFormulas.Max(array, series, first, last);
+			else if (series == BindingSettings.OpenSeries)
+				v = CompactFormulas.First(array, series, first, last);
+			else if (series == BindingSettings.VolumeSeries)
+				v = Sum(array, series, first, last);
 			else
-				v = CompactFormulas.Last(A_0, A_1, A_2, A_3);
+				v = CompactFormulas.Last(array, series, first, last);
 			return v;
 		}
 		DravoTec.WinForms.Internal.ILabelCollection IFinancialSeries.Labels()
@@ -321,9 +321,9 @@ namespace DravoTec.WinForms.Financial
 			}
 			return Hidden;
 		}
-		internal static void ClearData(IDataEx A_0)
+		internal static void ClearData(IDataEx data)
 		{
-			A_0.Clear();
+			data.Clear();
 		}
 		internal void MarkCompactionPending()
 		{
@@ -402,17 +402,17 @@ namespace DravoTec.WinForms.Financial
 			Source.DualData = dd;
 			CachedSeriesAttributes = null;
 		}
-		internal static DravoTec.WinForms.Internal.IDataArrayEx CreateDataArray(IDataEx A_0, int A_1, int A_2)
+		internal static DravoTec.WinForms.Internal.IDataArrayEx CreateDataArray(IDataEx data, int series, int points)
 		{
 			DataArray array = new DataArray();
-			((DravoTec.WinForms.Internal.IDataArrayEx)array).Data = A_0;
-			array.SetSize(A_1, A_2, true);
+			((DravoTec.WinForms.Internal.IDataArrayEx)array).Data = data;
+			array.SetSize(series, points, true);
 			return array;
 		}
-		internal static DravoTec.WinForms.Internal.IDataArrayEx CreateDataArrayView(IDataEx A_0, int A_1, int A_2)
+		internal static DravoTec.WinForms.Internal.IDataArrayEx CreateDataArrayView(IDataEx data, int series, int points)
 		{
-			BoundDataArray dat = new BoundDataArray(A_0, true);
-			dat.SetSize(A_1, A_2, true);
+			BoundDataArray dat = new BoundDataArray(data, true);
+			dat.SetSize(series, points, true);
 			return dat;
 		}
 	}
