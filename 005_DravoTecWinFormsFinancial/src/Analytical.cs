@@ -1714,11 +1714,11 @@ namespace DravoTec.WinForms.Financial
 		/// <summary>
 		/// Restores the price pane proportion or stores the current one
 		/// </summary>
-		private void GetPricePaneSize(bool A_0)
+		private void GetPricePaneSize(bool activate)
 		{
 			// Activation restores the stored price pane proportion, with -1 meaning none is stored
 			// yet and 40 used; deactivation stores the current proportion.
-			if (A_0)
+			if (activate)
 			{
 				SetNormalScale();
 				AxisY axis = PriceAxis;
@@ -1826,19 +1826,19 @@ namespace DravoTec.WinForms.Financial
 		/// <summary>
 		/// Marks the prices series attributes not to draw useless legend items
 		/// </summary>
-		/// <param name="A_0">Show legends for the series?</param>
-		private void ConfigPriceBoxSeries(bool A_0)
+		/// <param name="showLegends">Show legends for the series?</param>
+		private void ConfigPriceBoxSeries(bool showLegends)
 		{
 			DataBindingSettings dataBindingSettings = OwnerChart.DataBindingSettings;
 
 			if (dataBindingSettings.HasLowSeriesData)
 			{
-				SetLegendItemVisible(this.LowPriceSeries, A_0);
+				SetLegendItemVisible(this.LowPriceSeries, showLegends);
 			}
 
 			if (dataBindingSettings.HasOpenSeriesData)
 			{
-				SetLegendItemVisible(this.OpenPriceSeries, A_0);
+				SetLegendItemVisible(this.OpenPriceSeries, showLegends);
 			}
 
 			if (dataBindingSettings.HasCloseSeriesData)
@@ -1846,17 +1846,17 @@ namespace DravoTec.WinForms.Financial
 				SeriesAttributes attrs = this.ClosePriceSeries;
 				// The close series keeps its legend item in close-line display because no combined
 				// price item is shown then.
-				bool val = A_0 || (this.PriceDisplay == PriceDisplay.Close);
+				bool val = showLegends || (this.PriceDisplay == PriceDisplay.Close);
 				SetLegendItemVisible(attrs, val);
 			}
 
 			if (dataBindingSettings.HasHighSeriesData)
 			{
-				SetLegendItemVisible(this.HighPriceSeries, A_0);
+				SetLegendItemVisible(this.HighPriceSeries, showLegends);
 			}
 		}
 
-		internal void SetLegendItemVisible (SeriesAttributes attrs, bool A_1)
+		internal void SetLegendItemVisible (SeriesAttributes attrs, bool visible)
 		{
 			LegendItemAttributesCollection boxItemAttrs;
 
@@ -1871,7 +1871,7 @@ namespace DravoTec.WinForms.Financial
 
 			// Removing the extended attributes shows the default legend item; otherwise the item
 			// is hidden explicitly. A series that is not attached is left as it is.
-			if (A_1 || (attrs.Visible == false))
+			if (visible || (attrs.Visible == false))
 			{
 				boxItemAttrs[(ILegendBoxItemCollection)attrColl, index] = null;
 				return;
@@ -1890,11 +1890,11 @@ namespace DravoTec.WinForms.Financial
 			this.ConfigPriceBoxSeries(false);
 		}
 
-		private Image	GetBitmapForDisplay(PriceDisplay A_0)
+		private Image	GetBitmapForDisplay(PriceDisplay display)
 		{
 			IResourceProvider resources = OwnerChart;
 
-			switch(A_0)
+			switch(display)
 			{
 				case PriceDisplay.HighLowClose:
 					return resources.GetBitmap("res.HLCPriceDisplay.png");
@@ -2538,12 +2538,12 @@ namespace DravoTec.WinForms.Financial
 			collection.IgnoreDirty = false;
 		}
 
-		internal void UpdateLegendSlots(Pane A_0)
+		internal void UpdateLegendSlots(Pane pane)
 		{
 			InsertLegendSlots();
 
 			Command cmd = commands[29474];
-			if (A_0 == OwnerChart.AttachedChart.MainPane)
+			if (pane == OwnerChart.AttachedChart.MainPane)
 			{
 				cmd.SubCommands[_cmdIndexInCatBarLegend] = OwnerChart.GetCommandIndex(FinCommandID.PriceStudies);
 				cmd.SubCommands[_cmdIndexInCatBarLegend+1] = OwnerChart.GetCommandIndex(FinCommandID.DrawingFeatures);
@@ -2723,9 +2723,9 @@ namespace DravoTec.WinForms.Financial
 		/// <summary>
 		/// Removes all drawing features of the type related to the command
 		/// </summary>
-		internal void RemoveDrawingsOfType(FinCommandID A_0)
+		internal void RemoveDrawingsOfType(FinCommandID commandId)
 		{
-			System.Type currentType = (System.Type)SharedState.GetTable()[A_0];
+			System.Type currentType = (System.Type)SharedState.GetTable()[commandId];
 			int n = Drawings.Count;
 
 			// Walks backwards so removing items does not skip the next one.
@@ -2772,13 +2772,13 @@ namespace DravoTec.WinForms.Financial
 		/// <summary>
 		/// Just hide drawing feature (not remove it from the drawings).
 		/// </summary>
-		internal void HideDrawing (DrawingFeature A_0)
+		internal void HideDrawing (DrawingFeature drawing)
 		{
-			A_0.Visible = false;
+			drawing.Visible = false;
 
 			if (legendBox != null)
 			{
-				legendBox.UncheckDrawingFeature(A_0);
+				legendBox.UncheckDrawingFeature(drawing);
 			}
 		}
 
