@@ -97,11 +97,11 @@ namespace DravoTec.WinForms.Financial
 	internal class DrawingFeatureUI : IUIObject
 	{
 		DrawingFeature m_Feature;
-		Analytical local;
+		Analytical analytical;
 
-		public DrawingFeatureUI(Analytical local)
+		public DrawingFeatureUI(Analytical analytical)
 		{
-			this.local = local;
+			this.analytical = analytical;
 		}
 
 		internal DrawingFeature GetDrawingFeature()
@@ -149,12 +149,12 @@ namespace DravoTec.WinForms.Financial
 
 		public int GetCommandMenu()
 		{
-			ICommandCollection commands = local.commands;
+			ICommandCollection commands = analytical.commands;
 			// Highlights the feature while its menu is open. OnCommandEvent undoes this with
 			// Highlight(-2), so the two calls must stay paired.
 			m_Feature.Highlight(2);
 
-			return commands.GetCommandIndexFromID(local.OwnerChart.GetCommandIndex(FinCommandID.DrawingFeatureUI));
+			return commands.GetCommandIndexFromID(analytical.OwnerChart.GetCommandIndex(FinCommandID.DrawingFeatureUI));
 		}
 
 		public void OnCommandEvent(object sender, CommandsEventArgs e, ref bool fHandled)
@@ -166,22 +166,22 @@ namespace DravoTec.WinForms.Financial
 			// FinCommandID mapping.
 			if (e.nID == 29468)
 			{
-				m_Feature.Line.Color = local.OwnerChart.Container.GetPaletteColors()[e.nID2];
+				m_Feature.Line.Color = analytical.OwnerChart.Container.GetPaletteColors()[e.nID2];
 				return;
 			}
 			// Converts the raw command ID into a FinCommandID, so the switch works on logical IDs
 			// rather than raw menu IDs.
-			FinCommandID FCID = local.OwnerChart.GetCommandIdAt(e.nID);
+			FinCommandID FCID = analytical.OwnerChart.GetCommandIdAt(e.nID);
 			switch (FCID)
 			{
 				case FinCommandID.DrawingFeatureProperties:
-					local.LegendBox.ShowDrawingFeature(m_Feature);
+					analytical.LegendBox.ShowDrawingFeature(m_Feature);
 					break;
 				case FinCommandID.DrawingFeatureRemove:
-					local.RemoveDrawing(m_Feature, true);
+					analytical.RemoveDrawing(m_Feature, true);
 					break;
 				case FinCommandID.DrawingFeatureHide:
-					local.HideDrawing(m_Feature);
+					analytical.HideDrawing(m_Feature);
 					break;
 				case FinCommandID.DrawingFeatureLineStyleSolid:
 					m_Feature.Line.Style = DashStyle.Solid;
