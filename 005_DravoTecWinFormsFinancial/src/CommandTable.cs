@@ -164,10 +164,10 @@ internal class CommandTable
 		ICollection items = toolBar.Items;
 		// The current toolbar command ids are kept so Detach can put the toolbar back as it was.
 		this.savedToolbarItems = new int[items.Count];
-		int num = 0;
+		int index = 0;
 		foreach (object item in items)
 		{
-			this.savedToolbarItems[num++] = ((ToolBarItem)item).CommandId;
+			this.savedToolbarItems[index++] = ((ToolBarItem)item).CommandId;
 		}
 		// Slots 12, 13, 15, 16 and 17 are placeholders filled below with indexes that are known
 		// only after the merge; -1 entries are kept as given.
@@ -387,14 +387,14 @@ internal class CommandTable
 
 	internal Command GetCommand(FinCommandID commandId)
 	{
-		int num = this.GetCommandIndex(commandId);
+		int index = this.GetCommandIndex(commandId);
 		if (this.commands != null)
 		{
 			// A negative index means commandBase is unset or the id lies below the base, so null
 			// is returned instead of indexing.
-			if (num >= 0)
+			if (index >= 0)
 			{
-				return this.commands[num];
+				return this.commands[index];
 			}
 		}
 		return null;

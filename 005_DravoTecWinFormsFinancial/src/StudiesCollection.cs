@@ -51,9 +51,9 @@ namespace DravoTec.WinForms.Financial
         {
             // Checked before the study enters the list, so the study is stored even when it cannot
             // be attached yet.
-            bool flag = CanAttach();
+            bool attached = CanAttach();
             List.Add(obj);
-            if (flag)
+            if (attached)
             {
                 obj.Attach(Analytical);
             }
@@ -198,9 +198,9 @@ namespace DravoTec.WinForms.Financial
         /// </summary>
         public void Insert(int index, Study obj)
         {
-            bool flag = CanAttach();
+            bool attached = CanAttach();
             List.Insert(index, obj);
-            if (flag)
+            if (attached)
             {
                 obj.Attach(Analytical);
             }
@@ -291,15 +291,15 @@ namespace DravoTec.WinForms.Financial
         /// </summary>
         internal int SumStaticValues(bool excludeVolume)
         {
-            int num = 0;
+            int count = 0;
             foreach (Study study in List)
             {
                 if (study is StaticStudy && !(excludeVolume && study is Volume))
                 {
-                    num += (study as StaticStudy).CountBoundSeries();
+                    count += (study as StaticStudy).CountBoundSeries();
                 }
             }
-            return num;
+            return count;
         }
 
         /// <summary>
