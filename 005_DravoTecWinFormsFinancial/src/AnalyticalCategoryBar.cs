@@ -21,27 +21,27 @@ using System.Resources;
 [TypeConverter(typeof(ExpandableObjectConverter))]
 public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Internal.IPersistable
 {
-    Financial Financial_Field;
+    Financial financial;
 
     internal Financial Financial
     {
         get
         {
-            return this.Financial_Field;
+            return this.financial;
         }
         set
         {
-            this.Financial_Field = value;
+            this.financial = value;
             // The layout is rebuilt only when the owner actually changes, so assigning the same
             // Financial again does not clear and rebuild the categories; the bar is re-added to
             // the container either way.
-            if (((ICategoryBar)this).OwnerExtension != this.Financial_Field)
+            if (((ICategoryBar)this).OwnerExtension != this.financial)
             {
-                ((ICategoryBar)this).OwnerExtension = this.Financial_Field;
+                ((ICategoryBar)this).OwnerExtension = this.financial;
                 this.CreateLayout();
             }
             // A null value throws here, because Container is read without a check.
-            this.Financial_Field.Container.AddBar(this, false);
+            this.financial.Container.AddBar(this, false);
         }
     }
 
@@ -49,7 +49,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     {
         get
         {
-            return ((this.Financial_Field != null) && this.Financial_Field.IsAttached);
+            return ((this.financial != null) && this.financial.IsAttached);
         }
     }
 
@@ -91,9 +91,9 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
             {
                 // Hiding or showing the panel clears the analytical gallery's selection, so no
                 // chart object remains selected while the panel toggles.
-                if (this.Financial_Field.Gallery.Current == Galleries.Gallery.Analytical)
+                if (this.financial.Gallery.Current == Galleries.Gallery.Analytical)
                 {
-                    this.Financial_Field.Gallery.Analytical.ResetDragState();
+                    this.financial.Gallery.Analytical.ResetDragState();
                 }
             }
         }
@@ -140,7 +140,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
                 if ((e.CategoryObject is StudyCategoryItem))
                 {
                     StudyCategoryItem studyCategoryItem = (e.CategoryObject as StudyCategoryItem);
-                    StudiesCollection studiesCollection = this.Financial_Field.Gallery.Analytical.Studies;
+                    StudiesCollection studiesCollection = this.financial.Gallery.Analytical.Studies;
                     // A study type is added on first check; later checks only toggle the
                     // visibility of the existing instance.
                     Study study = studiesCollection.FindStudy(studyCategoryItem.StudyInfo.StudyType);
@@ -166,7 +166,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
         if ((e.CategoryObject is ConfigureFeaturesItem))
         {
             ConfigureFeaturesItem configureFeaturesItem = (e.CategoryObject as ConfigureFeaturesItem);
-            ((ICommandCollection)this.Financial_Field.Gallery.Analytical.commands).ShowCommandMenu(this.Financial_Field.Gallery.Analytical.commands[this.Financial_Field.Commands.GetCommandIndex(FinCommandID.DrawingFeatures)], 19, ((IDockableBar)this).Control, configureFeaturesItem.GetMenuLocation(), null, CommandMenuFlags.None, null);
+            ((ICommandCollection)this.financial.Gallery.Analytical.commands).ShowCommandMenu(this.financial.Gallery.Analytical.commands[this.financial.Commands.GetCommandIndex(FinCommandID.DrawingFeatures)], 19, ((IDockableBar)this).Control, configureFeaturesItem.GetMenuLocation(), null, CommandMenuFlags.None, null);
         }
         else if ((e.CategoryObject is CategoryItem))
         {
@@ -203,7 +203,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
 
     StudyCategoryItem CreateStudyListItem(Type studyType)
     {
-        return new StudyCategoryItem(this.Financial_Field, studyType)
+        return new StudyCategoryItem(this.financial, studyType)
         {
             CheckBox = true,
             Picture = 4,
@@ -245,7 +245,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     void UpdateStudiesListControl(CategoryList categoryList, bool priceStudies)
     {
         Study study;
-        foreach (object obj in this.Financial_Field.Gallery.Analytical.Studies)
+        foreach (object obj in this.financial.Gallery.Analytical.Studies)
         {
             study = (Study)obj;
             if ((study.IsPriceStudy != priceStudies))
@@ -273,7 +273,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
         // Starts past the last row, so any visible study found lowers it to its row index; if none
         // is visible it stays at Count and falls back to row 0, or to -1 when the list is empty.
         int index = categoryList.Items.Count;
-        foreach (object obj in this.Financial_Field.Gallery.Analytical.Studies)
+        foreach (object obj in this.financial.Gallery.Analytical.Studies)
         {
             Study study = (Study)obj;
             if ((study.IsPriceStudy != priceStudies))
@@ -447,7 +447,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
         }
         int priceStudyItemsCount = 0;
         int technicalStudyItemsCount = 0;
-        foreach (object obj in this.Financial_Field.Gallery.Analytical.Studies)
+        foreach (object obj in this.financial.Gallery.Analytical.Studies)
         {
             Study study = (Study)obj;
             if (((study.IsPriceStudy ? priceStudiesList : technicalStudiesList) == null))
@@ -695,10 +695,10 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     {
         CategoryList categoryList = this.CreateListControl();
         ConfigureFeaturesItem configureFeaturesItem = new ConfigureFeaturesItem(this);
-        configureFeaturesItem.Text = ((IResourceProvider)this.Financial_Field).GetString("Configure_Drawing_Features");
+        configureFeaturesItem.Text = ((IResourceProvider)this.financial).GetString("Configure_Drawing_Features");
         categoryList.Items.Add(configureFeaturesItem);
         configureFeaturesItem.SetHeader(true);
-        DrawingsCollection drawingsCollection = this.Financial_Field.Gallery.Analytical.Drawings;
+        DrawingsCollection drawingsCollection = this.financial.Gallery.Analytical.Drawings;
         IEnumerator enumerator = drawingsCollection.GetEnumerator();
         try
         {
@@ -846,7 +846,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     {
         // Get a reference to the image strip.
         ResourceSet resourceSet;
-        resourceSet = this.Financial_Field.Resources.GetResourceSet("res.Icons", null);
+        resourceSet = this.financial.Resources.GetResourceSet("res.Icons", null);
         this.ImageBig = ((Bitmap)resourceSet.GetObject("LegendBig.bmp", false));
         this.ImageSmall = ((Bitmap)resourceSet.GetObject("LegendSmall.bmp", false));
     }
@@ -871,7 +871,7 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     void CreateCategoryBarLayout()
     {
         IResourceProvider financial;
-        financial = this.Financial_Field;
+        financial = this.financial;
         // Order matters: GetCategory maps the PriceField values Open, High, Low and Close to these
         // four categories by their index.
         this.Add(1, financial.GetString("PriceStudiesListText"), this.CreatePriceStudiesList());
