@@ -220,10 +220,9 @@ namespace DravoTec.WinForms.DataProviders
 				{
 					return null;
 				}
-				StringBuilder rowHeadingText = new StringBuilder(256);
 				// Fresh builder per record; an empty result means no composite heading text was
 				// produced and the single row heading is checked instead.
-				rowHeadingText.Length = 0;
+				StringBuilder rowHeadingText = new StringBuilder(256);
 				object rowHeading = null;
 				object fromValue = null;
 				object dataValue = null;
@@ -235,7 +234,7 @@ namespace DravoTec.WinForms.DataProviders
 				// Field map order decides the order in which composite row heading parts are
 				// joined, so for fields Region and Year with separator " - " the label reads "East
 				// - 2020".
-				foreach (FieldMap field in (System.Collections.IEnumerable) fieldMap)
+				foreach (FieldMap field in fieldMap)
 				{
 					PropertyDescriptor property = properties.Find(field.Name, true);
 					if (property == null)
@@ -329,7 +328,7 @@ namespace DravoTec.WinForms.DataProviders
 		{
 			get
 			{
-				return 0;
+				return FieldUsage.NotUsed;
 			}
 			set
 			{
@@ -457,10 +456,10 @@ namespace DravoTec.WinForms.DataProviders
 		}
 		protected void OnDataChanged(object sender, Internal.DataChangedEventArgs e)
 		{
-			var dataChangedHandler = this.dataChanged;
-			if (dataChangedHandler != null)
+			var handler = this.dataChanged;
+			if (handler != null)
 			{
-				dataChangedHandler(this, e);
+				handler(this, e);
 			}
 		}
 		event Internal.DataChangedEventHandler Internal.IDataProvider.DataChanged
@@ -613,7 +612,7 @@ namespace DravoTec.WinForms.DataProviders
 			bool hasPoint = false;
 			bool hasSeries = false;
 			bool hasValue = false;
-			foreach (FieldMap field in (System.Collections.IEnumerable) fieldMap)
+			foreach (FieldMap field in fieldMap)
 			{
 				if (field.Usage == FieldUsage.Point)
 				{
@@ -651,7 +650,7 @@ namespace DravoTec.WinForms.DataProviders
 			ValidateFieldMap();
 			bool rowHeadingFound = false;
 			PropertyDescriptorCollection properties = dataProvider.GetItemProperties();
-			foreach (FieldMap field in (System.Collections.IEnumerable) fieldMap)
+			foreach (FieldMap field in fieldMap)
 			{
 				PropertyDescriptor property = properties.Find(field.Name, true);
 				if (property == null)
