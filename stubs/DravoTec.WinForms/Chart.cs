@@ -182,16 +182,7 @@ namespace DravoTec.WinForms
         }
 
         #region layout and painting
-        // A repaint asked for while the chart is painting (an extension's paint refreshing the window) is left to that paint.
-        bool painting;
-        public override void Refresh() { if (!painting) base.Refresh(); }
         protected override void OnPaint(PaintEventArgs e)
-        {
-            painting = true;
-            try { PaintChart(e); } finally { painting = false; }
-        }
-
-        void PaintChart(PaintEventArgs e)
         {
             Graphics g = e.Graphics;
             Rectangle r = ClientRectangle;
