@@ -163,6 +163,7 @@
 
         Me.Name = argName
         Me.Number = argNumber
+        Me.SubNumber = argSubNumber
         If Not argCardID Is Nothing Then
             strCardId = argCardID
         End If
@@ -176,7 +177,7 @@
 
         colDebitLines = New ArrayList
         colCreditLines = New ArrayList
-        Me.TypeString = Me.Type.ToString()
+        Me.TypeString = argType
         Me.CurrentBalance = 0
         Me.IsSummary = argIsSummary
 
@@ -760,8 +761,12 @@
     Public Function NoteNos() As String
         Dim str As String = ""
         If Not NoteCollection Is Nothing Then
-            For Each Note As Note In NoteCollection
-                str += Note.Number & ","
+            For Each objNote As Object In NoteCollection
+                If TypeOf objNote Is Note Then
+                    str += DirectCast(objNote, Note).Number & ","
+                Else
+                    str += CStr(objNote) & ","
+                End If
             Next
         End If
         ' Notes 3 and 5 give "3,5".
