@@ -54,8 +54,11 @@ Option Explicit On
             End If
         End If
 
-        ' Runs before the duplicate-number check below, so on a duplicate the exception comes
-        ' after the base Add.
+        ' A duplicate number is rejected before the base Add.
+        If hshAccounts.ContainsKey(DirectCast(argAccount, Account).Number) Then
+            Throw New Exception("Account Number Already Exists: " & DirectCast(argAccount, Account).Number)
+        End If
+
         Call MyBase.Add(argAccount)
 
         ' A repeated "Number : Name" key is ignored, and the first account keeps it.
@@ -75,6 +78,8 @@ Option Explicit On
             Throw New Exception("Account Number Already Exists: " & DirectCast(argAccount, Account).Number)
 
         End If
+
+        Return argAccount
     End Function
 
     Public Function GetAccountType(ByVal AccType As String) As AccountType
@@ -105,13 +110,16 @@ Option Explicit On
     End Function
 
     Public Overrides Function Update(ByVal argAccount As ManageInvestObjectBase) As Boolean
+        If argAccount Is Nothing Then Return False
+        Dim objOld As Account = Nothing
 
         Try
-            ' Replaces the first item with the same Number. The two hashtables are not touched, so
-            ' GetAccount keeps returning the object stored by Add.
+            ' Replaces the first item with the same Number, and points both hashtables at the
+            ' new object, so GetAccount returns the updated account.
             For Each objAcc As Account In Me.Items
                 If objAcc.Number.Equals(DirectCast(argAccount, Account).Number) Then
                     Me.Items.Remove(objAcc)
+                    objOld = objAcc
                     Exit For
                 End If
             Next
@@ -121,6 +129,18 @@ Option Explicit On
 
         Call Me.Items.Add(argAccount)
 
+        ' Keys left from an old number or name of this account are dropped.
+        For Each hshTable As Hashtable In New Hashtable() {hshNumberToAccount, hshAccounts}
+            For Each objKey As Object In New ArrayList(hshTable.Keys)
+                If hshTable(objKey) Is objOld OrElse hshTable(objKey) Is argAccount Then hshTable.Remove(objKey)
+            Next
+        Next
+        If Not hshNumberToAccount.ContainsKey(DirectCast(argAccount, Account).Number & " : " & DirectCast(argAccount, Account).Name) Then
+            hshNumberToAccount.Add(DirectCast(argAccount, Account).Number & " : " & DirectCast(argAccount, Account).Name, argAccount)
+        End If
+        hshAccounts(DirectCast(argAccount, Account).Number) = argAccount
+
+        Return True
     End Function
 
     Function Sort() As AccountCollection
