@@ -50,7 +50,7 @@ Public NotInheritable Class Activator
             codeGroup.Name = "Public Key Token '"
             Dim pubKeyToken As Byte() = currentAssemblyName.GetPublicKeyToken()
             For Each u As Byte In pubKeyToken
-                codeGroup.Name += String.Format("{0,2:X}", CInt(u))
+                codeGroup.Name += String.Format("{0:X2}", CInt(u))
             Next
             codeGroup.Name += "'"
 
