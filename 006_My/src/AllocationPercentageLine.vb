@@ -10,10 +10,10 @@ Public Class AllocationPercentageLine
     End Sub
 
     Private Sub vtxPercentage_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles vtxPercentage.Leave
-        If Me.Text.Trim.Length > 0 Then
-            Me.Text = Utilities.FormatNumber(CDec(Me.Text.Trim), 2, True)
+        If Me.vtxPercentage.Text.Trim.Length > 0 Then
+            Me.vtxPercentage.Text = Utilities.FormatNumber(CDec(Me.vtxPercentage.Text.Trim), 2, True)
         Else
-            Me.Text = Utilities.FormatNumber(0D, 2, True)
+            Me.vtxPercentage.Text = Utilities.FormatNumber(0D, 2, True)
         End If
     End Sub
 
