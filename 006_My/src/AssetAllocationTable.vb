@@ -54,11 +54,12 @@
 
         'not empty
         If Not ObjTest Is Nothing Then
-            ' Name is changed before re-keying so that key and Name stay equal. Hashtable.Add
-            ' throws if the new label is already a key.
-            ObjTest.Name = StrNewLab
+            ' Name is changed after re-keying, so the unit stays under the old label with its old
+            ' Name if the new label is already a key. Hashtable.Add throws in that case.
             hshTable.Remove(StrOldLab)
+            If hshTable.ContainsKey(StrNewLab) Then hshTable.Add(StrOldLab, ObjTest)
             hshTable.Add(StrNewLab, ObjTest)
+            ObjTest.Name = StrNewLab
         Else 'empty
             hshTable.Add(StrNewLab, New AssetAllocationUnit(StrNewLab, 0))
         End If
