@@ -172,6 +172,7 @@ Public Class AssetChangeInMarketValuePanel
     End Sub
 
     Private Sub btnChangeInMktValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeInMktValue.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' The entity list is read at click time from the host form.
         ArrIncluded = FrmToolReport.Included
         GenerateReport()
@@ -397,7 +398,8 @@ Public Class AssetChangeInMarketValuePanel
                 ' Any failure while building the dataset returns Nothing, so callers must expect
                 ' Nothing.
                 objDataSet = ChangeinMarketValueInfo.CreateDataSet(strParamAssetType, strParamAssetClass, datDateFrom, datDateTo, ArgFrmPrg, objEntity)
-            Catch
+            Catch exData As Exception
+                My.MyApplication.DisplayError(exData.ToString & Environment.NewLine & exData.StackTrace)
                 Return Nothing
 
             End Try
