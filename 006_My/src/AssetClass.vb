@@ -630,7 +630,7 @@ End Class
     ''' This stores the item without renaming the linked accounts that Update renames.
     ''' </summary>
     Public Function UpdateAllocation(ByVal argItem As ManageInvestObjectBase) As Boolean
-        MyBase.Update(argItem)
+        Return MyBase.Update(argItem)
 
     End Function
 
@@ -640,7 +640,7 @@ End Class
     ''' no account are skipped.
     ''' </summary>
     Public Overrides Function Update(ByVal argItem As ManageInvestObjectBase) As Boolean
-        MyBase.Update(argItem)
+        Dim blnResult As Boolean = MyBase.Update(argItem)
 
         Dim objAssetClass As AssetClass = CType(argItem, AssetClass)
         Dim alAccounts As New ArrayList
@@ -659,6 +659,7 @@ End Class
             End If
 
         Next
+        Return blnResult
     End Function
 
 #End Region
