@@ -120,6 +120,8 @@ Public Class AssetDepreciationSchedulesPanel
     End Sub
 
     Private Sub btnGenerateAssetSummary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateAssetSummary.Click
+        ' A run already in progress keeps its selection and progress form.
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' Takes the selection from the host form at click time.
         ArrIncluded = FrmToolReport.Included
         GenerateReport()
