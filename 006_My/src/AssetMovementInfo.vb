@@ -1278,8 +1278,10 @@ Public Class AssetMovementInfo
             For Each SR As SaleRecord In ArgEntity.SaleRecordCollection.GetByAssetClassAndCode(ArgAssetType, ArgAssetCode, True)
 
                 If SR.SaleDate >= ReportStartDate AndAlso SR.SaleDate <= ReportEndDate Then
-                    ' Every inner line of a block's sale record is cast to SaleRecordInnerLine.
-                    For Each objLine As SaleRecordInnerLine In SR.InnerLines
+                    ' Only inner lines of type SaleRecordInnerLine are summed; other lines add nothing.
+                    For Each objLineItem As Object In SR.InnerLines
+                        If Not TypeOf objLineItem Is SaleRecordInnerLine Then Continue For
+                        Dim objLine As SaleRecordInnerLine = DirectCast(objLineItem, SaleRecordInnerLine)
                         Dim Sold As FinancialBase = DirectCast(ArgEntity.AssetCollection.GetObjectById(objLine.AssetID), FinancialBase)
                         ' A line whose asset no longer exists still adds its cost. It only raises
                         ' the flag for the message below.
@@ -1592,7 +1594,7 @@ Public Class AssetMovementInfo
 
             For Each AO As Asset In ColAssetsInOrder
                 If TypeOf AO Is FinancialBase Then
-                    If AO.AssetClassNumber.Equals("000") AndAlso ArgClassNumber.Equals("021") Then
+                    If TypeOf AO Is Cash AndAlso ArgClassNumber.Equals("000") Then
                         DecTotal = DecTotal + DirectCast(AO, Cash)(AssetMovementInfo.ReportEndDate)
                     Else
                         Dim FB As FinancialBase = DirectCast(AO, FinancialBase)
