@@ -440,7 +440,7 @@ Public Class AssetPerformanceInfo
                     Dim NetEarningsFullValue As Decimal = IncomeTotalFullValue - ExpenseTotalFullValue
                     ' Depreciation is added only to the full net earnings. For financial rows,
                     ' block and class earnings never include it.
-                    If BlnIncludeDepreciation Then NetEarningsFullValue += AccumulatedDepreciation(ArgEntity)
+                    If BlnIncludeDepreciation Then NetEarningsFullValue += ReportedDepreciation(ArgEntity)
                     DRow("NetEarningsFull") = Utilities.FormatAsLocalCurrency(NetEarningsFullValue, 2)
 
                     'Increase in Value
@@ -592,7 +592,7 @@ Public Class AssetPerformanceInfo
                         ' The class figure covers every asset of the class in the entity, not only
                         ' the assets on this report.
                         DepreciationClass = AccumulatedDepreciation(Property1.AssetClassNumber, ArgEntity)
-                        DepreciationFull = AccumulatedDepreciation(ArgEntity)
+                        DepreciationFull = ReportedDepreciation(ArgEntity)
                     End If
                     'Net Earnings Asset
                     Dim NetEarningsAssetValue As Decimal = IncomeTotalAssetValue - ExpenseTotalAssetValue + DepreciationAsset
@@ -1040,7 +1040,7 @@ Public Class AssetPerformanceInfo
                 DRow("NetEarningsClass") = Utilities.FormatAsLocalCurrency(NetEarningsClassValue, 2)
                 'Net Earnings Full
                 NetEarningsFullValue = IncomeTotalFullValue - ExpenseTotalFullValue
-                If BlnIncludeDepreciation Then NetEarningsFullValue += AccumulatedDepreciation(ArgEntity)
+                If BlnIncludeDepreciation Then NetEarningsFullValue += ReportedDepreciation(ArgEntity)
                 DRow("NetEarningsFull") = Utilities.FormatAsLocalCurrency(NetEarningsFullValue, 2)
 
                 'Increase in Value
@@ -1348,6 +1348,17 @@ Public Class AssetPerformanceInfo
                 AccumulatedDepreciation += AccumulatedDepreciation(AssetClass.Number, ArgEntity)
             End If
         Next
+    End Function
+
+    ''' <summary>
+    ''' Returns the Depreciation accumulated within the period over the physical assets on this report
+    ''' </summary>
+    Private Shared Function ReportedDepreciation(ByVal ArgEntity As Entity) As Decimal
+        Dim Total As Decimal = 0
+        For Each Asset As Asset In ColAssetsInOrder
+            If TypeOf Asset Is PhysicalAsset Then Total += AccumulatedDepreciation(CType(Asset, PhysicalAsset), ArgEntity)
+        Next
+        Return Total
     End Function
 
     ''' <summary>
