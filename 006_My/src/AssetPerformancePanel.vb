@@ -174,6 +174,7 @@ Public Class AssetPerformancePanel
         End Select
     End Sub
     Private Sub btnAssetListingWithYields_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAssetListingWithYields.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' The selected entity list is taken from the host tool form at click time.
         Me.ArrIncluded = Me.FrmToolReport.Included
         GenerateReport()
@@ -491,6 +492,7 @@ Public Class AssetPerformancePanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex3.ToString & Environment.NewLine & ex3.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
