@@ -192,10 +192,10 @@ Public Class AssetSummaryInfo
                             If a.AssetClassNumber = ArgAssetClassCode Then
                                 If TypeOf a Is PhysicalAsset Then
                                     If CType(a, PhysicalAsset).AcquisitionDate <= DateAsAt And (CType(a, PhysicalAsset).SaleDate = Nothing OrElse CType(a, PhysicalAsset).SaleDate > DateAsAt) Then
-                                        TempColAssets.Add(a)
+                                        If Not TempColAssets.Contains(a) Then TempColAssets.Add(a)
                                         ' Deal with possible Improvement type that contains assets in the relevant Asset Class.
                                         For Each ImproveAsset As PhysicalAsset In CType(a, PhysicalAsset).AllImprovements
-                                            If ImproveAsset.AcquisitionDate <= DateAsAt AndAlso (ImproveAsset.SaleDate = Nothing OrElse ImproveAsset.SaleDate > DateAsAt) Then
+                                            If ImproveAsset.AcquisitionDate <= DateAsAt AndAlso (ImproveAsset.SaleDate = Nothing OrElse ImproveAsset.SaleDate > DateAsAt) AndAlso Not TempColAssets.Contains(ImproveAsset) Then
                                                 TempColAssets.Add(ImproveAsset)
                                             End If
                                         Next
@@ -204,7 +204,7 @@ Public Class AssetSummaryInfo
                                         If CType(a, PhysicalAsset).IsMaster Then
                                             ' Deal with possible Improvement type that contains assets in the relevant Asset Class.
                                             For Each ImproveAsset As PhysicalAsset In CType(a, PhysicalAsset).AllImprovements
-                                                If ImproveAsset.AcquisitionDate <= DateAsAt AndAlso (ImproveAsset.SaleDate = Nothing OrElse ImproveAsset.SaleDate > DateAsAt) Then
+                                                If ImproveAsset.AcquisitionDate <= DateAsAt AndAlso (ImproveAsset.SaleDate = Nothing OrElse ImproveAsset.SaleDate > DateAsAt) AndAlso Not TempColAssets.Contains(ImproveAsset) Then
                                                     TempColAssets.Add(ImproveAsset)
                                                 End If
                                             Next
@@ -352,7 +352,11 @@ Public Class AssetSummaryInfo
                         objRow("ClassPctGainLoss") = "0.0000%"
                     End If
 
-                    objRow("FullPctGainLoss") = Utilities.FormatNumber(((FullMarket(ArgEntity) - FullCost(ArgEntity)) / FullCost(ArgEntity)) * 100, 4, True) & " %"
+                    If FullCost(ArgEntity) <> 0 Then
+                        objRow("FullPctGainLoss") = Utilities.FormatNumber(((FullMarket(ArgEntity) - FullCost(ArgEntity)) / FullCost(ArgEntity)) * 100, 4, True) & " %"
+                    Else
+                        objRow("FullPctGainLoss") = "n/a"
+                    End If
 
                     ' This local hides the Shared field of the same name. The Shared value is
                     ' still filled as a side effect of FullFundValue.
@@ -413,6 +417,7 @@ Public Class AssetSummaryInfo
                 decPhysCost = objPhysical(DateAsAt)
                 objRow("AssetCost") = Utilities.FormatAsLocalCurrency(decPhysCost, 2)
                 objRow("ClassCost") = Utilities.FormatAsLocalCurrency(ClassCost(objPhysical.AssetClassNumber, ArgEntity), 2)
+                objRow("FullCost") = Utilities.FormatAsLocalCurrency(FullCost(ArgEntity), 2)
                 decPhysMarket = objPhysical.RevaluationCollection.GetRevaluation(DateAsAt).NewValue
                 objRow("AssetMarket") = Utilities.FormatAsLocalCurrency(decPhysMarket, 2)
 
