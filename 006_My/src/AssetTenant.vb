@@ -76,8 +76,8 @@
 		Get
 			' The frequency is kept as the member name. Only a stored value that exactly matches a
 			' defined name reads back as itself; any other value returns Weekly.
-			If [Enum].IsDefined(Type.GetType("AssetRentPayable"), strRentPayable) Then
-				Return CType([Enum].Parse(Type.GetType("AssetRentPayable"), strRentPayable, True), AssetRentPayable)
+			If strRentPayable IsNot Nothing AndAlso [Enum].IsDefined(GetType(AssetRentPayable), strRentPayable) Then
+				Return CType([Enum].Parse(GetType(AssetRentPayable), strRentPayable, True), AssetRentPayable)
 			Else
 				Return AssetRentPayable.Weekly
 			End If
