@@ -938,13 +938,13 @@ Public Class AssetYieldInfo
 
                 ' rate of return on block total
                 If decimal.Parse(CType(NewRecord("CostTotalBlock"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) <> 0 Then
-                    NewRecord("YieldByCostBlockTotal") = FormatNumber((CType(hshEntityRevenue(csh.ID), Decimal) / Decimal.Parse(CType(NewRecord("CostTotalBlock"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) * 100), 4, True) & " %"
+                    NewRecord("YieldByCostBlockTotal") = FormatNumber(((decRevenue - decExpense) / Decimal.Parse(CType(NewRecord("CostTotalBlock"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) * 100), 4, True) & " %"
                 Else
                     NewRecord("YieldByCostBlockTotal") = "0.0000 %"
                 End If
 
                 If decimal.Parse(CType(NewRecord("MarketTotalBlockTotal"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) <> 0 Then
-                    NewRecord("YieldByMarketBlockTotal") = FormatNumber((CType(hshEntityRevenue(csh.ID), Decimal) / Decimal.Parse(CType(NewRecord("MarketTotalBlockTotal"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) * 100), 4, True) & " %"
+                    NewRecord("YieldByMarketBlockTotal") = FormatNumber(((decRevenue - decExpense) / Decimal.Parse(CType(NewRecord("MarketTotalBlockTotal"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) * 100), 4, True) & " %"
                 Else
                     NewRecord("YieldByMarketBlockTotal") = "0.0000 %"
                 End If
