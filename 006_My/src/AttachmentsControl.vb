@@ -149,7 +149,14 @@ Public Class AttachmentsControl
                             Exit Sub
                         End If
                     Loop
-                    System.IO.File.Copy(sSelectedFullFileName, sNewFile)
+                    Try
+                        System.IO.File.Copy(sSelectedFullFileName, sNewFile)
+                    Catch ex As Exception
+                        MessageBox.Show("The seleted file could not be copied to " & sNewFile & vbCrLf & vbCrLf & _
+                            "Please ensure that this directory exists and that you have write access to it.", _
+                            "Error during copy operation", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End Try
                     If Not objLinkedObject Is Nothing Then objLinkedObject.AddAttachment(sNewFile)
                     lstAttachments.Items.Add(sNewFile)
 
@@ -157,10 +164,12 @@ Public Class AttachmentsControl
                     Try
                         'The selected file may already be the attached copy itself.
                         If Not String.Equals(System.IO.Path.GetFullPath(sSelectedFullFileName), System.IO.Path.GetFullPath(sNewFile), StringComparison.OrdinalIgnoreCase) Then
-                            ' The existing file is deleted first because File.Copy without the
-                            ' overwrite flag throws when the target exists.
+                            ' The file is first copied beside the existing one, so a failed copy
+                            ' leaves the existing file in place.
+                            Dim sTempFile As String = sNewFile & "." & Guid.NewGuid().ToString("N") & ".tmp"
+                            System.IO.File.Copy(sSelectedFullFileName, sTempFile)
                             System.IO.File.Delete(sNewFile)
-                            System.IO.File.Copy(sSelectedFullFileName, sNewFile)
+                            System.IO.File.Move(sTempFile, sNewFile)
                         End If
                     Catch ex As Exception
                         MessageBox.Show("The seleted file could not be copied to " & sNewFile & vbCrLf & vbCrLf & _
