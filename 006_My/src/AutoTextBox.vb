@@ -128,12 +128,14 @@ Partial Public Class AutoTextBox
             Select Case AutoTextBoxType
                 Case AutoTextBoxType.BusinessCard
                     colValues.Clear()
+                    hshItems = New Hashtable
                     For Each objCard As BusinessCard In GlobalValues.CurrentEntity.BusinessCardCollection.Items
                         colValues.Add(objCard.CardName)
                         hshItems.Add(objCard.CardName, objCard)
                     Next
                 Case AutoTextBoxType.Investor
                     colValues.Clear()
+                    hshItems = New Hashtable
                     For Each objCard As BusinessCard In GlobalValues.CurrentEntity.BusinessCardCollection.InvestorsOnly
                         colValues.Add(GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(objCard.ID).CardName)
                         hshItems.Add(GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(objCard.ID).CardName, objCard)
