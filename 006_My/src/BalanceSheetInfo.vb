@@ -72,9 +72,8 @@ Public Class BalanceSheetInfo
         Dim level As Integer = argDetailLevel
 
         frmProg.UpdateSetMaxValue(100)
-        ' With no accounts this is 100 / 0 as a Double, which is Infinity, and converting it to
-        ' Decimal throws an OverflowException.
-        Dim percent As Decimal = 100 / (alAccounts.Count)
+        ' With no accounts the divisor is taken as 1, since the loop below then never runs.
+        Dim percent As Decimal = 100 / Math.Max(alAccounts.Count, 1)
         Dim percentTotal As Decimal = 0
 
         For Each f In alAccounts
@@ -271,8 +270,8 @@ Public Class BalanceSheetInfo
             drMV("CategoryNumber") = 3
             drMV("Heading") = "* Provision for Increase in Market Value"
             ' The provision heading number is one past the last level 2 heading seen, so it sorts
-            ' after it. If no level 2 account was listed, headingNumber is "" and CInt throws.
-            drMV("HeadingNumber") = CInt(headingNumber) + 1
+            ' after it. If no level 2 account was listed, headingNumber is "" and 0 is used instead.
+            drMV("HeadingNumber") = If(headingNumber.Length = 0, 0, CInt(headingNumber)) + 1
             drMV("HeadingTotalLabel") = "* Total Provision for Increase in Market Value"
             drMV("Title") = "* Provision for Increase in Market Value"
             drMV("Notes") = "n/a"
@@ -342,7 +341,7 @@ Public Class BalanceSheetInfo
             p("Heading") = "** Unallocated Profit"
             ' Adding 2 places this heading after the market-value provision heading, which used +
             ' 1.
-            p("HeadingNumber") = CInt(headingNumber) + 2
+            p("HeadingNumber") = If(headingNumber.Length = 0, 0, CInt(headingNumber)) + 2
             p("HeadingTotalLabel") = "** Total Provision for Unallocated Profit"
             p("Title") = "** Provision for Unallocated Profit"
             p("Notes") = "n/a"
