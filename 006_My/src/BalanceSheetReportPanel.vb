@@ -151,6 +151,7 @@ Public Class BalanceSheetReportPanel
         ' An empty or blank string leaves the checkbox unchanged. Any other text must convert with
         ' CBool, for example "True", "False" or a number, or an InvalidCastException is thrown.
         If ArgBlnHideAccountNumber.Trim.Length <> 0 Then Me.chkHideAccountNumbers.Checked = CBool(ArgBlnHideAccountNumber)
+        If ArgBlnIncludeNotes.Trim.Length <> 0 Then Me.ChkIncludeNotes.Checked = CBool(ArgBlnIncludeNotes)
     End Sub
 
     ''' <summary>
@@ -361,16 +362,16 @@ Public Class BalanceSheetReportPanel
             Me.FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
         Catch ex2 As InvalidOperationException
-            ' InvalidOperationException ends the run like an abort, without showing any message.
+            ' InvalidOperationException ends the run like an abort, and the error is shown.
             ReportCrashed = True
             Me.FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex2.ToString + Environment.NewLine + ex2.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             Me.FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
-            ' Only exceptions other than an abort or InvalidOperationException are shown to the
-            ' user.
+            ' Every exception other than an abort is shown to the user.
             My.MyApplication.DisplayError(ex.ToString + Environment.NewLine + ex.StackTrace)
         End Try
     End Sub
@@ -442,6 +443,7 @@ Public Class BalanceSheetReportPanel
         RptBalSheet.SetParameterValue("EntityPastCurrency", StrEntityPastCurrency)
         RptBalSheet.SetParameterValue("Comments", StrComments)
         RptBalSheet.SetParameterValue("BlnSubReport", False)
+        RptBalSheet.SetParameterValue("BlnNotesIncluded", Me.ChkIncludeNotes.Checked)
         Return RptBalSheet
     End Function
 
