@@ -186,7 +186,7 @@ Public Class BatchJournalEntry
 
     ''' <summary>
     ''' Sorts every changed row into one of three lists, processes only the complete transactions,
-    ''' then reports the failures and clears every row that is not in either failure list.
+    ''' then reports the failures and clears every row that is not in a failure list.
     ''' </summary>
     Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
 
@@ -200,6 +200,8 @@ Public Class BatchJournalEntry
         Dim transListErrors As New ArrayList
         Dim noColTransList As New ArrayList
         Dim transList As New ArrayList
+        Dim transRows As New ArrayList
+        Dim failedRows As New ArrayList
 
         Dim canProcess As Boolean = True
         Dim hasError As Boolean = False
@@ -222,6 +224,7 @@ Public Class BatchJournalEntry
                         noColTransList.Add(journControl)
                     Else
                         transList.Add(trans)
+                        transRows.Add(journControl)
                     End If
                 Else
                     journListErrors.Add(journControl)
@@ -241,7 +244,9 @@ Public Class BatchJournalEntry
 
         ElseIf transList.Count = 0 And (journListErrors.Count > 0 Or noColTransList.Count > 0) Then
 
-            ' When every changed row failed, no confirmation, processing or summary is shown.
+            ' When every changed row failed, a warning is shown instead of the confirmation,
+            ' processing and summaries.
+            MessageBox.Show("None of the entries can be processed. Check that all mandatory fields are filled and that each entry has a collected account.", "Entry Errors", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             canProcess = False
 
         Else
@@ -283,6 +288,7 @@ Public Class BatchJournalEntry
                         MessageBox.Show("Transaction with the following details has failed while processing:" & vbNewLine & vbNewLine & trans.FullDisplayString, "Processing Transaction Failure", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                         transListErrors.Add(trans)
+                        failedRows.Add(transRows(transList.IndexOf(trans)))
 
                     End If
 
@@ -347,7 +353,7 @@ Public Class BatchJournalEntry
 
                 processMessage = "The following transactions failed due to unfilled mandatory fields:" & vbNewLine & vbNewLine
 
-                ' A row is kept for correction only if it is in journListErrors or noColTransList.
+                ' A row is kept for correction only if it is in journListErrors, noColTransList or failedRows.
                 ' Controls are matched by reference, and every other row in the panel is cleared.
                 For Each control As JournalEntry In Me.pnlJournals.Controls
 
@@ -394,6 +400,10 @@ Public Class BatchJournalEntry
                         End If
 
                     Next
+
+                    If failedRows.Contains(control) Then
+                        hasError = True
+                    End If
 
                     If hasError = False Then
 
