@@ -141,6 +141,7 @@ Imports System.Threading
 
         ' get the update installation file and launch it.
         objProcess = System.Diagnostics.Process.Start(StrURL)
+        If objProcess IsNot Nothing Then objProcess.Dispose()
 
         ' raise the event to indicate that we completed the task
         RaiseEvent Finished("Update is now being launched...")
