@@ -14,15 +14,16 @@ Partial Public Class BusinessCardLine
     End Sub
 
     Private Sub lnkBrowse_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkBrowse.LinkClicked
-        Dim objCardPicker As New FrmBusinessCardPicker(CType(txtBusinessCardName, Control))
-        objCardPicker.ShowDialog()
+        Using objCardPicker As New FrmBusinessCardPicker(CType(txtBusinessCardName, Control))
+            objCardPicker.ShowDialog()
+        End Using
     End Sub
 
 
     Private Sub lnkClear_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkClear.LinkClicked
         Tag = Nothing
-        txtBusinessCardName.Text = "-- None --"
         txtBusinessCardName.Tag = Nothing
+        txtBusinessCardName.Text = "-- None --"
     End Sub
 
     Private Sub txtBusinessCardName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBusinessCardName.TextChanged
