@@ -100,7 +100,7 @@ Public Class CSVLoader
 
         Dim ColReturnValues As New Hashtable
         Dim TextLineStr As String
-        Dim ObjReader As IO.StreamReader
+        Dim ObjReader As IO.StreamReader = Nothing
 
         Try
 
@@ -124,6 +124,7 @@ Public Class CSVLoader
             ObjReader.Close()
 
         Catch ObjException As Exception
+            If Not ObjReader Is Nothing Then ObjReader.Close()
             MessageBox.Show("The file could not be read:" & vbCrLf & ObjException.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             'Do nothing with the returned values
         End Try
@@ -142,7 +143,7 @@ Public Class CSVLoader
 
         Dim ColReturnValues As New Hashtable
         Dim TextLineStr As String
-        Dim ObjReader As IO.StreamReader
+        Dim ObjReader As IO.StreamReader = Nothing
         Dim DummyLineCount As Integer
 
         Try
@@ -158,9 +159,9 @@ Public Class CSVLoader
                 If Not TextLineStr Is Nothing AndAlso Not TextLineStr.StartsWith(argIgroneLinesStartingWith) AndAlso DummyLineCount <> 0 Then
 
 
-                    ' Each pass turns the first comma inside the first quoted pair into '>' and
-                    ' drops that pair's quotes, until no quote remains. Only one comma per quoted
-                    ' value is protected. An unmatched quote throws, and the load returns Nothing.
+                    ' Each pass turns every comma inside the first quoted pair into '>' and
+                    ' drops that pair's quotes, until no quote remains.
+                    ' An unmatched quote throws, and the load returns Nothing.
                     Do While TextLineStr.IndexOf(""""c) > -1
                         TextLineStr = RemoveCommaInQuotes(TextLineStr)
                     Loop
@@ -188,6 +189,7 @@ Public Class CSVLoader
             ObjReader.Close()
 
         Catch ObjException As Exception
+            If Not ObjReader Is Nothing Then ObjReader.Close()
             ' Unlike the other loaders, any bad row discards everything and returns Nothing.
             MessageBox.Show("The file is not in a correct format and could not be read.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
@@ -208,15 +210,14 @@ Public Class CSVLoader
         ' IndexOf is negative, and it throws.
         Pos1 = StrLineString.IndexOf(""""c)
         Pos2 = StrLineString.IndexOf(""""c, Pos1 + 1)
-        ' Only the first comma between the first pair of quotes is replaced. For example,
+        ' Every comma between the first pair of quotes is replaced. For example,
         ' a,"1,5",b gives a,1>5,b.
         pos3 = StrLineString.IndexOf(",", Pos1, Pos2 - Pos1)
 
         Dim RetStr As String = String.Empty
 
         If pos3 <> -1 Then
-            RetStr = StrLineString.Remove(pos3, 1)
-            RetStr = RetStr.Insert(pos3, ">")
+            RetStr = StrLineString.Substring(0, Pos1) & StrLineString.Substring(Pos1, Pos2 - Pos1).Replace(",", ">") & StrLineString.Substring(Pos2)
         Else
             RetStr = StrLineString
         End If
@@ -287,7 +288,7 @@ Public Class CSVLoader
 
         Dim ColReturnValues As New Hashtable
         Dim TextLineStr As String
-        Dim ObjReader As IO.StreamReader
+        Dim ObjReader As IO.StreamReader = Nothing
 
         Try
 
@@ -324,6 +325,7 @@ Public Class CSVLoader
             ObjReader.Close()
 
         Catch ObjException As Exception
+            If Not ObjReader Is Nothing Then ObjReader.Close()
             MessageBox.Show("The file could not be read:" & vbCrLf & ObjException.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             'Do nothing with the returned values
         End Try
