@@ -371,6 +371,7 @@ Public Class CapitalGainPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
