@@ -279,8 +279,8 @@ Imports System.Text
 
     If Not Me.EntityTypeAllowed Is Nothing AndAlso Me.EntityTypeAllowed.Trim.Length > 0 Then
       ' Exact, case-sensitive match against the current entity's type, so the result depends on
-      ' global state and not on the asset.
-      If Not GlobalValues.CurrentEntity.EntityType.Equals(Me.EntityTypeAllowed) Then Return False
+      ' global state and not on the asset. A value of ALL, in any letter case, allows every type.
+      If Not GlobalValues.CurrentEntity.EntityType.Equals(Me.EntityTypeAllowed) AndAlso Not Me.EntityTypeAllowed.ToUpper.Equals("ALL") Then Return False
 
     End If
 
@@ -381,12 +381,12 @@ Imports System.Text
 
     ' Cost Base
     If CostBaseMaximum > 0 Then
-      ' Here the per-unit cost base is the figure tested and reported. It is shown to four
-      ' decimals, and the limit to two.
-      If (TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit > CostBaseMaximum) OrElse _
+      ' Here the total cost base, cost per unit times units held on the sale date, is the figure
+      ' tested and reported. It is shown to four decimals, and the limit to two.
+      If (TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate) > CostBaseMaximum) OrElse _
       (TypeOf argAsset Is PhysicalAsset AndAlso CType(argAsset, PhysicalAsset).CostBase > CostBaseMaximum) Then
-        If TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit > CostBaseMaximum Then
-          Return "the cost base of this asset (" & FormatAsLocalCurrency(CType(argAsset, FinancialBase).CostBasePerUnit, 4) & _
+        If TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate) > CostBaseMaximum Then
+          Return "the cost base of this asset (" & FormatAsLocalCurrency(CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate), 4) & _
                  ") is higher than the maximum defined (" & FormatAsLocalCurrency(CostBaseMaximum, 2) & ")"
         Else
           Return "the cost base of this asset (" & FormatAsLocalCurrency(CType(argAsset, PhysicalAsset).CostBase, 2) & _
@@ -395,10 +395,10 @@ Imports System.Text
       End If
     End If
     If CostBaseMinimum >= 0 Then
-      If (TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit < CostBaseMinimum) OrElse _
+      If (TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate) < CostBaseMinimum) OrElse _
       (TypeOf argAsset Is PhysicalAsset AndAlso CType(argAsset, PhysicalAsset).CostBase < CostBaseMinimum) Then
-        If TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit < CostBaseMinimum Then
-          Return "the cost base of this asset (" & FormatAsLocalCurrency(CType(argAsset, FinancialBase).CostBasePerUnit, 4) & _
+        If TypeOf argAsset Is FinancialBase AndAlso CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate) < CostBaseMinimum Then
+          Return "the cost base of this asset (" & FormatAsLocalCurrency(CType(argAsset, FinancialBase).CostBasePerUnit * CType(argAsset, FinancialBase).NumberOfUnitsOwned(argSaleDate), 4) & _
                  ") is lower than the minimum defined (" & FormatAsLocalCurrency(CostBaseMinimum, 2) & ")"
         Else
           Return "the cost base of this asset " & FormatAsLocalCurrency(CType(argAsset, PhysicalAsset).CostBase, 2) & _
@@ -537,10 +537,11 @@ Imports System.Text
     objStringBuilder.Append("Calculation Details: " & vbCrLf & vbCrLf)
     objStringBuilder.Append("Cost Base Per Unit: " & FormatAsLocalCurrency(argCostBase, 6) & vbCrLf)
 
-    ' The indexed cost is cost times one plus IndexationToApply, so 10 with 0.2 gives 12. With
+    ' The indexed cost is cost times IndexationToApply, so 10 with 1.2 gives 12. With
     ' zero indexation the cost base is unchanged and no indexation lines are written.
-    decIndexedCostBase = argCostBase * (1 + Me.IndexationToApply)
+    decIndexedCostBase = argCostBase
     If Me.IndexationToApply <> 0 Then
+      decIndexedCostBase = argCostBase * Me.IndexationToApply
       objStringBuilder.Append("Indexation Applied: " & Me.IndexationToApply & vbCrLf)
       objStringBuilder.Append("Indexed Cost Base Per Unit: " & FormatAsLocalCurrency(decIndexedCostBase, 6) & vbCrLf & vbCrLf)
     End If
