@@ -59,13 +59,10 @@ Public Class CashFlowInfo
         'create the cashflowset...
         Dim DatFinal As New CashFlowSet
 
-        ' An exception from either merge is caught and ignored. The four group rows below are
-        ' still added, and the report uses whatever did merge.
-        Try
-            DatFinal.Merge(DatExcl1)
-            DatFinal.Merge(DatInOut)
-        Catch ex As Exception
-        End Try
+        ' An exception from either merge is passed on to the caller, so no report is built from
+        ' partial data.
+        DatFinal.Merge(DatExcl1)
+        DatFinal.Merge(DatInOut)
 
         'add other rows to the group-level table... create the starting cash balance bit...
         Dim RowGrpStartingCash As CashFlowSet.GroupDetailsRow = DatFinal.GroupDetails.NewGroupDetailsRow
@@ -167,8 +164,7 @@ Public Class CashFlowInfo
 
         Dim OldEntity As Entity = GlobalValues.CurrentEntity
 
-        ' An exception anywhere in the loops is caught, and the function then returns Nothing. The
-        ' Shared totals keep whatever was added before the failure, and Finally still restores
+        ' An exception anywhere in the loops is passed on to the caller, and Finally still restores
         ' CurrentEntity.
         Try
             For Each Ent As Entity In ArgArrEntities
@@ -237,7 +233,7 @@ Public Class CashFlowInfo
                     TransGrp.GrpTransBankDetail = Acc.Name
 
                     'current...
-                    DecStartBal = Acc.MorningBalance(ArgCurrEndDate)
+                    DecStartBal = Acc.MorningBalance(ArgCurrEndDate.AddDays(1))
 
                     If ArgBlnIncludeConsolidated = True Then
                         TransGrp.ConsolidatedCurrAmount = FormatNumberForAccounting(DecStartBal)
@@ -246,7 +242,7 @@ Public Class CashFlowInfo
 
                     'past...
                     If ArgPastStartDate <> #12:00:00 AM# AndAlso ArgPastEndDate <> #12:00:00 AM# Then
-                        DecEndBal = Acc.MorningBalance(ArgPastEndDate)
+                        DecEndBal = Acc.MorningBalance(ArgPastEndDate.AddDays(1))
                         If ArgBlnIncludeConsolidated = True Then
                             TransGrp.ConsolidatedPastAmount = FormatNumberForAccounting(DecEndBal)
                             DecConsoPastEndCashTotal += DecEndBal
@@ -278,7 +274,6 @@ Public Class CashFlowInfo
 
             Return DatCashFlows
 
-        Catch ex As Exception
         Finally
             GlobalValues.CurrentEntity = OldEntity
         End Try
@@ -506,7 +501,6 @@ Public Class CashFlowInfo
 
             Return DatCashFlows
 
-        Catch ex As Exception
         Finally
             GlobalValues.CurrentEntity = OldEntity
         End Try
