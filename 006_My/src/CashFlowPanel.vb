@@ -610,6 +610,7 @@ Public Class CashFlowPanel
 
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex1.ToString & Environment.NewLine & ex1.StackTrace)
         Catch ex2 As Exception
             ReportCrashed = True
 
