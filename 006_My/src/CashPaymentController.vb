@@ -314,6 +314,8 @@
 
                     MessageBox.Show("there is not account number: " & objItem.AccountNumber)
 
+                    Return False
+
                 End If
 
                 objLinesText.Append("    " & System.Enum.GetName(GetType(LineItemType), objItem.LineItemType) & "  " & Utilities.FormatAsLocalCurrency(objItem.Amount, 2) & "   " & GlobalValues.CurrentEntity.AccountCollection.GetAccount(objItem.AccountNumber).ToString & ControlChars.NewLine)
@@ -644,7 +646,7 @@
 
         If decTotalIncTax <> decTotalAllocated Then
 
-            MessageBox.Show("The total for this cash payment should be: " & Utilities.FormatAsLocalCurrency(decTotalIncTax, objReferenceForm.cbxTotalIncTax.DecimalPlaces) & ControlChars.NewLine & "This does not match the total allocated, which is: " & Utilities.FormatAsLocalCurrency(decTotalAllocated, objReferenceForm.cbxTotalAmount.DecimalPlaces) & ControlChars.NewLine & ControlChars.NewLine & "Please adjust one or both of these amounts.", "Totals Do Not Match", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("The total for this cash payment should be: " & Utilities.FormatAsLocalCurrency(decTotalIncTax, objReferenceForm.cbxTotalIncTax.DecimalPlaces) & ControlChars.NewLine & "This does not match the total allocated, which is: " & Utilities.FormatAsLocalCurrency(decTotalAllocated, objReferenceForm.cbxAllocated.DecimalPlaces) & ControlChars.NewLine & ControlChars.NewLine & "Please adjust one or both of these amounts.", "Totals Do Not Match", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Return False
 
