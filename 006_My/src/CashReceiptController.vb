@@ -226,6 +226,7 @@ Imports System.Text
             Else
                 If (CurrentEntity.AccountCollection.GetAccount(objLineItem.AccountNumber) Is Nothing) Then
                     System.Windows.Forms.MessageBox.Show("there is not account number: " & objLineItem.AccountNumber)
+                    Return False
                 End If
                 sbTransactions.Append("    " & System.Enum.GetName(GetType(LineItemType), objLineItem.LineItemType) & "  " & FormatAsLocalCurrency(objLineItem.Amount, 2) & "   " & CurrentEntity.AccountCollection.GetAccount(objLineItem.AccountNumber).ToString & vbNewLine)
             End If
@@ -287,7 +288,8 @@ Imports System.Text
                 If objTemplate.Name = vbNullString Then
                     MessageBox.Show("Please enter a template name to identify this transaction.")
                     objNewTemplateNameForm = New FrmInputTemplateName(objTemplate)
-                    objInputTemplateNameForm.ShowDialog()
+                    objNewTemplateNameForm.ShowDialog()
+                    objNewTemplateNameForm.Dispose()
                 End If
 
                 ' The transaction is already posted at this point. A missing name only skips the
@@ -440,7 +442,7 @@ Imports System.Text
         ' the last decimal.
         If decTotal <> decTotalAllocated Then
             MessageBox.Show("The total for this cash receipt should be: " & FormatAsLocalCurrency(decTotal, objReferenceForm.cbxTotalIncTax.DecimalPlaces) & vbNewLine & _
-            "This does not match the total allocated, which is: " & FormatAsLocalCurrency(decTotalAllocated, objReferenceForm.cbxTotalAmount.DecimalPlaces) & vbNewLine & _
+            "This does not match the total allocated, which is: " & FormatAsLocalCurrency(decTotalAllocated, objReferenceForm.cbxAllocated.DecimalPlaces) & vbNewLine & _
             vbNewLine & "Please adjust one or both of these amounts.", "Totals Do Not Match", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
