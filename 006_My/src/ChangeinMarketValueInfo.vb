@@ -370,7 +370,7 @@ Public Class ChangeinMarketValueInfo
         If TypeOf ArgAsset Is PhysicalAsset Then
             ' physical
             If tmpDateOne <= DirectCast(ArgAsset, PhysicalAsset).AcquisitionDate Then ' the value of the asset on the report start date is its value at acquisition
-                Dim decAcquisitionValue As Decimal = DirectCast(ArgAsset, PhysicalAsset)(ReportEndDate)
+                Dim decAcquisitionValue As Decimal = DirectCast(ArgAsset, PhysicalAsset)(DirectCast(ArgAsset, PhysicalAsset).AcquisitionDate)
                 Return New Revaluation(DirectCast(ArgAsset, PhysicalAsset).AcquisitionDate, ArgAsset, decAcquisitionValue, Nothing)
             Else
                 Return ArgAsset.RevaluationCollection.GetRevaluation(tmpDateOne)
