@@ -121,8 +121,9 @@ Public Class ChartValues
     ''' <summary>
     ''' An X that is stored returns its Y directly. Any other X is read by straight-line
     ''' interpolation between the nearest stored X below it and above it. For example, with (10, 0)
-    ''' and (20, 5), X = 14 gives slope 0.5 and Y = 0.5 * 4 + 0 = 2. At least one point must be
-    ''' stored, because the sorted list is indexed at 0.
+    ''' and (20, 5), X = 14 gives slope 0.5 and Y = 0.5 * 4 + 0 = 2. An X outside the stored range
+    ''' returns the Y of the nearest end. At least one point must be stored, because the sorted
+    ''' list is indexed at 0.
     ''' </summary>
     ReadOnly Property GetY(ByVal argX As Decimal) As Decimal
         Get
@@ -141,7 +142,7 @@ Public Class ChartValues
                     Dim i As Integer = 0
                     ' This stops at the first stored X that is not below argX, so decXmin ends as
                     ' the largest stored X below argX.
-                    While argX > CDec(colSortedXValues(i))
+                    While i < colSortedXValues.Count AndAlso argX > CDec(colSortedXValues(i))
                         decXmin = colSortedXValues(i)
                         i += 1
                     End While
@@ -153,7 +154,7 @@ Public Class ChartValues
                     Dim i As Integer = colSortedXValues.Count - 1
                     ' This mirrors the loop above, so decXmax ends as the smallest stored X above
                     ' argX.
-                    While argX < CDec(colSortedXValues(i))
+                    While i >= 0 AndAlso argX < CDec(colSortedXValues(i))
                         decXmax = colSortedXValues(i)
                         i -= 1
                     End While
@@ -165,6 +166,9 @@ Public Class ChartValues
                 Dim decYmax As Decimal = Me.Table(decXmax)
 
 
+                If decXmax = decXmin Then
+                    Return decYmin
+                End If
                 Dim decSlope As Decimal = (decYmax - decYmin) / (decXmax - decXmin)
                 Dim decDistanceFromMin As Decimal = argX - decXmin
                 Dim decYActual As Decimal = decSlope * decDistanceFromMin + decYmin
