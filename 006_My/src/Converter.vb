@@ -91,6 +91,7 @@ Public Class Converter
         ' All output is held in memory and written only after the whole source has been read.
         ' Every line, including the last, ends with CRLF. An empty source still gives an empty
         ' file and the completion message.
+        Try
         Do
             'Read the line from the file
             StrCurrentLine = SrReader.ReadLine
@@ -103,8 +104,10 @@ Public Class Converter
             End If
         Loop Until StrCurrentLine Is Nothing
 
+        Finally
         'Close the source reader
         SrReader.Close()
+        End Try
 
         'Open a new file for saving the current stream
         SrWriter = New StreamWriter(StrDestinationDirectory & "\" & StrDestinationFileName)
