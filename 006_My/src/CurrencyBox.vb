@@ -171,7 +171,7 @@ Public Class CurrencyBox
             'Add the currency symbol
             If Me.LeadingSymbol Then
                 Me.Text = Me.CurrencySymbol & Me.Text
-                shtCaretLocation = shtCaretLocation + 1S
+                shtCaretLocation = shtCaretLocation + CShort(Me.CurrencySymbol.Length)
             Else
                 Me.Text = Me.Text & Me.CurrencySymbol
             End If
@@ -279,7 +279,7 @@ Public Class CurrencyBox
             ' many places instead of DecimalPlaces.
             If Not EnforceDecimalPlaces AndAlso Me.DecimalPlaces < strNumberpart.Length - 1 Then
                 If Me.Text.Trim.Length > 0 Then
-                    Me.Text = Utilities.FormatAsLocalCurrency(CDec(Me.Text), strNumberpart.Length - 1)
+                    Me.Text = Utilities.FormatAsLocalCurrency(Me.DecimalValue, strNumberpart.Length - 1)
                 Else
                     Me.Text = Utilities.FormatAsLocalCurrency(0, strNumberpart.Length - 1)
                 End If
@@ -287,7 +287,7 @@ Public Class CurrencyBox
             End If
         End If
 
-        ' Only InvalidCastException falls back to zero. Other conversion errors, such as overflow,
+        ' InvalidCastException and OverflowException fall back to zero. Other conversion errors
         ' propagate.
         Try
             If Me.Text.Trim.Length > 0 Then
@@ -298,6 +298,8 @@ Public Class CurrencyBox
         Catch ex As InvalidCastException
 
             Me.Text = Utilities.FormatAsLocalCurrency(0, Me.DecimalPlaces)
+        Catch ex As OverflowException
+            Me.Text = Utilities.FormatAsLocalCurrency(0, Me.DecimalPlaces)
         End Try
     End Sub
 
@@ -306,7 +308,7 @@ Public Class CurrencyBox
             ' Assigning the symbol raises TextChanged again, this time with non-empty text.
             Me.Text = Me.CurrencySymbol
             If LeadingSymbol Then
-                Me.SelectionStart = Me.DecimalSeparator.Length
+                Me.SelectionStart = Me.CurrencySymbol.Length
             Else
                 Me.SelectionStart = 0
             End If
