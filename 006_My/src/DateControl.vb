@@ -184,7 +184,7 @@ Public Class DateControl
                     Exit Sub
                 End If
             Catch ex As Exception
-                vtxDay.Text = ""
+                vtxMonth.Text = ""
                 Exit Sub
             End Try
             Dim intFocusIndex As Integer = ControlsInOrder.IndexOf(vtxMonth)
@@ -295,5 +295,6 @@ Public Class DateControl
     Private Sub SelectDateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectDateToolStripMenuItem.Click
         Dim frmTemp As New FrmDateSelector(Me)
         frmTemp.ShowDialog()
+        frmTemp.Dispose()
     End Sub
 End Class
