@@ -15,17 +15,20 @@ Imports System.Collections
         strDateX = CType(x, String)
         strdateY = CType(y, String)
 
+        Dim NewX, NewY As DateTime
         Try
-            Dim NewX As DateTime = New DateTime(CInt(strDateX.Split("/".ToCharArray())(2)), CInt(strDateX.Split("/".ToCharArray())(1)), CInt(strDateX.Split("/".ToCharArray())(0)))
-            Dim NewY As DateTime = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(1)), CInt(strdateY.Split("/".ToCharArray())(0)))
-            comparison = NewX.CompareTo(NewY)
+            NewX = New DateTime(CInt(strDateX.Split("/".ToCharArray())(2)), CInt(strDateX.Split("/".ToCharArray())(1)), CInt(strDateX.Split("/".ToCharArray())(0)))
         Catch
-            ' Reached when either string fails as day first, e.g. "12/25/2008" with month 25. Both
-            ' are then reread as month/day/year, and a string failing both ways throws from here.
-            Dim NewX As DateTime = New DateTime(CInt(strDateX.Split("/".ToCharArray())(2)), CInt(strDateX.Split("/".ToCharArray())(0)), CInt(strDateX.Split("/".ToCharArray())(1)))
-            Dim NewY As DateTime = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(0)), CInt(strdateY.Split("/".ToCharArray())(1)))
-            comparison = NewX.CompareTo(NewY)
+            ' Reached when the string fails as day first, e.g. "12/25/2008" with month 25. It
+            ' is then reread as month/day/year, and a string failing both ways throws from here.
+            NewX = New DateTime(CInt(strDateX.Split("/".ToCharArray())(2)), CInt(strDateX.Split("/".ToCharArray())(0)), CInt(strDateX.Split("/".ToCharArray())(1)))
         End Try
+        Try
+            NewY = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(1)), CInt(strdateY.Split("/".ToCharArray())(0)))
+        Catch
+            NewY = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(0)), CInt(strdateY.Split("/".ToCharArray())(1)))
+        End Try
+        comparison = NewX.CompareTo(NewY)
 
         Return comparison
 
