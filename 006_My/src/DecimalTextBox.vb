@@ -28,6 +28,9 @@ Public Class DecimalTextBox
 
     Public ReadOnly Property ActualDecimalPlaces() As Int16
         Get
+            If Me.Text.IndexOf(DecimalSeparator) = -1 Then
+                Return 0
+            End If
             Return CType(Me.Text.Length - Me.Text.IndexOf(DecimalSeparator) - 1, Int16)
         End Get
 
@@ -93,9 +96,9 @@ Public Class DecimalTextBox
 
     Public Sub New(ByVal IntDecimalPlaces As Int16)
         MyBase.New()
+        Me.DecimalPlaces = IntDecimalPlaces
         Me.Text = Utilities.FormatNumber(0, IntDecimalPlaces, True)
         Me.TextAlign = HorizontalAlignment.Right
-        Me.DecimalPlaces = IntDecimalPlaces
         Me.EnforceDecimalPlaces = False
     End Sub
 
@@ -114,7 +117,7 @@ Public Class DecimalTextBox
                 Exit Sub
             End If
         End If
-        If Not Validation.IsNumeric(Me.Text) Then
+        If Not Validation.IsNumeric(MyBase.Text) Then
             Me.Text = strBeforeText
             If Not Me.Text.Length = 0 Then
                 Me.SelectionStart = Me.Text.Length
@@ -191,13 +194,13 @@ Public Class DecimalTextBox
     End Property
 
     Private Sub DecimalTextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
-        ' On the keypad decimal key, the caret goes just past the first "." or to the end if there
-        ' is none.
+        ' On the keypad decimal key, the caret goes just past the first decimal separator or to the
+        ' end if there is none.
         If e.KeyCode = Keys.Decimal Then
-            If Me.Text.IndexOf(Char.Parse(".")) = -1 Then
+            If Me.Text.IndexOf(DecimalSeparator) = -1 Then
                 Me.SelectionStart = Me.Text.Length
             Else
-                Me.SelectionStart = CInt(Me.Text.IndexOf(Char.Parse(".")) + 1)
+                Me.SelectionStart = CInt(Me.Text.IndexOf(DecimalSeparator) + 1)
             End If
         ElseIf e.KeyCode = Keys.Delete Then
             ' Delete resets to zero and selects it, so the next keystroke replaces it.
