@@ -53,6 +53,7 @@ Public Class DividendInfo
         Next
         Dim dstIncomeReport As New DividendSet
         Dim dblSumOtherSubtotal As Decimal = 0
+        Dim lstCountedAssetClasses As New ArrayList
         For Each tempDividend As Dividend In lstDividends
             Dim tempRow As DataRow = dstIncomeReport.Tables(0).NewRow
             tempRow("Date") = tempDividend.Date.ToString("d", GlobalValues.CurrentEntity.CultureInfo)
@@ -99,9 +100,12 @@ Public Class DividendInfo
             tempRow("Column6Value") = Utilities.FormatAsLocalCurrency(tempDividend.TotalIncome - decSumFirstFive, 2)
             tempRow("Column6SubTotal") = Utilities.FormatAsLocalCurrency(decSumSubTotal - decSumFirstFiveSubtotal, 2)
 
-            ' Added once per row, so an asset class with three dividends adds its Other subtotal
-            ' three times.
-            dblSumOtherSubtotal += (decSumSubTotal - decSumFirstFiveSubtotal)
+            ' Added once per asset class, since every row of a class carries the same Other
+            ' subtotal.
+            If Not lstCountedAssetClasses.Contains(tempDividend.AssetClassNumber) Then
+                lstCountedAssetClasses.Add(tempDividend.AssetClassNumber)
+                dblSumOtherSubtotal += (decSumSubTotal - decSumFirstFiveSubtotal)
+            End If
 
             tempRow("Column7Header") = "Total"
             tempRow("Column7Value") = Utilities.FormatAsLocalCurrency(tempDividend.TotalIncome, 2)
