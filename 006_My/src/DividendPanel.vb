@@ -378,6 +378,7 @@ Partial Public Class DividendPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ioe.ToString & Environment.NewLine & ioe.StackTrace)
 
         Catch ex As Exception
 
