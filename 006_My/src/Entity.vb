@@ -690,10 +690,9 @@ Public Class Entity
     Default Public ReadOnly Property AssetValuesByAllocationCategory(ByVal argDate As Date) As Collections.Hashtable
         Get
             Dim hshSummary As New Collections.Hashtable
-            ' The assets are read from GlobalValues.CurrentEntity, not from this instance's
-            ' AssetCollection. The result follows whichever entity is current, whatever instance
-            ' is indexed.
-            With GlobalValues.CurrentEntity
+            ' The assets are read from this instance's AssetCollection, so the result follows
+            ' the entity that is indexed.
+            With Me
                 For Each objAsset As Asset In .AssetCollection.Items
                     ' Assets that are sold on argDate are left out. Every other status counts, so
                     ' an asset with no units left on that date can still add a zero amount.
@@ -740,7 +739,6 @@ Public Class Entity
                                     Next
                                 End If
                             Else
-                                System.Windows.Forms.MessageBox.Show("Cash: " & decAmount)
                                 If Not hshSummary.ContainsKey("Cash") Then
                                     hshSummary.Add("Cash", decAmount)
                                 Else
