@@ -127,7 +127,6 @@ Imports System.IO
             For Each companyCode In ArrFileContents
                 Count += 1
                 Dim nextexch As Exchange = GlobalValues.CurrentEntity.ExchangeCollection.GetByName(argExchangeName)
-                DecValue += FilePercent
 
                 If Not nextexch Is Nothing Then
                     nextexch.KnownCodes.Add(companyCode)
