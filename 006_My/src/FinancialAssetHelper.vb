@@ -122,11 +122,11 @@ Imports System.Collections
             ' Count the codes in the class which are financial assets
             If (TypeOf objAsset Is FinancialBase) AndAlso objAsset.AssetClassNumber.Equals(argClassNumber) Then
 
-                ' Codes are deduplicated by upper-casing. Here the class number must equal
+                ' Codes are deduplicated by trimming and upper-casing. Here the class number must equal
                 ' argClassNumber as an exact string.
-                If Not Temp.Contains(CType(objAsset, FinancialBase).Code.ToUpper) Then
+                If Not Temp.Contains(CType(objAsset, FinancialBase).Code.Trim.ToUpper) Then
                     ' Add code to list if not yet in the collection!
-                    Temp.Add(CType(objAsset, FinancialBase).Code.ToUpper)
+                    Temp.Add(CType(objAsset, FinancialBase).Code.Trim.ToUpper)
                 End If
             End If
 
