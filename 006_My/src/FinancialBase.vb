@@ -123,6 +123,7 @@
         End Get
         Set(ByVal Value As Decimal)
             'Updates all records after the argument date with the differences between existing records and the value assigned
+            Dim decPreviousValue As Decimal = Me.NumberOfUnitsOwned(argDate)
             colOwnershipRecord.Add(argDate, Value)
             ' The keys are copied first, because assigning Hashtable items while enumerating its
             ' Keys invalidates the enumerator.
@@ -132,7 +133,7 @@
                 If dteKey > argDate Then
                     Dim decOldValue As Decimal = CType(colOwnershipRecord.Records.Item(dteKey), Decimal)
                     Dim decNewValue As Decimal = Value
-                    Dim decMuliplier As Decimal = Value - decOldValue
+                    Dim decMuliplier As Decimal = Value - decPreviousValue
                     colOwnershipRecord.Records.Item(dteKey) = CType(colOwnershipRecord.Records.Item(dteKey), Decimal) + decMuliplier
                 End If
             Next
