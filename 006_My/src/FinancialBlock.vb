@@ -113,8 +113,8 @@ Imports System.Collections
                 Next
 
             Catch ex As Exception
-                ' Any exception from any asset turns the whole value into 0, not a partial sum.
-                decValue = Decimal.Zero
+                ' Any exception from any asset is passed on to the caller, not a partial sum.
+                Throw
             End Try
 
             Return decValue
