@@ -207,5 +207,6 @@ Public Class FrmAccountPicker
         ' The tree is not rebuilt after this dialog closes. A new account shows only after the
         ' filter changes.
         objNewControl.ShowDialog()
+        objNewControl.Dispose()
     End Sub
 End Class
