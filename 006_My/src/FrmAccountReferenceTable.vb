@@ -32,9 +32,10 @@ Public Class FrmAccountReferenceTable
         For Each strKey As String In aryKeys
             Dim alLine As New AccountReferenceLine
             Dim objAccount As Account = GlobalValues.CurrentEntity.AccountCollection.GetAccount(CStr(GlobalValues.CurrentEntity.AccountReferences(strKey)))
+            alLine.lblReferenceName.Tag = strKey
+            alLine.Tag = GlobalValues.CurrentEntity.AccountReferences(strKey)
             If objAccount IsNot Nothing Then
                 alLine.lblReferenceName.Text = objAccount.Name + " (" + System.Enum.GetName(GetType(AccountType), objAccount.Type) + ")"
-                alLine.lblReferenceName.Tag = strKey
             End If
             ' Count is read before Add, so each row sits 24 pixels below the previous one; the
             ' third row lands at y = 48.
@@ -85,7 +86,11 @@ Public Class FrmAccountReferenceTable
         GlobalValues.CurrentEntity.AccountReferences.Clear()
 
         For Each alLine As AccountReferenceLine In pnlLines.Controls
-            GlobalValues.CurrentEntity.AccountReferences.Add(alLine.lblReferenceName.Tag, alLine.aclAccount.Account.Number)
+            If alLine.aclAccount.Account Is Nothing Then
+                GlobalValues.CurrentEntity.AccountReferences.Add(alLine.lblReferenceName.Tag, alLine.Tag)
+            Else
+                GlobalValues.CurrentEntity.AccountReferences.Add(alLine.lblReferenceName.Tag, alLine.aclAccount.Account.Number)
+            End If
         Next
     End Sub
 
