@@ -388,9 +388,9 @@ Public Class FrmAddAccount
                         'LOGIC FOR setting parent Account
                         For Each accTrans As Transaction In GlobalValues.CurrentEntity.TransactionCollection.Items
                             For Each accdetails As LineItem In accTrans.LineItems.Items
-                                ' ParentNumber is still the stored parent here, because
-                                ' EditExistingAccount writes the new one only afterwards.
-                                If accdetails.AccountNumber.Equals(SelectedAccount.ParentNumber) Then
+                                ' The parent chosen on the form is checked, because
+                                ' EditExistingAccount writes it to ParentNumber only afterwards.
+                                If accdetails.AccountNumber.Equals(CType(txtParentAccNumber.Tag, Account).Number) Then
                                     MessageBox.Show("Selected parent account has transactions and can not have child accounts." & vbNewLine & "Please select another parent account and continue.", "Invalid Parent Account", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End If
@@ -399,10 +399,21 @@ Public Class FrmAddAccount
                     End If
                 End If
 
-                ' A False result only suppresses the success message. The save and DialogResult
-                ' below still run.
+                ' Numbers match by exact, case-sensitive string equality against the trimmed
+                ' input. The account being edited is not compared with itself.
+                For Each Temp As Account In GlobalValues.CurrentEntity.AccountCollection.Items
+                    If Not Temp Is SelectedAccount AndAlso Temp.Number.Equals(txtAccountNumber.Text.Trim) Then
+                        MessageBox.Show("There is already an Account with the same Account Number.  This is a duplicate and cannot be saved.", "Duplicate.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
+                    End If
+                Next
+
+                ' A False result shows an error and leaves without saving.
                 If EditExistingAccount() = True Then
                     MessageBox.Show("Account '" & txtAccountName.Text.Trim & "' has been successfully Modified.", "Account Modified.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    MessageBox.Show("Account '" & txtAccountName.Text.Trim & "' could not be modified.", "Account Not Modified.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End If
             End If
 
