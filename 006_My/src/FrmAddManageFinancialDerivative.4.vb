@@ -498,7 +498,8 @@ Partial Public Class FrmAddManageFinancialDerivative
     ''' </summary>
     Private Sub AddToExistingChart()
         If chart1.Series.Count > 1 Then
-            For Each series1 As SeriesAttributes In chart1.Series
+            For i As Integer = chart1.Series.Count - 1 To 0 Step -1
+                Dim series1 As SeriesAttributes = chart1.Series(i)
                 If series1.Tag Is Nothing Then
                     chart1.Series.Remove(series1)
                     MessageBox.Show("removed")
