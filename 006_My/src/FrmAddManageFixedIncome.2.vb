@@ -41,20 +41,21 @@ Partial Public Class FrmAddManageFixedIncome
         Utilities.CascadeHelp(tbpMain, "FinancialAssetMainDetails.htm")
         Utilities.CascadeHelp(tbpAdditional, "AdditionalInformation.htm")
 
-        Me.DrawTree()
-
         Me.Mode = FormMode.View
 
         If strAssetClassNumber Is Nothing OrElse strAssetClassNumber.Length = 0 Then
             MessageBox.Show("No Asset Class Number has been assigned.", "Error", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         Else
             ' A Label treats "&" as a mnemonic prefix, so each ampersand in the class name is
             ' doubled to show literally instead of underlining the next letter.
             Me.lblHeader.Text = "Add / Manage " & _
                 GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(Me.AssetClassNumber).Name.Replace("&", "&&")
         End If
+
+        Me.DrawTree()
 
         Me.cmbExchanges.Items.Clear()
         ' Index 0 is the "-- None --" string. The list mixes a String with Exchange objects, so
