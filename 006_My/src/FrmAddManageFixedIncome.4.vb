@@ -342,7 +342,7 @@ Partial Public Class FrmAddManageFixedIncome
             txtShortname.Text = fri.trvCodes.SelectedNode.Text
 
 
-            If Not cmbExchanges.SelectedItem.Equals(fri.cmbExchanges.SelectedItem) Then
+            If Not Object.Equals(cmbExchanges.SelectedItem, fri.cmbExchanges.SelectedItem) Then
                 cmbExchanges.SelectedItem = fri.cmbExchanges.SelectedItem()
                 MessageBox.Show("You have chosen a different exchange, the selection has been updated.", "Updated", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -548,7 +548,7 @@ Partial Public Class FrmAddManageFixedIncome
             Dim decPrice, decRate As Decimal
             Dim strTemp As String
             decPrice = 0
-            ' Any failure ends the loop and returns the prices gathered so far, with no message.
+            ' Any failure ends the loop and returns the prices gathered so far, after a message.
             Try
                 lngListofPrices = SharePriceDataController.GetClosingPrices(ObjFinancial.Code, objExchange.Suffix, argStartDate, argEndDate)
                 Dim dteCurrent As Date = argStartDate
@@ -566,8 +566,11 @@ Partial Public Class FrmAddManageFixedIncome
                             ' 2.00 × 0.75 gives 1.50. The rate list is re-parsed for every priced
                             ' day.
                             decPrice = decRate * decPrice
+                        Else
+                            decRate = 1D
                         End If
-                        htbRevaluationPrices.Add(dteCurrent, decPrice)
+                        ' A zero rate means no rate could be obtained, so the day is skipped.
+                        If decRate <> 0D Then htbRevaluationPrices.Add(dteCurrent, decPrice)
                         ' Keeps the UI responsive over long ranges, but lets other events run
                         ' mid-loop.
                         Application.DoEvents()
@@ -575,7 +578,7 @@ Partial Public Class FrmAddManageFixedIncome
                     dteCurrent = dteCurrent.AddDays(1)
                 Loop
             Catch ex As Exception
-
+                MessageBox.Show("There was an error retrieving prices for this asset." & vbCrLf & "The prices returned may be incomplete.", "Revaluation Prices", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             Return htbRevaluationPrices
@@ -606,8 +609,8 @@ Partial Public Class FrmAddManageFixedIncome
             ' and real entries start at index 1.
             If lstKey(0).ToString.Equals("False") AndAlso lstValue(0).ToString.Equals("False") Then
                 MessageBox.Show("There was an error retrieving exchange rate data from the server." & vbCrLf & "If the problem persists, please contact Manage Invest support.", "Exchange Rates", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ' Nothing converts to zero for a Decimal result, so the caller's converted price
-                ' becomes zero for that day.
+                ' Nothing converts to zero for a Decimal result, and the caller skips a day whose
+                ' rate is zero.
                 Return Nothing
             End If
 
