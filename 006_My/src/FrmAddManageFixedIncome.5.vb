@@ -100,6 +100,12 @@ Partial Public Class FrmAddManageFixedIncome
                 Dim Result As DialogResult = MessageBox.Show("Are you sure you would like to permanently remove " & CurrentAsset.ToString & "?", _
                                                              "Confirm removal", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
+                If Result <> System.Windows.Forms.DialogResult.Yes Then
+
+                    Exit Sub
+
+                End If
+
                 If Result = System.Windows.Forms.DialogResult.Yes Then
 
                     'Remove the selected asset from the file and report to the user that this was successful.
@@ -154,8 +160,8 @@ Partial Public Class FrmAddManageFixedIncome
 
                 'Prepare for the next edit.
                 Utilities.ClearControls(Me.tbcMain)
-                ' This cleanup runs whether or not the removal was confirmed, so a declined
-                ' removal still clears the editor, redraws the tree and saves the entity.
+                ' This cleanup runs only after a confirmed removal, and it clears the editor,
+                ' redraws the tree and saves the entity.
                 tbcMain.Enabled = False
 
                 'Redraw tree.
