@@ -46,7 +46,15 @@ Partial Public Class FrmAddManagePhysicalStandard
                     ' the save does not re-enter here and prompt again.
                     RemoveHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     Me.SaveChanges()
+                    ' SaveChanges only resets FormState when validation passes; otherwise keep the
+                    ' previous node and the unsaved edits on screen.
+                    If Me.FormState IsNot Nothing AndAlso Me.SelectedNode IsNot Nothing Then
+                        trvItems.SelectedNode = Me.SelectedNode
+                    End If
                     AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If Me.FormState IsNot Nothing Then
+                        Return
+                    End If
                 ElseIf result = Windows.Forms.DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf result = Windows.Forms.DialogResult.Cancel Then
@@ -427,7 +435,9 @@ Partial Public Class FrmAddManagePhysicalStandard
                         .AccumulatedDepreciationAccountNumber = _AccountLnAccumulatedDepreciation.AccountNumber
                     End If
 
-                    .DepreciationExpenseAccountNumber = _AccountLineDepreciationExpense.AccountNumber
+                    If Not (_AccountLineDepreciationExpense.AccountNumber Is Nothing OrElse _AccountLineDepreciationExpense.AccountNumber.Equals("")) Then
+                        .DepreciationExpenseAccountNumber = _AccountLineDepreciationExpense.AccountNumber
+                    End If
 
                     'Added this code section to set the improvement parent
                     If _RBttnImpYes.Checked = True Then
