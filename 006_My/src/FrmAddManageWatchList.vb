@@ -181,6 +181,12 @@ Public Class FrmAddManageWatchList
                 RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 SaveChanges()
                 AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                ' Reselect the clicked list in the redrawn tree so that it is loaded.
+                For Each ObjNode As TreeNode In trvItems.Nodes
+                    For Each ObjChild As TreeNode In ObjNode.Nodes
+                        If Not e.Node.Tag Is Nothing AndAlso ObjChild.Tag Is e.Node.Tag Then trvItems.SelectedNode = ObjChild
+                    Next
+                Next
             ElseIf theResult = Windows.Forms.DialogResult.No Then
                 Me.FormState = Nothing
             ElseIf theResult = Windows.Forms.DialogResult.Cancel Then
@@ -204,7 +210,7 @@ Public Class FrmAddManageWatchList
     ''' <remarks></remarks>
     Private Sub SelectWatchList(ByVal ArgList As WatchList)
         TxtName.Text = ArgList.WatchListName
-        If Not ArgList.DefaultExchange Is Nothing Then CmbExchange.SelectedItem = ArgList.DefaultExchange
+        If Not ArgList.DefaultExchange Is Nothing Then CmbExchange.SelectedItem = ArgList.DefaultExchange Else CmbExchange.SelectedIndex = 0
         Me.SelectedWatchList = ArgList
         ' The snapshot is taken only after the fields are filled, so loading a list does not count
         ' as an edit.
@@ -398,8 +404,8 @@ Public Class FrmAddManageWatchList
     ''' <param name="e">Event arguments</param>
     ''' <remarks></remarks>
     Private Sub BtnRefreshSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefreshSave.Click
-        ' A value of zero turns alert checking off. That branch only stops the timer; the stored
-        ' refresh time and the saved entity are left unchanged.
+        ' A value of zero turns alert checking off. That branch stops the timer and stores and
+        ' saves the zero.
         If NumRefresh.Value > 0 Then
             GlobalValues.CurrentEntity.WatchListRefreshTime = NumRefresh.Value
             ' This form must be shown inside FrmMain, because ParentForm is Nothing for a
@@ -412,6 +418,8 @@ Public Class FrmAddManageWatchList
             MessageBox.Show("Watchlist refresh time has been successfully saved.", "Save Successfull", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             CType(Me.ParentForm, FrmMain).TimerAlert.Enabled = False
+            GlobalValues.CurrentEntity.WatchListRefreshTime = NumRefresh.Value
+            Controller.SaveCurrentEntity(False)
             MessageBox.Show("Watchlist refresh time has been successfully saved.", "Save Successfull", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
