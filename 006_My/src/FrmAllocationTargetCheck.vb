@@ -303,6 +303,7 @@ Public Class FrmAllocationTargetCheck
             ReportDate = dclReportOn.DateValue
             ' Generation runs off the UI thread, and grid and chart updates are marshalled back
             ' through Invoke.
+            btnGenerateReport.Enabled = False
             Dim ObjThread As New Threading.Thread(New System.Threading.ThreadStart(AddressOf StartThreadedGenerate))
             ObjThread.Start()
         End If
@@ -335,8 +336,11 @@ Public Class FrmAllocationTargetCheck
             ObjDataRow.Item("Last Revaluation Date") = AssetDetailLineTemp.LastRenewalDate.ToString("d", GlobalValues.CurrentEntity.CultureInfo)
             ObjDataRow.Item("Total Value") = Utilities.FormatAsLocalCurrency(AssetDetailLineTemp.TotalValue, 2)
             For Each ObjPercentageValue As PercentageValue In AssetDetailLineTemp.AllocationData.Values
-                ' Each category must match a column made by GetAssetLineDataTable, because
+                ' A category with no column from GetAssetLineDataTable gets one added here, because
                 ' DataRow.Item throws for an unknown column name.
+                If Not ObjDatatable.Columns.Contains(ObjPercentageValue.Category) Then
+                    ObjDatatable.Columns.Add(ObjPercentageValue.Category)
+                End If
                 ObjDataRow.Item(ObjPercentageValue.Category) = ObjPercentageValue.Percentage.ToString("P") + System.Environment.NewLine + System.Environment.NewLine + Utilities.FormatAsLocalCurrency(ObjPercentageValue.AmountValue, 2)
             Next
             ObjDatatable.Rows.Add(ObjDataRow)
@@ -456,15 +460,22 @@ Public Class FrmAllocationTargetCheck
             MessageBox.Show("There are no asset records for the selected report date." & vbNewLine & "Please change the date and try again.", "No Records Found", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         DrawChart()
+        btnGenerateReport.Enabled = True
     End Sub
     ''' <summary>
     ''' The table is rebuilt first so every run starts its amounts from zero.
     ''' </summary>
     Private Sub StartThreadedGenerate()
-        GetAllocationTable()
-        GetAllocationData(MarketValue, RevalDate)
-        Dim AllocationList As New ArrayList(HshAllocationTable.Values)
-        GenerateDatagridRecords(AllocationList)
+        Try
+            GetAllocationTable()
+            GetAllocationData(MarketValue, RevalDate)
+            Dim AllocationList As New ArrayList(HshAllocationTable.Values)
+            GenerateDatagridRecords(AllocationList)
+        Catch
+            ' DisplayDataGrid enables Generate again after a run; a run that fails enables it here.
+            Me.BeginInvoke(New MethodInvoker(Sub() btnGenerateReport.Enabled = True))
+            Throw
+        End Try
     End Sub
 #End Region
 
