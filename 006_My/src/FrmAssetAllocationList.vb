@@ -96,15 +96,15 @@ Public Class FrmAssetAllocationList
 
             Else
                 'Add asset allocation to entity
-                GlobalValues.CurrentEntity.AssetAllocationTable.Add(New AssetAllocationUnit(newline.txtAllocationUnitName.Text, 0))
+                GlobalValues.CurrentEntity.AssetAllocationTable.Add(New AssetAllocationUnit(newline.txtAllocationUnitName.Text.Trim, 0))
 
                 'Add asset allocation to all assets
                 For Each pAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
 
                     ' Categories already in an asset's table are left alone, so their existing
                     ' percentages are kept.
-                    If pAsset.AssetAllocationTable.FullTable.ContainsKey(newline.txtAllocationUnitName.Text) = False Then
-                        pAsset.AssetAllocationTable.FullTable.Add(newline.txtAllocationUnitName.Text, New AssetAllocationUnit(newline.txtAllocationUnitName.Text, 0))
+                    If pAsset.AssetAllocationTable.FullTable.ContainsKey(newline.txtAllocationUnitName.Text.Trim) = False Then
+                        pAsset.AssetAllocationTable.FullTable.Add(newline.txtAllocationUnitName.Text.Trim, New AssetAllocationUnit(newline.txtAllocationUnitName.Text.Trim, 0))
                     End If
 
                 Next
@@ -112,8 +112,8 @@ Public Class FrmAssetAllocationList
                 'Add asset allocation to all assetclasses
                 For Each pAssetClass As AssetClass In GlobalValues.CurrentEntity.AssetClassCollection.Items
 
-                    If pAssetClass.DefaultAssetAllocationTable.FullTable.ContainsKey(newline.txtAllocationUnitName.Text) = False Then
-                        pAssetClass.DefaultAssetAllocationTable.FullTable.Add(newline.txtAllocationUnitName.Text, New AssetAllocationUnit(newline.txtAllocationUnitName.Text, 0))
+                    If pAssetClass.DefaultAssetAllocationTable.FullTable.ContainsKey(newline.txtAllocationUnitName.Text.Trim) = False Then
+                        pAssetClass.DefaultAssetAllocationTable.FullTable.Add(newline.txtAllocationUnitName.Text.Trim, New AssetAllocationUnit(newline.txtAllocationUnitName.Text.Trim, 0))
                     End If
 
                 Next
@@ -200,6 +200,13 @@ Public Class FrmAssetAllocationList
             For Each pAssetClass As AssetClass In GlobalValues.CurrentEntity.AssetClassCollection.Items
                 If pAssetClass.DefaultAssetAllocationTable.FullTable.ContainsKey(DeletionLine.OriginalAllocationUnitName) = True Then
                     pAssetClass.DefaultAssetAllocationTable.FullTable.Remove(DeletionLine.OriginalAllocationUnitName)
+                End If
+            Next
+
+            'Remove from asset allocation for all assets
+            For Each pAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
+                If pAsset.AssetAllocationTable.FullTable.ContainsKey(DeletionLine.OriginalAllocationUnitName) = True Then
+                    pAsset.AssetAllocationTable.FullTable.Remove(DeletionLine.OriginalAllocationUnitName)
                 End If
             Next
 
