@@ -156,6 +156,7 @@ Public Class FrmAssetClasses
                     RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     SaveChanges(False)
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf dr = Windows.Forms.DialogResult.No Then
                     ' Choosing No discards the edits, so the form simply closes.
                     FormState = Nothing
@@ -245,6 +246,10 @@ Public Class FrmAssetClasses
                         End If
                     Next
             End Select
+            If strNumber = "" Then
+                MessageBox.Show("There is no more room to add new asset classes of this type.", "Out of Room.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
             ' Display the new information
             Mode = FormMode.Add
             Utilities.ClearControls(grpMain)
@@ -301,6 +306,14 @@ Public Class FrmAssetClasses
                     RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     SaveChanges(True)
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If FormState IsNot Nothing Then
+                        If SelectedNode IsNot Nothing Then
+                            RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                            trvItems.SelectedNode = SelectedNode
+                            AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                        End If
+                        Exit Sub
+                    End If
                 ElseIf dr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dr = Windows.Forms.DialogResult.Cancel Then
@@ -365,6 +378,7 @@ Public Class FrmAssetClasses
             End If
 
             ' Display any user defined fields associated with this item and allow them to modify the label
+            DisposeControls(pnlUserDefinedValues)
             pnlUserDefinedValues.Controls.Clear()
             For Each objUserDefined As UserDefined In .UserDefinedCollection
                 Dim udfTemp As New UserDefinedLine
@@ -376,6 +390,7 @@ Public Class FrmAssetClasses
                 udfTemp.Location = New Point(144, pnlUserDefinedValues.Controls.Count * 24)
                 pnlUserDefinedValues.Controls.Add(udfTemp)
             Next
+            DisposeControls(pnlAssetAllocation)
             pnlAssetAllocation.Controls.Clear()
 
             Dim decTotal As Decimal = 0
@@ -412,6 +427,13 @@ Public Class FrmAssetClasses
         End With
     End Sub
 
+    Private Sub DisposeControls(ByVal argParent As Control)
+        Dim aryOld As New ArrayList(argParent.Controls)
+        For Each ctlOld As Control In aryOld
+            ctlOld.Dispose()
+        Next
+    End Sub
+
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' With a class shown, SaveChanges validates and applies it, then saves the entity. Without
         ' one, only the entity is saved.
@@ -421,8 +443,10 @@ Public Class FrmAssetClasses
             Controller.SaveCurrentEntity(False)
             MessageBox.Show("Entity file has been updated and saved.", "Entity Saved", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
         End If
-        FormState = Nothing
-        SelectedNode = Nothing
+        If objCurrentAssetClass Is Nothing Then
+            FormState = Nothing
+            SelectedNode = Nothing
+        End If
     End Sub
 
     Private Function ValidateInformation() As Boolean
@@ -674,9 +698,10 @@ Public Class FrmAssetClasses
         End If
 
         ' A class that any asset still refers to by number cannot be removed. The number compared
-        ' is the class shown, which AfterSelect set from the selected node.
+        ' is that of the class on the selected node.
+        Dim objRemoveClass As AssetClass = CType(trvItems.SelectedNode.Tag, AssetClass)
         For Each asset As Asset In CurrentEntity.AssetCollection.Items
-            If asset.AssetClassNumber.Equals(objCurrentAssetClass.Number) Then
+            If asset.AssetClassNumber.Equals(objRemoveClass.Number) Then
                 MessageBox.Show(CType(trvItems.SelectedNode.Tag, AssetClass).Name & " asset class cannot be removed because it contains one or more assets.", "Asset class not empty", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 Exit Sub
             End If
@@ -685,8 +710,8 @@ Public Class FrmAssetClasses
         If MessageBox.Show("Are you sure you wish to remove " & CType(trvItems.SelectedNode.Tag, AssetClass).Name & "?", "Remove?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             ' Removing only turns the class back into an Undefined slot for Add New to reuse.
             ' Nothing is written to the entity file until the next save.
-            objCurrentAssetClass.Name = "Undefined"
-            objCurrentAssetClass.Undefined = True
+            objRemoveClass.Name = "Undefined"
+            objRemoveClass.Undefined = True
 
             Utilities.ClearControls(grpMain)
             DrawTree()
@@ -698,11 +723,17 @@ Public Class FrmAssetClasses
     End Sub
 
     Private Sub lnkAddNewUserDef_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkAddNewUserDef.LinkClicked
-        pnlUserDefinedValues.ScrollControlIntoView(pnlUserDefinedValues.Controls(pnlUserDefinedValues.Controls.Count - 1))
+        If pnlUserDefinedValues.Controls.Count > 0 Then
+            pnlUserDefinedValues.ScrollControlIntoView(pnlUserDefinedValues.Controls(pnlUserDefinedValues.Controls.Count - 1))
+        End If
         Dim usdLine As New UserDefinedLine
         ' The new row goes 24 pixels below the last one. It is numbered one past the current
         ' count, so three rows give "User Defined 4".
-        usdLine.Location = New Point(144, pnlUserDefinedValues.Controls(pnlUserDefinedValues.Controls.Count - 1).Location.Y + 24)
+        If pnlUserDefinedValues.Controls.Count > 0 Then
+            usdLine.Location = New Point(144, pnlUserDefinedValues.Controls(pnlUserDefinedValues.Controls.Count - 1).Location.Y + 24)
+        Else
+            usdLine.Location = New Point(144, 0)
+        End If
         usdLine.txtFieldPrompt.Text = "User Defined " & CStr(pnlUserDefinedValues.Controls.Count + 1)
         pnlUserDefinedValues.Controls.Add(usdLine)
         pnlUserDefinedValues.ScrollControlIntoView(pnlUserDefinedValues.Controls(pnlUserDefinedValues.Controls.Count - 1))
