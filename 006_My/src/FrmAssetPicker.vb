@@ -221,7 +221,7 @@ Public Class FrmAssetPicker
             Exit Sub
         End If
 
-        Dim cardName As String = (CType(trvCards.SelectedNode.Tag, BusinessCard)).CardName
+        Dim cardName As String = (CType(trvCards.SelectedNode.Tag, Asset)).ShortName
         MenuItem2.Text = "Select " & cardName
         MenuItem2.Enabled = True
     End Sub
