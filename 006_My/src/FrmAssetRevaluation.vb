@@ -685,7 +685,9 @@ Public Class FrmAssetRevaluation
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If Not Me.TrvValuation.SelectedNode Is Nothing Then
-            If TypeOf TrvValuation.SelectedNode.Tag Is Revaluation Then
+            If TypeOf TrvValuation.SelectedNode.Tag Is Revaluation OrElse _
+                (TypeOf TrvValuation.SelectedNode.Tag Is Asset AndAlso Not Me.FormState Is Nothing AndAlso _
+                Not Me.FormState.Equals(Utilities.ControlState(grpMain))) Then
 
                 SaveRevaluation()
             Else
@@ -894,6 +896,8 @@ Public Class FrmAssetRevaluation
 
                         decSharePrice = decSharePrice * decExchangeRate
 
+                    Else
+                        decSharePrice = 0
                     End If
 
                 Else
@@ -910,7 +914,9 @@ Public Class FrmAssetRevaluation
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            Me.lblForeignValue.Text = "(not available)"
+            Me.CtxValue.DecimalValue = 0
+            Me.Cursor = Cursors.Default
         End Try
 
 
@@ -1079,15 +1085,20 @@ Public Class FrmAssetRevaluation
         Dim blnIsDataFound As Boolean = False
         Dim ValueString As String = String.Empty
         Dim NumericValue As Decimal
+        Dim EarliestDate As Date = Date.MaxValue
+        For Each ListDate As Date In arrDateRangeArray
+            If ListDate < EarliestDate Then EarliestDate = ListDate
+        Next
 
         Do
+            If blnIsDataFound AndAlso WorkingDate.Date < EarliestDate.Date Then Exit Do
             If arrDateRangeArray.Contains(WorkingDate) Then
                 ValueString = Me.hshExchangeRateList(argForeignCurrency + "-" + WorkingDate.ToShortDateString).ToString
                 NumericValue = CType(ValueString, Decimal)
                 Exit Do
 
             Else ' Assume No Value
-                If WorkingDate.Date = Today.Date Or blnIsDataFound Then
+                If WorkingDate.Date >= Today.Date Or blnIsDataFound Then
                     If Not blnIsDataFound Then
                         blnIsDataFound = True
                         'Set the loop to the end location from where to go back looking
