@@ -7,6 +7,7 @@ Public Class FrmBackup
     Private CheckAllFlag As Boolean = True      ' Used in Check all, Uncheck all process
     Private LngTotalFileSize As Long                       ' Holds Total file Size of all File
     Private IntTotalFileCount As Integer               ' Holds Total File Counts
+    Private FileLengths As New Dictionary(Of CheckBox, Long)   ' Length of each listed file as counted at load
 
     Public Property TotalFileSize() As Long
         Get
@@ -64,6 +65,7 @@ Public Class FrmBackup
         ' Added to the Panel pnlfiles
 
         PnlFiles.Controls.Clear()                    ' Clear the Control
+        FileLengths.Clear()
 
         Dim dirinfo As New System.IO.DirectoryInfo(GlobalValues.EntitySourceFolder)
         Dim files() As System.IO.FileInfo
@@ -162,6 +164,7 @@ Public Class FrmBackup
         ' Update File Size, and File Count
         Me.TotalFileSize = Me.TotalFileSize + ArgFileInfo.Length
         Me.TotalFileCount = Me.TotalFileCount + 1
+        FileLengths(xchkFile) = ArgFileInfo.Length
         ' Bound to Click rather than CheckedChanged, so setting Checked in code does not fire it.
         ' Check All and Uncheck All call CheckClicked themselves.
         AddHandler xchkFile.Click, AddressOf CheckClicked
@@ -179,7 +182,7 @@ Public Class FrmBackup
 
         Dim FullFileName As String
         Dim FileInfo As System.IO.FileInfo
-        ' Length is read again from disk, not the value counted at load.
+        ' Length is the value counted at load, not read again from disk.
         FullFileName = CType(sender, CheckBox).Tag.ToString
         FileInfo = New System.IO.FileInfo(FullFileName)
 
@@ -187,10 +190,10 @@ Public Class FrmBackup
         ' Update File Size, Count On ClickS
         If CType(sender, CheckBox).Checked Then
             Me.TotalFileCount += 1
-            Me.TotalFileSize += FileInfo.Length
+            Me.TotalFileSize += FileLengths(CType(sender, CheckBox))
         Else
             Me.TotalFileCount -= 1
-            Me.TotalFileSize -= FileInfo.Length
+            Me.TotalFileSize -= FileLengths(CType(sender, CheckBox))
         End If
 
         ' Update the Controls
@@ -247,14 +250,15 @@ Public Class FrmBackup
         End If
 
         ' Create filename with  entity file name with current date time. 
+        Dim Stamp As DateTime = DateTime.Now
         FileName = GlobalValues.CurrentEntity.BackupFolder & "\" & _
                     System.IO.Path.GetFileNameWithoutExtension(GlobalValues.EntityFileName) & "-" & _
-                    DateTime.Now.Day.ToString & "-" & _
-                    DateTime.Now.Month.ToString & "-" & _
-                    DateTime.Now.Year.ToString & "-" & _
-                    DateTime.Now.Hour.ToString & "-" & _
-                    DateTime.Now.Minute.ToString & "-" & _
-                    DateTime.Now.Second.ToString & _
+                    Stamp.Day.ToString & "-" & _
+                    Stamp.Month.ToString & "-" & _
+                    Stamp.Year.ToString & "-" & _
+                    Stamp.Hour.ToString & "-" & _
+                    Stamp.Minute.ToString & "-" & _
+                    Stamp.Second.ToString & _
                     ".zip"
 
         ' The date fields in FileName are not zero-padded, so two backups made in the same second
