@@ -398,7 +398,12 @@ Public Class FrmBankAccounts
             txtSwiftCode.Text = .SWIFTCode
 
             ' The balance is formatted to 2 decimal places.
-            cbxCurrentBalance.Text = Utilities.FormatAsLocalCurrency(GlobalValues.CurrentEntity.AccountCollection.GetAccount(.GLAccountNumber).CurrentBalance, 2)
+            Dim objGL As Account = GlobalValues.CurrentEntity.AccountCollection.GetAccount(.GLAccountNumber)
+            If Not objGL Is Nothing Then
+                cbxCurrentBalance.Text = Utilities.FormatAsLocalCurrency(objGL.CurrentBalance, 2)
+            Else
+                cbxCurrentBalance.Text = ""
+            End If
 
 
             bclBusinessCard.Card = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(.BusinessCardID)
@@ -572,9 +577,13 @@ Public Class FrmBankAccounts
         If Not objAccount Is Nothing Then
             If objAccount.IsPrimary Then
                 ' The primary account is drawn in bold so it stands out in the list.
-                e.Graphics.DrawString(objAccount.ToString, New Font(FontFamily.GenericSansSerif, 8, FontStyle.Bold), New SolidBrush(Color.Black), e.Bounds.X, e.Bounds.Y)
+                Using objFont As New Font(FontFamily.GenericSansSerif, 8, FontStyle.Bold), objBrush As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(objAccount.ToString, objFont, objBrush, e.Bounds.X, e.Bounds.Y)
+                End Using
             Else
-                e.Graphics.DrawString(objAccount.ToString, New Font(FontFamily.GenericSansSerif, 8, FontStyle.Regular), New SolidBrush(Color.Black), e.Bounds.X, e.Bounds.Y)
+                Using objFont As New Font(FontFamily.GenericSansSerif, 8, FontStyle.Regular), objBrush As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(objAccount.ToString, objFont, objBrush, e.Bounds.X, e.Bounds.Y)
+                End Using
             End If
 
         Else
@@ -600,6 +609,8 @@ Public Class FrmBankAccounts
                     End If
 
 
+                    objCurrentBank = Nothing
+                    FormState = Nothing
                     Call Utilities.ClearControls(grpMain)
                     DrawList()
                     Me.Mode = FormMode.View
