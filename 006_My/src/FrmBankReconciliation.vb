@@ -321,10 +321,6 @@ Public Class FrmBankReconciliation
         ' happens only when a real BankAccount is selected.
         If Me.CbxBankAccounts.SelectedItem IsNot Nothing AndAlso Me.CbxBankAccounts.SelectedItem.GetType.Equals(GetType(BankAccount)) Then Me.CurBxManageInvestBnkStmtBalance.DecimalValue = CType(Me.CbxBankAccounts.SelectedItem, BankAccount)(Me.DCBankStmtDate.DateValue)
 
-        ' Shown as statement balance - ledger balance. For example, a statement of 1,200.00
-        ' against a ledger of 1,150.00 shows 50.00, and ticks are not taken into account.
-        Me.CurBxDifference.DecimalValue = Me.CurBxBnkStmtBalance.DecimalValue - Me.CurBxManageInvestBnkStmtBalance.DecimalValue
-
         Dim LnItmColl As New ArrayList
         For Each tran As Transaction In GlobalValues.CurrentEntity.TransactionCollection.Items
             For Each lnItm As LineItem In tran.LineItems.Items
@@ -342,6 +338,9 @@ Public Class FrmBankReconciliation
                 End If
             Next
         Next
+        ' The difference uses the same formula as when the statement balance is edited, once the
+        ' panel rows are in place.
+        Me.CurBxBnkStmtBalance_TextChanged(Nothing, Nothing)
         ' Cleared first so attachments of the previously shown reconciliation are not kept.
         Me.AttachmentsControl1.ClearLinkedObject()
         Me.AttachmentsControl1.SetLinkedObject(argBankReconciliation)
@@ -538,8 +537,8 @@ Public Class FrmBankReconciliation
     ''' <summary>
     ''' Difference = ledger balance - unticked cash in + unticked cash out - statement balance. For
     ''' example, a ledger balance of 1,000.00 with 200.00 in and 50.00 out still unticked, against a
-    ''' statement showing 850.00, gives 1,000 - 200 + 50 - 850 = 0. It is recalculated only when the
-    ''' statement balance text changes.
+    ''' statement showing 850.00, gives 1,000 - 200 + 50 - 850 = 0. It is recalculated when the
+    ''' statement balance text changes and when a saved reconciliation is shown.
     ''' </summary>
     Private Sub CurBxBnkStmtBalance_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CurBxBnkStmtBalance.TextChanged
         ' Update DIfference
@@ -577,8 +576,8 @@ Public Class FrmBankReconciliation
                 Dim SelectedReconcilation As Reconciliation = CType(GlobalValues.CurrentEntity.BankReconciliationCollection.GetObjectById(CType(Me.trvItems.SelectedNode.Tag, Reconciliation).ID), Reconciliation)
                 For Each RecLnItm As ReconciliationLine In SelectedReconcilation.ReconciliationItemsList
                     For Each LnItm As LineItem In LnItmColl
-                        ' Matched on line ID alone, so every entry with that ID is unticked.
-                        If LnItm.ID.Equals(RecLnItm.LineItemId) Then
+                        ' Matched on line ID and owner transaction, so only the saved entry is unticked.
+                        If LnItm.ID.Equals(RecLnItm.LineItemId) AndAlso LnItm.OwnerTransactionID.Equals(RecLnItm.TransactionId) Then
                             LnItm.Reconciled = False
                         End If
                     Next
@@ -687,8 +686,8 @@ Public Class FrmBankReconciliation
         End If
 
         If FileToReconcile <> Nothing Then
-            Dim sr As New StreamReader(FileToReconcile)
             Dim NoMatchesStr As String = String.Empty
+            Using sr As New StreamReader(FileToReconcile)
             ' Each line must be date, cash in, cash out. There is no header skipping, so a header
             ' row fails the date parse and stops the import at once.
             While sr.Peek >= 0
@@ -841,6 +840,7 @@ Public Class FrmBankReconciliation
                                     ControlChars.CrLf)
                 End If
             End While
+            End Using
             'Check if there are any items which weren't reconciled
             If Not NoMatchesStr.Equals(String.Empty) Then MessageBox.Show(NoMatchesStr, "Unmatched Line Items", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
