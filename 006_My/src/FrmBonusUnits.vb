@@ -182,6 +182,9 @@ Public Class FrmBonusUnits
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Mode = FormMode.View
         Utilities.ClearControls(grpMain)
+        If (trvItems.SelectedNode IsNot Nothing) AndAlso TypeOf trvItems.SelectedNode.Tag Is BonusUnitsRecord Then
+            ShowBonusRecord(DirectCast(trvItems.SelectedNode.Tag, BonusUnitsRecord))
+        End If
     End Sub
 
 #End Region
@@ -264,8 +267,8 @@ Public Class FrmBonusUnits
 
     Private Sub ShowBonusRecord(ByVal argRecord As BonusUnitsRecord)
         'Remove the following events, so they don't fire when they shouldn't.
-        RemoveHandler dtxNumberOfUnitsAllocated.TextChanged, AddressOf dtxNumberOfUnitsReceived_TextChanged
-        RemoveHandler dtxNumberOfUnitsAllocated.Leave, AddressOf dtxNumberOfUnitsReceived_Leave
+        RemoveHandler dtxNumberOfUnitsReceived.TextChanged, AddressOf dtxNumberOfUnitsReceived_TextChanged
+        RemoveHandler dtxNumberOfUnitsReceived.Leave, AddressOf dtxNumberOfUnitsReceived_Leave
 
         'select the appropriate asset class
         'select the appropriate asset code
@@ -288,8 +291,8 @@ Public Class FrmBonusUnits
         'top half of form.
         With argRecord
             dclDateOfEvent.DateValue = .Date
-            ' Setting these texts raises TextChanged and rebuilds live lines. Those lines are
-            ' cleared below and replaced with the stored ones.
+            ' The handlers are removed above, so setting these texts does not rebuild the lines.
+            ' Any lines built by the combo and date changes are cleared below and replaced with the stored ones.
             dtxNumberOfUnitsReceived.Text = CStr(.NumberOfBonusUnitsReceived)
             dtxNumberOfUnitsAllocated.Text = CStr(.NumberOfBonusUnitsReceived)
         End With
@@ -340,8 +343,8 @@ Public Class FrmBonusUnits
         atcAttachments.SetLinkedObject(DirectCast(argRecord, ManageInvestObjectBase))
 
         'Add the handlers back.
-        AddHandler dtxNumberOfUnitsAllocated.TextChanged, AddressOf dtxNumberOfUnitsReceived_TextChanged
-        AddHandler dtxNumberOfUnitsAllocated.Leave, AddressOf dtxNumberOfUnitsReceived_Leave
+        AddHandler dtxNumberOfUnitsReceived.TextChanged, AddressOf dtxNumberOfUnitsReceived_TextChanged
+        AddHandler dtxNumberOfUnitsReceived.Leave, AddressOf dtxNumberOfUnitsReceived_Leave
     End Sub
 
 #End Region
