@@ -56,10 +56,10 @@ Public Class FrmBusinessCardPicker
 
     Private Sub cmdUseSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUseSelected.Click
         'Call another cmd to remove coupling from the button.
+        Me.DialogResult = DialogResult.None
         UseSelected()
-        ' This is raised after UseSelected whatever its outcome, including when an error message
-        ' was shown.
-        RaiseEvent selectionComplete(Me)
+        ' This is raised only when UseSelected placed a card, which it marks by setting OK.
+        If Me.DialogResult = DialogResult.OK Then RaiseEvent selectionComplete(Me)
     End Sub
     ''' <summary>
     ''' The two category nodes carry no Tag, and every card node does. The selection checks rely on
