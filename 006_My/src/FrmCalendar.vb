@@ -25,6 +25,7 @@ Public Class FrmCalendar
     ''' Set on the sync worker thread and read on the UI thread once that thread has ended.
     ''' </summary>
     Private BlnSyncSuccess As Boolean
+    Private StrSyncError As String
     Private StrFormState As String
 
     Public Sub New()
@@ -107,6 +108,7 @@ Public Class FrmCalendar
             Dim errs As String = ""
             GlobalValues.CurrentEntity.CalendarEvents.Add(calevt)
         Next
+        _ObjtempClassScopedCalendarlEventCollection = New CalendarEventCollection
 
         DrawTree()
     End Sub
@@ -254,6 +256,9 @@ Public Class FrmCalendar
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState IsNot Nothing Then
+                        Exit Sub
+                    End If
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
                 ElseIf dlgResult = DialogResult.Cancel Then
@@ -554,6 +559,8 @@ Public Class FrmCalendar
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SyncButton.Click
 
         SyncSuccess = False
+        StrSyncError = Nothing
+        SyncButton.Enabled = False
 
         ' The sync runs on a worker thread while this thread keeps pumping messages with DoEvents,
         ' so the form keeps painting. The handler returns only after the worker ends, so
@@ -564,9 +571,14 @@ Public Class FrmCalendar
         Do While myThread.IsAlive
             System.Windows.Forms.Application.DoEvents()
         Loop
+        SyncButton.Enabled = True
 
         If Not SyncSuccess Then
-            MessageBox.Show("The Synchronize operation was Aborted", "Synchronize Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If StrSyncError IsNot Nothing Then
+                MessageBox.Show(StrSyncError, "Synchronize Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                MessageBox.Show("The Synchronize operation was Aborted", "Synchronize Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End If
     End Sub
     ''' <summary>
@@ -641,7 +653,8 @@ Public Class FrmCalendar
                         If eventitem IsNot Nothing AndAlso Not eventitem.Trim(" ".ToCharArray()) = "" Then
 
                             '**************************************************************
-                            Dim fndStr As String = "[Start] = '" & calevt.DateTimeOfEvent.Month.ToString & "/" & calevt.DateTimeOfEvent.Day.ToString & "/" & calevt.DateTimeOfEvent.Year.ToString & " " & GetHourOfTheDay(cntr) & " ' and [End] = '" & calevt.DateTimeOfEvent.Month.ToString & "/" & calevt.DateTimeOfEvent.Day.ToString & "/" & calevt.DateTimeOfEvent.Year.ToString & " " & GetHourOfTheDay(cntr + 1) & " '"
+                            Dim endDay As DateTime = calevt.DateTimeOfEvent.Date.AddDays((cntr + 1) \ 24)
+                            Dim fndStr As String = "[Start] = '" & calevt.DateTimeOfEvent.Month.ToString & "/" & calevt.DateTimeOfEvent.Day.ToString & "/" & calevt.DateTimeOfEvent.Year.ToString & " " & GetHourOfTheDay(cntr) & " ' and [End] = '" & endDay.Month.ToString & "/" & endDay.Day.ToString & "/" & endDay.Year.ToString & " " & GetHourOfTheDay(cntr + 1) & " '"
 
 
                             Dim appItem As AppointmentItem = oItems.Find(fndStr)
@@ -831,11 +844,17 @@ Public Class FrmCalendar
             If cex.Message.StartsWith("Operation aborted") Then
                 FrmWait.Visible = False
                 SyncSuccess = False
+            Else
+                If FrmWait IsNot Nothing Then FrmWait.Visible = False
+                StrSyncError = cex.Message
             End If
         Catch ex As System.Exception
             If ex.Message.StartsWith("Operation aborted") Then
                 FrmWait.Visible = False
                 SyncSuccess = False
+            ElseIf Not TypeOf ex Is ThreadAbortException Then
+                If FrmWait IsNot Nothing Then FrmWait.Visible = False
+                StrSyncError = ex.Message
             End If
         End Try
     End Sub
