@@ -44,7 +44,7 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
         Me.Mode = FormMode.View
         LoadAppliesTo()
         LoadEnityTypes()
-        ToolTip1.SetToolTip(_TBxNameOfMethod, "Enter the indexation amount if applicable. Indexation is applied to the cost base of the asset" & Environment.NewLine &
+        ToolTip1.SetToolTip(_DecCIndexationToApply, "Enter the indexation amount if applicable. Indexation is applied to the cost base of the asset" & Environment.NewLine &
         "For example, if the indexation level is 1.20 then taxable capital gains will be calculated from 120% of the asset's cost base")
     End Sub
 
@@ -155,6 +155,9 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
                     SaveChanges()
 
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If Not FormState Is Nothing Then
+                        Exit Sub
+                    End If
 
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
@@ -179,6 +182,9 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
                     SaveChanges()
 
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If Not FormState Is Nothing Then
+                        Exit Sub
+                    End If
 
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
@@ -236,9 +242,15 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
                  "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 If dlgResult = DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
-                    SaveChanges()
+                    SaveChanges(False)
 
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If Not FormState Is Nothing Then
+                        RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                        trvItems.SelectedNode = SelectedNode
+                        AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                        Exit Sub
+                    End If
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
                 ElseIf dlgResult = DialogResult.Cancel Then
@@ -367,8 +379,10 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveChanges()
-        FormState = Nothing
-        SelectedNode = Nothing
+        If Not grpMain.Enabled Then
+            FormState = Nothing
+            SelectedNode = Nothing
+        End If
     End Sub
 
 
@@ -488,7 +502,10 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
 
         ' Field values are copied into the selected rule only while the panel is enabled and
         ' validation passes.
-        If grpMain.Enabled = True AndAlso ValidateInformation() Then
+        If grpMain.Enabled = True Then
+            If Not ValidateInformation() Then
+                Exit Sub
+            End If
 
 
             ' In Add mode no rule is selected, so nothing is copied here. btnAdd_Click adds new
