@@ -174,8 +174,12 @@ Public Class FrmCapitalReturn
             MessageBox.Show("Please select a Bank Account as the destination of the capital returned.", "No Bank Account Selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Else
-            ' With no lines in the panel the loop does nothing and validation passes. Any
+            ' With no lines in the panel validation fails. Any
             ' non-blank string from ValidationString stops the add.
+            If pnlLines.Controls.Count = 0 Then
+                MessageBox.Show("Please enter a capital return amount for an Asset Code with units held on the Date of Event.", "No Capital Return Lines", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End If
             For Each oAssetLine As CapitalReturnLine In pnlLines.Controls
                 Dim strValid As String = FinancialAssetActivity.ValidationString(oAssetLine.Asset.ID, oAssetLine.Asset.ToString(), CType(cboAssetClass.SelectedItem, AssetClass).Number, dclDateOfEvent.DateValue, "Capital return")
 
