@@ -155,7 +155,7 @@ Public Class FrmCashPayment
         blnFound = False
         cmbBankAccount.Items.Clear()
         cmbBankAccount.Items.Add("-- Select --")
-        cmbBankAccount.Items.Clear()
+        cmbBankAccount.SelectedIndex = 0
         For Each B As BankAccount In CurrentEntity.BankAccountCollection.Items
             cmbBankAccount.Items.Add(B)
             ' When more than one account is marked primary, the last one in the collection becomes
