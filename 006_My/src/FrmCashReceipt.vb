@@ -246,6 +246,7 @@ Partial Public Class FrmCashReceipt
                 RemoveHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
                 SaveChanges()
                 AddHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
+                If Me.FormState IsNot Nothing Then Exit Sub
             ElseIf dlgRes = DialogResult.No Then
                 ' Choosing No drops the snapshot, so the unsaved edits are discarded without
                 ' another prompt.
@@ -284,6 +285,7 @@ Partial Public Class FrmCashReceipt
                 RemoveHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
                 SaveChanges()
                 AddHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
+                If Me.FormState IsNot Nothing Then Exit Sub
             ElseIf dlgRes = DialogResult.No Then
                 Me.FormState = Nothing
             ElseIf dlgRes = DialogResult.Cancel Then
@@ -361,6 +363,7 @@ Partial Public Class FrmCashReceipt
                                 ' processed. If Process fails, the original stays as it was.
                                 Me.objCurrentReceipt.Reverse(True)
                                 Utilities.ClearControls(Me.grpMain)
+                                Me.objCurrentReceipt = Nothing
                                 If BlnDrawTree Then
                                     Me.DrawTree()
                                 End If
@@ -456,8 +459,10 @@ Partial Public Class FrmCashReceipt
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveChanges()
-        Me.FormState = Nothing
-        Me.SelectedNode = Nothing
+        If Me.objCurrentReceipt Is Nothing Then
+            Me.FormState = Nothing
+            Me.SelectedNode = Nothing
+        End If
     End Sub
 
     Private Sub btnReverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReverse.Click
@@ -615,7 +620,7 @@ Partial Public Class FrmCashReceipt
                                 "Date out of Range.", _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error)
-
+                cmbReceiptType.SelectedIndex = 0
                 Exit Sub
             End If
             ' Today has no time part, so any date up to and including today passes.
