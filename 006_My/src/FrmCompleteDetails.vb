@@ -510,7 +510,7 @@ Public Class FrmCompleteDetails
             replacingDividend.Prefix = ObjDividend.Prefix
 
             ' Update matches on the IdNo and Prefix copied from the original. A failed update is
-            ' only reported; the reversal and adjusting entry below still run for this record.
+            ' reported and this record is skipped, so no reversal or adjusting entry is made for it.
             If GlobalValues.CurrentEntity.DividendCollection.Update(replacingDividend) Then
                 MessageBox.Show(DividendDistribution.ToString & " " & _
                                 replacingDividend.ID & " has been updated.",
@@ -520,6 +520,7 @@ Public Class FrmCompleteDetails
                                 replacingDividend.ID & " has failed." & ControlChars.NewLine & _
                                 ControlChars.NewLine & "Please check the details of this dividend and try again.", _
                                 "Update failed.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Continue For
             End If
 
             'Reverse the existing dividend transaction in question. There should thereafter be only 2 amounts shown
@@ -561,7 +562,7 @@ Public Class FrmCompleteDetails
                 adjustingTransaction.Memo += " (automatic memo: dividend details entered for " & _
                   ObjDividend.AssetCode & " on " & _
                   adjustingTransaction.DateMarked.ToString("d", CurrentEntity.CultureInfo) & ")"
-            Else
+            ElseIf DividendDistribution <> DividendDistributionType.Dividend Then
                 adjustingTransaction.Memo += " (automatic memo: distribution details entered for " & _
                   ObjDividend.AssetCode & " on " & _
                   adjustingTransaction.DateMarked.ToString("d", CurrentEntity.CultureInfo) & ")"
@@ -992,6 +993,20 @@ Public Class FrmCompleteDetails
     ''' </summary>
     Private Sub chlItemsToInclude_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chlItemsToInclude.SelectedIndexChanged
         UpdateDividendCalculation()
+    End Sub
+
+    ''' <summary>
+    ''' Recalculates the total when a row is ticked or unticked, using the new state of that row.
+    ''' </summary>
+    Private Sub chlItemsToInclude_ItemCheck(ByVal sender As System.Object, ByVal e As ItemCheckEventArgs) Handles chlItemsToInclude.ItemCheck
+        Dim ComponentTotal As Decimal = 0
+        For i As Integer = 0 To chlItemsToInclude.Items.Count - 1
+            If (i = e.Index AndAlso e.NewValue = CheckState.Checked) OrElse _
+              (i <> e.Index AndAlso chlItemsToInclude.GetItemChecked(i)) Then
+                ComponentTotal += CType(chlItemsToInclude.Items(i), Dividend).DetailsLaterAmount
+            End If
+        Next
+        cbxTotalToAllocate.DecimalValue = ComponentTotal
     End Sub
 
     ''' <summary>
