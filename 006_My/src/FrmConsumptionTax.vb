@@ -109,6 +109,8 @@ Public Class FrmConsumptionTax
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
                     SaveChanges()
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
+                    ' A snapshot still held means the save did not go through, so the form stays open.
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf drsResult = DialogResult.No Then
                     ' Discarding the snapshot lets the close go ahead without saving.
                     Me.FormState = Nothing
@@ -129,6 +131,7 @@ Public Class FrmConsumptionTax
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
                     SaveChanges()
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf drsResult = DialogResult.Cancel Then
@@ -176,9 +179,8 @@ Public Class FrmConsumptionTax
         ' With no tax loaded, or the panel disabled, no fields are written; the entity file is
         ' still saved and the message is shown.
         If Not (objCurrenTax Is Nothing OrElse grpMain.Enabled = False) Then
-            ' Duplicates are not checked on edit because the tax being edited is already in the
-            ' collection and would match itself.
-            If ValidateInput(False) Then
+            ' Duplicates are checked on edit against every tax other than the one being edited.
+            If ValidateInput(True) Then
                 ' TrimEnd strips only trailing spaces and percent signs, so "7.5 %" becomes "7.5";
                 ' text that ValidateInput accepted after removing every "%" can still be rejected
                 ' here.
@@ -206,6 +208,8 @@ Public Class FrmConsumptionTax
                 ' Setting View clears the controls, so every field must be read before this line.
                 Mode = FormMode.View
                 Controller.SaveCurrentEntity(False)
+            Else
+                Exit Sub
             End If
         Else
             If BlnDrawTree Then DrawList()
@@ -220,8 +224,6 @@ Public Class FrmConsumptionTax
 
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveChanges()
-        FormState = Nothing
-        SelectedNode = Nothing
     End Sub
 
     Private Sub trvTaxes_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvTaxes.AfterSelect
@@ -229,8 +231,16 @@ Public Class FrmConsumptionTax
             If Not FormState.Equals(ControlState(grpMain)) Then
                 Dim drsResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & ControlChars.NewLine & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 If drsResult = DialogResult.Yes Then
+                    Dim objClicked As Object = e.Node.Tag
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
                     SaveChanges()
+                    If Not FormState Is Nothing Then
+                        ' The save did not go through: the edited tax stays selected with its edits.
+                        trvTaxes.SelectedNode = SelectedNode
+                        AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
+                        Exit Sub
+                    End If
+                    If Not objClicked Is Nothing Then trvTaxes.SelectedNode = FindNode(trvTaxes.Nodes, objClicked)
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing
@@ -277,11 +287,11 @@ Public Class FrmConsumptionTax
             txtTaxCode.Text = .Code
             txtTaxSubCode.Text = .SubCode
             txtTaxDescription.Text = .Description
-            ' An empty account number leaves the control's current value in place.
-            If Not String.IsNullOrEmpty(.ClearingAccountNumber) Then aclClearingAccount.AccountNumber = .ClearingAccountNumber
-            If Not String.IsNullOrEmpty(.CollectedAccountNumber) Then aclCollectedAccount.AccountNumber = .CollectedAccountNumber
-            If Not String.IsNullOrEmpty(.ExpenseAccountNumber) Then aclExpenseAccount.AccountNumber = .ExpenseAccountNumber
-            If Not String.IsNullOrEmpty(.PaidAccountNumber) Then aclPaidAccount.AccountNumber = .PaidAccountNumber
+            ' Every account number is shown as stored, including an empty one.
+            aclClearingAccount.AccountNumber = .ClearingAccountNumber
+            aclCollectedAccount.AccountNumber = .CollectedAccountNumber
+            aclExpenseAccount.AccountNumber = .ExpenseAccountNumber
+            aclPaidAccount.AccountNumber = .PaidAccountNumber
             ' The " %" suffix is stripped again when saving; 7.5 is shown as "7.5 %".
             txtRate.Text = .Percentage.ToString & " %"
             txtInputCredit.Text = .InputCreditPercent.ToString & " %"
@@ -301,7 +311,7 @@ Public Class FrmConsumptionTax
             For Each objTax As ConsumptionTax In GlobalValues.CurrentEntity.ConsumptionTaxCollection.Items
                 ' Code and sub-code are compared trimmed and case-insensitive, so "gst " and "GST"
                 ' are the same code.
-                If objTax.Code.Trim.ToUpper.Equals(txtTaxCode.Text.ToUpper.Trim) AndAlso objTax.SubCode.Trim.ToUpper.Equals(txtTaxSubCode.Text.Trim.ToUpper) Then
+                If Not objTax Is objCurrenTax AndAlso objTax.Code.Trim.ToUpper.Equals(txtTaxCode.Text.ToUpper.Trim) AndAlso objTax.SubCode.Trim.ToUpper.Equals(txtTaxSubCode.Text.Trim.ToUpper) Then
                     MessageBox.Show("There is already another tax in the system with the same Code and Subcode." & ControlChars.NewLine & ControlChars.NewLine & "Duplicates are not allowed.  Please change Code or Sub Code.", "Duplicate.", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End If
@@ -397,6 +407,15 @@ Public Class FrmConsumptionTax
             Next
         Next
         Return True
+    End Function
+
+    Private Function FindNode(ByVal argNodes As TreeNodeCollection, ByVal argTag As Object) As TreeNode
+        For Each nd As TreeNode In argNodes
+            If nd.Tag Is argTag Then Return nd
+            Dim ndFound As TreeNode = FindNode(nd.Nodes, argTag)
+            If Not ndFound Is Nothing Then Return ndFound
+        Next
+        Return Nothing
     End Function
 
     Private NdSelectedNode As System.Windows.Forms.TreeNode
