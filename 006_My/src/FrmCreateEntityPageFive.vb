@@ -80,9 +80,13 @@ Public Class FrmCreateEntityPageFive
             ' If no entry matches, only the background and focus are painted and the row stays
             ' blank.
             If objBa.IsPrimary Then
-                e.Graphics.DrawString(objBa.ToString, New Font(FontFamily.GenericSansSerif, 8, FontStyle.Bold), New SolidBrush(Color.Black), e.Bounds.X, e.Bounds.Y)
+                Using fntRow As New Font(FontFamily.GenericSansSerif, 8, FontStyle.Bold), brsRow As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(objBa.ToString, fntRow, brsRow, e.Bounds.X, e.Bounds.Y)
+                End Using
             Else
-                e.Graphics.DrawString(objBa.ToString, New Font(FontFamily.GenericSansSerif, 8, FontStyle.Regular), New SolidBrush(Color.Black), e.Bounds.X, e.Bounds.Y)
+                Using fntRow As New Font(FontFamily.GenericSansSerif, 8, FontStyle.Regular), brsRow As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(objBa.ToString, fntRow, brsRow, e.Bounds.X, e.Bounds.Y)
+                End Using
             End If
         Else
             'Nothing
