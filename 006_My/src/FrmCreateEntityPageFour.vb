@@ -53,6 +53,8 @@ Public Class FrmCreateEntityPageFour
 
         If GlobalValues.CurrentEntity.CultureInfo.Name.Equals("en-US") OrElse GlobalValues.CurrentEntity.CultureInfo.Name.Equals("en-CA") Then
             If Me.Tag Is Nothing Then
+                Dim previousState As String = Nothing
+                If Me.cmbUSStates.SelectedIndex > 0 Then previousState = Me.cmbUSStates.Text
                 Me.cmbUSStates.Visible = True
                 LblUSStates.Visible = True
                 Me.cmbUSStates.Items.Clear()
@@ -61,6 +63,10 @@ Public Class FrmCreateEntityPageFour
                 Me.cmbUSStates.Items.Add("-- Select --")
                 Me.cmbUSStates.Items.AddRange(LoadAllUSStates(GlobalValues.CurrentEntity.CultureInfo).ToArray)
                 Me.cmbUSStates.SelectedIndex = 0
+                If previousState IsNot Nothing Then
+                    Dim previousIndex As Integer = Me.cmbUSStates.FindStringExact(previousState)
+                    If previousIndex > 0 Then Me.cmbUSStates.SelectedIndex = previousIndex
+                End If
             Else
                 Me.cmbUSStates.Visible = True
                 LblUSStates.Visible = True
@@ -207,10 +213,12 @@ Public Class FrmCreateEntityPageFour
             btnCreateAccounts.Visible = False
 
         Catch ex As Exception
-            ' On failure only Confirm is re-enabled, so the user can retry. Back, Cancel and Next
-            ' stay disabled, and the retry first clears any accounts created before the error.
+            ' On failure Confirm, Back and Cancel are re-enabled, so the user can retry or leave. Next
+            ' stays disabled, and the retry first clears any accounts created before the error.
             MessageBox.Show(ex.ToString)
             btnCreateAccounts.Enabled = True
+            btnCancel.Enabled = True
+            btnBack.Enabled = True
             Me.Cursor = Cursors.Arrow
         End Try
     End Sub
