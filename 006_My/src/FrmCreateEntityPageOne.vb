@@ -153,8 +153,14 @@ Partial Public Class FrmCreateEntityPageOne
             End If
         End If
 
+        If Not TypeOf cmbCulture.SelectedItem Is CultureDisplay Then
+            MessageBox.Show("Please select a culture for this entity.", "No Culture selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            cmbCulture.DroppedDown = True
+            Exit Sub
+        End If
+
         ' Index 0 is the "-- Select --" placeholder added when the type list is filled.
-        If cmbType.SelectedIndex = 0 Then
+        If cmbType.SelectedIndex <= 0 Then
 
             MessageBox.Show("Please select a type for this entity.", "No Type selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             cmbType.DroppedDown = True
