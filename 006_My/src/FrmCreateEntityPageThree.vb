@@ -133,6 +133,7 @@ Public Class FrmCreateEntityPageThree
         If MessageBox.Show("Are you sure you want to remove " & strUnitName & "?", "Remove?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
             pnlUnits.Controls.Remove(AllocUnit)
+            Me.BeginInvoke(New MethodInvoker(AddressOf AllocUnit.Dispose))
             AdjustDisplay()
             ' The removed row's amount must drop out of the total.
             UpdateTotal()
