@@ -36,8 +36,8 @@ Public Class FrmCreateEntityPageTwo
                 lblIndiv.Visible = True
             End If
         End If
-        DrawInvestorList()
         UpdateInvestors()
+        DrawInvestorList()
         ' A fresh collection replaces any exchanges made earlier on each activation before the
         ' defaults are rebuilt.
         CurrentEntity.ExchangeCollection = New ExchangeCollection
@@ -86,6 +86,7 @@ Public Class FrmCreateEntityPageTwo
     Private Sub AddNew()
         Dim pickerform As New FrmBusinessCardPicker(lstInvestors)
         pickerform.ShowDialog()
+        pickerform.Dispose()
         ' The picker is handed the list box itself; this copies the investor flag for anything it
         ' added back into the collection.
         UpdateInvestors()
