@@ -442,9 +442,12 @@ Partial Public Class FrmDefineTarget
         ' Returns 0 when validation fails; ValidateInformation has already shown the reason.
         If ValidateInformation() = True Then
             For Each CtlAssetCateg In pnlAssetCategory.Controls
-                NumPercentage = CDec(CtlAssetCateg.dtxPercentage.Text)
+                ' Skip last label ("Total")
+                If Not CtlAssetCateg.Equals(pnlAssetCategory.Controls(pnlAssetCategory.Controls.Count - 1)) Then
+                    NumPercentage = CDec(CtlAssetCateg.dtxPercentage.Text)
 
-                NumTotal = NumTotal + NumPercentage
+                    NumTotal = NumTotal + NumPercentage
+                End If
             Next
         End If
 
