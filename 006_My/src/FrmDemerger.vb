@@ -237,9 +237,9 @@ Public Class FrmDemerger
             selAssetClass = DirectCast(cmbAssetClass.SelectedItem, AssetClass)
             'highlight this combo in the cmbmain2
             For Each selBlocks In FinancialAssetHelper.BlocksInClass(selAssetClass.Number, datGather, Nothing)
-                ' Blocks are gathered at the demerger date when one is set, but listed only if
-                ' they hold units today.
-                If selBlocks(Today) > 0 Then
+                ' Blocks are gathered at the demerger date when one is set, and listed only if
+                ' they hold units on that date.
+                If selBlocks(datGather) > 0 Then
                     cmbAsset.Items.Add(selBlocks)
                 End If
             Next
@@ -517,6 +517,8 @@ Public Class FrmDemerger
                 ClearAllFields()
 
                 objDemerger = DirectCast(trvItems.SelectedNode.Tag, DemergerRecord)
+                ' The date is set first, so the class below lists the blocks held on that date.
+                dteDemerger.DateValue = objDemerger.DateOfEvent
                 'Get all details available and fill in
                 For Each selAssetClass In GlobalValues.CurrentEntity.AssetClassCollection.Items
                     If selAssetClass.Number = objDemerger.AssetClassNumber Then
@@ -533,12 +535,12 @@ Public Class FrmDemerger
                     End If
                 Next
 
-                ' Matches cmbAsset items against the new asset's code, ignoring case. The list was
-                ' just refilled from the original class with blocks holding units today, so no
-                ' item may match and the selection then stays at "-- Select --".
+                ' Matches cmbAsset items against the original asset's code, ignoring case. The list was
+                ' just refilled from the original class with blocks holding units on the demerger
+                ' date.
                 For Each selItem In cmbAsset.Items
-                    If TypeOf (selItem) Is FinancialBlock AndAlso DirectCast(selItem, FinancialBlock).Code.ToUpper.Equals(objDemerger.NewAssetCode.ToUpper) Then
-                        ' The selectedasset in the add form is the new asset created by DemergerRecord
+                    If TypeOf (selItem) Is FinancialBlock AndAlso DirectCast(selItem, FinancialBlock).Code.ToUpper.Equals(objDemerger.AssetCode.ToUpper) Then
+                        ' The selectedasset in the add form is the original asset of the DemergerRecord
                         cmbAsset.SelectedItem = selItem
                     End If
                 Next
@@ -555,7 +557,6 @@ Public Class FrmDemerger
                 txtName.Text = objDemerger.NewAssetName
                 txtShortName.Text = objDemerger.NewAssetShortName
                 txtUnitsReceived.Text = objDemerger.NumberOfUnits.ToString
-                dteDemerger.DateValue = objDemerger.DateOfEvent
                 txtVDEP.Text = objDemerger.VDEP.ToString
 
                 ' Each text change above reran CheckFormFilled and may have drawn a live preview.
