@@ -475,10 +475,12 @@ Partial Public Class FrmDividend
         objTransaction.Memo = Me.Memo
         ' Concatenating Nothing with & yields the other operand. A missing memo therefore gives
         ' text that starts with a space.
-        If DividendDistribution = DividendDistributionType.Dividend AndAlso (objTransaction.Memo Is Nothing OrElse objTransaction.Memo.IndexOf("(automatic memo:") = -1) Then
-            objTransaction.Memo = objTransaction.Memo & " (automatic memo: dividend received from " & objFinBlock.Code & " on " & objTransaction.DateMarked.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & ")"
-        Else
-            objTransaction.Memo = objTransaction.Memo & " (automatic memo: distribution received from " & objFinBlock.Code & " on " & objTransaction.DateMarked.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & ")"
+        If objTransaction.Memo Is Nothing OrElse objTransaction.Memo.IndexOf("(automatic memo:") = -1 Then
+            If DividendDistribution = DividendDistributionType.Dividend Then
+                objTransaction.Memo = objTransaction.Memo & " (automatic memo: dividend received from " & objFinBlock.Code & " on " & objTransaction.DateMarked.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & ")"
+            Else
+                objTransaction.Memo = objTransaction.Memo & " (automatic memo: distribution received from " & objFinBlock.Code & " on " & objTransaction.DateMarked.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & ")"
+            End If
         End If
         ' The journal type is stored as the enum member name.
         objTransaction.PaymentReceiptJournalType = DividendDistribution.ToString
@@ -565,8 +567,8 @@ Partial Public Class FrmDividend
         If SelectedDividend Is Nothing Then
 
             objtransaction = CreateTransaction()
-            ' Declining here returns without processing. The dividend record added by
-            ' CreateTransaction stays in the collection.
+            ' Declining here returns without processing and removes the dividend record added by
+            ' CreateTransaction.
             If MessageBox.Show("Create the following transaction to record this " & Me.Text & "?" & vbNewLine & vbNewLine & objtransaction.FullDisplayString, "Create Transaction?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 ' The new dividend is fetched back by its tag ID for cost base reductions, and
                 ' only after Process succeeds.
@@ -580,6 +582,8 @@ Partial Public Class FrmDividend
                     MessageBox.Show("This transaction could not be processed", "Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     GlobalValues.CurrentEntity.DividendCollection.Remove(GlobalValues.CurrentEntity.DividendCollection.GetObjectById(objtransaction.DividendTagID))
                 End If
+            Else
+                GlobalValues.CurrentEntity.DividendCollection.Remove(GlobalValues.CurrentEntity.DividendCollection.GetObjectById(objtransaction.DividendTagID))
             End If
         Else
             If MessageBox.Show("Updating will reverse the original " & DividendDistribution.ToString & " and process another with the details entered here." & vbNewLine & "All changes are automated, including accounting entries and updates to the asset ledger." & vbNewLine & vbNewLine & "Are you sure you want to update this " & dvdType.ToString & "?", "Update?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
