@@ -50,6 +50,10 @@ Public Class FrmExchanges
     ''' </summary>
     Private StrFormState As String
     Private NdSelectedNode As TreeNode
+    ''' <summary>
+    ''' Set by SaveChanges when the record could not be saved.
+    ''' </summary>
+    Private blnSaveFailed As Boolean
 
 #End Region
 
@@ -149,7 +153,7 @@ Public Class FrmExchanges
 #Region " Main Command Button Click Events "
 
     ''' <summary>
-    ''' Yes saves then closes, No closes without saving, and Cancel keeps the form open.
+    ''' Yes saves then closes, No closes without saving, and Cancel or a failed save keeps the form open.
     ''' </summary>
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
 
@@ -164,6 +168,7 @@ Public Class FrmExchanges
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Call SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If blnSaveFailed Then Exit Sub
                 ElseIf result = DialogResult.No Then
                     ' Discarding clears the snapshot so the caller carries on without prompting
                     ' again.
@@ -188,6 +193,7 @@ Public Class FrmExchanges
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Call SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If blnSaveFailed Then Exit Sub
                 ElseIf result = DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf result = DialogResult.Cancel Then
@@ -286,6 +292,22 @@ Public Class FrmExchanges
                 If result = DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Call SaveChanges()
+                    If blnSaveFailed Then
+                        ' The edited record stays selected, as on Cancel, so its edits are kept.
+                        If Not Me.SelectedNode Is Nothing Then Me.trvItems.SelectedNode = SelectedNode
+                        AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                        Exit Sub
+                    End If
+                    ' The save may redraw the tree, so the clicked exchange is selected again in it.
+                    If Not e.Node.Tag Is Nothing AndAlso Me.trvItems.Nodes.Count > 0 Then
+                        Dim nCurrent As TreeNode
+                        For Each nCurrent In Me.trvItems.Nodes(0).Nodes
+                            If nCurrent.Tag Is e.Node.Tag Then
+                                Me.trvItems.SelectedNode = nCurrent
+                                Exit For
+                            End If
+                        Next
+                    End If
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 ElseIf result = DialogResult.No Then
                     Me.FormState = Nothing
@@ -354,6 +376,7 @@ Public Class FrmExchanges
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
         Call SaveChanges()
+        If blnSaveFailed Then Exit Sub
         Me.FormState = Nothing
         Me.SelectedNode = Nothing
 
@@ -412,12 +435,25 @@ Public Class FrmExchanges
     ''' </summary>
     Private Sub SaveChanges(Optional ByVal argRefreshAfter As Boolean = True)
 
+        blnSaveFailed = False
+
         ' Saves changes
         If Not objCurrentExchange Is Nothing OrElse Mode = FormMode.Add Then
             If ValidateInformation() Then
                 'Saving changes - just post the changes in ram, refresh the tree and return to view mode.
                 If Not objCurrentExchange Is Nothing Then
                     'Edit the existing item
+
+                    ' Check to see if a changed code already exists on another exchange. An
+                    ' unchanged code is kept: the default US exchanges share the empty one.
+                    Dim objCheck As Exchange
+                    objCheck = CurrentEntity.ExchangeCollection.GetBySuffix(txtSuffix.Text.Trim)
+                    If Not objCheck Is Nothing AndAlso Not objCheck Is objCurrentExchange _
+                            AndAlso Not objCurrentExchange.Suffix.Trim.ToUpper.Equals(txtSuffix.Text.Trim.ToUpper) Then
+                        MessageBox.Show("There is already an exchange with this code." & ControlChars.CrLf & ControlChars.CrLf & "Please enter a unique code.", "Duplicate Code", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        blnSaveFailed = True
+                        Exit Sub
+                    End If
 
                     'Properties are stored by reference, so only need to be updated here, the entities collection
                     'contains a reference to the original object and the objCurrentExchange is simply a pointer to this
@@ -441,6 +477,9 @@ Public Class FrmExchanges
                 End If
 
                 Controller.SaveCurrentEntity(False)
+            Else
+                blnSaveFailed = True
+                Exit Sub
             End If
 
         Else
@@ -449,8 +488,7 @@ Public Class FrmExchanges
             MessageBox.Show("Entity file has been updated and saved.", "File Saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
-        ' Runs on every path, including a failed validation, so change tracking ends after any
-        ' save attempt.
+        ' Skipped when the save failed, so change tracking goes on and the user is asked again.
         Me.FormState = Nothing
         Me.SelectedNode = Nothing
 
@@ -484,6 +522,7 @@ Public Class FrmExchanges
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Call SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If blnSaveFailed Then Exit Sub
                 ElseIf result = DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf result = DialogResult.Cancel Then
@@ -560,6 +599,7 @@ Public Class FrmExchanges
                 FrmPrg.UpdateSetComplete()
                 MessageBox.Show("The known code list has been refreshed.", "Refreshed", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
+                FrmPrg.UpdateSetComplete()
                 MessageBox.Show("The list of known codes could not be refreshed as there was no file found.", "Could not refresh code list", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
@@ -567,6 +607,7 @@ Public Class FrmExchanges
             FrmPrg.UpdateSetComplete()
         Catch ex As InvalidOperationException
             FrmPrg.UpdateSetComplete()
+            MessageBox.Show("The list of known codes could not be fully refreshed." & ControlChars.CrLf & ControlChars.CrLf & ex.Message, "Could not refresh code list", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
