@@ -315,12 +315,14 @@ Public Class FrmExportTransactions
 
                                         ' Per-unit amount is the total over the summed units. For
                                         ' example, 150.00 over 600 + 400 units gives 0.15.
-                                        Dim decDivDistPPU As Decimal = _
-                                            objDividend.TotalComponents / decNoOfUnits
+                                        Dim decDivDistPPU As Decimal = Decimal.Zero
+                                        If decNoOfUnits <> 0 Then
+                                            decDivDistPPU = objDividend.TotalComponents / decNoOfUnits
+                                        End If
 
                                         Dim objTransDivDist As TransactionImportExport = Nothing
 
-                                        If objDividend.DividendDistributionType = DividendDistributionType.Dividend Then
+                                        If objDividend.DividendDistributionType = DividendDistributionType.Dividend AndAlso ChkDividends.Checked Then
 
                                             ' Dividend and distribution rows always carry zero
                                             ' brokerage.
@@ -332,7 +334,7 @@ Public Class FrmExportTransactions
                                                                   objDividend.Date, _
                                                                   "DV")
 
-                                        ElseIf objDividend.DividendDistributionType = DividendDistributionType.Distribution Then
+                                        ElseIf objDividend.DividendDistributionType = DividendDistributionType.Distribution AndAlso ChkDistributions.Checked Then
                                             objTransDivDist = New TransactionImportExport(objDividend.AssetCode, _
                                                                   objDividend.TotalComponents, _
                                                                   decNoOfUnits, _
@@ -341,7 +343,7 @@ Public Class FrmExportTransactions
                                                                   objDividend.Date, _
                                                                   "DS")
                                         End If
-                                        aTransDivsDists.Add(objTransDivDist)
+                                        If objTransDivDist IsNot Nothing Then aTransDivsDists.Add(objTransDivDist)
 
                                     End If
                                 End If
@@ -354,12 +356,14 @@ Public Class FrmExportTransactions
                                         decNoOfUnits += FSAsset.NumberOfUnitsOwned(objDividend.Date)
                                     Next
 
-                                    Dim decDivDistPPU As Decimal = _
-                                        objDividend.TotalComponents / decNoOfUnits
+                                    Dim decDivDistPPU As Decimal = Decimal.Zero
+                                    If decNoOfUnits <> 0 Then
+                                        decDivDistPPU = objDividend.TotalComponents / decNoOfUnits
+                                    End If
 
                                     Dim objTransDivDist As TransactionImportExport = Nothing
 
-                                    If objDividend.DividendDistributionType = DividendDistributionType.Dividend Then
+                                    If objDividend.DividendDistributionType = DividendDistributionType.Dividend AndAlso ChkDividends.Checked Then
 
                                         objTransDivDist = New TransactionImportExport(objDividend.AssetCode, _
                                                               objDividend.TotalComponents, _
@@ -369,7 +373,7 @@ Public Class FrmExportTransactions
                                                               objDividend.Date, _
                                                               "DV")
 
-                                    ElseIf objDividend.DividendDistributionType = DividendDistributionType.Distribution Then
+                                    ElseIf objDividend.DividendDistributionType = DividendDistributionType.Distribution AndAlso ChkDistributions.Checked Then
                                         objTransDivDist = New TransactionImportExport(objDividend.AssetCode, _
                                                               objDividend.TotalComponents, _
                                                               decNoOfUnits, _
@@ -378,7 +382,7 @@ Public Class FrmExportTransactions
                                                               objDividend.Date, _
                                                               "DS")
                                     End If
-                                    aTransDivsDists.Add(objTransDivDist)
+                                    If objTransDivDist IsNot Nothing Then aTransDivsDists.Add(objTransDivDist)
 
                                 End If
                             End If
@@ -392,12 +396,14 @@ Public Class FrmExportTransactions
                                 decNoOfUnits += FSAsset.NumberOfUnitsOwned(objDividend.Date)
                             Next
 
-                            Dim decDivDistPPU As Decimal = _
-                                objDividend.TotalComponents / decNoOfUnits
+                            Dim decDivDistPPU As Decimal = Decimal.Zero
+                            If decNoOfUnits <> 0 Then
+                                decDivDistPPU = objDividend.TotalComponents / decNoOfUnits
+                            End If
 
                             Dim objTransDivDist As TransactionImportExport = Nothing
 
-                            If objDividend.DividendDistributionType = DividendDistributionType.Dividend Then
+                            If objDividend.DividendDistributionType = DividendDistributionType.Dividend AndAlso ChkDividends.Checked Then
 
                                 objTransDivDist = New TransactionImportExport(objDividend.AssetCode, _
                                                       objDividend.TotalComponents, _
@@ -407,7 +413,7 @@ Public Class FrmExportTransactions
                                                       objDividend.Date, _
                                                       "DV")
 
-                            ElseIf objDividend.DividendDistributionType = DividendDistributionType.Distribution Then
+                            ElseIf objDividend.DividendDistributionType = DividendDistributionType.Distribution AndAlso ChkDistributions.Checked Then
                                 objTransDivDist = New TransactionImportExport(objDividend.AssetCode, _
                                                       objDividend.TotalComponents, _
                                                       decNoOfUnits, _
@@ -416,7 +422,7 @@ Public Class FrmExportTransactions
                                                       objDividend.Date, _
                                                       "DS")
                             End If
-                            aTransDivsDists.Add(objTransDivDist)
+                            If objTransDivDist IsNot Nothing Then aTransDivsDists.Add(objTransDivDist)
 
                         End If
                     End If
@@ -544,6 +550,8 @@ Public Class FrmExportTransactions
                                                 "Export Completed", MessageBoxButtons.OK, _
                                                 MessageBoxIcon.Information)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "Export Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
             ' The writer is Nothing when its constructor threw, so it is only closed when it was
