@@ -58,7 +58,12 @@ Public Class FrmFileExists
             ' no event, so the user can retry.
             TbxFileName.Text = ""
         Else
-            System.IO.File.Copy(originalFileName, destinationPath & TbxFileName.Text.Trim(" "c) & lsExtension)
+            Try
+                System.IO.File.Copy(originalFileName, destinationPath & TbxFileName.Text.Trim(" "c) & lsExtension)
+            Catch ex As Exception
+                TbxFileName.Text = ""
+                Return
+            End Try
             Visible = False
             RaiseEvent NewFileNameObtained(TbxFileName.Text.Trim(" "c) & lsExtension)
         End If
