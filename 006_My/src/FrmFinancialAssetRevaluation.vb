@@ -80,6 +80,7 @@ Public Class FrmFinancialAssetRevaluation
             intDateDiff = Math.Abs(DateDiff(DateInterval.Day, Me.DctFrom.DateValue, Me.DctTo.DateValue))
             Try
                 For Each ObjAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
+                    Try
                     ' Skipped assets still advance the bar by the same step as processed ones,
                     ' keeping the total in line with the maximum set by the caller.
                     If TypeOf ObjAsset Is Cash OrElse TypeOf ObjAsset Is FinancialBase = False Then
@@ -124,6 +125,9 @@ Public Class FrmFinancialAssetRevaluation
                         End If
                         'If there is no Exchange name present then continue for rest of assets.
                     End If
+                    Catch ex As Exception When Not TypeOf ex Is Threading.ThreadAbortException
+                        MessageBox.Show(ObjAsset.ToString & " could not be revalued." & vbCrLf & "Reason: " & ex.Message, "Revaluation Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
                     FrmPrg.UpdateValueBy(intDateDiff)
                 Next
             Catch ex As Exception
@@ -151,8 +155,7 @@ Public Class FrmFinancialAssetRevaluation
         For Each objAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
             Try
                 If TypeOf objAsset Is Cash OrElse TypeOf objAsset Is FinancialBase = False Then
-                    'Updating the value of progress bar by 1.
-                    FrmPrg.UpdateSetValueOnly(1)
+                    'The Finally below updates the value of progress bar by 1.
                     Continue For
                 End If
                 Dim ObjFinAsset As FinancialBase = objAsset
@@ -174,8 +177,8 @@ Public Class FrmFinancialAssetRevaluation
                                     sbrErrorMessage.Append(objAsset.ToString & ", Reason: " & ex.Message & vbCrLf)
                                 End Try
                             Else
-                                ' A zero price from GetAddRevalPrice means no closing price was
-                                ' returned for the day.
+                                ' A zero price from GetAddRevalPrice means no closing price, or no
+                                ' rate to convert it, was found for the day.
                                 sbrErrorMessage.Append(objAsset.ToString & ", Reason: Asset Price not available for " & SelectedDate.ToShortDateString & vbCrLf)
                             End If
 
@@ -187,6 +190,7 @@ Public Class FrmFinancialAssetRevaluation
                 End If
             Catch ex As Exception
                 ' The Finally below still runs, so the bar advances for a failed asset too.
+                sbrErrorMessage.Append(objAsset.ToString & ", Reason: " & ex.Message & vbCrLf)
                 Continue For
             Finally
                 FrmPrg.UpdateSetValueOnly(1)
@@ -256,7 +260,7 @@ Public Class FrmFinancialAssetRevaluation
          , ByRef ArgArrCodesDownloaded As ArrayList, ByRef ArrHshExchangeDownloaded As Hashtable) As Decimal
         'Check in the Hash table if the value is already there for that asset-exchange combination, then add that value to the asset value
         'If not, get the revaluation price for that asset-exchange combination for given period and add to assetvalue
-        If ArgArrCodesDownloaded.Contains(ArgAsset.Code) Then
+        If ArgArrCodesDownloaded.Contains(ArgAsset.Code & "-" & ArgExchange.Name) Then
             'The asset has already been downloaded
             If ArgHshAssetRevalPrice.ContainsKey(ArgAsset.Code & "-" & ArgExchange.Name & "-" & ArgSelectedDate.ToShortDateString) Then
                 Return ArgHshAssetRevalPrice.Item(ArgAsset.Code & "-" & ArgExchange.Name & "-" & ArgSelectedDate.ToShortDateString)
@@ -273,10 +277,12 @@ Public Class FrmFinancialAssetRevaluation
                     Dim decRevaluePrice As Decimal = HshCodeRevaluePrice.Item(DtTrans)
                     If ArgExchange.CurrencyCode.Equals(GlobalValues.CurrentEntity.BaseCurrencyCode) = False Then
                         Dim decExchangeRate As Decimal = GetAddExchangeRate(ArgHshExchangeRate, DtTrans, ArgExchange.CurrencyCode, ArrHshExchangeDownloaded)
-                        ' A zero rate means none was found; the price is then kept as quoted in
-                        ' the exchange's currency.
+                        ' A zero rate means none was found; no price is then stored for that
+                        ' date.
                         If decExchangeRate <> 0 Then
                             decRevaluePrice = decExchangeRate * decRevaluePrice
+                        Else
+                            Continue For
                         End If
                     End If
                     ' Hashtable.Add throws on a duplicate key, so the first price stored for a
@@ -287,7 +293,7 @@ Public Class FrmFinancialAssetRevaluation
                 Next
                 ' The code is marked even when no prices came back, so later dates in the range do
                 ' not fetch again.
-                ArgArrCodesDownloaded.Add(ArgAsset.Code)
+                ArgArrCodesDownloaded.Add(ArgAsset.Code & "-" & ArgExchange.Name)
                 'we have added the entries to the hash , but the ArgSelected date may not be available to us
                 If (ArgHshAssetRevalPrice.ContainsKey(ArgAsset.Code & "-" & ArgExchange.Name & "-" & ArgSelectedDate.ToShortDateString)) Then
                     Return ArgHshAssetRevalPrice.Item(ArgAsset.Code & "-" & ArgExchange.Name & "-" & ArgSelectedDate.ToShortDateString)
@@ -324,9 +330,11 @@ Public Class FrmFinancialAssetRevaluation
                 'Now convert the value into Entity's Base Currency
                 If ArgExchange.CurrencyCode.Equals(GlobalValues.CurrentEntity.BaseCurrencyCode) = False Then
                     Dim decExchangeRate As Decimal = GetAddExchangeRate(ArgHshExchangeRate, Me.SelectedDate, ArgExchange.CurrencyCode, ArrHshExchangeDownloaded)
-                    ' As in the range variant, a zero rate leaves the closing price unconverted.
+                    ' As in the range variant, a zero rate means no price in base currency.
                     If decExchangeRate <> 0 Then
                         decClosingPrice = decExchangeRate * decClosingPrice
+                    Else
+                        Return 0
                     End If
                 End If
                 ' The key was found absent above, so this Add cannot collide.
@@ -372,6 +380,7 @@ Public Class FrmFinancialAssetRevaluation
         ' These are the dates the service returned for this currency; only they have a rate in
         ' ArgHshExchange.
         Dim arrCurrCode As ArrayList = CType(ArrHshExchangeDownloaded.Item(ArgExchangeCurrCode), ArrayList)
+        If arrCurrCode.Count = 0 Then Return 0
         Dim strExchgRate As String = String.Empty
         Dim Flag As Boolean = False
         Dim decExchRate As Decimal
@@ -627,9 +636,9 @@ Public Class FrmFinancialAssetRevaluation
             'We need to convert all the dates from string to date
             'And the corresponding elements in arrExchangerate arraylist
             For i = 1 To arrDate.Length - 1
-                ' Empty entries are skipped. A repeated date makes Add throw, which ends in the
-                ' general Catch below.
-                If arrDate(i).ToString = "" Then Continue For
+                ' Empty entries and the end marker are skipped. A repeated date makes Add throw,
+                ' which ends in the general Catch below.
+                If arrDate(i).ToString = "" OrElse arrDate(i).ToString = "ENDARRAY" Then Continue For
                 StrDate = arrDate(i).ToString
                 ' Dates arrive as month/day/year text at fixed positions: "05/22/2007" gives year
                 ' 2007, month 05, day 22. The substrings become integers by implicit conversion.
