@@ -471,8 +471,8 @@ Public Class FrmGeneralLedger
                             "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
                 'The user is sure so remove it
                 If GlobalValues.CurrentEntity.AccountCollection.Remove(acc) Then
-                    'Reload the entire form
-                    FrmGeneralLedger_Load(Nothing, Nothing)
+                    'Rebuild the tree, keeping the current inactive accounts setting
+                    chkShowHiddenAccounts_CheckedChanged(Nothing, Nothing)
                 Else
                     ' Remove returned False, so the account stays in the collection and the tree
                     ' is not reloaded.
