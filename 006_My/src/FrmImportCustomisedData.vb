@@ -65,9 +65,9 @@ Public Class FrmImportCustomisedData
         IntTabMaxKey = GetMaxKey(HshTabCount)
         IntSpaceMaxKey = GetMaxKey(HshSpaceCount)
 
-        MessageBox.Show("Comma: " + IntCommaMaxKey.ToString + "Lines: " + HshCommaCount.Item(IntCommaMaxKey).ToString + vbCrLf + _
-        "Tab: " + IntTabMaxKey.ToString + "Lines: " + HshTabCount.Item(IntTabMaxKey).ToString + vbCrLf + _
-         "Space: " + IntSpaceMaxKey.ToString + "Lines: " + HshSpaceCount.Item(IntSpaceMaxKey).ToString)
+        MessageBox.Show("Comma: " + IntCommaMaxKey.ToString + "Lines: " + CInt(HshCommaCount.Item(IntCommaMaxKey)).ToString + vbCrLf + _
+        "Tab: " + IntTabMaxKey.ToString + "Lines: " + CInt(HshTabCount.Item(IntTabMaxKey)).ToString + vbCrLf + _
+         "Space: " + IntSpaceMaxKey.ToString + "Lines: " + CInt(HshSpaceCount.Item(IntSpaceMaxKey)).ToString)
     End Sub
 
     ''' <summary>
