@@ -30,6 +30,7 @@ Public Class FrmImportExportTransactions
     Private BlnBackupSuccessfull As Boolean
     Private BlnAddBusinessCard As Boolean
     Private BlnConvertCurrency As Boolean
+    Private BlnReportExported As Boolean
 
 
     Public Property ConvertCurrency() As Boolean
@@ -227,9 +228,10 @@ Public Class FrmImportExportTransactions
     ''' <summary>
     ''' Writes the report as a PDF into the entity data folder, named with the entity name and
     ''' today's long date. StartImport's message builds the same path separately, so change both
-    ''' together. Errors are caught here, and that message is shown either way.
+    ''' together. Errors are caught and shown here, and that message is shown only after a successful export.
     ''' </summary>
     Private Sub ExportFiles(ByVal ArgObjReport As ReportClass)
+        Me.BlnReportExported = False
         Try
             Dim section As New CrystalDecisions.Shared.ExportOptions
             Dim dfdo As New DiskFileDestinationOptions
@@ -241,7 +243,9 @@ Public Class FrmImportExportTransactions
             section.ExportFormatType = ExportFormatType.PortableDocFormat
             'Export to Disk 
             ArgObjReport.Export(section)
+            Me.BlnReportExported = True
         Catch ex As Exception
+            MessageBox.Show("The report could not be exported: " & ex.Message, "Report Export", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -284,8 +288,8 @@ Public Class FrmImportExportTransactions
     End Sub
 
     ''' <summary>
-    ''' Resets per-run state before each import click. The distribution and reinvestment accounts
-    ''' are not cleared here, and ValidateSettings only overwrites them when an account is chosen.
+    ''' Resets per-run state before each import click, including the selected accounts and the
+    ''' cached exchange rates.
     ''' </summary>
     Private Sub SetNullSelectedSettings()
         Me.SelectedBank = Nothing
@@ -293,6 +297,10 @@ Public Class FrmImportExportTransactions
         Me.AssetClassNumber = Nothing
         Me.SelectedCapGainRule = Nothing
         Me.SelectedDividendAccount = Nothing
+        Me.SelectedDistributionAccount = Nothing
+        Me.SelectedDividendReinvestAccount = Nothing
+        Me.SelectedDistributionReinvestAccount = Nothing
+        Me.hshExchangeData = Nothing
         Me.AssetAllocationList = Nothing
         Me.GroupedList = Nothing
         Me.PreviousTransaction = False
@@ -684,7 +692,9 @@ Public Class FrmImportExportTransactions
                 Me.ReportDelegateComplete(rptReport)
                 Me.FrmPrg.HideProgress()
                 ' This path must match the one built in ExportFiles.
-                MessageBox.Show("This Report has been exported successfully to the location: " & GlobalValues.CurrentEntity.DataFolder & "\" & "Import History Report - " & GlobalValues.CurrentEntity.Name & "-" & Today.ToLongDateString & ".pdf", "Report Exported", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If Me.BlnReportExported Then
+                    MessageBox.Show("This Report has been exported successfully to the location: " & GlobalValues.CurrentEntity.DataFolder & "\" & "Import History Report - " & GlobalValues.CurrentEntity.Name & "-" & Today.ToLongDateString & ".pdf", "Report Exported", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
                 Me.FrmPrg.ShowProgress()
             Else
                 Exit Sub
@@ -932,8 +942,8 @@ Public Class FrmImportExportTransactions
             Me.SelectedDistributionReinvestAccount = Me.AclDistributionReinvest.Account
         End If
 
-        ' The total is compared as text, so it must display exactly as 0.00 or 100.00.
-        If Me.txtTotal.Text <> "0.00" AndAlso Me.txtTotal.Text <> "100.00" Then
+        ' The total must be 0 or 100.
+        If CDec(Me.txtTotal.Text) <> 0D AndAlso CDec(Me.txtTotal.Text) <> 100D Then
             MessageBox.Show("Total percentage allocated must either be 0 or 100. Please re-allocate and try again.")
             Return False
         End If
@@ -1537,6 +1547,7 @@ Public Class FrmImportExportTransactions
     ''' reloads that saved state from disk and drops the in-memory changes, then saves again.
     ''' </summary>
     Private Sub ImportAllTransactions()
+        Dim blnFailed As Boolean = False
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim tempTestDirectory As DirectoryInfo = New DirectoryInfo(GlobalValues.EntitySourceFolder)
@@ -1579,7 +1590,8 @@ Public Class FrmImportExportTransactions
                 Me.BackUpAndImport()
             End If
         Catch ex As Exception
-
+            blnFailed = True
+            MessageBox.Show(ex.Message, "Import Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The reload discards everything the cancelled run changed in memory, going back to
             ' the file saved at the top of this method.
@@ -1587,8 +1599,8 @@ Public Class FrmImportExportTransactions
                 GlobalValues.CurrentEntity = DataController.LoadEntityFromFile(GlobalValues.CurrentEntity.DataFolder & "\" & GlobalValues.EntityFileName)
             End If
             Me.Cursor = Cursors.Default
-            Me.FrmPrg.UpdateSetComplete()
-            Controller.SaveCurrentEntity(False)
+            If Me.FrmPrg IsNot Nothing Then Me.FrmPrg.UpdateSetComplete()
+            If Not blnFailed Then Controller.SaveCurrentEntity(False)
         End Try
     End Sub
 
@@ -1634,10 +1646,9 @@ Public Class FrmImportExportTransactions
         End If
 
         If Not Me.CancelThread Then
-            ' TrimEnd strips any trailing run of the characters ., m, i, n and v, not the literal
-            ' suffix. "Fund.minv" gives "Fund", but "Main.minv" gives "Ma". The day, month, year,
-            ' hour, minute and second parts are not zero-padded.
-            Dim fileName As String = GlobalValues.CurrentEntity.BackupFolder & "\" & GlobalValues.EntityFileName.TrimEnd(".minv".ToCharArray) & "-" & Date.Now.Day.ToString & "-" & Date.Now.Month.ToString & "-" & Date.Now.Year.ToString & "-" & Date.Now.Hour.ToString & "-" & Date.Now.Minute.ToString & "-" & Date.Now.Second.ToString & ".zip"
+            ' The extension is removed from the entity file name, so "Main.minv" gives "Main".
+            ' The day, month, year, hour, minute and second parts are not zero-padded.
+            Dim fileName As String = GlobalValues.CurrentEntity.BackupFolder & "\" & Path.GetFileNameWithoutExtension(GlobalValues.EntityFileName) & "-" & Date.Now.Day.ToString & "-" & Date.Now.Month.ToString & "-" & Date.Now.Year.ToString & "-" & Date.Now.Hour.ToString & "-" & Date.Now.Minute.ToString & "-" & Date.Now.Second.ToString & ".zip"
             Dim IsBackUpCompleted As Boolean = Me.BackupZipFolder(New DirectoryInfo(GlobalValues.EntitySourceFolder), fileName)
             If IsBackUpCompleted Then
                 Me.FrmPrg.UpdateSetProgress("Backup created successfully...")
@@ -1661,6 +1672,7 @@ Public Class FrmImportExportTransactions
         Dim CompletedOK As Boolean = False
         Dim fsStream As java.io.FileOutputStream = Nothing
         Dim out As java.util.zip.ZipOutputStream = Nothing
+        Dim fis As java.io.FileInputStream = Nothing
         Try
             ' Entry names are relative to the parent folder, so each keeps the source folder's own
             ' name as its first segment. A file a.dat in folder Entity is stored as
@@ -1685,7 +1697,7 @@ Public Class FrmImportExportTransactions
             For Each sTmpFile In aryScriptFiles
                 If Not Me.CancelThread Then
                     sTmpPath = sTmpFile.FullName
-                    Dim fis As java.io.FileInputStream = New java.io.FileInputStream(sTmpPath)
+                    fis = New java.io.FileInputStream(sTmpPath)
                     sTmpFileName = sTmpPath.Substring(SourceDir.Length)
                     If sTmpFileName.StartsWith("\") Then
                         sTmpFileName = sTmpFileName.Substring(1)
@@ -1750,10 +1762,11 @@ Public Class FrmImportExportTransactions
             Return False
         Finally
 
-            fsStream.flush()
-            out.close()
-            fsStream.close()
-            out.closeEntry()
+            If fis IsNot Nothing Then fis.close()
+            If fsStream IsNot Nothing Then fsStream.flush()
+            If out IsNot Nothing Then out.close()
+            If fsStream IsNot Nothing Then fsStream.close()
+            If out IsNot Nothing Then out.closeEntry()
 
             If Not CompletedOK Then
                 If File.Exists(argsZipFileNameWithPath) Then File.Delete(argsZipFileNameWithPath)
@@ -1772,14 +1785,22 @@ Public Class FrmImportExportTransactions
         If newHasttable.Values.Count > 0 Then ArrFinalMergedArray.AddRange(newHasttable.Values)
         newHasttable = Me.GroupSaleTransaction()
         If newHasttable.Values.Count > 0 Then ArrFinalMergedArray.AddRange(newHasttable.Values)
-        If Me.ImportedTrans.ContainsKey(EnuTransType.DV) Then ArrFinalMergedArray.AddRange(CType(Me.ImportedTrans.Item(EnuTransType.DV), ArrayList))
-        If Me.ImportedTrans.ContainsKey(EnuTransType.DVR) Then ArrFinalMergedArray.AddRange(CType(Me.ImportedTrans.Item(EnuTransType.DVR), ArrayList))
-        If Me.ImportedTrans.ContainsKey(EnuTransType.DS) Then ArrFinalMergedArray.AddRange(CType(Me.ImportedTrans.Item(EnuTransType.DS), ArrayList))
-        If Me.ImportedTrans.ContainsKey(EnuTransType.DSR) Then ArrFinalMergedArray.AddRange(CType(Me.ImportedTrans.Item(EnuTransType.DSR), ArrayList))
+        If Me.ImportedTrans.ContainsKey(EnuTransType.DV) Then ArrFinalMergedArray.AddRange(CopyRows(CType(Me.ImportedTrans.Item(EnuTransType.DV), ArrayList)))
+        If Me.ImportedTrans.ContainsKey(EnuTransType.DVR) Then ArrFinalMergedArray.AddRange(CopyRows(CType(Me.ImportedTrans.Item(EnuTransType.DVR), ArrayList)))
+        If Me.ImportedTrans.ContainsKey(EnuTransType.DS) Then ArrFinalMergedArray.AddRange(CopyRows(CType(Me.ImportedTrans.Item(EnuTransType.DS), ArrayList)))
+        If Me.ImportedTrans.ContainsKey(EnuTransType.DSR) Then ArrFinalMergedArray.AddRange(CopyRows(CType(Me.ImportedTrans.Item(EnuTransType.DSR), ArrayList)))
         ArrFinalMergedArray.Sort(New TransactionImportExportComparer)
         Me.GroupedList = ArrFinalMergedArray
 
     End Sub
+
+    Private Function CopyRows(ByVal ArgRows As ArrayList) As ArrayList
+        Dim arrCopy As New ArrayList
+        For Each objRow As TransactionImportExport In ArgRows
+            arrCopy.Add(New TransactionImportExport(objRow.Code, objRow.TotalValue, objRow.Quantity, objRow.Price, objRow.Brokerage, objRow.TransactionDate, objRow.Type.ToString, objRow.DtTransCompDate))
+        Next
+        Return arrCopy
+    End Function
     ''' <summary>
     ''' Get the exchange rate between two currencies.
     ''' </summary>
@@ -1790,9 +1811,9 @@ Public Class FrmImportExportTransactions
     Private Function GetRatesFromWebService(ByVal argDate As Date, ByVal argBaseCurrency As String, ByVal argForeignCurrency As String) As Decimal
         Dim strExchangeRate As String
         Try
-            ' The table is filled on the first call and reused by every later call on this form,
-            ' including later imports, because SetNullSelectedSettings does not clear it. The
-            ' currency arguments only take effect on that first fill.
+            ' The table is filled on the first call of an import and reused for the rest of that
+            ' run; SetNullSelectedSettings clears it before each import. The currency arguments
+            ' only take effect on that first fill.
             If hshExchangeData Is Nothing OrElse hshExchangeData.Count = 0 Then
                 Dim objService As New ForeignExchangeService.ForeignExchange
                 Dim objParamArray As New List(Of Object)
@@ -1834,7 +1855,7 @@ Public Class FrmImportExportTransactions
             strExchangeRate = String.Empty
             Dim mindatereached As Boolean = False
             ' Searches forward one day at a time from argDate for the first date that has a rate.
-            ' If it reaches today without a hit, it restarts at argDate and walks backward.
+            ' From today, or from a date past it, without a hit it restarts at argDate and walks back.
             ' Example: with rates only on the 3rd and the 10th, a trade on the 5th takes the
             ' 10th's rate. If the 3rd is the latest rate and today is the 8th, the search goes
             ' from the 5th up to the 8th, then back from the 5th to the 3rd.
@@ -1842,7 +1863,7 @@ Public Class FrmImportExportTransactions
                 If hshExchangeData.ContainsKey(currentDate) Then
                     strExchangeRate = hshExchangeData(currentDate).ToString
                     Exit Do
-                ElseIf (currentDate = Today.Date) Or mindatereached Then
+                ElseIf (currentDate >= Today.Date) Or mindatereached Then
                     If Not mindatereached Then
                         mindatereached = True
                         currentDate = argDate
