@@ -55,6 +55,7 @@ Public Class FrmImputationCreditCalc
             cbxImputationCredit.DecimalValue = decImputationCredit
 
         Catch
+            cbxImputationCredit.DecimalValue = 0D
             cbxImputationCredit.Visible = False
         End Try
 
