@@ -223,9 +223,9 @@ Public Class FrmIncomeAndExpensesAnalysis
                     intYPos += intMove
 
                 End If
-                ' An account header is tied only to the previous row's account. A new type with
-                ' the same account as the row before gets no account header.
-                If i = 0 OrElse (taoTempLast IsNot Nothing AndAlso Not taoTemp.AccountNumber.Equals(taoTempLast.AccountNumber)) Then
+                ' An account header is added when the account or the type differs from the
+                ' previous row, so every type header is followed by its account header.
+                If i = 0 OrElse (taoTempLast IsNot Nothing AndAlso (Not taoTemp.TypeDisplay.Equals(taoTempLast.TypeDisplay) OrElse Not taoTemp.AccountNumber.Equals(taoTempLast.AccountNumber))) Then
                     ' An account that cannot be found gets an empty header rather than an error.
                     Dim CurrentAccount As Account = GlobalValues.CurrentEntity.AccountCollection.GetAccount(taoTemp.AccountNumber)
                     Dim AccountTitle As String = ""
