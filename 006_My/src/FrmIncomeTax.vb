@@ -109,7 +109,7 @@ Public Class FrmIncomeTax
                                 If objTaxBracket.MinimumIncomeLevel = CurLowerLimit.DecimalValue AndAlso _
                                     objTaxBracket.MaximumIncomeLevel = CurUpperLimit.DecimalValue AndAlso _
                                     objTaxBracket.SetAmount = CurFlatFee.DecimalValue AndAlso _
-                                    objTaxBracket.MarginalRate = CDec(DclRate.Text) AndAlso _
+                                    IsNumeric(DclRate.Text) AndAlso objTaxBracket.MarginalRate = CDec(DclRate.Text) AndAlso _
                                     objTaxBracket.UpperLimit = ChkNoUpperLimit.Checked AndAlso _
                                     objTaxBracket.DateFrom = DctFrom.DateValue AndAlso objTaxBracket.DateTo = DctTo.DateValue Then
                                     blnDulicate = True
@@ -177,6 +177,7 @@ Public Class FrmIncomeTax
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
                     SaveIncomeTax(True)
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then
@@ -337,6 +338,7 @@ Public Class FrmIncomeTax
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveIncomeTax()
+        If Not FormState Is Nothing Then Exit Sub
         DrawList()
         FormState = Nothing
         SelectedNode = Nothing
@@ -344,8 +346,8 @@ Public Class FrmIncomeTax
 
     ''' <summary>
     ''' Takes one of three paths. A selected bracket is validated and rewritten. A selected schedule
-    ''' has its name and allowance updated. With no schedule current, the entity file is simply
-    ''' saved.
+    ''' has its name and allowance updated. Otherwise the entity file is simply saved. A failed
+    ''' check returns with FormState still set, so callers can tell that nothing was saved.
     ''' </summary>
     Private Sub SaveIncomeTax(Optional ByVal BlnDrawTree As Boolean = True)
 
@@ -391,6 +393,8 @@ Public Class FrmIncomeTax
                         DrawList()
                     End If
                     Controller.SaveCurrentEntity(False)
+                Else
+                    Exit Sub
                 End If
             ElseIf Not trvTaxes.SelectedNode Is Nothing AndAlso TypeOf (trvTaxes.SelectedNode.Tag) Is IncomeTaxSchedule Then
                 If Not TxtScheduleName.Text.Trim.Length = 0 Then
@@ -409,7 +413,10 @@ Public Class FrmIncomeTax
                     End If
                 Else
                     MessageBox.Show("Please enter a name for the income tax schedule", "Enter Name", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End If
+            Else
+                Controller.SaveCurrentEntity(False)
             End If
             ' Cleared so a later Save with nothing selected takes the plain save path.
             objCurrenTaxSchedule = Nothing
@@ -507,10 +514,10 @@ Public Class FrmIncomeTax
             DctTo.DateValue = .DateTo
             DctFrom.DateValue = .DateFrom
             CurLowerLimit.DecimalValue = .MinimumIncomeLevel
-            CurUpperLimit.DecimalValue = .MaximumIncomeLevel
             ' Setting Checked raises CheckedChanged only when the value changes. That handler
-            ' rewrites CurUpperLimit's text, which is set on the line before.
+            ' rewrites CurUpperLimit's text, which is set on the line after.
             ChkNoUpperLimit.Checked = .UpperLimit
+            CurUpperLimit.DecimalValue = .MaximumIncomeLevel
             CurFlatFee.DecimalValue = .SetAmount
             DclRate.Text = .MarginalRate.ToString
             aclPaidAccount.AccountNumber = .PaidAccountNumber
