@@ -124,7 +124,7 @@ Public Class FrmLedger
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         ' Create ledger dataset
         Dim sdsLedger As LedgerSet
-        sdsLedger = LedgerInfo.CreateDataSet(AccountNumber, StartDate, EndDate, True)
+        sdsLedger = LedgerInfo.CreateDataSet(AccountNumber, StartDate, EndDate, IncludeReversed)
         ' The last row of table 0 supplies the EndBalanceDR and EndBalanceCR parameters. A null DR
         ' or CR makes CStr throw.
         Dim strOpeningDR As String = CStr(sdsLedger.Tables(0).Rows(sdsLedger.Tables(0).Rows.Count - 1)("DR"))

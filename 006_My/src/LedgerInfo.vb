@@ -91,8 +91,10 @@ Public Class LedgerDataTable
             ' Each transaction is processed only once. Its ID is recorded even when it falls
             ' outside the range, so later copies are skipped.
             If Not c_transID.Contains(c_transaction.ID) Then
-                ' Both ends of the range are inclusive.
-                If c_transaction.DateMarked >= argStartDate AndAlso c_transaction.DateMarked <= argEndDate Then
+                ' Both ends of the range are inclusive. Without reversals, a reversed transaction and
+                ' the one its reversal produced are both left out; together they post nothing.
+                If c_transaction.DateMarked >= argStartDate AndAlso c_transaction.DateMarked <= argEndDate AndAlso _
+                    (argIncludeReversals OrElse Not (c_transaction.Reversed OrElse c_transaction.IsProductOfReversal)) Then
                     ' Every line in the transaction that posts to the account gets its own row, so
                     ' one transaction can produce several rows.
                     For Each c_matchingLineItem In c_transaction.LineItems.Items
