@@ -110,7 +110,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Public Sub EnityReady(ByRef argForm As Form)
         Dim objMainMenu As System.Windows.Forms.Form
-        If Not components Is Nothing Then
+        If components Is Nothing Then
             components = New System.ComponentModel.Container
         End If
 
@@ -200,11 +200,12 @@ Partial Public Class FrmMain
                 For I As Integer = 0 To AListOfFilestoDownload.Count - 1
                     Dim StrPageContents As String
 
-                    ' ReadPageContents returns an empty string on any failure, and that text is
-                    ' still written to the file below.
+                    ' ReadPageContents returns an empty string on any failure, and then the
+                    ' existing file is kept as it is.
                     StrPageContents = ReadPageContents(AListOfFilestoDownload(I).ToString)
                     ' The case index must match the order of the URLs added above; reordering the
                     ' list writes content under the wrong file name.
+                    If StrPageContents <> "" Then
                     Select Case I
                         Case 0
                             IO.File.WriteAllText(ManageInvestRegistry.FilesPath & "\defaultcodelist.csv", StrPageContents)
@@ -215,6 +216,7 @@ Partial Public Class FrmMain
                         Case 3
                             IO.File.WriteAllText(ManageInvestRegistry.FilesPath & "\codesAMEX.txt", StrPageContents)
                     End Select
+                    End If
                 Next
 
                 UpdateStepProgress("Download Complete. Updating Exchange Codes...")
@@ -361,7 +363,7 @@ Partial Public Class FrmMain
         ' closed a second time.
         If Not GlobalValues.CurrentEntity Is Nothing AndAlso GlobalValues.CurrentEntity.IsOpen Then
 
-            e.Cancel = CloseEntity(True)
+            e.Cancel = Not CloseEntity(True)
 
         End If
     End Sub
