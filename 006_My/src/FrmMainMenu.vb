@@ -113,16 +113,13 @@ Public Class FrmMainMenu
         Dim dlgFillHashTableInstance As New FillHashTableHandler(AddressOf GetHashCategoryTable)
         Try
             Dim trdMarketValuesChart As Thread
-            Dim trdWebPage As System.Threading.Thread
             Dim trdIncomeSpendingChart As Thread
 
 
             'Resfresh web page every 10 minutes
             If dteLastRefresh <> Nothing AndAlso Now.Subtract(dteLastRefresh).TotalMinutes <= 10 Then
             Else
-                trdWebPage = New Thread(AddressOf LoadPage)
-                trdWebPage.SetApartmentState(ApartmentState.STA)
-                trdWebPage.Start()
+                Me.BeginInvoke(New LabelHandler(AddressOf LoadPage))
                 dteLastRefresh = Now
             End If
 
@@ -157,12 +154,12 @@ Public Class FrmMainMenu
         Dim uclTemp As New UclMainMenuPanelSMALL(Me)
         ShowSubPanel(uclTemp)
 
-        LoadPage()
-
         'If WebPreferences is not defined (e.g. for new entity created), create a new preference object
         If GlobalValues.CurrentEntity.WebPreferences Is Nothing Then
             GlobalValues.CurrentEntity.WebPreferences = New WebPreferences
         End If
+
+        LoadPage()
 
     End Sub
 
@@ -227,7 +224,8 @@ Public Class FrmMainMenu
         Try
 
             Dim myWebServerReturnValue As HttpWebRequest = CType(WebRequest.Create(strPageAddress), HttpWebRequest)
-            Dim srWebServerResponse As New StreamReader(myWebServerReturnValue.GetResponse.GetResponseStream)
+            Using myWebResponse As WebResponse = myWebServerReturnValue.GetResponse
+            Using srWebServerResponse As New StreamReader(myWebResponse.GetResponseStream)
 
             Dim strReturnValue As String = srWebServerResponse.ReadToEnd
 
@@ -244,6 +242,8 @@ Public Class FrmMainMenu
                 MessageBox.Show(message, "Important", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Application.Exit()
             End If
+            End Using
+            End Using
 
         Catch
             'Just keep going
@@ -414,7 +414,7 @@ Public Class FrmMainMenu
         'Create first row of data
         Dim dtr1stRow As DataRow
         dtr1stRow = dtbCash.NewRow()
-        dtr1stRow.Item(0) = "Cash at bank on " & GlobalValues.CurrentEntity.StartOfPeriod.ToString("d", GlobalValues.CurrentEntity.CultureInfo)
+        dtr1stRow.Item(0) = "Cash at bank on " & datCashStart.ToString("d", GlobalValues.CurrentEntity.CultureInfo)
         dtr1stRow.Item(1) = Utilities.FormatAsLocalCurrency(decCashAtBankOnStartOfPeriod, 2)
 
         dtbCash.Rows.Add(dtr1stRow)
