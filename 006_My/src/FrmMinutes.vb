@@ -181,11 +181,12 @@ Public Class FrmMinutes
     Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
         If Not (FormState Is Nothing) Then
             If Not FormState.Equals(Utilities.ControlState(Me.grpMain)) Then
-                ' Yes saves and then continues, No discards the pending edit, and Cancel stays on
-                ' the form.
+                ' Yes saves and then continues (or stays, if the save fails), No discards the
+                ' pending edit, and Cancel stays on the form.
                 Dim ObjDialogResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & vbCrLf & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 If ObjDialogResult = Windows.Forms.DialogResult.Yes Then
                     SaveChanges()
+                    If Not (FormState Is Nothing) Then Exit Sub
                 ElseIf ObjDialogResult = DialogResult.No Then
                     FormState = Nothing
                 ElseIf ObjDialogResult = DialogResult.Cancel Then
@@ -202,6 +203,7 @@ Public Class FrmMinutes
                 Dim ObjDialogResult As DialogResult = MessageBox.Show("The contents of this record has been changed." & vbCrLf & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 If ObjDialogResult = Windows.Forms.DialogResult.Yes Then
                     SaveChanges()
+                    If Not (FormState Is Nothing) Then Exit Sub
                 ElseIf ObjDialogResult = DialogResult.No Then
                     FormState = Nothing
                 ElseIf ObjDialogResult = DialogResult.Cancel Then
@@ -265,6 +267,12 @@ Public Class FrmMinutes
                     RemoveHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
 
                     SaveChanges()
+                    If Not (FormState Is Nothing) Then
+                        If Not (SelectedNode Is Nothing) Then Me.trvItems.SelectedNode = SelectedNode
+                        AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                        Exit Sub
+                    End If
+                    If Not (e.Node.Tag Is Nothing) Then Me.trvItems.SelectedNode = FindNodeByTag(Me.trvItems.Nodes, e.Node.Tag)
 
                     AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                 ElseIf ObjDialogResult = DialogResult.No Then
@@ -316,12 +324,22 @@ Public Class FrmMinutes
         End With
     End Sub
 
+    Private Function FindNodeByTag(ByVal argNodes As TreeNodeCollection, ByVal argTag As Object) As TreeNode
+        For Each ObjNode As TreeNode In argNodes
+            If ObjNode.Tag Is argTag Then Return ObjNode
+            Dim ObjFound As TreeNode = FindNodeByTag(ObjNode.Nodes, argTag)
+            If Not (ObjFound Is Nothing) Then Return ObjFound
+        Next
+        Return Nothing
+    End Function
+
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' This is an exact type match. A tag of any other type, a subclass included, falls through
         ' to the whole-entity save.
         If Not (Me.trvItems.SelectedNode Is Nothing) AndAlso Not (Me.trvItems.SelectedNode.Tag Is Nothing) _
                 AndAlso (Me.trvItems.SelectedNode.Tag.GetType.Equals(GetType(Minute))) Then
             SaveChanges()
+            If Not (FormState Is Nothing) Then Exit Sub
         Else
             Controller.SaveCurrentEntity(False)
             MessageBox.Show("Entity file has been updated and saved.", "Entity Saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -351,7 +369,8 @@ Public Class FrmMinutes
     Private Sub SaveChanges(Optional ByVal BlnDrawTree As Boolean = True)
         ' In Add mode the fields belong to a record not yet added, so they are not copied onto
         ' SelectedMinute.
-        If Me.Mode <> FormMode.Add AndAlso Not (Me.trvItems.SelectedNode Is Nothing) AndAlso ValidateInformation() Then
+        If Me.Mode <> FormMode.Add AndAlso Not (Me.trvItems.SelectedNode Is Nothing) Then
+            If Not ValidateInformation() Then Exit Sub
             ClassScopeObjColMinuteCollection = GlobalValues.CurrentEntity.Minutes
 
             If Not (ClassScopeObjColMinuteCollection Is Nothing) AndAlso Not (Me.SelectedMinute Is Nothing) Then
@@ -383,12 +402,13 @@ Public Class FrmMinutes
                         End If
                     Else
                         MessageBox.Show("Changes were not saved.", "Not Saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
                     End If
                 End With
             End If
         End If
-        ' These steps run whether or not the edit above was applied, so the entity file is written
-        ' either way.
+        ' A failed check or update returns above with the edit still pending. Otherwise these
+        ' steps run whether or not an edit was applied, so the entity file is written either way.
         Me.Mode = FormMode.View
         Controller.SaveCurrentEntity(False)
         Me.FormState = Nothing
@@ -418,8 +438,12 @@ Public Class FrmMinutes
     End Sub
 
     Private Sub LnkLblBrowseCards_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkBrowse.LinkClicked
-        ' A new picker is opened each time and shown without blocking, so this form stays usable.
-        ' The picker is handed lstPersons to fill.
+        ' A new picker is opened unless one is already open, and shown without blocking, so this
+        ' form stays usable. The picker is handed lstPersons to fill.
+        If Not (Me.frmcardchooser Is Nothing) AndAlso Not Me.frmcardchooser.IsDisposed Then
+            Me.frmcardchooser.Activate()
+            Exit Sub
+        End If
         Me.frmcardchooser = New FrmBusinessCardPicker
         Me.frmcardchooser.Visible = True
         Me.frmcardchooser.SetReferencedControl(CType(Me.lstPersons, System.Windows.Forms.Control))
