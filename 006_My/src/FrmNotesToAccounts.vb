@@ -188,6 +188,8 @@ Public Class FrmNotesToAccounts
         Dim drResult As DialogResult
         Dim objTempNote As Note
         Dim objmanageInvestBase As ManageInvestObjectBase
+        Dim objClickedTag As Object
+        Dim ndTempNode As TreeNode
 
         ' FormState is a snapshot of grpMain taken when a record was loaded. Nothing means there
         ' is nothing to compare, so no prompt is shown.
@@ -198,8 +200,13 @@ Public Class FrmNotesToAccounts
                     ' SaveChanges rebuilds the tree through DrawTree, which changes the selection.
                     ' Detaching this handler first stops that rebuild from re-entering it while
                     ' the save prompt is still being handled.
+                    objClickedTag = e.Node.Tag
                     RemoveHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     Me.SaveChanges()
+                    ' Reselect the clicked note in the rebuilt tree so it is loaded below.
+                    For Each ndTempNode In Me.trvItems.Nodes(0).Nodes
+                        If ndTempNode.Tag Is objClickedTag Then Me.trvItems.SelectedNode = ndTempNode
+                    Next
                     AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                 ElseIf drResult = DialogResult.No Then
                     Me.FormState = Nothing
