@@ -30,7 +30,7 @@ Public Class FrmNotification
         If CustomTaskbarCoverage = TaskbarCoverage.Uncover Then
             ' The working area leaves out the taskbar; in a 1920x1040 area a 223x117 form lands at
             ' 1697, 923.
-            Me.SetBounds(Screen.GetWorkingArea(Me).Width - Me.Width, Screen.GetWorkingArea(Me).Height - Me.Height, Me.Width, Me.Height)
+            Me.SetBounds(Screen.GetWorkingArea(Me).Right - Me.Width, Screen.GetWorkingArea(Me).Bottom - Me.Height, Me.Width, Me.Height)
         Else
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
             Dim objRect As Rectangle = Screen.GetBounds(Me)
