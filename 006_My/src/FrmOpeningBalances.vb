@@ -63,7 +63,13 @@ Public Class FrmOpeningBalances
         ' The placeholder goes on the assets panel only, and ListHandler removes it.
         pnlAssets.Controls.Add(lblPlaceHolder)
 
-        ' The wait cursor is restored only in ListHandler, once the lists have arrived.
+        ' The buttons and the wait cursor are restored only in ListHandler, once the lists have
+        ' arrived, as the buttons' loops cannot run over the placeholder label.
+        btnProcess.Enabled = False
+        btnSave.Enabled = False
+        btnCheckAll.Enabled = False
+        btnUncheckAll.Enabled = False
+        Button1.Enabled = False
         Cursor = Cursors.WaitCursor
         'call the object which asynchronously loads the lists of assets, liabilities and equity
         objListMaker.CreateLists()
@@ -495,6 +501,11 @@ Public Class FrmOpeningBalances
 
         'all finished
         Me.Cursor = Cursors.Arrow
+        btnProcess.Enabled = True
+        btnSave.Enabled = True
+        btnCheckAll.Enabled = True
+        btnUncheckAll.Enabled = True
+        Button1.Enabled = True
 
         'check if there is a previously saved transaction and load it
         'if it is there
