@@ -152,14 +152,20 @@ Public Class FrmReportTool
             End If
 
             If ChkViewScreen.Checked = True Then
+                AddHandler FrmViewer.FormClosed, AddressOf ViewerClosed
                 FrmViewer.Show()
+            Else
+                FrmViewer.crvViewer.ReportSource = Nothing
+                FrmViewer.Dispose()
+                _report.Close()
+                _report.Dispose()
             End If
         End If
     End Sub
 
     Private Sub ExportFiles(ByVal ArgObjReport As BatchReportDesign, ByVal ArgEntityName As String)
         If ChkExportFiles.Checked Then
-            ' Any export error is caught and dropped, so the caller carries on to the on-screen
+            ' Any export error is caught and shown, so the caller carries on to the on-screen
             ' view.
             Try
                 Dim ExportOpts As ExportOptions = New ExportOptions
@@ -182,8 +188,18 @@ Public Class FrmReportTool
                 End With
                 ArgObjReport.Export(ExportOpts)
             Catch ex As Exception
-
+                MessageBox.Show("The report for " & ArgEntityName & " could not be exported." & vbNewLine & ex.Message, "Export Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
+        End If
+    End Sub
+
+    Private Sub ViewerClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        Dim _viewer As FrmReportView = CType(sender, FrmReportView)
+        Dim _doc As ReportDocument = TryCast(_viewer.crvViewer.ReportSource, ReportDocument)
+        _viewer.crvViewer.ReportSource = Nothing
+        If Not _doc Is Nothing Then
+            _doc.Close()
+            _doc.Dispose()
         End If
     End Sub
 
@@ -470,6 +486,8 @@ Public Class FrmReportTool
                 'selected current entity as it is being modified in this thread
                 Dim _selectedEntity As Entity = GlobalValues.CurrentEntity
                 Me.Cursor = Cursors.WaitCursor
+                btnGenerateReports.Enabled = False
+                FrmPrg = Nothing
 
                 Try
                     'Construct the Entities
@@ -509,10 +527,13 @@ Public Class FrmReportTool
                         FrmPrg.UpdateSetProgress("Batch Report Complete For: " & obj.Name)
                     Next
                 Catch ex2 As Exception
-
+                    My.MyApplication.DisplayError(ex2.ToString)
                 Finally
                     SetDefaultCursor()
-                    FrmPrg.UpdateSetComplete()
+                    btnGenerateReports.Enabled = True
+                    If Not FrmPrg Is Nothing Then
+                        FrmPrg.UpdateSetComplete()
+                    End If
                     'restore current entity to original value
                     'This is needed when the user selected current entity and it was modified in this thread
                     GlobalValues.CurrentEntity = _selectedEntity

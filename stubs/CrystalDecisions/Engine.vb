@@ -103,6 +103,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
             System.IO.File.WriteAllText(disk.DiskFileName, ReportContent.AsText(Me, Nothing), System.Text.Encoding.UTF8)
         End Sub
 
+        ''' <summary>Lets go of what the report was handed: its data set and its subreports.</summary>
+        Public Sub Close()
+            _dataSource = Nothing
+            SyncLock _subreports
+                _subreports.Clear()
+            End SyncLock
+        End Sub
+
         Friend ReadOnly Property Title As String
             Get
                 If _name IsNot Nothing Then Return _name
