@@ -1,8 +1,10 @@
 Public Class FrmReverseEndOfPeriod
 
+    Private mblnNoRolloversMessageShown As Boolean = False
+
     ''' <summary>
     ''' This runs on every activation, so the list picks up reversals made elsewhere. With no
-    ''' rollovers, the message reappears each time.
+    ''' rollovers, the message is shown once until rollovers become available again.
     ''' </summary>
     Private Sub FrmReverseEndOfPeriod_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         LoadLines()
@@ -14,6 +16,9 @@ Public Class FrmReverseEndOfPeriod
 
     Public Sub LoadLines()
         Dim objReverseEndOfPeriodLine As ReverseEndOfPeriodRolloverLine
+        For intIndex As Integer = Me.pnlRollovers.Controls.Count - 1 To 0 Step -1
+            Me.pnlRollovers.Controls(intIndex).Dispose()
+        Next
         Me.pnlRollovers.Controls.Clear()
 
         ' Sorting a copy leaves the entity's collection order untouched. Each element must
@@ -21,9 +26,13 @@ Public Class FrmReverseEndOfPeriod
         Dim arlRollovers As New ArrayList(GlobalValues.CurrentEntity.EndOfPeriodCollection.Items)
         arlRollovers.Sort()
         If arlRollovers.Count = 0 Then
-            MessageBox.Show("There are no end of period rollovers available for reversal.", "No rollovers to reverse", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not mblnNoRolloversMessageShown Then
+                mblnNoRolloversMessageShown = True
+                MessageBox.Show("There are no end of period rollovers available for reversal.", "No rollovers to reverse", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
             Exit Sub
         End If
+        mblnNoRolloversMessageShown = False
         For Each objEndOfPeriod As EndOfPeriod In arlRollovers
             objReverseEndOfPeriodLine = New ReverseEndOfPeriodRolloverLine
             objReverseEndOfPeriodLine.EndOfPeriodID = objEndOfPeriod.ID
