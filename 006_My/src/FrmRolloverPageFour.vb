@@ -165,6 +165,8 @@ Public Class FrmRolloverPageFour
                     If objLineItemRolloverHeader IsNot Nothing AndAlso objLineItemRolloverToAccount IsNot Nothing Then
                         Result.LineItems.Add(objLineItemRolloverHeader)
                         Result.LineItems.Add(objLineItemRolloverToAccount)
+                        objLineItemRolloverHeader = Nothing
+                        objLineItemRolloverToAccount = Nothing
 
                     End If
 
@@ -196,8 +198,8 @@ Public Class FrmRolloverPageFour
     ''' posted.
     ''' </summary>
     Private Sub btnComplete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnComplete.Click
-        ' These buttons stay disabled on every failure exit below. Only full success enables
-        ' Finish.
+        ' These buttons stay disabled while posting runs. A failure exit below enables Cancel
+        ' again. Only full success enables Finish.
         Me.btnBack.Enabled = False
         Me.btnCancel.Enabled = False
         Me.btnComplete.Enabled = False
@@ -214,6 +216,7 @@ Public Class FrmRolloverPageFour
             Me.lblInfoOne.Visible = True
             System.Windows.Forms.MessageBox.Show("Income and expense clearing transaction could not be posted.", "Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' Nothing has posted yet, so there is nothing to reverse.
+            Me.btnCancel.Enabled = True
             Exit Sub
         End If
         System.Windows.Forms.Application.DoEvents()
@@ -230,6 +233,7 @@ Public Class FrmRolloverPageFour
             ' Only the clearing entry has posted at this point, so only it is reversed.
             Me.objEndOfPeriod.IncomeAndExpenseClearingTransaction.Reverse(True)
             System.Windows.Forms.MessageBox.Show("Profit allocation transaction could not be posted." & vbCrLf & vbCrLf & "Income and expense clearing reversed.", "Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.btnCancel.Enabled = True
             Exit Sub
         End If
         System.Windows.Forms.Application.DoEvents()
@@ -274,6 +278,7 @@ Public Class FrmRolloverPageFour
                     Me.objEndOfPeriod.ProfitAllocationTransaction.Reverse(True)
                     Me.objEndOfPeriod.IncomeAndExpenseClearingTransaction.Reverse(True)
                     System.Windows.Forms.MessageBox.Show("Rollover transction could not be posted." & vbCrLf & vbCrLf & "Income and expense clearing reversed. Profit allocation reversed.", "Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Me.btnCancel.Enabled = True
                     Exit Sub
                 End If
             Else
@@ -286,6 +291,7 @@ Public Class FrmRolloverPageFour
                 Me.objEndOfPeriod.ProfitAllocationTransaction.Reverse(True)
                 Me.objEndOfPeriod.IncomeAndExpenseClearingTransaction.Reverse(True)
                 System.Windows.Forms.MessageBox.Show("Rollover transction was not posted." & vbCrLf & vbCrLf & "Income and expense clearing reversed. Profit allocation reversed.", "Not Posted", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Me.btnCancel.Enabled = True
                 Exit Sub
 
             End If
@@ -321,9 +327,9 @@ Public Class FrmRolloverPageFour
 
 #Region " Form Closing "
     Private Sub FrmRolloverPageFour_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is refused while Finish is disabled. Finish stays disabled from design time
-        ' until a rollover has posted in full, so the window cannot close part-way through.
-        If Not Me.btnNext.Enabled Then e.Cancel = True
+        ' Closing is refused while both Finish and Cancel are disabled. That holds only while
+        ' posting runs, so the window cannot close part-way through.
+        If Not Me.btnNext.Enabled AndAlso Not Me.btnCancel.Enabled Then e.Cancel = True
     End Sub
 #End Region
 
