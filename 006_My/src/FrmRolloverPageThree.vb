@@ -30,7 +30,17 @@ Public Class FrmRolloverPageThree
     Private Sub cmdNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
 
         'check total is zero
-        Dim trns As Transaction = Me.CreateTransaction
+        Dim trns As Transaction
+        Me.btnBack.Enabled = False
+        Me.btnCancel.Enabled = False
+        Me.btnNext.Enabled = False
+        Try
+            trns = Me.CreateTransaction
+        Finally
+            Me.btnBack.Enabled = True
+            Me.btnCancel.Enabled = True
+            Me.btnNext.Enabled = True
+        End Try
         Dim totDebit As Decimal = 0S
         Dim totCredit As Decimal = 0S
         For Each line As LineItem In trns.LineItems.Items
