@@ -182,6 +182,7 @@ Public Class AssetListingWithYieldsPanel
     End Sub
 
     Private Sub btnGenerateAssetMovementReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateAssetMovementReport.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' Entity selection is read when the button is clicked. Later changes on the first page do
         ' not affect a run in progress.
         ArrIncluded = FrmToolReport.Included
