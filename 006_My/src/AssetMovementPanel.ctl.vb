@@ -188,6 +188,7 @@ Partial Public Class AssetMovementPanel
         FrmToolReport = CType(FindForm, FrmReportTool)
     End Sub
     Private Sub btnGenerateAssetMovementReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateAssetMovementReport.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' The entity list is read at click time, so later changes on the host form apply to the
         ' next run.
         ArrIncluded = FrmToolReport.Included
