@@ -97,6 +97,7 @@ Public Class AssetSummaryPanel
     End Sub
 
     Private Sub btnGenerateAssetSummary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateAssetSummary.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ArrIncluded = FrmToolReport.Included
         GenerateReport()
     End Sub
