@@ -209,6 +209,27 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AssetYieldWithCashSetsTheBankIncomeLessItsExpensesAgainstTheBalance()
+        ' The cash asset, added first as the entity wizard adds it.
+        Dim objCash As New Cash
+        objEntity.AssetCollection.Add(objCash)
+        Posted(TransactionType.CashReceipt, #7/15/2023#, objBank.GLAccountNumber, "41010", 1000D, "Deposit")
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 50D, "Interest", objCash)
+        Dim objFee As New Transaction
+        objFee.DateMarked = #9/1/2023#
+        objFee.Type = TransactionType.CashPayment
+        objFee.AddLineItem(New LineItem("51000", 10D, LineItemType.Debit, New ArrayList({objCash.ID})))
+        objFee.AddLineItem(New LineItem(objBank.GLAccountNumber, 10D, LineItemType.Credit))
+        Assert.True(objFee.Process())
+
+        Dim objSet As AssetYieldSet = AssetYieldInfo.CreateDataSet("ALL", "ALL", True, #8/1/2023#, #12/31/2023#, frmProgress, False, objEntity)
+
+        Dim objRow As DataRow = objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) "CASH".Equals(r("AssetCode")))
+        Assert.Equal(Money(40D), objRow("IncomeBlockTotal"))
+        Assert.Equal(Utilities.FormatNumber(4D, 4, True) & " %", objRow("YieldByCostBlockTotal"))
+    End Sub
+
+    <Fact>
     Public Sub AssetPerformanceAddsIncomeAndGrowthOverThePeriod()
         Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
         objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 2.5D, Nothing))
