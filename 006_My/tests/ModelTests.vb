@@ -173,6 +173,20 @@ Public Class ModelTests
     End Sub
 
     <Fact>
+    Public Sub AccountCollectionKeepsOneEntryPerAccountThroughAddAndUpdate()
+        Dim intCount As Integer = objEntity.AccountCollection.Items.Count
+        Assert.ThrowsAny(Of Exception)(Sub() objEntity.AccountCollection.Add(New Account("51000", "", "Fees again", AccountType.Expense, False)))
+        Assert.Equal(intCount, objEntity.AccountCollection.Items.Count)
+
+        ' A renamed account is listed under its new name only.
+        Dim objFees As Account = objEntity.AccountCollection.GetAccount("51000")
+        objFees.Name = "Bank Charges"
+        Assert.True(objEntity.AccountCollection.Update(objFees))
+        Assert.Same(objFees, objEntity.AccountCollection.HashTable("51000 : Bank Charges"))
+        Assert.False(objEntity.AccountCollection.HashTable.ContainsKey("51000 : Bank Fees"))
+    End Sub
+
+    <Fact>
     Public Sub SavedEntityOpensWithItsTransactionsAndLedger()
         Dim objReceipt As Transaction = Receipt(#8/15/2023#, 100D, 100D)
         objReceipt.Process()
