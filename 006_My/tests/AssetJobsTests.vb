@@ -504,6 +504,13 @@ Public Class AssetJobsTests
             Assert.Contains("305,000.00", Find(Of TextBox)(frm, "txtRevalHistory").Text)
             Assert.Equal("Insurer Ltd", Find(Of BusinessCardLine)(frm, "BusinessCardLine2").Card.CardName)
         End Using
+
+        ' The class's asset summary shows the flat and its kitchen once each.
+        Dim objSummary As AssetSummarySet = AssetSummaryInfo.CreateDataSet("PHY", "001", False, #11/30/2023#, False, New FrmReportProgress("A3"), objEntity)
+        Dim colRows As List(Of DataRow) = objSummary.Tables("AssetTable").Rows.Cast(Of DataRow).ToList
+        Assert.Equal(2, colRows.Count)
+        Assert.All(colRows, Sub(r) Assert.Equal(Utilities.FormatAsLocalCurrency(325000D, 2), r("ClassCost")))
+        Assert.All(colRows, Sub(r) Assert.Equal(Utilities.FormatAsLocalCurrency(325000D, 2), r("FullCost")))
     End Sub
 
     ''' <summary>Opens the physical-asset screen of class 001 with argAsset selected.</summary>
