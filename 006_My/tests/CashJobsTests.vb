@@ -413,12 +413,16 @@ Public Class CashJobsTests
             actFill(colEntries(1), "43000", 0D, 40D)
             ' No account: this entry is refused and stays on the screen.
             actFill(colEntries(2), "", 5D, 0D)
-            Using dlg As New Dialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+            ' Dated before the period: it fails to process and stays on the screen too.
+            actFill(colEntries(3), "52000", 7D, 0D)
+            Find(Of DateControl)(colEntries(3), "dteTransDate").DateValue = datStart.AddDays(-1)
+            Using dlg As New Dialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
-                Assert.Equal({"Incorrectly filled entry", "Confirm", "Summary Entry Errors", "Processing Complete"}, dlg.Seen)
+                Assert.Equal({"Incorrectly filled entry", "Confirm", "Processing Transaction Failure", "Summary Processing Errors", "Summary Entry Errors", "Processing Complete"}, dlg.Seen)
             End Using
             Assert.Null(Find(Of AccountLine)(colEntries(0), "account").Account)
             Assert.Equal(5D, Find(Of CurrencyBox)(colEntries(2), "curDebit").DecimalValue)
+            Assert.Equal(7D, Find(Of CurrencyBox)(colEntries(3), "curDebit").DecimalValue)
         End Using
 
         Assert.Equal(2, objEntity.TransactionCollection.Items.Count)

@@ -203,6 +203,9 @@ Public Class OtherJobsTests
         Dim objSale As SaleRecord = Assert.Single(objEntityNow.SaleRecordCollection.Items.Cast(Of SaleRecord))
         Assert.Equal(185D, objSale.CapitalGainLossTotal)
         Assert.Equal(20000D - 4020D - 10019.95D - 2010D + 150D + 210D + 80D + 1190D, objBank(#6/30/2024#))
+        ' A trade value over a million keeps its columns.
+        Import("Type, Code" & vbCrLf & "BUY,BHP,""-$1,000,020.00"",25000,""$40.00"",""$20.00"",""1/05/2024""" & vbCrLf, "AUD")
+        Assert.Equal(25000D, Holdings().Last.NumberOfUnitsOwned(#6/30/2024#))
     End Sub
 
     <Fact>

@@ -412,6 +412,9 @@ Public Class ReportTests
         Assert.Equal(Utilities.FormatNumberForAccounting(90D), objProfit("EntityCurrent"))
         Assert.Equal(Utilities.FormatNumberForAccounting(590D), objProfit("CategoryTotalEntityCurrent"))
         Assert.All(colRows.Where(Function(r) "Asset".Equals(r("Category")) AndAlso Not r.IsNull("EntityCurrent")), Sub(r) Assert.Equal(Utilities.FormatNumberForAccounting(590D), r("CategoryTotalEntityCurrent")))
+        ' At detail level 1 no heading is listed above the unallocated profit.
+        objSet = BalanceSheetInfo.CreateDataset(objEntity, New ArrayList From {objEntity}, #12/31/2023#, False, 1, False, Nothing, False, frmProgress)
+        Assert.Contains(objSet.Tables(0).Rows.Cast(Of DataRow), Function(r) r("Title").ToString.Contains("Unallocated Profit"))
     End Sub
 
     <Fact>
@@ -429,6 +432,9 @@ Public Class ReportTests
         Dim colGroups As List(Of DataRow) = objSet.Tables("GroupDetails").Rows.Cast(Of DataRow).ToList
         Assert.Equal(Utilities.FormatNumberForAccounting(100D), colGroups.Single(Function(r) "A".Equals(r("GrpID")))("GrpEntityCurrTotal"))
         Assert.Equal(Utilities.FormatNumberForAccounting(120D), colGroups.Single(Function(r) "D".Equals(r("GrpID")))("GrpEntityCurrTotal"))
+        ' Cash moved on the last day of the period is in the closing cash.
+        objSet = CashFlowInfo.GetCashFlowDataSet(New ArrayList From {objEntity}, objEntity, frmProgress, #9/1/2023#, #10/1/2023#, Nothing, Nothing, False, True)
+        Assert.Equal(Utilities.FormatNumberForAccounting(120D), objSet.Tables("GroupDetails").Rows.Cast(Of DataRow).Single(Function(r) "D".Equals(r("GrpID")))("GrpEntityCurrTotal"))
     End Sub
 
     <Fact>
