@@ -508,10 +508,11 @@ Public Class AssetListingWithYieldsPanel
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
         Catch ex As InvalidOperationException
-            ' Handled like an abort but without an error dialog.
+            ' Handled like an abort, and the error is shown.
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
