@@ -516,6 +516,7 @@ Partial Public Class AssetMovementPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
             Exit Sub
         Catch ex As Exception
             ReportCrashed = True
