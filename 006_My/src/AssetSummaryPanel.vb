@@ -453,6 +453,7 @@ Public Class AssetSummaryPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(exIo.ToString & Environment.NewLine & exIo.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
