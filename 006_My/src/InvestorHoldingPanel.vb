@@ -272,6 +272,7 @@ Public Class InvestorHoldingPanel
 			ReportCrashed = True
 			FrmPrg.UpdateSetComplete()
 			SetDefaultCursor()
+			My.MyApplication.DisplayError(InvOpEx.ToString & Environment.NewLine & InvOpEx.StackTrace)
 		Catch ex As Exception
 			ReportCrashed = True
 			FrmPrg.UpdateSetComplete()
