@@ -360,6 +360,7 @@ Public Class InvestorPositionPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
         Catch ex As Exception
 
             ReportCrashed = True
