@@ -293,11 +293,11 @@ Public Class NotesPanel
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
         Catch ex As System.InvalidOperationException
-            'User has aborted the report therefore do nothing and allow
-            'the report generation to end.
+            ' The error is shown and the report generation ends.
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
