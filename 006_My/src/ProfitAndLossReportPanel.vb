@@ -464,6 +464,7 @@ Public Class ProfitAndLossReportPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(InvalidOpException.ToString & Environment.NewLine & InvalidOpException.StackTrace)
         Catch ex As Exception
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
