@@ -834,6 +834,18 @@ Public Class AssetJobsTests
         Assert.Equal(2.75D, objSecond.GetValueOn(#12/31/2023#).NewValue)
         Assert.Equal(2D, objFirst.GetValueOn(#12/28/2023#).NewValue)
         Assert.Equal(120000D, objFlat.GetValueOn(#12/31/2023#).NewValue)
+
+        ' A value edited on the asset's own node is saved by Save as a revaluation.
+        Using frm As New FrmAssetRevaluation
+            frm.Show()
+            SelectAssetNode(Find(Of TreeView)(frm, "TrvValuation"), objFlat)
+            Find(Of MonthCalendar)(frm, "MctSelectedDates").SelectionStart = #3/29/2024#
+            Find(Of CurrencyBox)(frm, "CtxValue").DecimalValue = 130000D
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnSave").PerformClick()
+        End Using
+        Assert.Equal("Successfully Revalued", lstCaptions.Last)
+        Assert.Equal(130000D, objFlat.GetValueOn(#3/31/2024#).NewValue)
     End Sub
 
     ''' <summary>
@@ -981,6 +993,21 @@ Public Class AssetJobsTests
         Assert.Equal(2.5D, Decimal.Round(objSecond.CostBasePerUnit, 6))
         ' Nothing is posted: the lots' accounts keep their cost.
         Assert.Equal(2, objEntity.TransactionCollection.Items.Count)
+
+        ' Add New cancelled, then Remove: the shown record is reversed.
+        Using frm As New FrmBonusUnits
+            frm.Show()
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objBonus)
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cboAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of ComboBox)(frm, "cboAssetCode").SelectedItem = "NAB"
+            Find(Of Button)(frm, "btnCancel").PerformClick()
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnRemove").PerformClick()
+        End Using
+        Assert.Empty(objEntity.BonusUnitsCollection.Items)
+        Assert.Equal(100D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
+        Assert.Equal(3D, objSecond.CostBasePerUnit)
     End Sub
 
     ''' <summary>A13: Manage > Corporate Actions > Scrip for Scrip.</summary>

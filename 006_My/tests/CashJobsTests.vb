@@ -211,6 +211,11 @@ Public Class CashJobsTests
                 Find(Of Button)(frm, "btnRemove").PerformClick()
                 Assert.Equal({"Please Confirm"}, dlg.Seen)
             End Using
+
+            ' A bank account whose ledger account is gone is still shown.
+            objEntity.AccountCollection.Remove(Account(Bank(1).GLAccountNumber))
+            lstBanks.SelectedIndex = 1
+            Assert.Equal(Bank(1).AccountNumber, Find(Of TextBox)(frm, "txtAccountNumber").Text)
         End Using
         Assert.Equal(2, objEntity.BankAccountCollection.Items.Count)
         Assert.DoesNotContain(objEntity.AccountCollection.Items.Cast(Of Account), Function(a) a.Number = "11010-00003")
@@ -997,6 +1002,22 @@ Public Class CashJobsTests
         Assert.Equal(3, objReconciliation.ReconciliationItemsList.Count)
         Assert.True(objInterest.LineItems.Items.Cast(Of LineItem).Single(Function(l) l.AccountNumber = Bank(0).GLAccountNumber).Reconciled)
         Assert.True(objFee.LineItems.Items.Cast(Of LineItem).Single(Function(l) l.AccountNumber = Bank(0).GLAccountNumber).Reconciled)
+
+        ' Reopened, it shows the difference as when the balance is typed: the advice is unticked.
+        ' Removed, it unticks its own lines only, not another transaction's line of the same ID.
+        Dim objLater As LineItem = Posted(TransactionType.CashReceipt, datStart.AddDays(40), Bank(0).GLAccountNumber, "43000", 50D, "Later").LineItems.Items.Cast(Of LineItem).Single(Function(l) l.AccountNumber = Bank(0).GLAccountNumber)
+        objLater.Reconciled = True
+        Using frm As New FrmBankReconciliation
+            frm.Show()
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            trvItems.SelectedNode = trvItems.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).Single(Function(n) n.Tag Is objReconciliation)
+            Assert.Equal(40D, Find(Of CurrencyBox)(frm, "CurBxDifference").DecimalValue)
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnRemove").PerformClick()
+            End Using
+        End Using
+        Assert.False(objInterest.LineItems.Items.Cast(Of LineItem).Single(Function(l) l.AccountNumber = Bank(0).GLAccountNumber).Reconciled)
+        Assert.True(objLater.Reconciled)
     End Sub
 
 

@@ -462,6 +462,8 @@ Public Class OtherJobsTests
     <Fact>
     Public Sub AllocationTargetCheckComparesTheTargetsWithTheValueOfTheAssets()
         Import(History, "AUD")
+        ' A category the entity's table does not define gets its own column.
+        Holdings()(0).AssetAllocationTable.Add(New AssetAllocationUnit("Gold", 0))
         With objEntity.AssetAllocationTable
             .GetUnit("Australian Shares").PlannedPercentage = 70
             .GetUnit("Australian Shares").PlannedTolerance = 5
@@ -482,6 +484,7 @@ Public Class OtherJobsTests
             Dim objCash As TargetHelper = lstTargets.Single(Function(t) t.Category = "Cash")
             Assert.Equal(5580.05D, objCash.Amount)
             Assert.Equal("No", objCash.WithinTolerance)
+            Assert.True(Find(Of DataGridView)(frm, "DtgvTest").Columns.Contains("Gold"))
 
             Find(Of DateControl)(frm, "dclReportOn").DateValue = Date.MinValue
             Using dlg As New Dialogs()
@@ -580,6 +583,33 @@ Public Class OtherJobsTests
             ClickLink(frm, "lnkAddNewUserDef")
             Find(Of TextBox)(pnlUserDefined.Controls(5), "txtFieldPrompt").Text = "Broker rating"
             Find(Of Button)(frm, "btnAdd").PerformClick()
+
+            ' Add New cancelled, then Remove: the class on the selected node is removed.
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            Dim lstNodes As List(Of TreeNode) = trvItems.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).ToList
+            trvItems.SelectedNode = lstNodes.Single(Function(n) n.Tag Is objEntity.AssetClassCollection.GetByTypeNumber("002"))
+            Using dlg As New Dialogs(CType(Sub(f As Form)
+                                               Find(Of ComboBox)(f, "cmbType").SelectedItem = "Physical"
+                                               f.DialogResult = DialogResult.OK
+                                           End Sub, Action(Of Form)))
+                Find(Of Button)(frm, "btnAddNew").PerformClick()
+            End Using
+            Find(Of Button)(frm, "btnCancel").PerformClick()
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnRemove").PerformClick()
+                Assert.Equal({"Remove?"}, dlg.Seen)
+            End Using
+            Assert.True(objEntity.AssetClassCollection.GetByTypeNumber("002").Undefined)
+
+            ' Exit with Yes to save an edit that cannot be saved keeps the screen and the edit.
+            lstNodes = trvItems.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).ToList
+            trvItems.SelectedNode = lstNodes.Single(Function(n) n.Tag Is objEntity.AssetClassCollection.GetByTypeNumber("504"))
+            Find(Of TextBox)(frm, "txtName").Text = ""
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Blank Name."}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
         End Using
 
         Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("504")
@@ -608,7 +638,7 @@ Public Class OtherJobsTests
                 Find(Of Button)(frm, "btnSaveAndExit").PerformClick()
                 Assert.Equal({"Duplicate Name."}, dlg.Seen)
             End Using
-            txtNew.Text = "Emerging Markets"
+            txtNew.Text = "Emerging Markets "
             Find(Of Button)(frm, "btnSaveAndExit").PerformClick()
         End Using
 
@@ -618,6 +648,17 @@ Public Class OtherJobsTests
         Assert.True(objEntity.AssetClassCollection.GetByTypeNumber("501").DefaultAssetAllocationTable.FullTable.ContainsKey("Emerging Markets"))
         Assert.All(Holdings(), Sub(a) Assert.True(a.AssetAllocationTable.FullTable.ContainsKey("Emerging Markets")))
         Assert.True(Saved().AssetAllocationTable.FullTable.ContainsKey("Real Estate"))
+
+        ' A removed category leaves the assets too.
+        Using frm As New FrmAssetAllocationList
+            frm.Show()
+            Dim ctlLine As Control = Find(Of Panel)(frm, "pnlUnits").Controls.Cast(Of Control).Single(Function(c) Find(Of TextBox)(c, "txtAllocationUnitName").Text = "Emerging Markets")
+            Using dlg As New Dialogs(DialogResult.Yes)
+                ClickLink(ctlLine, "lnkRemove")
+                Assert.Equal({"Remove?"}, dlg.Seen)
+            End Using
+        End Using
+        Assert.All(Holdings(), Sub(a) Assert.False(a.AssetAllocationTable.FullTable.ContainsKey("Emerging Markets")))
     End Sub
 
     <Fact>
@@ -822,6 +863,8 @@ Public Class OtherJobsTests
             Dim lstFiles As List(Of CheckBox) = Find(Of Panel)(frm, "PnlFiles").Controls.OfType(Of CheckBox).ToList
             Assert.Equal({"contract.txt", "draft.txt", "Other Jobs.minv (Current Entity File)"}, lstFiles.Select(Function(c) c.Text).OrderBy(Function(t) t))
             Dim chkDraft As CheckBox = lstFiles.Single(Function(c) c.Text = "draft.txt")
+            ' The file goes while the screen is open; unticking it still takes its size off.
+            File.Delete(Path.Combine(objEntity.AttachmentsFolder, "draft.txt"))
             chkDraft.Checked = False
             frm.CheckClicked(chkDraft, EventArgs.Empty)
             Assert.Equal("2", Txt(frm, "_LblFileCount"))
