@@ -487,11 +487,21 @@ Public Class AssetJobsTests
             Assert.Equal(#11/1/2023#, dctAcquired.DateValue)
             Assert.Equal(#11/1/2023#, Find(Of DateControl)(frm, "dctInstallAndReadyForUse").DateValue)
             Find(Of RadioButton)(frm, "_RBttnImpYes").Checked = True
+            ' The picker's context menu offers the asset selected.
+            Dim strMenu As String = ""
             WhenShown(Of FrmAssetPicker)(Sub(frmPicker)
                                              SelectNodeByText(Find(Of TreeView)(frmPicker, "trvCards"), "Flat")
+                                             Dim ctxMenu As ContextMenu = Find(Of TreeView)(frmPicker, "trvCards").ContextMenu
+                                             Try
+                                                 GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(ctxMenu, {EventArgs.Empty})
+                                                 strMenu = ctxMenu.MenuItems(0).Text
+                                             Catch ex As Reflection.TargetInvocationException
+                                                 strMenu = ex.InnerException.GetType.Name
+                                             End Try
                                              Find(Of Button)(frmPicker, "btnUseSelected").PerformClick()
                                          End Sub)
             ClickLink(Find(Of LinkLabel)(frm, "_LnkBrowse"))
+            Assert.Equal("Select Flat", strMenu)
             AnswerDialogs(DialogResult.Yes, DialogResult.OK)
             Find(Of Button)(frm, "btnAdd").PerformClick()
             Dim objKitchen As PhysicalAsset = Assets(Of PhysicalAsset).Single(Function(a) a.ShortName = "Kitchen")
