@@ -593,6 +593,15 @@ Public Class AssetJobsTests
                 ClickLink(Find(Of LinkLabel)(frm, "LinkLabel6"))
             Next
             Assert.Equal(2, Find(Of ListBox)(frm, "LBxTenants").Items.Count)
+            ' Another node chosen with Yes to save edits that cannot be saved: the edits stay.
+            Find(Of TextBox)(frm, "_UclShortName").Text = ""
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            trvItems.SelectedNode = trvItems.Nodes(0)
+            Assert.Equal("Value Not Supplied Error", lstCaptions.Last)
+            Assert.Same(objFlat, trvItems.SelectedNode.Tag)
+            Assert.Equal(2, Find(Of ListBox)(frm, "LBxTenants").Items.Count)
+            Find(Of TextBox)(frm, "_UclShortName").Text = "Flat"
             AnswerDialogs(DialogResult.OK)
             Find(Of Button)(frm, "btnSave").PerformClick()
         End Using
