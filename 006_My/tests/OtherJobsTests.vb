@@ -1000,6 +1000,16 @@ Public Class OtherJobsTests
             trvItems.SelectedNode = Flatten(trvItems.Nodes).Single(Function(n) n.Tag Is objMinute)
             Find(Of TextBox)(frm, "txtTopic").Text = "Annual review and strategy"
             Find(Of Button)(frm, "btnSave").PerformClick()
+
+            ' Leaving a record whose topic was blanked: Yes fails its check, and the edit stays.
+            trvItems.SelectedNode = Flatten(trvItems.Nodes).Single(Function(n) n.Tag Is objMinute)
+            Find(Of TextBox)(frm, "txtTopic").Text = ""
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                trvItems.SelectedNode = trvItems.Nodes(0)
+                Assert.Equal({"Save?", "No topic entered"}, dlg.Seen)
+            End Using
+            Assert.Same(objMinute, trvItems.SelectedNode.Tag)
+            Assert.Equal("", Find(Of TextBox)(frm, "txtTopic").Text)
         End Using
 
         Assert.Equal("Annual review and strategy", Assert.Single(Saved().Minutes.Items.Cast(Of Minute)).Topic)
