@@ -149,6 +149,13 @@ Public Class WebReportJobsTests
                 Find(Of Button)(frm, "btnGenerateReports").PerformClick()
                 Assert.Equal({"No Display Option Selected"}, dlg.Seen)
             End Using
+            ' An export that cannot be written is reported, once for each entity.
+            Find(Of CheckBox)(frm, "ChkExportFiles").Checked = True
+            Find(Of TextBox)(frm, "TxtFileDestination").Text = Path.Combine(strExport, "missing")
+            Using dlg As New Dialogs() With {.Otherwise = DialogResult.OK}
+                Find(Of Button)(frm, "btnGenerateReports").PerformClick()
+                Assert.Equal({"Export Failed", "Export Failed"}, dlg.Seen)
+            End Using
             Find(Of CheckBox)(frm, "ChkViewScreen").Checked = True
             Find(Of CheckBox)(frm, "ChkExportFiles").Checked = True
             Find(Of TextBox)(frm, "TxtFileDestination").Text = strExport
