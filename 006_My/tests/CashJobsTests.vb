@@ -731,6 +731,8 @@ Public Class CashJobsTests
         Dim strCapital As String = "31000-" & objEntity.CardID
         Using frm As New FrmOpeningBalances
             frm.Show()
+            ' While the lines are still loading, Process does nothing.
+            Find(Of Button)(frm, "btnProcess").PerformClick()
             Dim colLines As List(Of LoadOpeningBalanceLine) = OpeningLines(frm)
             SetOpening(colLines, Bank(0).GLAccountNumber, "ctxDR", 1000D)
             SetOpening(colLines, "25000", "ctxCR", 400D)
@@ -923,6 +925,10 @@ Public Class CashJobsTests
             Dim ctlRollover As ReverseEndOfPeriodRolloverLine = Find(Of Panel)(frmReverse, "pnlRollovers").Controls.OfType(Of ReverseEndOfPeriodRolloverLine).Single
             Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(ctlRollover, "btnReverse").PerformClick()
+                ' Once dismissed, that message is not shown again each time the screen is active.
+                frmHome.Activate()
+                frmReverse.Activate()
+                Application.DoEvents()
                 Assert.Equal({"Reverse rollover", "Rollover reversed", "No rollovers to reverse"}, dlg.Seen)
             End Using
             frmReverse.Close()
@@ -949,11 +955,25 @@ Public Class CashJobsTests
             Find(Of Button)(WaitForChild(Of FrmRolloverPageOne)(frmMain), "btnNext").PerformClick()
             Dim frmTwo As FrmRolloverPageTwo = WaitForChild(Of FrmRolloverPageTwo)(frmMain)
             Assert.Equal(-150D, frmTwo.TotalAvailableForDistribution)
+            Dim frmThree As FrmRolloverPageThree
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmTwo, "btnNext").PerformClick()
-                WaitForChild(Of FrmRolloverPageThree)(frmMain)
+                frmThree = WaitForChild(Of FrmRolloverPageThree)(frmMain)
                 Assert.Equal({"Process?"}, dlg.Seen)
             End Using
+            Dim frmFour As FrmRolloverPageFour
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frmThree, "btnNext").PerformClick()
+                frmFour = WaitForChild(Of FrmRolloverPageFour)(frmMain)
+                Assert.Equal({"Profits allocated"}, dlg.Seen)
+            End Using
+            ' Declining the final journal leaves the wizard free to be cancelled.
+            Using dlg As New Dialogs(DialogResult.No, DialogResult.OK, DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frmFour, "btnComplete").PerformClick()
+                Find(Of Button)(frmFour, "btnCancel").PerformClick()
+                Assert.Equal({"Process final rollover", "Not Posted", "Cancel?"}, dlg.Seen)
+            End Using
+            Assert.True(frmFour.IsDisposed)
         End Using
     End Sub
 
