@@ -206,6 +206,7 @@ Public Class FrmBusinessCards
                     RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
                     SaveChanges()
                     AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf drsResult = DialogResult.Cancel Then
@@ -224,6 +225,7 @@ Public Class FrmBusinessCards
                     RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
                     SaveChanges()
                     AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf drsResult = DialogResult.Cancel Then
@@ -310,6 +312,18 @@ Public Class FrmBusinessCards
                 If drsResult = DialogResult.Yes Then
                     RemoveHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
                     SaveChanges()
+                    If Not FormState Is Nothing Then
+                        ' The save failed its check, so the card being edited stays selected.
+                        If Not SelectedNode Is Nothing Then trvCards.SelectedNode = SelectedNode
+                        AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
+                        Exit Sub
+                    End If
+                    ' The save rebuilt the tree, so the clicked card is selected again to be loaded below.
+                    For Each ndGroup As TreeNode In trvCards.Nodes
+                        For Each ndCard As TreeNode In ndGroup.Nodes
+                            If ndCard.Tag Is e.Node.Tag Then trvCards.SelectedNode = ndCard
+                        Next
+                    Next
                     AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing
