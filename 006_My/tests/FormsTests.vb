@@ -351,7 +351,15 @@ Public Class FormsTests
             Assert.Equal("Jane Smith", objEdited.CardName)
             Assert.True(objEdited.IsInvestor)
 
+            ' Leaving with the name blanked: Yes fails its check, and the screen stays open.
             trvCards.SelectedNode = trvCards.Nodes(0).Nodes(0)
+            Find(Of TextBox)(frm, "txtCardName").Text = ""
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "No Card Name Entered."}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
+
             AnswerNextDialog(DialogResult.Yes)
             Find(Of Button)(frm, "btnRemove").PerformClick()
             Assert.Empty(objEntity.BusinessCardCollection.Items)
