@@ -223,6 +223,13 @@ Public Class OtherJobsTests
         Assert.Empty(GlobalValues.CurrentEntity.DividendCollection.Items)
     End Sub
 
+    <Fact>
+    Public Sub ImportSaysSoWhenItsReportCannotBeExported()
+        ' The entity's data folder, where the report's PDF goes, is not there.
+        objEntity.DataFolder = Path.Combine(objEntity.DataFolder, "gone")
+        Assert.Equal({"Report Export"}, Import(History, "AUD"))
+    End Sub
+
     ''' <summary>The entity's trades as text, one line each, in a fixed order.</summary>
     Private Shared Function Trades(ByVal argEntity As Entity) As List(Of String)
         Dim lstTrades As New List(Of String)
@@ -734,6 +741,25 @@ Public Class OtherJobsTests
             Find(Of TextBox)(frm, "TxtShortName").Text = "Levy"
             Find(Of Button)(frm, "btnAdd").PerformClick()
             Assert.Equal({"Income Tax", "Medicare Levy"}, trvTaxes.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+
+            ' From the levy (no upper limit) to a bracket with one: its upper limit is shown.
+            trvTaxes.SelectedNode = trvTaxes.Nodes(1).Nodes(0)
+            Dim nodBracket As TreeNode = trvTaxes.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) CType(n.Tag, IncomeTax).MaximumIncomeLevel > 0D)
+            Dim objTop As IncomeTax = CType(nodBracket.Tag, IncomeTax)
+            Dim decMaximum As Decimal = objTop.MaximumIncomeLevel
+            trvTaxes.SelectedNode = nodBracket
+            Assert.Equal(decMaximum, Find(Of CurrencyBox)(frm, "CurUpperLimit").DecimalValue)
+            ' Yes to saving on Exit with the short name cleared: the check fails and the screen stays.
+            Find(Of TextBox)(frm, "TxtShortName").Text = ""
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "No Short Name Entered."}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
+            Find(Of TextBox)(frm, "TxtShortName").Text = "Top rate"
+            Find(Of Button)(frm, "btnSave").PerformClick()
+            Assert.Equal("Top rate", objTop.Description)
+            Assert.Equal(decMaximum, objTop.MaximumIncomeLevel)
         End Using
 
         Dim objLevy As IncomeTaxSchedule = objEntity.IncomeTaxScheduleCollection.Items.Cast(Of IncomeTaxSchedule).Single(Function(s) s.Name = "Medicare Levy")
