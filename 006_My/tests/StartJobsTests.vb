@@ -544,6 +544,12 @@ Public Class StartJobsTests
             Assert.Equal(5, colShown.Count)
             Assert.DoesNotContain(ctlHome.GetType, colShown)
         Next
+
+        ' An entity with no web preferences yet: the home screen makes them and shows.
+        GlobalValues.CurrentEntity.WebPreferences = Nothing
+        Dim frmAgain As New FrmMainMenu With {.MdiParent = frmMain}
+        frmAgain.Show()
+        Assert.NotNull(GlobalValues.CurrentEntity.WebPreferences)
     End Sub
 
     Private Shared Function AllControls(ByVal argParent As Control) As IEnumerable(Of Control)
