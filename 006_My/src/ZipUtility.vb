@@ -219,11 +219,13 @@ Public Class ZipUtility
                   ByVal argsZipFileNameWithPath As String, _
                   ByVal ArgTotalSizeinBytes As Long) As Boolean
         Dim LblnFlag As Boolean = False
+        Dim LobjFileOutputStream As FileOutputStream = Nothing
+        Dim LobjFileInputStream As FileInputStream = Nothing
         Try
 
             Dim LstrParentDirectory As String = argsDirInfo.Parent.FullName
 
-            Dim LobjFileOutputStream As New FileOutputStream(argsZipFileNameWithPath)
+            LobjFileOutputStream = New FileOutputStream(argsZipFileNameWithPath)
             Dim LobjZipOutputStream As New java.util.zip.ZipOutputStream(LobjFileOutputStream)
 
             Dim files() As FileInfo = argsDirInfo.GetFiles( _
@@ -251,7 +253,7 @@ Public Class ZipUtility
 
                 If argsFileList.Contains(LstrFileNameAsString) OrElse LobjFileInfo.Name.ToLower.Equals(GlobalValues.EntityFileName.ToLower) Then
 
-                    Dim LobjFileInputStream As New FileInputStream(LstrFileNameAsString)
+                    LobjFileInputStream = New FileInputStream(LstrFileNameAsString)
 
                     'Trim the FileName Path
                     Dim LstrTrimmedFileName As String = LstrFileNameAsString.Substring(LstrParentDirectory.Length)
@@ -305,6 +307,10 @@ Public Class ZipUtility
             Console.WriteLine(ex.ToString() & " " & ex.StackTrace)
 
             Return LblnFlag
+        Finally
+            ' A read or write that throws would otherwise leave both files open.
+            If LobjFileInputStream IsNot Nothing Then LobjFileInputStream.close()
+            If LobjFileOutputStream IsNot Nothing Then LobjFileOutputStream.close()
         End Try
     End Function
 
