@@ -288,6 +288,23 @@ Public Class CashJobsTests
     End Sub
 
     <Fact>
+    Public Sub ImputationCreditCalculatorCarriesBackOnlyTheCreditItShows()
+        Dim cbxCredit As New CurrencyBox
+        Using frm As New FrmImputationCreditCalc
+            frm.SetReferencedControl(cbxCredit)
+            frm.Show()
+            Find(Of CurrencyBox)(frm, "cbxAmountReceived").DecimalValue = 70D
+            Find(Of DecimalTextBox)(frm, "dtxCorporateTaxRate").Text = "30"
+            Find(Of DecimalTextBox)(frm, "dtxPercentFranked").Text = "100"
+            Assert.Equal(30D, Find(Of CurrencyBox)(frm, "cbxImputationCredit").DecimalValue)
+            ' A 100% rate has no credit: the screen shows n/a, and OK carries back none.
+            Find(Of DecimalTextBox)(frm, "dtxCorporateTaxRate").Text = "100"
+            Find(Of Button)(frm, "btnOk").PerformClick()
+        End Using
+        Assert.Equal(0D, cbxCredit.DecimalValue)
+    End Sub
+
+    <Fact>
     Public Sub ComponentsOfAPastDividendReplaceItsLumpSum()
         BuyShares("ABC", 1000D, datStart.AddDays(1))
         Dim datPaid As Date = datStart.AddDays(40)
