@@ -1648,7 +1648,8 @@ Public Class FrmImportExportTransactions
         If Not Me.CancelThread Then
             ' The extension is removed from the entity file name, so "Main.minv" gives "Main".
             ' The day, month, year, hour, minute and second parts are not zero-padded.
-            Dim fileName As String = GlobalValues.CurrentEntity.BackupFolder & "\" & Path.GetFileNameWithoutExtension(GlobalValues.EntityFileName) & "-" & Date.Now.Day.ToString & "-" & Date.Now.Month.ToString & "-" & Date.Now.Year.ToString & "-" & Date.Now.Hour.ToString & "-" & Date.Now.Minute.ToString & "-" & Date.Now.Second.ToString & ".zip"
+            Dim Stamp As Date = Date.Now
+            Dim fileName As String = GlobalValues.CurrentEntity.BackupFolder & "\" & Path.GetFileNameWithoutExtension(GlobalValues.EntityFileName) & "-" & Stamp.Day.ToString & "-" & Stamp.Month.ToString & "-" & Stamp.Year.ToString & "-" & Stamp.Hour.ToString & "-" & Stamp.Minute.ToString & "-" & Stamp.Second.ToString & ".zip"
             Dim IsBackUpCompleted As Boolean = Me.BackupZipFolder(New DirectoryInfo(GlobalValues.EntitySourceFolder), fileName)
             If IsBackUpCompleted Then
                 Me.FrmPrg.UpdateSetProgress("Backup created successfully...")
