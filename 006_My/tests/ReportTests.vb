@@ -144,7 +144,7 @@ Public Class ReportTests
     Public Sub LedgerShowsTheOpeningBalanceThePeriodsLinesAndTheClosingBalance()
         Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "First dividend")
         Dim objSecond As Transaction = Posted(TransactionType.CashReceipt, #9/15/2023#, objBank.GLAccountNumber, "41010", 40D, "Second dividend")
-        Posted(TransactionType.CashPayment, #9/20/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+        Dim objFees As Transaction = Posted(TransactionType.CashPayment, #9/20/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
 
         Dim objSet As LedgerSet = LedgerInfo.CreateDataSet(objBank.GLAccountNumber, #9/1/2023#, #9/30/2023#, True)
 
@@ -157,6 +157,13 @@ Public Class ReportTests
         Assert.Equal(Money(10D), colRows(2)("CR"))
         Assert.Equal("Ending Balance", colRows(3)("Details"))
         Assert.Equal(Money(130D), colRows(3)("DR"))
+
+        ' Without reversals, the reversed fees and their reversal are both left out.
+        Assert.True(objFees.Reverse(False))
+        Assert.Equal(5, LedgerInfo.CreateDataSet(objBank.GLAccountNumber, #9/1/2023#, #9/30/2023#, True).Tables(0).Rows.Count)
+        colRows = LedgerInfo.CreateDataSet(objBank.GLAccountNumber, #9/1/2023#, #9/30/2023#, False).Tables(0).Rows.Cast(Of DataRow).ToList
+        Assert.Equal(New String() {"Starting Balance", "Second dividend", "Ending Balance"}, colRows.Select(Function(r) r("Details").ToString).ToArray)
+        Assert.Equal(Money(140D), colRows(2)("DR"))
     End Sub
 
     <Fact>
