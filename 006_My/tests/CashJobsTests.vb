@@ -657,11 +657,18 @@ Public Class CashJobsTests
             Dim actEdit As New Action(Of Form)(
                 Sub(frmAccount)
                     Find(Of TextBox)(frmAccount, "txtAccountName").Text = "Audit and Accounting Fees"
-                    frmAccount.BeginInvoke(New MethodInvoker(Sub() Find(Of Button)(frmAccount, "btnSave").PerformClick()))
+                    frmAccount.BeginInvoke(New MethodInvoker(
+                        Sub()
+                            ' A number another account has is refused.
+                            Find(Of TextBox)(frmAccount, "txtAccountNumber").Text = "57000"
+                            Find(Of Button)(frmAccount, "btnSave").PerformClick()
+                            Find(Of TextBox)(frmAccount, "txtAccountNumber").Text = "57100"
+                            Find(Of Button)(frmAccount, "btnSave").PerformClick()
+                        End Sub))
                 End Sub)
-            Using dlg As New Dialogs(actEdit, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+            Using dlg As New Dialogs(actEdit, DialogResult.OK, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 ClickLink(Find(Of LinkLabel)(frm, "lnkEditAccount"))
-                Assert.Equal({"Edit Account", "Account Modified."}, dlg.Seen)
+                Assert.Equal({"Edit Account", "Duplicate.", "Account Modified."}, dlg.Seen)
             End Using
             Assert.EndsWith(": Audit and Accounting Fees", SelectAccount(frm, "57100").Text)
 
