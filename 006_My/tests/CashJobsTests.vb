@@ -797,6 +797,8 @@ Public Class CashJobsTests
 
     <Fact>
     Public Sub AccountReferenceTableMapsARoleToAnotherAccountAndIsRefreshedFromFile()
+        ' A reference to an account that is not in the ledger is kept as it is.
+        objEntity.AccountReferences("OLDREF") = "99999"
         Using frm As New FrmAccountReferenceTable
             frm.Show()
             Dim colLines As List(Of AccountReferenceLine) = Find(Of Panel)(frm, "pnlLines").Controls.Cast(Of AccountReferenceLine).ToList
@@ -815,6 +817,7 @@ Public Class CashJobsTests
             End Using
             Assert.Equal("46000", objEntity.AccountReferences("DVR-REC"))
             Assert.Equal("34000", objEntity.AccountReferences("PRFLOSS"))
+            Assert.Equal("99999", objEntity.AccountReferences("OLDREF"))
 
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnRefreshFromFile").PerformClick()
