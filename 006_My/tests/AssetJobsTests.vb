@@ -339,6 +339,24 @@ Public Class AssetJobsTests
         Assert.Equal(-300D, Balance(objClosed.AccountNumber, #9/30/2023#))
         Assert.Equal(340D, objBank(#9/30/2023#))
         Assert.Equal(40D, Balance("46000", #9/30/2023#))
+
+        ' A closing dated before the first one moves the later holding by its own 20 units.
+        Using frm As New FrmAddManageFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objClosed)
+            WhenShown(Of FrmCloseShortPosition)(Sub(frmClose)
+                                                    Find(Of DateControl)(frmClose, "dclDateOfTransaction").DateValue = #8/15/2023#
+                                                    Find(Of CurrencyBox)(frmClose, "cbxCostPerUnit").DecimalValue = 4D
+                                                    Find(Of AccountLine)(frmClose, "aclIncomeAccount").AccountNumber = "46000"
+                                                    Find(Of DecimalTextBox)(frmClose, "dtxNumberOfUnits").Text = "20"
+                                                    Find(Of Button)(frmClose, "btnProcess").PerformClick()
+                                                End Sub)
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnCloseShortPosition").PerformClick()
+        End Using
+        Assert.Equal(-80D, objClosed.NumberOfUnitsOwned(#8/31/2023#))
+        Assert.Equal(-40D, objClosed.NumberOfUnitsOwned(#9/30/2023#))
     End Sub
 
     ''' <summary>
