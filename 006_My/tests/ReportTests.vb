@@ -298,6 +298,12 @@ Public Class ReportTests
         Assert.Equal(Money(70D), colRows(0)("Column" & intFranked & "Value"))
         Assert.Equal(Money(120D), colRows(0)("Column" & intFranked & "Total"))
         Assert.Equal(Money(0D), colRows(0)("Column6Value"))
+
+        ' Four more names push Unfranked, the sixth largest, into Other; the class's Other
+        ' subtotal of 30 counts once in the total, not once per dividend.
+        AddDividend(DividendDistributionType.Dividend, #3/20/2024#, New ComponentLine("Gross", "41010", False, 40D), New ComponentLine("Foreign", "41010", False, 35D), New ComponentLine("Capital", "41010", False, 33D), New ComponentLine("Rent", "41010", False, 32D))
+        objSet = DividendInfo.GetDividendDistributionDataSet(objEntity, frmProgress, #7/1/2023#, #6/30/2024#, "No Filter", "", "Date", DividendDistributionType.Dividend)
+        Assert.All(objSet.Tables(0).Rows.Cast(Of DataRow), Sub(r) Assert.Equal(Money(30D), r("Column6Total")))
     End Sub
 
     Private Sub Sell(ByVal argShare As FinancialStandard, ByVal argDate As Date, ByVal argUnits As Decimal, ByVal argPrice As Decimal, ByVal argCost As Decimal, ByVal argTaxable As Decimal, ByVal argNonTaxable As Decimal)
