@@ -100,6 +100,15 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub DecimalTextBoxTakesBackALetterTypedAfterTheAmount()
+        Using dtx As New DecimalTextBox
+            dtx.Text = "12"
+            dtx.AppendText("a")
+            Assert.Equal(12D, CDec(dtx.Text))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FileUtilityMeasuresAndDestroysAFolderTree()
         Dim strFolder As String = NewFolder()
         File.WriteAllText(Path.Combine(strFolder, "a.minv"), "0123456789")
