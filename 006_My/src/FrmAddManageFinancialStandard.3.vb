@@ -97,20 +97,21 @@ Partial Public Class FrmAddManageFinancialStandard
         CascadeHelp(tbpMain, "FinancialAssetMainDetails.htm")
         CascadeHelp(tbpAdditional, "AdditionalInformation.htm")
 
+        'Check to ensure that the asset class number is set, if not quit.
+        If strAssetClassNumber Is Nothing OrElse strAssetClassNumber.Length = 0 Then
+            MessageBox.Show("No Asset Class Number has been assigned.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Exit Sub
+        Else
+            'Set the label header for the form.
+            lblHeader.Text = "Add / Manage " + GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(AssetClassNumber).Name.Replace("&", "&&")
+        End If
+
         'Set the current display to nothing first
         DrawTree()
 
         'Set the mode of the screen to view as we are yet to add or edit
         Mode = FormMode.View
-
-        'Check to ensure that the asset class number is set, if not quit.
-        If strAssetClassNumber Is Nothing OrElse strAssetClassNumber.Length = 0 Then
-            MessageBox.Show("No Asset Class Number has been assigned.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Me.Close()
-        Else
-            'Set the label header for the form.
-            lblHeader.Text = "Add / Manage " + GlobalValues.CurrentEntity.AssetClassCollection.GetByTypeNumber(AssetClassNumber).Name.Replace("&", "&&")
-        End If
 
         'Reset the exchanges combo box
         cmbExchanges.Items.Clear()
