@@ -198,6 +198,26 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ChangeInMarketValueStartsAPhysicalAssetBoughtInThePeriodAtItsCostOnAcquisition()
+        objEntity.AssetClassCollection.Add(New AssetClass("101", "Plant", False, "12000", AssetClassType.Physical))
+        Dim objPlant As New PhysicalAsset("101", True)
+        objPlant.ShortName = "Tractor"
+        objPlant.AcquisitionDate = #10/1/2023#
+        objEntity.AssetCollection.Add(objPlant)
+        ' Bought for 1,000, improved for 200 later, and revalued at 1,500.
+        objPlant.PartialPayments.AddPartialPayment(#10/1/2023#, New PartialPayment(#10/1/2023#, 1000D, "None", 0D, 0D, "None", 0D))
+        objPlant.PartialPayments.AddPartialPayment(#11/1/2023#, New PartialPayment(#11/1/2023#, 200D, "None", 0D, 0D, "None", 0D))
+        objPlant.RevaluationCollection.AssetID = objPlant.ID
+        objPlant.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objPlant, 1500D, Nothing))
+
+        Dim objSet As ChangeInMarketValueSet = ChangeinMarketValueInfo.CreateDataSet("ALL", "ALL", #9/1/2023#, #12/31/2023#, frmProgress, objEntity)
+
+        Dim objRow As DataRow = Assert.Single(objSet.Tables(0).Rows.Cast(Of DataRow))
+        Assert.Equal(Money(1000D), objRow("AssetStartValue"))
+        Assert.Equal(Money(500D), objRow("AssetChangeDollar"))
+    End Sub
+
+    <Fact>
     Public Sub AssetYieldSetsTheIncomeOfTheHoldingAgainstItsCostAndMarketValue()
         Dim objShare As FinancialStandard = BuyShares("ABC", 100D, 2D, 20D, #8/1/2023#)
         objShare.RevaluationCollection.AddRevaluation(New Revaluation(#12/1/2023#, objShare, 2.5D, Nothing))
