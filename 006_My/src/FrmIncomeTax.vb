@@ -198,6 +198,7 @@ Public Class FrmIncomeTax
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
                     SaveIncomeTax(True)
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then
@@ -445,6 +446,13 @@ Public Class FrmIncomeTax
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
                     SaveIncomeTax(True)
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                    ' A save that fails its check keeps the edited record shown.
+                    If Not FormState Is Nothing Then
+                        RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                        trvTaxes.SelectedNode = SelectedNode
+                        AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                        Exit Sub
+                    End If
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then
@@ -556,6 +564,7 @@ Public Class FrmIncomeTax
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
                     SaveIncomeTax(True)
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then
