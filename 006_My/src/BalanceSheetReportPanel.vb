@@ -377,6 +377,7 @@ Public Class BalanceSheetReportPanel
     End Sub
 
     Private Sub btnGenerateBalanceSheet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenerateBalanceSheet.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         Me.ArrIncluded = Me.FrmToolReport.Included
         Me.GenerateReport()
     End Sub

@@ -392,6 +392,7 @@ Public Class CapitalGainPanel
 
 
     Private Sub btnGenerateDividendReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateCapitalGainsReport.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
 
         ArrIncluded = FrmToolReport.Included
         'Call the Generate receipt report function

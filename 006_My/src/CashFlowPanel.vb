@@ -621,6 +621,7 @@ Public Class CashFlowPanel
     End Sub
 
     Private Sub btnGenerateCashFlow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateCashFlow.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' The entity selection is taken from the tool form at click time, so changes made before
         ' each click are picked up.
         ArrIncluded = FrmToolReport.Included

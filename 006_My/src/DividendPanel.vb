@@ -392,6 +392,7 @@ Partial Public Class DividendPanel
 #End Region
 
     Private Sub btnGenerateDividendReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateDividendReport.Click
+        If Me.ObjReportTh IsNot Nothing AndAlso Me.ObjReportTh.IsAlive Then Exit Sub
         ArrIncluded = FrmToolReport.Included()
         GenerateReport()
     End Sub

@@ -105,6 +105,7 @@ Public Class InvestorHoldingPanel
 	End Sub
 
 	Private Sub btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
+		If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
 		ArrIncluded = FrmToolReport.Included
 		GenerateReport()
 	End Sub

@@ -382,6 +382,7 @@ Public Class InvestorPositionPanel
     ''' The included entities are read fresh from the host form on every click.
     ''' </summary>
     Public Sub btnGenerate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         '*************************************************************************************************************
         'Description:    Generates the Report
         'Parameters: 

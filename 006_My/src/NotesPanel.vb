@@ -308,6 +308,7 @@ Public Class NotesPanel
     End Sub
 
     Private Sub btnGenerateNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateNotes.Click
+        If ObjReportTh IsNot Nothing AndAlso ObjReportTh.IsAlive Then Exit Sub
         ' The selection is read when the button is clicked, so later changes in the tool do not
         ' affect a run in progress.
         ArrIncluded = FrmToolReport.Included

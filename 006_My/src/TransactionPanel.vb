@@ -359,6 +359,7 @@ Partial Public Class TransactionPanel
     End Sub
 
     Private Sub BtnGenerate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
+        If Me.ObjReportTh IsNot Nothing AndAlso Me.ObjReportTh.IsAlive Then Exit Sub
         ' The entity list is read at click time, so changes made on the tool form apply to the
         ' next run.
         ArrIncluded = FrmToolReport.Included
