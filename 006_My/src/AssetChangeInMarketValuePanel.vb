@@ -571,6 +571,7 @@ Public Class AssetChangeInMarketValuePanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
             Exit Sub
         Catch ex As Exception
             ReportCrashed = True

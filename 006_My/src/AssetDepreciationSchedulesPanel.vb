@@ -427,6 +427,7 @@ Public Class AssetDepreciationSchedulesPanel
             ReportCrashed = True
             FrmPrg.UpdateSetComplete()
             SetDefaultCursor()
+            My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
 
         Catch ex As Exception
 
