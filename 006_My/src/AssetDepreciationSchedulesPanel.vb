@@ -289,6 +289,7 @@ Public Class AssetDepreciationSchedulesPanel
             Try
                 objMySet = AssetDepreciationInfo.CreateReportSet(ArgFrmPrg, ArgEntityDefinition, BlnRestricted)
             Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
 

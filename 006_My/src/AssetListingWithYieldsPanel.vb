@@ -380,6 +380,7 @@ Public Class AssetListingWithYieldsPanel
             Try
                 ObjAssetYieldSet = AssetYieldInfo.CreateDataSet(StrAssets, StrAssetClass, BlnIncludeCash, DateStart, DateEnd, ArgFrmPrg, BlnIncludeNotes, ObjEntity)
             Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
 

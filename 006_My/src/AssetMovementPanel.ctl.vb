@@ -375,6 +375,7 @@ Partial Public Class AssetMovementPanel
             Try
                 AssetMovementDataSet = AssetMovementInfo.CreateDataSet(StrCode, StrDesc, BlnIncludeCash, DatFrom, DatTo, ArgFrmPrg, BlnIncludeNotes, ArgEntityTemp)
             Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
             ' A null dataset is replaced by an empty one, so the batch still gets an object for

@@ -364,6 +364,7 @@ Public Class AssetPerformancePanel
                 ReportDataSet = AssetPerformanceInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DtmDateFrom, DtmDateTo, ArgFrmPrg, BlnIncludeNotes, BlnIncludeDepreciation, EntReportEntity)
 
             Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
             ' An empty set is returned rather than Nothing, so the batch still gets a data set; a

@@ -168,7 +168,8 @@ Public Class AssetSummaryPanel
             ArgFrmPrg.UpdateSetProgress("Generating dataset...")
             Try
                 AsdGainLoss = AssetSummaryInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DateReport, BlnNotesIncluded, ArgFrmPrg, ArgEntity)
-            Catch
+            Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
             If AsdGainLoss Is Nothing Then

@@ -493,6 +493,7 @@ Public Class CapitalGainPanel
             Try
                 DSTransactionRecordDetailedInfo = CapitalGainInfo.GetCapitalGainsDataSet(ArgEntity, ArgFrmPrg, DateFrom, DateTo, CapitalGainReportFilter, CapitalGainReportFilterSelection, CapitalGainReportSort, BlnIncludeCapitalGainsFromDividends, BlnIncludeCapitalGainsFromWritingDerivatives)
             Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
 

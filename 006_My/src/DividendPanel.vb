@@ -492,6 +492,7 @@ Partial Public Class DividendPanel
             Try
                 ds = DividendInfo.GetDividendDistributionDataSet(ArgEntity, ArgFrmPrg, DateFrom, DateTo, StrFilter, StrCriteria, StrSort, enuDType)
             Catch ex As Exception
+                My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
 
