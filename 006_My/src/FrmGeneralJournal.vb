@@ -248,6 +248,7 @@ Public Class FrmGeneralJournal
                     RemoveHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                     Me.SaveChanges()
                     AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf dgr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dgr = Windows.Forms.DialogResult.Cancel Then
@@ -289,6 +290,7 @@ Public Class FrmGeneralJournal
                     RemoveHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                     Me.SaveChanges()
                     AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf dgr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dgr = Windows.Forms.DialogResult.Cancel Then
@@ -574,6 +576,7 @@ Public Class FrmGeneralJournal
                     RemoveHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                     Me.SaveChanges()
                     AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf dgr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dgr = Windows.Forms.DialogResult.Cancel Then
@@ -594,6 +597,16 @@ Public Class FrmGeneralJournal
                 If dgr = Windows.Forms.DialogResult.Yes Then
                     RemoveHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                     Me.SaveChanges()
+                    If Not FormState Is Nothing Then
+                        ' The save did not happen, so the edited journal stays selected.
+                        If Not Me.SelectedNode Is Nothing Then Me.trvJournals.SelectedNode = Me.SelectedNode
+                        AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
+                        Exit Sub
+                    End If
+                    ' A save that reposts redraws the tree, so the clicked journal is selected again.
+                    For Each objNode As TreeNode In Me.trvJournals.Nodes(0).Nodes
+                        If objNode.Tag Is e.Node.Tag Then Me.trvJournals.SelectedNode = objNode
+                    Next
                     AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                 ElseIf dgr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
@@ -792,6 +805,7 @@ Public Class FrmGeneralJournal
                     RemoveHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                     Me.SaveChanges()
                     AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf dgr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dgr = Windows.Forms.DialogResult.Cancel Then
