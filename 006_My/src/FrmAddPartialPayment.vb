@@ -205,6 +205,7 @@ Public Class FrmAddPartialPayment
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges(False)
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     ' Dropping the snapshot discards the edits without further prompts.
                     FormState = Nothing
@@ -227,6 +228,7 @@ Public Class FrmAddPartialPayment
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges(False)
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then
@@ -350,7 +352,10 @@ Public Class FrmAddPartialPayment
                 If Result = DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges(False)
+                    ' A save that fails its check or is declined keeps the edited payment shown.
+                    If FormState IsNot Nothing AndAlso SelectedNode IsNot Nothing Then trvItems.SelectedNode = SelectedNode
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then
@@ -504,7 +509,8 @@ Public Class FrmAddPartialPayment
 
         ' When no record is open for editing, grpMain is disabled and Save writes the entity file
         ' instead.
-        If grpMain.Enabled AndAlso ValidateInformation() Then
+        If grpMain.Enabled Then
+            If Not ValidateInformation() Then Exit Sub
 
             If objCurrentPartialPayment IsNot Nothing Then
 
@@ -558,6 +564,7 @@ Public Class FrmAddPartialPayment
                             End With
                         Else
                             MessageBox.Show("Changes made to the partial payment have not been saved.", "Manage Invest", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            Exit Sub
                         End If
                     Else
 
@@ -618,7 +625,7 @@ Public Class FrmAddPartialPayment
         End If
 
         ' Clearing the snapshot stops the next navigation from prompting about changes that were
-        ' just handled.
+        ' just handled. A failed check or a declined save returns above with the edit pending.
         FormState = Nothing
         Me.SelectedNode = Nothing
     End Sub
