@@ -136,6 +136,14 @@ Partial Public Class FrmAddManageFinancialStandard
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     If ValidateInformation() Then
                         Me.SaveChanges(True)
+                        ' The save redraws the tree, so the clicked lot is selected again to be shown below.
+                        For Each trnGroup As TreeNode In trvItems.Nodes
+                            For Each trnCode As TreeNode In trnGroup.Nodes
+                                For Each trnLot As TreeNode In trnCode.Nodes
+                                    If e.Node.Tag IsNot Nothing AndAlso trnLot.Tag Is e.Node.Tag Then trvItems.SelectedNode = trnLot
+                                Next
+                            Next
+                        Next
                     Else
                         ' Validation failed, so the previous node is selected again and the tree
                         ' stays on the record whose edits are still unsaved.
