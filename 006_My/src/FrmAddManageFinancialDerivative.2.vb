@@ -459,6 +459,7 @@ Partial Public Class FrmAddManageFinancialDerivative
                 "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 If ShouldSave = DialogResult.Yes Then
                     SaveChanges(True)
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf ShouldSave = DialogResult.No Then
                     FormState = Nothing 'so that save changes doesn't ask
                 ElseIf ShouldSave = DialogResult.Cancel Then
@@ -476,6 +477,7 @@ Partial Public Class FrmAddManageFinancialDerivative
                  "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 If ShouldSave = DialogResult.Yes Then
                     SaveChanges(True)
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf ShouldSave = DialogResult.No Then
                     FormState = Nothing 'so that save changes doesn't ask
                 ElseIf ShouldSave = DialogResult.Cancel Then
@@ -627,7 +629,10 @@ Partial Public Class FrmAddManageFinancialDerivative
                     ' doesn't re-enter this handler and prompt again.
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges(False)
+                    ' A save that fails its check leaves the snapshot set, so the edited record stays selected.
+                    If Not FormState Is Nothing AndAlso Not SelectedNode Is Nothing Then trvItems.SelectedNode = SelectedNode
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf ShouldSave = DialogResult.No Then
                     FormState = Nothing 'so that save changes doesn't ask
                 ElseIf ShouldSave = DialogResult.Cancel Then
