@@ -141,6 +141,14 @@ Partial Public Class FrmAddManageFixedIncome
 
                     If ValidateInformation() Then
                         Me.SaveChanges(True)
+                        ' The save redraws the tree, so the clicked lot is selected again to be shown below.
+                        For Each nodGroup As TreeNode In Me.trvItems.Nodes
+                            For Each nodCode As TreeNode In nodGroup.Nodes
+                                For Each nodLot As TreeNode In nodCode.Nodes
+                                    If Not e.Node.Tag Is Nothing AndAlso nodLot.Tag Is e.Node.Tag Then Me.trvItems.SelectedNode = nodLot
+                                Next
+                            Next
+                        Next
                     Else
                         If Not Me.SelectedNode Is Nothing Then
                             Me.trvItems.SelectedNode = Me.SelectedNode
