@@ -249,6 +249,7 @@ Partial Public Class FrmAddManagePhysicalStandard
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges(True)
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState Is Nothing = False Then Exit Sub
                 ElseIf AnswerToSaveDialog = System.Windows.Forms.DialogResult.No Then
                     ' Dropping the snapshot discards the change check, so the form closes without
                     ' further prompts.
@@ -306,6 +307,7 @@ Partial Public Class FrmAddManagePhysicalStandard
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges(True)
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState Is Nothing = False Then Exit Sub
                 ElseIf AnswerToSaveDialog = System.Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf AnswerToSaveDialog = System.Windows.Forms.DialogResult.Cancel Then
