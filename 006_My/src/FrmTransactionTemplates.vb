@@ -311,8 +311,8 @@ Partial Public Class FrmTransactionTemplates
 
     ''' <summary>
     ''' BeforeSelect fires while SelectedNode is still the node being left, so the pending edits
-    ''' belong to it. e.Cancel is never set, so the selection always moves on. When validation fails
-    ''' or the user answers No, AfterSelect then loads the next template over the entered values.
+    ''' belong to it. When validation fails, e.Cancel keeps the selection and the entered values.
+    ''' When the user answers No, AfterSelect loads the next template over the entered values.
     ''' </summary>
     Private Sub trvItems_BeforeSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles trvItems.BeforeSelect
         'this check is performed to see if the value of the controls have changed
@@ -347,6 +347,7 @@ Partial Public Class FrmTransactionTemplates
                         If Not fieldMissing.Equals(String.Empty) Then
                             MessageBox.Show(msgStart & fieldMissing, "Fields Not Filled", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             bCheckError = True
+                            e.Cancel = True
                         End If
 
                         ' Checks run in a fixed order: missing fields, then end before start, then
@@ -356,9 +357,11 @@ Partial Public Class FrmTransactionTemplates
                             If dteEnd.DateValue < dteStart.DateValue Then
                                 msgStart = "End date should not be before start date. Please enter an end date later than the start date."
                                 MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                e.Cancel = True
                             ElseIf dteEnd.DateValue < DateTime.Now.Date Then
                                 msgStart = "Please enter an end date after today and try again."
                                 MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                e.Cancel = True
                             Else
                                 'End of Validation Check before saving
 
