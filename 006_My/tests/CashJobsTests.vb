@@ -406,6 +406,13 @@ Public Class CashJobsTests
             ' Reverse it from the list of journals.
             Dim trvJournals As TreeView = Find(Of TreeView)(frm, "trvJournals")
             trvJournals.SelectedNode = trvJournals.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Tag Is objJournal)
+            ' Leaving with a new date, whose reposting is declined: the screen stays open.
+            Find(Of DateControl)(frm, "dctDate").DateValue = datJournal.AddDays(1)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.No, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Significant Difference", "Not Saved"}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnReverse").PerformClick()
                 Assert.Equal({"Reverse?"}, dlg.Seen)
