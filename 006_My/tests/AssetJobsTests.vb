@@ -254,6 +254,16 @@ Public Class AssetJobsTests
             Find(Of Button)(frm, "btnSave").PerformClick()
             Assert.Equal("Abc Limited", CType(objEntity.AssetCollection.GetObjectById(objSecond.ID), FinancialStandard).Name)
             Assert.Equal(2, objEntity.TransactionCollection.Items.Count)
+
+            ' Another lot clicked with an edit saved on the way: the save redraws the tree, and the clicked lot is shown.
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            SelectAssetNode(trvItems, objEntity.AssetCollection.GetObjectById(objSecond.ID))
+            Find(Of TextBox)(frm, "txtName").Text = "Abc Group"
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            SelectAssetNode(trvItems, objFirst)
+            Assert.Same(objFirst, trvItems.SelectedNode.Tag)
+            Assert.Same(trvItems, trvItems.SelectedNode.TreeView)
+            Assert.Equal("Abc Ltd", Find(Of TextBox)(frm, "txtName").Text)
         End Using
     End Sub
 
