@@ -265,6 +265,16 @@ Public Class OtherJobsTests
                 Find(Of Button)(frm, "BtnExport").PerformClick()
                 Assert.Equal({"Export Completed"}, dlg.Seen)
             End Using
+            ' With distributions unticked, the dividends are exported without them.
+            Dim strDividends As String = Path.Combine(NewFolder(), "dividends.csv")
+            Find(Of TextBox)(frm, "TxtFile").Text = strDividends
+            Find(Of CheckBox)(frm, "ChkDistributions").Checked = False
+            Using dlg As New Dialogs()
+                Find(Of Button)(frm, "BtnExport").PerformClick()
+                Assert.Equal({"Export Completed"}, dlg.Seen)
+            End Using
+            Assert.Contains(File.ReadAllLines(strDividends), Function(r) r.StartsWith("DV,"))
+            Assert.DoesNotContain(File.ReadAllLines(strDividends), Function(r) r.StartsWith("DS,"))
         End Using
         Dim lstExported As List(Of String) = Trades(GlobalValues.CurrentEntity)
         Assert.Equal(9, lstExported.Count)
@@ -689,6 +699,33 @@ Public Class OtherJobsTests
                 ClickLink(frm, "lnkRefresh")
                 Assert.Equal({"Refreshed"}, dlg.Seen)
             End Using
+            ' An edit with a blank name is refused on Exit and the form stays open with it.
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            trvItems.SelectedNode = trvItems.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "London Stock Exchange")
+            Find(Of TextBox)(frm, "txtName").Text = ""
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Blank Code"}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
+            ' Another exchange's suffix is refused on edit too; a suffix shared already stays.
+            Find(Of TextBox)(frm, "txtName").Text = "London Stock Exchange"
+            Find(Of TextBox)(frm, "txtSuffix").Text = ".AX"
+            Using dlg As New Dialogs(DialogResult.OK)
+                Find(Of Button)(frm, "btnSave").PerformClick()
+                Assert.Equal({"Duplicate Code"}, dlg.Seen)
+            End Using
+            Assert.Equal(".L", objEntity.ExchangeCollection.GetByName("London Stock Exchange").Suffix)
+            Using dlg As New Dialogs(DialogResult.No)
+                trvItems.SelectedNode = trvItems.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "NASDAQ Stock Exchange")
+                Assert.Equal({"Save?"}, dlg.Seen)
+            End Using
+            Find(Of TextBox)(frm, "txtCountry").Text = "USA"
+            Using dlg As New Dialogs(DialogResult.OK)
+                Find(Of Button)(frm, "btnSave").PerformClick()
+                Assert.Empty(dlg.Seen)
+            End Using
+            Assert.Equal("USA", objEntity.ExchangeCollection.GetByName("NASDAQ Stock Exchange").Country)
         End Using
 
         Dim objJohannesburg As Exchange = objEntity.ExchangeCollection.GetBySuffix(".JO")
