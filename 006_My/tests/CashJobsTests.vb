@@ -320,6 +320,12 @@ Public Class CashJobsTests
             Find(Of CheckBox)(frm, "chkDetailsLater").Checked = True
             Find(Of CurrencyBox)(frm, "cbxAmountReceived").DecimalValue = 70D
             Find(Of AccountLine)(frm, "aclDetailsLaterAccount").AccountNumber = "46000"
+            ' Declined at the confirmation: no dividend is left behind.
+            Using dlg As New Dialogs(DialogResult.No) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnProcess").PerformClick()
+                Assert.Equal({"Create Transaction?"}, dlg.Seen)
+            End Using
+            Assert.Empty(objEntity.DividendCollection.Items)
             Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
             End Using
@@ -689,7 +695,10 @@ Public Class CashJobsTests
             Assert.EndsWith("(" & objEntity.AccountCollection.Items.Cast(Of Account).Count(Function(a) a.Active) & ")", tabReport.TabPages(1).Text)
             frmView.Close()
 
-            ' Remove: gone from the chart, and its number can be used again.
+            ' Remove: gone from the chart, and its number can be used again. The inactive
+            ' accounts shown stay shown.
+            Account("57000").Active = False
+            Find(Of CheckBox)(frm, "chkShowHiddenAccounts").Checked = True
             SelectAccount(frm, "57100")
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 ClickLink(Find(Of LinkLabel)(frm, "lnkRemove"))
@@ -698,6 +707,7 @@ Public Class CashJobsTests
             Assert.DoesNotContain(objAdded, objEntity.AccountCollection.Items.Cast(Of Account))
             Assert.Null(Account("57100"))
             Assert.Null(SelectAccount(frm, "57100"))
+            Assert.NotNull(SelectAccount(frm, "57000"))
         End Using
     End Sub
 
