@@ -1187,6 +1187,13 @@ Public Class AssetJobsTests
         Assert.Equal(50D, objFirst.NumberOfUnitsOwned(#10/31/2023#))
         Assert.Equal(3.2D, objFirst.CostBasePerUnit)
         Assert.Equal(4.8D, objSecond.CostBasePerUnit)
+        ' The recorded demerger shows the shares it was made from.
+        Using frm As New FrmDemerger
+            frm.Show()
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0)
+            Assert.Equal("NAB", CType(Find(Of ComboBox)(frm, "cmbAsset").SelectedItem, FinancialBlock).Code)
+        End Using
     End Sub
 
     ''' <summary>A16: Manage > Corporate Actions > Capital Return.</summary>
