@@ -618,7 +618,7 @@ Partial Public Class FrmAddManageFixedIncome
             Dim intIndex As Integer
 
             For intIndex = 1 To lstKey.Length - 1
-                If Not lstKey(intIndex).ToString = "" Then
+                If Not lstKey(intIndex).ToString = "" AndAlso Not lstKey(intIndex).ToString = "ENDARRAY" Then
                     Dim strKey As String = lstKey(intIndex).ToString
                     ' Keys are read by position, whatever the separators are: characters 0-1 are
                     ' the month, 3-4 the day and 6-9 the year.

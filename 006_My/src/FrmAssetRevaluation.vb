@@ -1056,7 +1056,7 @@ Public Class FrmAssetRevaluation
                     Dim datDate As Date
 
                     For i As Integer = 1 To objAuthArray.Length - 1
-                        If Not objAuthArray(i).ToString = "" Then
+                        If Not objAuthArray(i).ToString = "" AndAlso Not objAuthArray(i).ToString = "ENDARRAY" Then
                             strDate = objAuthArray(i).ToString
                             datDate = New Date(CInt(strDate.Substring(6, 4)), CInt(strDate.Substring(0, 2)), CInt(strDate.Substring(3, 2)))
                             hshDates.Add(datDate, CType(objDateRate(i), Decimal))

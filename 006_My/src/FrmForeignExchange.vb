@@ -188,9 +188,9 @@ Partial Public Class FrmForeignExchange
 
             Dim htAllDates As New Hashtable
             ' Index 0 of both arrays holds only the status flag, so rates start at index 1. Blank
-            ' dates are skipped.
+            ' dates and the end marker are skipped.
             For intTempCount As Integer = 1 To objDates.Length - 1
-                If Not (objDates(intTempCount).ToString() = "") Then
+                If Not (objDates(intTempCount).ToString() = "" OrElse objDates(intTempCount).ToString() = "ENDARRAY") Then
                     Dim strTempDate As String = objDates(intTempCount).ToString()
                     ' Date strings are read by position as MM/dd/yyyy: month from chars 0-1, day
                     ' from 3-4, year from 6-9.

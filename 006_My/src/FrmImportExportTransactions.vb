@@ -1837,7 +1837,7 @@ Public Class FrmImportExportTransactions
 
                 hshExchangeData = New Hashtable
                 For i As Integer = 1 To objDateArr.Length - 1 Step +1
-                    If objDateArr(i).ToString <> "" Then
+                    If objDateArr(i).ToString <> "" AndAlso objDateArr(i).ToString <> "ENDARRAY" Then
                         ' Dates arrive as mm/dd/yyyy. The year is read from characters 6 to 9, the
                         ' month from 0 to 1 and the day from 3 to 4.
                         Dim strDate As String = objDateArr(i).ToString
