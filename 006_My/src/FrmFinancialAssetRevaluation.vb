@@ -386,16 +386,16 @@ Public Class FrmFinancialAssetRevaluation
         Dim decExchRate As Decimal
         Dim dtCurrDate As Date = ArgSelectedDate
         ' Finds the rate for the nearest date the service returned. From a date before today it
-        ' walks forward a day at a time. On reaching today it restarts at the requested date and
-        ' walks back. Example: rates exist for 21 and 24 May and 22 May is requested; 22 and 23
-        ' are checked, then the 24 May rate is returned.
+        ' walks forward a day at a time. On reaching today, or from a date after today, it restarts
+        ' at the requested date and walks back. Example: rates exist for 21 and 24 May and 22 May
+        ' is requested; 22 and 23 are checked, then the 24 May rate is returned.
         Do
             If arrCurrCode.Contains(dtCurrDate) Then
                 strExchgRate = ArgHshExchange.Item(ArgExchangeCurrCode & "-" & dtCurrDate.ToShortDateString).ToString
                 decExchRate = CDec(strExchgRate)
                 Return decExchRate
             Else
-                If dtCurrDate = Today.Date Or Flag = True Then
+                If dtCurrDate >= Today.Date Or Flag = True Then
                     'Get previous day rates
                     If Flag = False Then
                         Flag = True
