@@ -101,6 +101,15 @@ Public Class CashJobsTests
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Please confirm"}, dlg.Seen)
             End Using
+            ' A changed receipt whose save is declined keeps the screen open on Exit.
+            Dim trvReceipts As TreeView = Find(Of TreeView)(frm, "trvCashReceipts")
+            trvReceipts.SelectedNode = trvReceipts.Nodes(0).Nodes(0)
+            Find(Of DateControl)(frm, "dctDate").DateValue = datStart.AddDays(11)
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.No)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Significant Difference", "Not Saved"}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
         End Using
 
         Dim objReceipt As Transaction = Assert.Single(objEntity.TransactionCollection.Items.Cast(Of Transaction))

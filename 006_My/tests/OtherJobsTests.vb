@@ -824,9 +824,25 @@ Public Class OtherJobsTests
             Find(Of TextBox)(frm, "txtTaxCode").Text = "vat"
             Find(Of Button)(frm, "btnAdd").PerformClick()
             Assert.Equal({"GST", "VAT"}, Find(Of TreeView)(frm, "trvTaxes").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            Dim trvTaxes As TreeView = Find(Of TreeView)(frm, "trvTaxes")
+            ' An edit to another tax's code is refused, and Exit then keeps the form open.
+            trvTaxes.SelectedNode = trvTaxes.Nodes(1).Nodes(0)
+            Find(Of TextBox)(frm, "txtTaxCode").Text = "GST"
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Duplicate."}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
+            ' A tax with an empty account number does not take the one shown for the tax before it.
+            Find(Of TextBox)(frm, "txtTaxCode").Text = "VAT"
+            objEntity.ConsumptionTaxCollection.Items.Cast(Of ConsumptionTax).Single(Function(t) t.Code = "VAT").ExpenseAccountNumber = ""
+            trvTaxes.SelectedNode = trvTaxes.Nodes(0).Nodes(0)
+            trvTaxes.SelectedNode = trvTaxes.Nodes(1).Nodes(0)
+            Find(Of Button)(frm, "btnSave").PerformClick()
         End Using
 
         Dim objVat As ConsumptionTax = objEntity.ConsumptionTaxCollection.Items.Cast(Of ConsumptionTax).Single(Function(t) t.Code = "VAT")
+        Assert.Equal("", objVat.ExpenseAccountNumber)
         Assert.Equal(20D, objVat.Percentage)
         Assert.Equal(100D, objVat.InputCreditPercent)
         Assert.StartsWith("VAT", objEntity.AccountCollection.GetAccount(objVat.PaidAccountNumber).Name)
@@ -901,6 +917,14 @@ Public Class OtherJobsTests
             Assert.Equal("Long held shares", Find(Of TextBox)(frm, "_TBxNameOfMethod").Text)
             Find(Of DecimalTextBox)(frm, "_DecCDiscountPercentage").Text = "33.33"
             Find(Of Button)(frm, "btnSave").PerformClick()
+            ' A rule whose name is blanked is not saved, and Exit then keeps the form open.
+            trvItems.SelectedNode = trvItems.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Tag Is objRule)
+            Find(Of TextBox)(frm, "_TBxNameOfMethod").Text = ""
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Name not supplied"}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
         End Using
 
         Assert.Equal(33.33D, Saved().CapitalGainRuleCollection.Items.Cast(Of CapitalGainRule).Single(Function(r) r.NameOfMethod = "Long held shares").DiscountPercentage)
@@ -1033,6 +1057,14 @@ Public Class OtherJobsTests
             Dim lstEvents As List(Of CalendarEvent) = objEntity.CalendarEvents.GetAllEvents(True).Cast(Of CalendarEvent).ToList
             Assert.Equal("Review portfolio", lstEvents.Single(Function(c) c.DateTimeOfEvent.Date = #2/15/2024#).Text(8).Trim)
             Assert.Equal("BHP annual meeting", lstEvents.Single(Function(c) c.DateTimeOfEvent.Date = #2/14/2024#).Text(10))
+            ' Syncing again does not export a note in the last hour a second time.
+            lstEvents.Single(Function(c) c.DateTimeOfEvent.Date = #2/15/2024#).Text(23) = "Close of day"
+            Using frm As New FrmCalendar
+                frm.Show()
+                Invoke(frm, "Button1_Click", Nothing, EventArgs.Empty)
+                Invoke(frm, "Button1_Click", Nothing, EventArgs.Empty)
+            End Using
+            Assert.Equal(3, New OutlookInterop.Application().GetNamespace("MAPI").GetDefaultFolder(OutlookInterop.OlDefaultFolders.olFolderCalendar).Items.Count)
         Finally
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", strDataHome)
         End Try
