@@ -1215,6 +1215,12 @@ Public Class AssetJobsTests
             Find(Of Button)(frm, "btnAdd").PerformClick()
             Assert.Equal("No Bank Account Selected", lstCaptions.Last)
             Find(Of ComboBox)(frm, "cboBanks").SelectedItem = objBank
+            ' A return of nothing is refused too.
+            Find(Of CurrencyBox)(frm, "cbxReturnPerUnit").DecimalValue = 0D
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frm, "btnAdd").PerformClick()
+            Assert.Equal("No Capital Return Lines", lstCaptions.Last)
+            Find(Of CurrencyBox)(frm, "cbxReturnPerUnit").DecimalValue = 0.3D
             ' "Proceed?", "Transaction Processed."
             AnswerDialogs(DialogResult.Yes, DialogResult.OK)
             Find(Of Button)(frm, "btnAdd").PerformClick()

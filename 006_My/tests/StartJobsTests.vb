@@ -373,6 +373,12 @@ Public Class StartJobsTests
         ' No name yet: refused.
         Assert.Equal({"Name is Empty"}, Answering({DialogResult.OK}, Sub() Find(Of Button)(frmOne, "btnNext").PerformClick()))
         Find(Of ValidText)(frmOne, "vtxName").Text = "New " & argCulture & " " & argType
+        ' The placeholder culture is refused.
+        cmbCulture.SelectedIndex = 0
+        Assert.Equal({"No Culture selected"}, Answering({DialogResult.OK}, Sub() Find(Of Button)(frmOne, "btnNext").PerformClick()))
+        cmbCulture.SelectedItem = cmbCulture.Items.OfType(Of CultureDisplay).First(Function(c) c.CultureInfo.Name = argCulture)
+        Find(Of ComboBox)(frmOne, "cmbType").SelectedItem = argType
+        If argCulture = "fr-FR" Then Find(Of ComboBox)(frmOne, "cmbBaseCurrency").SelectedItem = Find(Of ComboBox)(frmOne, "cmbBaseCurrency").Items.Cast(Of String).First(Function(s) s.StartsWith("EUR"))
         Find(Of Button)(frmOne, "btnNext").PerformClick()
 
         Dim frmTwo As FrmCreateEntityPageTwo = Child(Of FrmCreateEntityPageTwo)()
