@@ -350,6 +350,10 @@ Public Class CashJobsTests
             Find(Of ComboBox)(frm, "cmbAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
             Find(Of ComboBox)(frm, "cmbAsset").SelectedItem = "ABC"
             Assert.Equal(objLumpSum, Assert.Single(Find(Of CheckedListBox)(frm, "chlItemsToInclude").CheckedItems.Cast(Of Dividend)))
+            ' Unticking the record, as with the keyboard, takes it out of the total to allocate.
+            Find(Of CheckedListBox)(frm, "chlItemsToInclude").SetItemChecked(0, False)
+            Assert.Equal(0D, Find(Of CurrencyBox)(frm, "cbxTotalToAllocate").DecimalValue)
+            Find(Of CheckedListBox)(frm, "chlItemsToInclude").SetItemChecked(0, True)
             Dim pnlComponents As Panel = Find(Of Panel)(frm, "pnlDistributionComponents")
             CType(pnlComponents.Controls(0), ComponentLineControl).IncomeAccountNumber = "41010"
             CType(pnlComponents.Controls(0), ComponentLineControl).Amount = 50D
