@@ -1084,6 +1084,15 @@ Public Class OtherJobsTests
                     If dlg.Seen.Count > 0 Then Assert.Equal({"Duplicate"}, dlg.Seen)
                 End Using
             Next
+            ' Use Selected with no card chosen leaves the card picker open.
+            Invoke(frm, "LnkLblBrowseCards_LinkClicked", Nothing, Nothing)
+            Dim frmPicker As FrmBusinessCardPicker = Application.OpenForms.OfType(Of FrmBusinessCardPicker).Single
+            Using dlg As New Dialogs()
+                Find(Of Button)(frmPicker, "btnUseSelected").PerformClick()
+                Assert.Equal({"None Selected."}, dlg.Seen)
+            End Using
+            Assert.False(frmPicker.IsDisposed)
+            frmPicker.Close()
             Find(Of Button)(frm, "btnAdd").PerformClick()
             Dim objMinute As Minute = Assert.Single(objEntity.Minutes.Items.Cast(Of Minute))
             Assert.Equal("Annual review", objMinute.Topic)
