@@ -112,11 +112,14 @@ Public Class FrmAssetPicker
     End Sub
 
     Private Sub cmdUseSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUseSelected.Click
+        Me.DialogResult = Windows.Forms.DialogResult.None
         UseSelected()
-        ' This event fires and the form hides even when UseSelected rejected the choice.
-        ' DialogResult is set to OK only by a successful pick.
-        RaiseEvent selectionComplete(Me)
-        Me.Visible = False
+        ' The event fires and the form hides only when UseSelected placed an asset, which it
+        ' marks by setting DialogResult to OK.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+            RaiseEvent selectionComplete(Me)
+            Me.Visible = False
+        End If
     End Sub
 
 #End Region
