@@ -698,6 +698,7 @@ Partial Public Class FrmCashReceipt
                 RemoveHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
                 SaveChanges()
                 AddHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
+                If FormState IsNot Nothing Then Exit Sub
             ElseIf Result = DialogResult.No Then
                 FormState = Nothing
             ElseIf Result = DialogResult.Cancel Then
@@ -721,7 +722,10 @@ Partial Public Class FrmCashReceipt
             If Result = DialogResult.Yes Then
                 RemoveHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
                 SaveChanges()
+                ' A save that did not go through keeps the edited receipt selected.
+                If FormState IsNot Nothing AndAlso SelectedNode IsNot Nothing Then trvCashReceipts.SelectedNode = SelectedNode
                 AddHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
+                If FormState IsNot Nothing Then Exit Sub
             ElseIf Result = DialogResult.No Then
                 FormState = Nothing
             ElseIf Result = DialogResult.Cancel Then
@@ -953,6 +957,7 @@ Partial Public Class FrmCashReceipt
                 RemoveHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
                 SaveChanges()
                 AddHandler Me.trvCashReceipts.AfterSelect, AddressOf trvJournals_AfterSelect
+                If FormState IsNot Nothing Then Exit Sub
             ElseIf Result = DialogResult.No Then
                 FormState = Nothing
             ElseIf Result = DialogResult.Cancel Then
