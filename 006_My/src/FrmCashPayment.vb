@@ -281,6 +281,7 @@ Public Class FrmCashPayment
                     RemoveHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
                     SaveChanges(True)
                     AddHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Res = Windows.Forms.DialogResult.No Then
                     'Else if user chose not to save, then no action required
                     FormState = Nothing
@@ -324,6 +325,7 @@ Public Class FrmCashPayment
                     RemoveHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
                     SaveChanges(True)
                     AddHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Res = Windows.Forms.DialogResult.No Then
                     'Else if user chose not to save, then no action required
                     FormState = Nothing
@@ -417,6 +419,7 @@ Public Class FrmCashPayment
                                 objCurrentPayment.Reverse(True)
                                 'Reset the form.
                                 Utilities.ClearControls(grpMain)
+                                objCurrentPayment = Nothing
 
                                 If BlnDrawTree = True Then DrawTree()
                             Else
@@ -477,8 +480,10 @@ Public Class FrmCashPayment
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveChanges(True)
-        FormState = Nothing
-        SelectedNode = Nothing
+        If objCurrentPayment Is Nothing Then
+            FormState = Nothing
+            SelectedNode = Nothing
+        End If
     End Sub
 
     ''' <summary>
@@ -643,6 +648,7 @@ Public Class FrmCashPayment
                     RemoveHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
                     SaveChanges(True)
                     AddHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Res = Windows.Forms.DialogResult.No Then
                     'Else if user chose not to save, then no action required
                     FormState = Nothing
@@ -668,7 +674,10 @@ Public Class FrmCashPayment
                     'If user wish to save changes, then save changes
                     RemoveHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
                     SaveChanges(True)
+                    ' A save that did not go through keeps the edited payment selected.
+                    If FormState IsNot Nothing AndAlso SelectedNode IsNot Nothing Then trvCashPayments.SelectedNode = SelectedNode
                     AddHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Res = Windows.Forms.DialogResult.No Then
                     'Else if user chose not to save, then no action required
                     FormState = Nothing
@@ -862,6 +871,7 @@ Public Class FrmCashPayment
                     RemoveHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
                     SaveChanges(True)
                     AddHandler trvCashPayments.AfterSelect, AddressOf trvJournals_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf Res = Windows.Forms.DialogResult.No Then
                     'Else if user chose not to save, then no action required
                     FormState = Nothing
