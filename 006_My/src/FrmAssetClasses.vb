@@ -184,6 +184,7 @@ Public Class FrmAssetClasses
                     ' chooser opens.
                     SaveChanges(True)
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
+                    If FormState IsNot Nothing Then Exit Sub
                 ElseIf dr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dr = Windows.Forms.DialogResult.Cancel Then
@@ -305,6 +306,12 @@ Public Class FrmAssetClasses
                 If dr = Windows.Forms.DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     SaveChanges(True)
+                    ' The save redraws the tree, so the clicked class is selected again to be shown below.
+                    For Each ndGroup As TreeNode In trvItems.Nodes
+                        For Each ndClass As TreeNode In ndGroup.Nodes
+                            If e.Node.Tag IsNot Nothing AndAlso ndClass.Tag Is e.Node.Tag Then trvItems.SelectedNode = ndClass
+                        Next
+                    Next
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     If FormState IsNot Nothing Then
                         If SelectedNode IsNot Nothing Then
