@@ -306,6 +306,9 @@ Public Class FrmCalendar
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If FormState IsNot Nothing Then
+                        Exit Sub
+                    End If
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
                 ElseIf dlgResult = DialogResult.Cancel Then
@@ -368,6 +371,20 @@ Public Class FrmCalendar
                 If dlgResult = DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     SaveChanges()
+                    If FormState IsNot Nothing Then
+                        ' The save did not go through, so the edited event stays selected.
+                        If SelectedNode IsNot Nothing Then trvItems.SelectedNode = SelectedNode
+                        AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                        Exit Sub
+                    End If
+                    ' The save redraws the tree, so the clicked event is selected again to be shown below.
+                    For Each ndYear As TreeNode In trvItems.Nodes(0).Nodes
+                        For Each ndMonth As TreeNode In ndYear.Nodes
+                            For Each ndDate As TreeNode In ndMonth.Nodes
+                                If e.Node.Tag IsNot Nothing AndAlso ndDate.Tag Is e.Node.Tag Then trvItems.SelectedNode = ndDate
+                            Next
+                        Next
+                    Next
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
@@ -425,6 +442,7 @@ Public Class FrmCalendar
         ' With no node selected, Save persists the entity file but writes nothing from the panel.
         If trvItems.SelectedNode IsNot Nothing Then
             SaveChanges()
+            If FormState IsNot Nothing Then Exit Sub
             grpMain.Enabled = False
         Else
             Utilities.ClearControls(grpMain)
