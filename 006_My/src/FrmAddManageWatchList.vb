@@ -181,6 +181,8 @@ Public Class FrmAddManageWatchList
                 RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 SaveChanges()
                 AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                ' A save that did not go through keeps the edited list's fields, as Cancel does.
+                If Not Me.FormState Is Nothing Then Return
                 ' Reselect the clicked list in the redrawn tree so that it is loaded.
                 For Each ObjNode As TreeNode In trvItems.Nodes
                     For Each ObjChild As TreeNode In ObjNode.Nodes
@@ -231,6 +233,7 @@ Public Class FrmAddManageWatchList
                 RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 SaveChanges()
                 AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                If Not Me.FormState Is Nothing Then Return
             ElseIf theResult = Windows.Forms.DialogResult.No Then
                 Me.FormState = Nothing
             ElseIf theResult = Windows.Forms.DialogResult.Cancel Then
@@ -353,6 +356,7 @@ Public Class FrmAddManageWatchList
                 RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 SaveChanges()
                 AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                If Not Me.FormState Is Nothing Then Return
             ElseIf theResult = Windows.Forms.DialogResult.No Then
                 Me.FormState = Nothing
             ElseIf theResult = Windows.Forms.DialogResult.Cancel Then
