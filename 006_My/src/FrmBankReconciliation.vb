@@ -131,6 +131,7 @@ Public Class FrmBankReconciliation
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Me.SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If Not Me.FormState Is Nothing Then Exit Sub
                 ElseIf MyDlgResult = DialogResult.No Then
                     ' The No button was selected by the user. Do not update.
                     ' Carry on. Data will be lost.
@@ -160,6 +161,7 @@ Public Class FrmBankReconciliation
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Me.SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If Not Me.FormState Is Nothing Then Exit Sub
                 ElseIf MyDlgResult = DialogResult.No Then
                     ' The No button was selected by the user. Do not update.
                     ' Carry on. Data will be lost.
@@ -252,6 +254,16 @@ Public Class FrmBankReconciliation
                 If MyDlgResult = DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Me.SaveChanges()
+                    If Not Me.FormState Is Nothing Then
+                        ' The save did not go through, so the edited reconciliation stays selected.
+                        If Not Me.SelectedNode Is Nothing Then Me.trvItems.SelectedNode = Me.SelectedNode
+                        AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                        Exit Sub
+                    End If
+                    ' The save redraws the tree, so the clicked reconciliation is selected again to be shown below.
+                    For Each NdTemp As TreeNode In Me.trvItems.Nodes(0).Nodes
+                        If Not e.Node.Tag Is Nothing AndAlso NdTemp.Tag Is e.Node.Tag Then Me.trvItems.SelectedNode = NdTemp
+                    Next
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 ElseIf MyDlgResult = DialogResult.No Then
                     Me.FormState = Nothing
@@ -352,6 +364,7 @@ Public Class FrmBankReconciliation
         ' written.
         If Not Me.trvItems.SelectedNode Is Nothing Then
             Me.SaveChanges()
+            If Not Me.FormState Is Nothing Then Exit Sub
         Else
             Controller.SaveCurrentEntity(False)
             MessageBox.Show("Entity file has been updated and saved.", "Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -393,8 +406,9 @@ Public Class FrmBankReconciliation
     End Function
 
     Private Sub SaveChanges(Optional ByVal BlnDrawTree As Boolean = True)
-        'call the validate function
-        If Me.ValidateInformation() AndAlso Not Me.SelectedBankReconcilation Is Nothing Then
+        'call the validate function; a failed check keeps the snapshot, so the caller stays on the record
+        If Not Me.ValidateInformation() Then Exit Sub
+        If Not Me.SelectedBankReconcilation Is Nothing Then
             Dim ReconcillationAdded As Reconciliation = CType(GlobalValues.CurrentEntity.BankReconciliationCollection.GetObjectById(Me.SelectedBankReconcilation.ID), Reconciliation)
             If Not ReconcillationAdded Is Nothing Then
                 ReconcillationAdded.ReconciliationItemsList.Clear()
@@ -613,6 +627,7 @@ Public Class FrmBankReconciliation
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Me.SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If Not Me.FormState Is Nothing Then Exit Sub
                 ElseIf MyDlgResult = DialogResult.No Then
                     ' The No button was selected by the user. Do not update.
                     ' Carry on. Data will be lost.
@@ -645,6 +660,7 @@ Public Class FrmBankReconciliation
                     RemoveHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                     Me.SaveChanges()
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
+                    If Not Me.FormState Is Nothing Then Exit Sub
                 ElseIf MyDlgResult = DialogResult.No Then
                     ' The No button was selected by the user. Do not update.
                     ' Carry on. Data will be lost.
