@@ -326,6 +326,7 @@ Public Class FrmAssetRevaluation
                     RemoveHandler Me.TrvValuation.AfterSelect, AddressOf Me.TrvValuation_AfterSelect
                     Me.SaveRevaluation(False)
                     AddHandler Me.TrvValuation.AfterSelect, AddressOf Me.TrvValuation_AfterSelect
+                    If Not Me.FormState Is Nothing Then Exit Sub
                 ElseIf result = DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf result = DialogResult.Cancel Then
@@ -560,6 +561,14 @@ Public Class FrmAssetRevaluation
                 If enuResult = Windows.Forms.DialogResult.Yes Then
                     RemoveHandler Me.TrvValuation.AfterSelect, AddressOf Me.TrvValuation_AfterSelect
                     Me.SaveRevaluation()
+                    If Not Me.FormState Is Nothing Then
+                        ' The save did not go through, so the edited record stays selected.
+                        If Not Me.SelectedNode Is Nothing Then Me.TrvValuation.SelectedNode = Me.SelectedNode
+                        AddHandler Me.TrvValuation.AfterSelect, AddressOf Me.TrvValuation_AfterSelect
+                        Exit Sub
+                    End If
+                    ' The save redraws the tree, so the clicked node is selected again to be shown below.
+                    If Not e.Node.Tag Is Nothing Then Me.TrvValuation.SelectedNode = FindNode(Me.TrvValuation.Nodes, e.Node)
                     AddHandler Me.TrvValuation.AfterSelect, AddressOf Me.TrvValuation_AfterSelect
                 ElseIf enuResult = Windows.Forms.DialogResult.No Then
                     Me.FormState = Nothing
@@ -653,6 +662,16 @@ Public Class FrmAssetRevaluation
         Me.SelectedNode = Me.TrvValuation.SelectedNode
     End Sub
 
+    Private Function FindNode(ByVal argNodes As TreeNodeCollection, ByVal argNode As TreeNode) As TreeNode
+        ' A code node and its first lot hold the same asset, so the level tells them apart.
+        For Each nd As TreeNode In argNodes
+            If nd.Tag Is argNode.Tag AndAlso nd.Level = argNode.Level Then Return nd
+            Dim ndFound As TreeNode = FindNode(nd.Nodes, argNode)
+            If Not ndFound Is Nothing Then Return ndFound
+        Next
+        Return Nothing
+    End Function
+
     Private Sub SetExchnageLastDatePrice(ByVal ArgDate As Date)
         Me.MctSelectedDates.SelectionStart = ArgDate
     End Sub
@@ -719,6 +738,7 @@ Public Class FrmAssetRevaluation
                 "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 If enuResult = Windows.Forms.DialogResult.Yes Then
                     Me.SaveRevaluation(False)
+                    If Not Me.FormState Is Nothing Then Exit Sub
                 ElseIf enuResult = Windows.Forms.DialogResult.No Then
                     Me.FormState = Nothing
                 ElseIf enuResult = Windows.Forms.DialogResult.Cancel Then
