@@ -338,7 +338,12 @@ Public Class FrmBankAccounts
             If Not FormState.Equals(Utilities.ControlState(grpMain)) Then
                 Dim intAnswer As DialogResult = MessageBox.Show("The contents of this record has been changed." & vbCrLf & "Do you wish to save changes?", "Save?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 If intAnswer = DialogResult.Yes Then
+                    Dim objClicked As Object = lstBankAccounts.SelectedItem
                     Call SaveChanges(BlnDrawTree:=True)
+                    ' The save redraws the list, so the clicked account is selected again to be shown below.
+                    RemoveHandler lstBankAccounts.SelectedIndexChanged, AddressOf lstBankAccounts_SelectedIndexChanged
+                    lstBankAccounts.SelectedItem = objClicked
+                    AddHandler lstBankAccounts.SelectedIndexChanged, AddressOf lstBankAccounts_SelectedIndexChanged
                 ElseIf intAnswer = DialogResult.No Then
                     FormState = Nothing
                 ElseIf intAnswer = DialogResult.Cancel Then
