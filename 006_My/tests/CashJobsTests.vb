@@ -1089,6 +1089,13 @@ Public Class CashJobsTests
             Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
             trvItems.SelectedNode = trvItems.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).Single(Function(n) n.Tag Is objReconciliation)
             Assert.Equal(40D, Find(Of CurrencyBox)(frm, "CurBxDifference").DecimalValue)
+            ' Exit with Yes to save an edit that fails its check keeps the screen and the edit.
+            Find(Of DateControl)(frm, "DCEndDate").DateValue = Date.MinValue
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnExit").PerformClick()
+                Assert.Equal({"Save?", "Invalid Date Supplied"}, dlg.Seen)
+            End Using
+            Assert.True(frm.Visible)
             Using dlg As New Dialogs(DialogResult.Yes)
                 Find(Of Button)(frm, "btnRemove").PerformClick()
             End Using

@@ -627,6 +627,12 @@ Public Class OtherJobsTests
                 Assert.Equal({"Save?", "Blank Name."}, dlg.Seen)
             End Using
             Assert.True(frm.Visible)
+            ' So does Add New: no type is asked for and the class stays shown.
+            Using dlg As New Dialogs(DialogResult.Yes)
+                Find(Of Button)(frm, "btnAddNew").PerformClick()
+                Assert.Equal({"Save?", "Blank Name."}, dlg.Seen)
+            End Using
+            Assert.Equal("504", Find(Of TextBox)(frm, "txtNumber").Text)
         End Using
 
         Dim objClass As AssetClass = objEntity.AssetClassCollection.GetByTypeNumber("504")
