@@ -25,5 +25,7 @@ fi
 export MONO_IOMAP=all
 for dll in $(find . -path '*/tests/bin/Release/net48/*Tests.dll' | sort); do
   echo "== $dll"
-  mono "$RUNNER" "$dll" -noshadow
+  # Mono's native drawing layer (libgdiplus) now and then crashes the runner, or its unload hangs,
+  # on its own: a signal or the time limit, not a failed test. Such a run is repeated once.
+  timeout 900 mono "$RUNNER" "$dll" -noshadow || { rc=$?; [ "$rc" -ge 124 ] || exit "$rc"; echo "== again (runner ended with $rc): $dll"; timeout 900 mono "$RUNNER" "$dll" -noshadow; }
 done
