@@ -53,7 +53,7 @@ Partial Public Class FrmAddManagePhysicalStandard
                     End If
                     ' The save redraws the tree, so the clicked asset is selected again to be shown below.
                     If Me.FormState Is Nothing AndAlso e.Node.Tag IsNot Nothing Then
-                        trvItems.SelectedNode = FindNode(trvItems.Nodes, e.Node.Tag)
+                        trvItems.SelectedNode = Utilities.FindNodeByTag(trvItems.Nodes, e.Node.Tag)
                     End If
                     AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     If Me.FormState IsNot Nothing Then
@@ -259,15 +259,6 @@ Partial Public Class FrmAddManagePhysicalStandard
         objCurrentAsset = Nothing
 
     End Sub
-
-    Private Function FindNode(ByVal argNodes As TreeNodeCollection, ByVal argTag As Object) As TreeNode
-        For Each nd As TreeNode In argNodes
-            If nd.Tag Is argTag Then Return nd
-            Dim ndFound As TreeNode = FindNode(nd.Nodes, argTag)
-            If ndFound IsNot Nothing Then Return ndFound
-        Next
-        Return Nothing
-    End Function
 
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' A sold asset has TabMain disabled (see ShowAsset), so it takes the else branch. That

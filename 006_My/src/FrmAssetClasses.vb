@@ -306,21 +306,15 @@ Public Class FrmAssetClasses
                 If dr = Windows.Forms.DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     SaveChanges(True)
-                    ' The save redraws the tree, so the clicked class is selected again to be shown below.
-                    For Each ndGroup As TreeNode In trvItems.Nodes
-                        For Each ndClass As TreeNode In ndGroup.Nodes
-                            If e.Node.Tag IsNot Nothing AndAlso ndClass.Tag Is e.Node.Tag Then trvItems.SelectedNode = ndClass
-                        Next
-                    Next
-                    AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     If FormState IsNot Nothing Then
-                        If SelectedNode IsNot Nothing Then
-                            RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
-                            trvItems.SelectedNode = SelectedNode
-                            AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
-                        End If
+                        ' The save did not go through, so the class being edited stays selected.
+                        If SelectedNode IsNot Nothing Then trvItems.SelectedNode = SelectedNode
+                        AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                         Exit Sub
                     End If
+                    ' The save redraws the tree, so the clicked class is selected again to be shown below.
+                    If e.Node.Tag IsNot Nothing Then trvItems.SelectedNode = Utilities.FindNodeByTag(trvItems.Nodes, e.Node.Tag)
+                    AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                 ElseIf dr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing
                 ElseIf dr = Windows.Forms.DialogResult.Cancel Then

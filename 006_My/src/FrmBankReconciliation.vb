@@ -261,9 +261,7 @@ Public Class FrmBankReconciliation
                         Exit Sub
                     End If
                     ' The save redraws the tree, so the clicked reconciliation is selected again to be shown below.
-                    For Each NdTemp As TreeNode In Me.trvItems.Nodes(0).Nodes
-                        If Not e.Node.Tag Is Nothing AndAlso NdTemp.Tag Is e.Node.Tag Then Me.trvItems.SelectedNode = NdTemp
-                    Next
+                    If Not e.Node.Tag Is Nothing Then Me.trvItems.SelectedNode = Utilities.FindNodeByTag(Me.trvItems.Nodes, e.Node.Tag)
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 ElseIf MyDlgResult = DialogResult.No Then
                     Me.FormState = Nothing

@@ -319,11 +319,7 @@ Public Class FrmBusinessCards
                         Exit Sub
                     End If
                     ' The save rebuilt the tree, so the clicked card is selected again to be loaded below.
-                    For Each ndGroup As TreeNode In trvCards.Nodes
-                        For Each ndCard As TreeNode In ndGroup.Nodes
-                            If ndCard.Tag Is e.Node.Tag Then trvCards.SelectedNode = ndCard
-                        Next
-                    Next
+                    If e.Node.Tag IsNot Nothing Then trvCards.SelectedNode = Utilities.FindNodeByTag(trvCards.Nodes, e.Node.Tag)
                     AddHandler trvCards.AfterSelect, AddressOf trvCards_AfterSelect
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing

@@ -378,13 +378,7 @@ Public Class FrmCalendar
                         Exit Sub
                     End If
                     ' The save redraws the tree, so the clicked event is selected again to be shown below.
-                    For Each ndYear As TreeNode In trvItems.Nodes(0).Nodes
-                        For Each ndMonth As TreeNode In ndYear.Nodes
-                            For Each ndDate As TreeNode In ndMonth.Nodes
-                                If e.Node.Tag IsNot Nothing AndAlso ndDate.Tag Is e.Node.Tag Then trvItems.SelectedNode = ndDate
-                            Next
-                        Next
-                    Next
+                    If e.Node.Tag IsNot Nothing Then trvItems.SelectedNode = Utilities.FindNodeByTag(trvItems.Nodes, e.Node.Tag)
                     AddHandler trvItems.AfterSelect, AddressOf trvItems_AfterSelect
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing

@@ -243,14 +243,10 @@ Public Class FrmCapitalGainsRulesAndCalculationsEditor
                 If dlgResult = DialogResult.Yes Then
                     RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                     SaveChanges(False)
-
+                    ' A save that fails its check keeps the edited rule selected.
+                    If Not FormState Is Nothing Then trvItems.SelectedNode = SelectedNode
                     AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
-                    If Not FormState Is Nothing Then
-                        RemoveHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
-                        trvItems.SelectedNode = SelectedNode
-                        AddHandler trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
-                        Exit Sub
-                    End If
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf dlgResult = DialogResult.No Then
                     FormState = Nothing
                 ElseIf dlgResult = DialogResult.Cancel Then

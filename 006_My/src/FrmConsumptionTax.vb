@@ -240,7 +240,7 @@ Public Class FrmConsumptionTax
                         AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
                         Exit Sub
                     End If
-                    If Not objClicked Is Nothing Then trvTaxes.SelectedNode = FindNode(trvTaxes.Nodes, objClicked)
+                    If Not objClicked Is Nothing Then trvTaxes.SelectedNode = Utilities.FindNodeByTag(trvTaxes.Nodes, objClicked)
                     AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_SelectedIndexChanged
                 ElseIf drsResult = DialogResult.No Then
                     Me.FormState = Nothing
@@ -407,15 +407,6 @@ Public Class FrmConsumptionTax
             Next
         Next
         Return True
-    End Function
-
-    Private Function FindNode(ByVal argNodes As TreeNodeCollection, ByVal argTag As Object) As TreeNode
-        For Each nd As TreeNode In argNodes
-            If nd.Tag Is argTag Then Return nd
-            Dim ndFound As TreeNode = FindNode(nd.Nodes, argTag)
-            If Not ndFound Is Nothing Then Return ndFound
-        Next
-        Return Nothing
     End Function
 
     Private NdSelectedNode As System.Windows.Forms.TreeNode

@@ -604,9 +604,7 @@ Public Class FrmGeneralJournal
                         Exit Sub
                     End If
                     ' A save that reposts redraws the tree, so the clicked journal is selected again.
-                    For Each objNode As TreeNode In Me.trvJournals.Nodes(0).Nodes
-                        If objNode.Tag Is e.Node.Tag Then Me.trvJournals.SelectedNode = objNode
-                    Next
+                    If e.Node.Tag IsNot Nothing Then Me.trvJournals.SelectedNode = Utilities.FindNodeByTag(Me.trvJournals.Nodes, e.Node.Tag)
                     AddHandler Me.trvJournals.AfterSelect, AddressOf Me.trvJournals_AfterSelect
                 ElseIf dgr = Windows.Forms.DialogResult.No Then
                     FormState = Nothing

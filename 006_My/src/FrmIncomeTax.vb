@@ -445,14 +445,10 @@ Public Class FrmIncomeTax
                 If Result = DialogResult.Yes Then
                     RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
                     SaveIncomeTax(True)
-                    AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
                     ' A save that fails its check keeps the edited record shown.
-                    If Not FormState Is Nothing Then
-                        RemoveHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
-                        trvTaxes.SelectedNode = SelectedNode
-                        AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
-                        Exit Sub
-                    End If
+                    If Not FormState Is Nothing Then trvTaxes.SelectedNode = SelectedNode
+                    AddHandler trvTaxes.AfterSelect, AddressOf trvTaxes_AfterSelect
+                    If Not FormState Is Nothing Then Exit Sub
                 ElseIf Result = DialogResult.No Then
                     FormState = Nothing
                 ElseIf Result = DialogResult.Cancel Then

@@ -272,7 +272,7 @@ Public Class FrmMinutes
                         AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                         Exit Sub
                     End If
-                    If Not (e.Node.Tag Is Nothing) Then Me.trvItems.SelectedNode = FindNodeByTag(Me.trvItems.Nodes, e.Node.Tag)
+                    If Not (e.Node.Tag Is Nothing) Then Me.trvItems.SelectedNode = Utilities.FindNodeByTag(Me.trvItems.Nodes, e.Node.Tag)
 
                     AddHandler Me.trvItems.AfterSelect, AddressOf Me.trvItems_AfterSelect
                 ElseIf ObjDialogResult = DialogResult.No Then
@@ -323,15 +323,6 @@ Public Class FrmMinutes
             LblDateSelected.Text = .MDate.ToString("d", GlobalValues.CurrentEntity.CultureInfo)
         End With
     End Sub
-
-    Private Function FindNodeByTag(ByVal argNodes As TreeNodeCollection, ByVal argTag As Object) As TreeNode
-        For Each ObjNode As TreeNode In argNodes
-            If ObjNode.Tag Is argTag Then Return ObjNode
-            Dim ObjFound As TreeNode = FindNodeByTag(ObjNode.Nodes, argTag)
-            If Not (ObjFound Is Nothing) Then Return ObjFound
-        Next
-        Return Nothing
-    End Function
 
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' This is an exact type match. A tag of any other type, a subclass included, falls through

@@ -209,6 +209,17 @@ Imports System.Windows.Forms
 
     End Function
     ''' <summary>
+    ''' The first node, depth-first, whose Tag is the given object; Nothing when there is none.
+    ''' </summary>
+    Public Shared Function FindNodeByTag(ByVal argNodes As TreeNodeCollection, ByVal argTag As Object) As TreeNode
+        For Each ObjNode As TreeNode In argNodes
+            If ObjNode.Tag Is argTag Then Return ObjNode
+            Dim ObjFound As TreeNode = FindNodeByTag(ObjNode.Nodes, argTag)
+            If Not (ObjFound Is Nothing) Then Return ObjFound
+        Next
+        Return Nothing
+    End Function
+    ''' <summary>
     ''' Resets a control tree to empty values. Containers have their Tag cleared and known composite
     ''' controls reset before their children are visited.
     ''' </summary>
