@@ -511,7 +511,7 @@ Public Class FrmSellFinancialStandard
 
                     Dim decTotalCosts As Decimal
                     If objTaxOnCostOfSale Is Nothing Then
-                        decTotalCosts = ctxCostOfSale.DecimalValue
+                        decTotalCosts = ctxCostOfSale.DecimalValue + ctxTaxAmountOnCost.DecimalValue
                     Else
                         ' Only the non-creditable share of the tax counts as a selling cost. For
                         ' example, a cost of 20 and tax of 2 at 50% credit gives costs of 21.
@@ -667,6 +667,11 @@ Public Class FrmSellFinancialStandard
         If cmbAssetCodes.SelectedIndex = 0 Then
             MessageBox.Show("Please select what you would like to sell.", "No asset selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
             cmbAssetCodes.DroppedDown = True
+            Return False
+        End If
+
+        If cmbBankAccount.SelectedItem Is Nothing Then
+            MessageBox.Show("Please select the bank account that will receive the proceeds of the sale.", "No bank account selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
 
