@@ -356,6 +356,10 @@ Public Class FrmSellPhysicalStandard
                 Next
 
                 UpdateTotals()
+                ' Show the gain or loss figures stored with the sale, not recalculated ones.
+                curLossTaxable.DecimalValue = Asset.SaleRecord.CapGainLossTaxable
+                curLossNonTaxable.DecimalValue = Asset.SaleRecord.CapGainLossNonTaxable
+                curTotal.DecimalValue = Asset.SaleRecord.CapitalGainLossTotal
 
                 ' Attachments stay editable for a sold asset even though the sale fields are
                 ' locked.
@@ -964,22 +968,27 @@ Public Class FrmSellPhysicalStandard
                         MessageBox.Show("The transaction created at the time of this sale could not be reversed automatically." + vbNewLine + vbNewLine + "Please reverse the transaction manually.", "Transaction reversal could not be processed", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
 
+                    Dim objSoldRecord As SaleRecord = Me.Asset.SaleRecord
+
                     'Reverse the sale by setting the Saleinfo object to nothing
                     'and setting the sale date to nothing
                     For Each objasset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
                         If TypeOf objasset Is PhysicalAsset Then
                             Dim Passet As PhysicalAsset = DirectCast(objasset, PhysicalAsset)
-                            ' Only the master asset matching by ID is reset here.
+                            ' The master asset matching by ID and its improvements are reset here.
                             If Passet.ID = Me.Asset.ID Then
                                 Passet.SaleRecord = Nothing
                                 Passet.SaleDate = Date.MinValue
+                                For Each ImpAsset As PhysicalAsset In Passet.AllImprovements
+                                    ImpAsset.SaleDate = Date.MinValue
+                                Next
                             End If
                         End If
                     Next
 
                     'remove the item from the sale collection list 
                     For Each objSale As SaleRecord In GlobalValues.CurrentEntity.SaleRecordCollection.Items
-                        If objSale.Equals(Me.Asset.SaleRecord) Then
+                        If objSale.Equals(objSoldRecord) Then
                             GlobalValues.CurrentEntity.SaleRecordCollection.Remove(objSale)
                             ' Stops after the first match, so only one record is removed and the
                             ' loop does not keep enumerating a collection that has just changed.
@@ -1029,7 +1038,7 @@ Public Class FrmSellPhysicalStandard
         Dim blnError As Boolean = False
 
         'First check that all the asset items specific info has been filled in.
-        If cmbSaleAsset.SelectedIndex = 0 Then
+        If cmbSaleAsset.SelectedIndex = 0 AndAlso enuMode = FormMode.Add Then
             strReturn &= " - Asset Selling" & vbNewLine
             blnError = True
         End If
@@ -1205,6 +1214,7 @@ Public Class FrmSellPhysicalStandard
                         ObjLbl.Text = "This asset has no depreciation items."
                         ObjLbl.Location = New System.Drawing.Point(XPos + 100, YPos)
                         pnlAssetDetails.Controls.Add(ObjLbl)
+                        YPos += 27
                     End If
                 Next
 
@@ -1303,11 +1313,11 @@ Public Class FrmSellPhysicalStandard
     End Sub
 
     Private Sub curLossTaxable_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles curLossTaxable.TextChanged
-        curTotal.DecimalValue = curLossTaxable.DecimalValue - curLossNonTaxable.DecimalValue
+        curTotal.DecimalValue = curLossTaxable.DecimalValue + curLossNonTaxable.DecimalValue
     End Sub
 
     Private Sub curLossNonTaxable_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles curLossNonTaxable.TextChanged
-        curTotal.DecimalValue = curLossTaxable.DecimalValue - curLossNonTaxable.DecimalValue
+        curTotal.DecimalValue = curLossTaxable.DecimalValue + curLossNonTaxable.DecimalValue
     End Sub
 
 #End Region
@@ -1342,6 +1352,8 @@ Public Class FrmSellPhysicalStandard
 
             'Save the file
             Controller.SaveCurrentEntity(False)
+        Else
+            MessageBox.Show(strError, "Input Required", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
     End Sub
