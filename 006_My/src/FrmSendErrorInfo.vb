@@ -110,7 +110,11 @@ Public Class FrmSendErrorInfo
 
     Private Sub LogIt()
 
-        EmailLogEntry()
+        Try
+            EmailLogEntry()
+        Catch ex As Exception
+
+        End Try
 
     End Sub
 
