@@ -278,8 +278,10 @@ Public Class FrmSettings
 
             With CurrentEntity
                 .Name = txtName.Text.Trim
-                .EntityType = CType(cmbType.SelectedItem, String)
-                .CultureInfo = CType(cmbCulture.SelectedItem, CultureDisplay).CultureInfo
+                If TypeOf cmbCulture.SelectedItem Is CultureDisplay Then
+                    .EntityType = CType(cmbType.SelectedItem, String)
+                    .CultureInfo = CType(cmbCulture.SelectedItem, CultureDisplay).CultureInfo
+                End If
                 ' Items read "CODE - name", so the first three characters are the code, e.g. "GBP
                 ' - ..." gives "GBP".
                 .BaseCurrencyCode = CType(cmbBaseCurrency.SelectedItem, String).Substring(0, 3)
@@ -315,16 +317,14 @@ Public Class FrmSettings
     End Function
 
     ''' <summary>
-    ''' This changes CurrentEntity.PasswordOn at once, before any save. SaveChanges later sets it
-    ''' again from the text box.
+    ''' This only updates the text box. SaveChanges sets CurrentEntity.PasswordOn from the text
+    ''' box.
     ''' </summary>
     Private Sub lnkOn_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOn.LinkClicked
-        CurrentEntity.PasswordOn = True
         txtPasswordProtection.Text = "On"
     End Sub
 
     Private Sub lnkOff_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOff.LinkClicked
-        CurrentEntity.PasswordOn = False
         txtPasswordProtection.Text = "Off"
     End Sub
 
