@@ -131,9 +131,9 @@ Public Class FrmShareCodePicker
 
 
     Private Sub trvCodes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles trvCodes.DoubleClick
-        ' Only nodes without children count as a chosen code; the root and filled letter nodes are
+        ' Only code nodes under a letter count as a chosen code; the root and letter nodes are
         ' ignored.
-        If Not trvCodes.SelectedNode Is Nothing AndAlso trvCodes.SelectedNode.Nodes.Count = 0 Then
+        If Not trvCodes.SelectedNode Is Nothing AndAlso trvCodes.SelectedNode.Nodes.Count = 0 AndAlso trvCodes.SelectedNode.Level = 2 Then
             Me.DialogResult = DialogResult.OK
         End If
     End Sub
@@ -143,7 +143,7 @@ Public Class FrmShareCodePicker
     End Sub
 
     Private Sub btnUseSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUseSelected.Click
-        If Not trvCodes.SelectedNode Is Nothing AndAlso trvCodes.SelectedNode.Nodes.Count = 0 Then
+        If Not trvCodes.SelectedNode Is Nothing AndAlso trvCodes.SelectedNode.Nodes.Count = 0 AndAlso trvCodes.SelectedNode.Level = 2 Then
             Me.DialogResult = DialogResult.OK
         Else
             MessageBox.Show("No Code selected." & ControlChars.NewLine & ControlChars.NewLine & "Please select a Code from the list above and try again.", "No Selection Made", MessageBoxButtons.OK, MessageBoxIcon.Error)
