@@ -41,10 +41,10 @@ Public Class FrmSimpleProgress
         'NOTE :Value can be negative
         Me.MinorTaskText = argsStrMinorTask
         Me.lblMinorTask.Refresh()
-        ' Overshoot is clamped, as in Maximum 100, Value 95, delta 10 giving 100. Nothing clamps
-        ' downward, and ProgressBar rejects values below Minimum, which is 1.
+        ' Overshoot is clamped, as in Maximum 100, Value 95, delta 10 giving 100. Undershoot is
+        ' clamped to Minimum, which is 1, since ProgressBar rejects values below it.
         If Me._ProgressBar.Maximum >= Me._ProgressBar.Value + argsIntProgressBarValue Then
-            Me._ProgressBar.Value += argsIntProgressBarValue
+            Me._ProgressBar.Value = Math.Max(Me._ProgressBar.Minimum, Me._ProgressBar.Value + argsIntProgressBarValue)
             Me._ProgressBar.Refresh()
         Else
             Me._ProgressBar.Value = Me._ProgressBar.Maximum
@@ -61,7 +61,7 @@ Public Class FrmSimpleProgress
         System.Console.WriteLine("inside updateProgress")
         If Me.ProgressBarMaximum >= Me.ProgressBarValue + argsIntProgressBarValue Then
 
-            Me.ProgressBarValue += argsIntProgressBarValue
+            Me.ProgressBarValue = Math.Max(Me._ProgressBar.Minimum, Me.ProgressBarValue + argsIntProgressBarValue)
             Me._ProgressBar.Refresh()
             System.Console.WriteLine(Me._ProgressBar.Value.ToString() & "inside updateProgress1" & argsIntProgressBarValue.ToString())
         Else
