@@ -265,7 +265,7 @@ Public Class FrmSplitConsolidation
             sline.lblCostBasePerUnitBefore.Text = CStr(srInner.CostBaseBefore)
             sline.lblCostBasePerUnitAfter.Text = CStr(srInner.CostBaseAfter)
 
-            If CDec(Me.pnlLines.Controls.Count) Mod 2 = 0 Then
+            If Not (asset Is Nothing) AndAlso CDec(Me.pnlLines.Controls.Count) Mod 2 = 0 Then
                 sline.BackColor = SystemColors.ControlLight
             End If
 
@@ -311,6 +311,9 @@ Public Class FrmSplitConsolidation
             Return False
         ElseIf Me.dclDateOfEvent.DateValue = Nothing OrElse Me.dclDateOfEvent.DateValue < GlobalValues.CurrentEntity.StartOfPeriod OrElse Me.dclDateOfEvent.DateValue > GlobalValues.CurrentEntity.EndOfPeriod Then
             Windows.Forms.MessageBox.Show("Please enter a valid date, that is between the Start Date (" & GlobalValues.CurrentEntity.StartOfPeriod.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & ") and End date (" & GlobalValues.CurrentEntity.EndOfPeriod.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & ") for this Entity.", "Date Error", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Hand)
+            Return False
+        ElseIf Me.pnlLines.Controls.Count = 0 Then
+            Windows.Forms.MessageBox.Show("Please enter a Ratio greater than zero, for an Asset Code with units held on the Date of Event.", "No Assets Affected", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Hand)
             Return False
         Else
             Return True
