@@ -15,7 +15,7 @@ Public Class FrmTWRInfo
         Dim colDates As New ArrayList(hshData.Keys)
         colDates.Sort()
 
-        Dim datWriter As New StreamWriter("C:\twr_check.txt")
+        Dim datWriter As New StreamWriter(Path.Combine(Path.GetTempPath(), "twr_check.txt"))
         Dim strBuilder As New StringBuilder()
 
         Dim arlData As ArrayList
