@@ -199,7 +199,7 @@ Public Class FrmTenant
 
             Return False
 
-        ElseIf CurrentAsset.AcquisitionDate <> Date.MinValue AndAlso CurrentAsset.AcquisitionDate > dclRentStartDate.DateValue Then
+        ElseIf Not CurrentAsset Is Nothing AndAlso CurrentAsset.AcquisitionDate <> Date.MinValue AndAlso CurrentAsset.AcquisitionDate > dclRentStartDate.DateValue Then
             MessageBox.Show("Rent Start Date may not be before Acquisition Date of the Asset.", "Invalid Date Supplied Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Else
