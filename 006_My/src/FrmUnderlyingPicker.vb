@@ -53,7 +53,7 @@ Public Class FrmUnderlyingPicker
                     hteAssetHash.Add(objAsset.AssetClassNumber, New ArrayList)
                 End If
                 arlPhysicalAssetListing = hteAssetHash(objAsset.AssetClassNumber)
-                arlPhysicalAssetListing.Add(objAsset)
+                arlPhysicalAssetListing.Add(objAsset.ToString)
                 hteAssetHash(objAsset.AssetClassNumber) = arlPhysicalAssetListing
 
             End If
@@ -70,7 +70,9 @@ Public Class FrmUnderlyingPicker
                 ' Selecting an asset returns True in Me.Tag, not its code. The root and class
                 ' nodes carry no Tag.
                 trnAsset.Tag = True
-                CType(hteAssetClassHashByNumber(strAssetClassNumber), TreeNode).Nodes.Add(trnAsset)
+                If hteAssetClassHashByNumber(strAssetClassNumber) IsNot Nothing Then
+                    CType(hteAssetClassHashByNumber(strAssetClassNumber), TreeNode).Nodes.Add(trnAsset)
+                End If
             Next
 
         Next
@@ -78,7 +80,7 @@ Public Class FrmUnderlyingPicker
         Dim strAssetClassName As String
 
         For Each strAssetClassName In hteAssetHash.Keys
-            If hteAssetHash(strAssetClassName) IsNot Nothing AndAlso CType(hteAssetHash(strAssetClassName), ArrayList).Count > 0 Then
+            If hteAssetHash(strAssetClassName) IsNot Nothing AndAlso CType(hteAssetHash(strAssetClassName), ArrayList).Count > 0 AndAlso hteAssetClassHashByNumber(strAssetClassName) IsNot Nothing Then
                 ' Only classes with at least one listed asset appear under the root.
                 trnAllAssets.Nodes.Add(CType(hteAssetClassHashByNumber(strAssetClassName), TreeNode))
             End If
