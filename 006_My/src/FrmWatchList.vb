@@ -180,13 +180,24 @@ Partial Public Class FrmWatchList
         LoadSelectedWatchList()
     End Sub
 
+    Private Delegate Function ItemRowsGetter() As List(Of UclWatchListItemLine)
+
+    Private Function GetItemRows() As List(Of UclWatchListItemLine)
+        Dim ObjRows As New List(Of UclWatchListItemLine)
+        For Each ObjRow As UclWatchListItemLine In PnlItems.Controls
+            ObjRows.Add(ObjRow)
+        Next
+        Return ObjRows
+    End Function
+
     Private Sub RefreshData()
 
-        If PnlItems.Controls.Count <> 0 Then
+        Dim ObjRows As List(Of UclWatchListItemLine) = DirectCast(Invoke(New ItemRowsGetter(AddressOf GetItemRows)), List(Of UclWatchListItemLine))
+        If ObjRows.Count <> 0 Then
             Dim ObjWatchListItemRow As UclWatchListItemLine
             ' Every control in PnlItems is cast to UclWatchListItemLine, so only row controls may
             ' be added to this panel.
-            For Each ObjWatchListItemRow In PnlItems.Controls
+            For Each ObjWatchListItemRow In ObjRows
                 ' Sends one price request per row, in panel order.
                 WatchListDataController.GetSharePricesForWatchList(ObjWatchListItemRow.WatchListCodeItem)
                 ObjWatchListItemRow.RefreshData()
