@@ -56,26 +56,26 @@ Public Class FrmYieldAnalysis
                 ' The secondary list has Sorted = True, so index 0 is the first entry by display
                 ' text, not the first one added; the Sort call above does not decide the order
                 ' shown.
-                cmbSecondarySelection.SelectedIndex = 0
+                If cmbSecondarySelection.Items.Count > 0 Then cmbSecondarySelection.SelectedIndex = 0
             Case "Asset Allocation Category"
                 For Each oAssetAllocation In CurrentEntity.AssetAllocationTable.FullTable.Values
                     cmbSecondarySelection.Items.Add(oAssetAllocation)
                 Next
 
-                cmbSecondarySelection.SelectedIndex = 0
+                If cmbSecondarySelection.Items.Count > 0 Then cmbSecondarySelection.SelectedIndex = 0
             Case "GICS Sector"
                 For Each oGICS In CurrentEntity.GICSCollection.Items
                     If oGICS.Type = GICSUnitType.Sector Then cmbSecondarySelection.Items.Add(oGICS)
                 Next
 
-                cmbSecondarySelection.SelectedIndex = 0
+                If cmbSecondarySelection.Items.Count > 0 Then cmbSecondarySelection.SelectedIndex = 0
             Case "Asset"
                 ' The asset list is taken as at today, not as at any date chosen on the form.
                 For Each oAsset In GetAssetList(Today)
                     cmbSecondarySelection.Items.Add(oAsset)
                 Next
 
-                cmbSecondarySelection.SelectedIndex = 0
+                If cmbSecondarySelection.Items.Count > 0 Then cmbSecondarySelection.SelectedIndex = 0
             Case "Investor"
                 For Each oInvestor In CurrentEntity.BusinessCardCollection.InvestorsOnly
                     cmbSecondarySelection.Items.Add(oInvestor)
@@ -443,19 +443,19 @@ Public Class FrmYieldAnalysis
                 ' The card is looked up again by ID; if none is found, no contact filter is set.
                 Dim BusinessCard As BusinessCard = CurrentEntity.BusinessCardCollection.GetCardByID(BusinessCardID)
                 If Not BusinessCard Is Nothing Then
-                    ' A card with several roles is filtered only by the first of investor, fund
-                    ' manager, broker and advisor, whichever primary choice listed it.
-                    If BusinessCard.IsInvestor Then
-                        oInvestorSelected = BusinessCardID
-                    ElseIf BusinessCard.IsFundManager Then
-                        oFundManagerSelected = BusinessCardID
-                    ElseIf BusinessCard.IsBroker Then
-                        oBrokerSelected = BusinessCardID
-                    ElseIf BusinessCard.IsAdvisor Then
-                        oAdvisorSelected = BusinessCardID
-                    Else
-                        oBusinessCardSelected = BusinessCardID
-                    End If
+                    ' The card is filtered by the role chosen in the primary list.
+                    Select Case CStr(cmbPrimarySelection.SelectedItem)
+                        Case "Investor"
+                            oInvestorSelected = BusinessCardID
+                        Case "Fund Manager"
+                            oFundManagerSelected = BusinessCardID
+                        Case "Broker"
+                            oBrokerSelected = BusinessCardID
+                        Case "Advisor"
+                            oAdvisorSelected = BusinessCardID
+                        Case Else
+                            oBusinessCardSelected = BusinessCardID
+                    End Select
                 End If
             End If
         End If
