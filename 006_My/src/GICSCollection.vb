@@ -152,7 +152,7 @@ Imports System.Collections
     ''' </summary>
     Public Function GetByNumber(ByVal argNumber As String) As GICSUnit
         For Each Unit As GICSUnit In Items
-            If Unit.Number.Equals(argNumber) Then Return Unit
+            If Not Unit.Number Is Nothing AndAlso Unit.Number.Equals(argNumber) Then Return Unit
         Next
         Return Nothing
     End Function
@@ -163,7 +163,7 @@ Imports System.Collections
     ''' </summary>
     Public Overloads Function Update(ByVal argUnitNumber As String, ByVal ArgUnitPlannedPercentage As Decimal) As Boolean
         For Each Unit As GICSUnit In Items
-            If Unit.Number.Equals(argUnitNumber) Then
+            If Not Unit.Number Is Nothing AndAlso Unit.Number.Equals(argUnitNumber) Then
                 Unit.PlannedPercentage = ArgUnitPlannedPercentage
                 Return True
             End If
@@ -173,9 +173,11 @@ Imports System.Collections
 
     Public Overloads Function Update(ByVal argUnitNumber As String, ByVal obj As GICSUnit) As Boolean
         For Each Unit As GICSUnit In Items
-            If Unit.Number.Equals(argUnitNumber) Then
-                Unit = obj
-                Return True
+            If Not Unit.Number Is Nothing AndAlso Unit.Number.Equals(argUnitNumber) Then
+                ' Items is a copy, so the replacement takes the unit's ID and its place in the table.
+                obj.IdNo = Unit.IdNo
+                obj.Prefix = Unit.Prefix
+                Return MyBase.Update(obj)
             End If
         Next
         Return False
