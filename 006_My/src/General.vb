@@ -54,6 +54,7 @@ Public Class ManageInvestObjectBase
     Public Function AddAttachment(ByVal argFileName As String) As Boolean
         ' ArrayList accepts duplicates, and RemoveAttachment removes only the first occurrence.
         colAttachments.Add(argFileName)
+        Return True
     End Function
 
     ''' <summary>Removes a file from the collection of attachments of this object - will not return an error if you try to remove a file name that is not already contained in the attachments collection</summary>    
@@ -393,7 +394,7 @@ Public Class BusinessCardCollection
         End If
         ' Runs after the account changes, which compared against the card as it was stored before
         ' this update.
-        MyBase.Update(argCard)
+        Return MyBase.Update(argCard)
 
     End Function
 
@@ -738,10 +739,9 @@ Public Class CalendarEventCollection
                 If CType(Me._Collitems.Item(mycurrentdatetime), CalendarEvent).Text IsNot Nothing AndAlso Obj.Text IsNot Nothing Then
                     ' Each text array must hold at least 24 entries, one per hour, or indexing
                     ' throws IndexOutOfRangeException.
+                    mRetVal = True
                     While myindex < 24
-                        If CType(Me._Collitems.Item(mycurrentdatetime), CalendarEvent).Text(myindex).Equals(Obj.Text(myindex)) Then
-                            mRetVal = True
-                        Else
+                        If Not CType(Me._Collitems.Item(mycurrentdatetime), CalendarEvent).Text(myindex).Equals(Obj.Text(myindex)) Then
                             mRetVal = False
                         End If
                         myindex += 1
@@ -753,6 +753,7 @@ Public Class CalendarEventCollection
                 Else
                     mRetVal = True
                 End If
+                If mRetVal Then Exit For
             End If
         Next
 
@@ -810,8 +811,8 @@ Public Class CalendarEventCollection
                 If Obj.Text IsNot Nothing Then
                     While (i < 24)
                         Dim oarg As String = Obj.Text(i)
-                        If oarg Is "" Then
-                            'Nothing to do
+                        If oarg = "" Then
+                            Obj.Text(i) = mCurrEv.Text(i)
                         Else
                             If mCurrEv.Text(i).Equals(Obj.Text(i)) Then
                                 'Nothing to do
@@ -841,9 +842,8 @@ Public Class CalendarEventCollection
             mIndex = mIndex + 1
         End While
 
-        ' Hashtable.Add throws ArgumentException if an event with the same DateTimeOfEvent is
-        ' still stored, so that key must be gone before this point.
-        Me._Collitems.Add(Obj.DateTimeOfEvent, Obj)
+        ' Assigning through the key replaces any event still stored at the same DateTimeOfEvent.
+        Me._Collitems(Obj.DateTimeOfEvent) = Obj
     End Sub
 
     'Return a list of all the Events in me, sorted chronologically or in reverse chronological order:
