@@ -353,6 +353,7 @@ Public Class GeneralJournalController
             Else
                 If GlobalValues.CurrentEntity.AccountCollection.GetAccount(objLineItem.AccountNumber) Is Nothing Then
                     MessageBox.Show("there is not account number: " + objLineItem.AccountNumber)
+                    Return False
                 End If
                 sb.Append("    " + System.Enum.GetName(GetType(LineItemType), objLineItem.LineItemType) + "  " + Utilities.FormatAsLocalCurrency(objLineItem.Amount, 2) + "   " + GlobalValues.CurrentEntity.AccountCollection.GetAccount(objLineItem.AccountNumber).ToString + ControlChars.CrLf)
             End If
