@@ -50,7 +50,7 @@ Public Class InternalRateOfReturnCalculator
 
         Dim decNPV As Decimal
 
-        ' Bisection runs between rates of -10 and 10, with NPV rounded to 5 places.
+        ' Bisection runs between rates of -1 and 10, with NPV rounded to 5 places.
         decNPV = CalculateIRR(5)
 
         Return decNPV
@@ -60,12 +60,13 @@ Public Class InternalRateOfReturnCalculator
 
         Dim decNPV As Decimal = Decimal.MinusOne
         Dim decMaxPercent As Decimal = 10
-        Dim decMinPercent As Decimal = -10
+        Dim decMinPercent As Decimal = -1
         Dim decNextGuess As Decimal = Decimal.Zero
 
-        ' The loop ends only when the rounded NPV is exactly zero.
+        ' The loop ends when the rounded NPV is exactly zero, or when the bounds can no longer be split.
         While Decimal.Compare(decNPV, 0) <> 0
             decNextGuess = Decimal.Divide(Decimal.Add(decMaxPercent, decMinPercent), 2)
+            If decNextGuess = decMinPercent OrElse decNextGuess = decMaxPercent Then Exit While
             decNPV = NPV(decNextGuess, argNumberOfDecimalPlaces)
 
             ' A positive NPV raises the lower bound. This assumes NPV falls as the rate rises, as
