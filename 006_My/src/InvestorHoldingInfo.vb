@@ -432,7 +432,7 @@ Public Class InvestorHoldingInfo
                 hshParentTable.Add(cls.Number, hshBottomTable)
             End If
         Next
-
+        Return hshParentTable
     End Function
 
     ''' <summary>
