@@ -55,7 +55,11 @@ Public Class InvestorHoldingPanel
 		Dim YCoordinate As Integer
 		' Even split to two places, with the rounding gap given to the last investor. With 3
 		' investors, 33.33 * 3 = 99.99, so the last line gets 33.34 and the lines total exactly
-		' 100. This needs at least one investor; with none, the division throws.
+		' 100. With no investors, no lines are added.
+		If InvestorCol.Count = 0 Then
+			TotalUpdater(Nothing, Nothing)
+			Exit Sub
+		End If
 		Dim DefaultPercent As Decimal = Decimal.Round(100D / InvestorCol.Count, 2)
 		Dim Remainder As Decimal = 0
 		If (DefaultPercent * InvestorCol.Count) <> 100 Then
@@ -255,10 +259,6 @@ Public Class InvestorHoldingPanel
 			CRPField.ParameterFieldName = "SubHeader"
 			CRPValue = New CrystalDecisions.Shared.ParameterDiscreteValue
 			CRPValue.Value = "Investor holding report as at: " & Utilities.FormatDateAsString(Me.dteReportDate.DateValue)
-			CRPField.CurrentValues.Add(CRPValue)
-			CRPFields.Add(CRPField)
-			CRPField.CurrentValues.Add(CRPValue)
-			CRPFields.Add(CRPField)
 			CRPField.CurrentValues.Add(CRPValue)
 			CRPFields.Add(CRPField)
 
