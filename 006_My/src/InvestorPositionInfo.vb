@@ -194,7 +194,7 @@ Public Class InvestorPositionInfo
 
                                     End If
                                 Else
-                                    If account.CardID <> Nothing Then
+                                    If account.CardID <> Nothing AndAlso account.CardID.Equals(investor.ID) Then
                                         dr = objInvestorPositionDataSet.Tables(0).NewRow
                                         dr("InvestorName") = investor.ToString()
                                         dr("AccountTypeTitle") = "Income"
@@ -212,6 +212,13 @@ Public Class InvestorPositionInfo
                                             End If
                                         End If
                                         dr("AccountAmount") = Utilities.FormatAsLocalCurrency(lineItem.Amount, 2)
+                                        objInvestorPositionDataSet.Tables(0).Rows.Add(dr)
+
+                                        If lineItem.LineItemType = LineItemType.Credit Then
+                                            decSubTotalIncomes += lineItem.Amount
+                                        Else
+                                            decSubTotalIncomes -= lineItem.Amount
+                                        End If
                                     End If
                                 End If
                             End If
@@ -379,7 +386,7 @@ Public Class InvestorPositionInfo
 
                                     End If
                                 Else
-                                    If account.CardID <> Nothing Then
+                                    If account.CardID <> Nothing AndAlso account.CardID.Equals(investor.ID) Then
                                         dr = objInvestorPositionDataSet.Tables(0).NewRow
                                         dr("InvestorName") = investor.ToString()
                                         dr("AccountTypeTitle") = "Expense"
@@ -397,6 +404,13 @@ Public Class InvestorPositionInfo
                                             End If
                                         End If
                                         dr("AccountAmount") = Utilities.FormatAsLocalCurrency(lineItem.Amount, 2)
+                                        objInvestorPositionDataSet.Tables(0).Rows.Add(dr)
+
+                                        If lineItem.LineItemType = LineItemType.Credit Then
+                                            decSubTotalExpenses -= lineItem.Amount
+                                        Else
+                                            decSubTotalExpenses += lineItem.Amount
+                                        End If
                                     End If
                                 End If
 
