@@ -35,6 +35,11 @@ Public Class InvestorSplitLine
             objReferenceForm.decTotalPercentage.Text = decTotalPercentage.ToString
         Else
             Me.decPercentage.Text = "0.00"
+            Me.lblAmount.Text = Utilities.FormatAsLocalCurrency(decDollars, 2)
+            For Each objSplitLine In objReferenceForm.pnlInvestors.Controls
+                decTotalPercentage += CDec(objSplitLine.decPercentage.Text)
+            Next
+            objReferenceForm.decTotalPercentage.Text = decTotalPercentage.ToString
             MessageBox.Show("Percentage must be less than 100. Please try again.", "Mark to Market", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
