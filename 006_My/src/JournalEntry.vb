@@ -42,8 +42,10 @@ Public Class JournalEntry
         cmbAsset.Items.Clear()
         cmbAsset.Items.Add("-- Asset --")
         ' Assets are listed as of the day the panel loads, not the entered transaction date.
-        cmbAsset.Items.AddRange(GetAssetList(Today).ToArray())
-        cmbAsset.Sorted = True
+        ' The assets are sorted here, so the placeholder stays at index 0.
+        Dim arrAssets As Object() = GetAssetList(Today).ToArray()
+        Array.Sort(arrAssets, Function(x As Object, y As Object) String.Compare(cmbAsset.GetItemText(x), cmbAsset.GetItemText(y), StringComparison.CurrentCulture))
+        cmbAsset.Items.AddRange(arrAssets)
         cmbAsset.SelectedIndex = 0
     End Sub
 
@@ -279,7 +281,7 @@ Public Class JournalEntry
         If TypeOf cmbTax.SelectedItem Is ConsumptionTax Then
             If GlobalValues.CurrentEntity.AccountCollection.GetAccount(CType(cmbTax.SelectedItem, ConsumptionTax).CollectedAccountNumber) Is Nothing Then
                 MessageBox.Show("One of the lines of this Sale type General Journal has been assigned with the tax: " & CType(cmbTax.SelectedItem, ConsumptionTax).ToString & vbCrLf & vbCrLf & "This Tax does not have a Collected Account assigned." & vbCrLf & vbCrLf & "Please either assign a Collected Account for this Tax, or choose another Tax.", "No Collected Account.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                blnAccountFlag = False
+                Return "The selected tax does not have a Collected Account assigned."
             End If
         Else
             blnAccountFlag = False
