@@ -186,7 +186,7 @@ Public Class ManageAssetsPanel
                     End If
                 Else
                     ' Cash uses its own value on that date rather than a revaluation.
-                    hshValues.Item(dteIterationDate) = CType(Asset, Cash).GetValueOn(dteIterationDate).NewValue
+                    hshValues.Item(dteIterationDate) = CDec(hshValues.Item(dteIterationDate)) + CType(Asset, Cash).GetValueOn(dteIterationDate).NewValue
                 End If
             Next
 
