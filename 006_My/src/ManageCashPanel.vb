@@ -103,10 +103,10 @@ Public Class ManageCashPanel
                 Dim oAccount As Account
                 For Each eachLineItem In eachTransaction.LineItems.Items
                     oAccount = GlobalValues.CurrentEntity.AccountCollection.GetAccount(eachLineItem.AccountNumber)
-                    ' The first test wins: every income-account line lands here whatever its side,
-                    ' as does a credit on an expense account. Lines on other account types are
+                    ' The first test wins: every credit on an income or expense account lands here,
+                    ' and debits on those accounts go to spending. Lines on other account types are
                     ' skipped.
-                    If oAccount.Type = AccountType.Income OrElse (oAccount.Type = AccountType.Expense AndAlso eachLineItem.LineItemType = LineItemType.Credit) Then
+                    If (oAccount.Type = AccountType.Income AndAlso eachLineItem.LineItemType = LineItemType.Credit) OrElse (oAccount.Type = AccountType.Expense AndAlso eachLineItem.LineItemType = LineItemType.Credit) Then
                         ' Amounts are grouped by the transaction's PaymentReceiptJournalType, and
                         ' that same key becomes the slice label.
                         If Not htCredits.ContainsKey(eachTransaction.PaymentReceiptJournalType) Then
