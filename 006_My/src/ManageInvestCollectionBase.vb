@@ -112,7 +112,7 @@
     ''' Shows the ID that the next successful Add will give without using it up.
     ''' </summary>
     Public Function NextAvailableId() As String
-        Return strPrefix & Utilities.FormatId(intIdCounter, intIdFormat)
+        Return strPrefix.ToUpper() & Utilities.FormatId(intIdCounter, intIdFormat)
     End Function
     Public ReadOnly Property Table() As Hashtable
         Get
