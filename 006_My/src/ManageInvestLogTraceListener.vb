@@ -66,10 +66,17 @@ Public Class ManageInvestLogTraceListener : Inherits CustomTraceListener
         objnav.MoveToNext()
         objnav.MoveToNext()
         objnav.MoveToNext()
-        ' Only severity names that also exist in EventLogEntryType, such as Error, Warning or
-        ' Information, parse here; an empty value maps to 0.
+        ' Severity names that also exist in EventLogEntryType, such as Error, Warning or
+        ' Information, parse here; Critical maps to Error, other severities to Information, and an
+        ' empty value maps to 0.
         If objnav.Value.Equals(String.Empty) = False Then
-            Return System.Enum.Parse(GetType(EventLogEntryType), objnav.Value)
+            If System.Enum.IsDefined(GetType(EventLogEntryType), objnav.Value) Then
+                Return System.Enum.Parse(GetType(EventLogEntryType), objnav.Value)
+            ElseIf objnav.Value = "Critical" Then
+                Return EventLogEntryType.Error
+            Else
+                Return EventLogEntryType.Information
+            End If
         Else
             Return CType(0, EventLogEntryType)
         End If
