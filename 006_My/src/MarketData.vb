@@ -87,7 +87,7 @@
             Me.Date = New Date(CInt(StrData(1).Substring(0, 4)), CInt(StrData(1).Substring(4, 2)), CInt(StrData(1).Substring(6, 2)))
         Catch ex As Exception
             ' A bad date shows the raw parts, leaves Date at its default, and parsing continues.
-            MessageBox.Show("String: " & argData & vbCrLf & "Year: " & StrData(1).Substring(0, 4) & vbCrLf & "Month: " & StrData(1).Substring(4, 2) & vbCrLf & "Day: " & StrData(1).Substring(6, 2))
+            MessageBox.Show("String: " & argData & vbCrLf & ex.Message)
 
         End Try
 
