@@ -2,6 +2,9 @@ Public Class MiddlePanel
 
     Private Sub btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReportingAndAnalysis.Click, btnSetupCustomize.Click, btnManageCash.Click, btnManageAssets.Click, btnTargets.Click
         SelectedButton = CType(sender, Button)
+        For i As Integer = Me.pnlCentre.Controls.Count - 1 To 0 Step -1
+            Me.pnlCentre.Controls(i).Dispose()
+        Next
         Me.pnlCentre.Controls.Clear()
         ' The first matching button wins. A sender that is none of the five leaves pnlCentre
         ' empty, and a sender that is not a Button throws on the cast.
