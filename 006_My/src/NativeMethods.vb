@@ -25,7 +25,7 @@ Public MustInherit Class NativeMethods
 
     ' The LookupAccountSid returns the account name and the domain name in Unicode.
     ' A Unicode string is represented in VBA as an array of bytes.
-    Public Declare Function LookupAccountSid Lib "advapi32.dll" Alias "LookupAccountSidW" (ByVal lpSystemName As Object, ByVal Sid As Object, ByVal Name As Object, ByVal cbName As Int64, ByVal ReferencedDomainName As Object, ByVal cbReferencedDomainName As Int64, ByVal peUse As Int32) As Int64
+    Public Declare Unicode Function LookupAccountSid Lib "advapi32.dll" Alias "LookupAccountSidW" (<MarshalAs(UnmanagedType.AsAny)> ByVal lpSystemName As Object, <MarshalAs(UnmanagedType.AsAny)> ByVal Sid As Object, <MarshalAs(UnmanagedType.AsAny)> ByVal Name As Object, ByRef cbName As Int64, <MarshalAs(UnmanagedType.AsAny)> ByVal ReferencedDomainName As Object, ByRef cbReferencedDomainName As Int64, ByRef peUse As Int32) As Int64
 
     Public Declare Function GetCurrentThreadId Lib "kernel32" () As Int32
 
