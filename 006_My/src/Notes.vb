@@ -83,7 +83,7 @@
 End Class
 ''' <summary>
 ''' When both numbers convert to integers they compare as numbers, so "2" sorts before "10".
-''' Otherwise the strings are compared.
+''' A number sorts before a non-number, and two non-numbers compare as strings.
 ''' </summary>
 <Serializable()> Public Class NoteComparer : Implements IComparer
 
@@ -91,13 +91,28 @@ End Class
         Dim a, b As Note
         a = CType(x, Note)
         b = CType(y, Note)
+        Dim ia, ib As Integer
+        Dim aNum, bNum As Boolean
         Try
             ' CInt rounds, so "2.5" converts to 2 and compares equal to "2".
-            Return CInt(a.Number).CompareTo(CInt(b.Number))
+            ia = CInt(a.Number)
+            aNum = True
         Catch ex As Exception
-
-            Return a.Number.CompareTo(b.Number)
         End Try
+        Try
+            ib = CInt(b.Number)
+            bNum = True
+        Catch ex As Exception
+        End Try
+        If aNum AndAlso bNum Then
+            Return ia.CompareTo(ib)
+        ElseIf aNum Then
+            Return -1
+        ElseIf bNum Then
+            Return 1
+        End If
+
+        Return a.Number.CompareTo(b.Number)
     End Function
 
 End Class
