@@ -714,11 +714,12 @@ Public Class PhysicalAsset
 
 		'TenantCollection holds the list of tenants who have contracted to use this asset
 		TenantCollection.Add(ObjTen)
+		Return True
 	End Function
 
 	Public Sub RemoveTenant(ByVal ObjTen As AssetTenant)
 		' ObjTen.Card must not be Nothing, since its CardName is read before removal.
-		MessageBox.Show("Removing Tenant, Bc : " + ObjTen.Card.CardName + " Ast: " + ID)
+		System.Diagnostics.Debug.WriteLine("Removing Tenant, Bc : " + ObjTen.Card.CardName + " Ast: " + ID)
 		' Removes only the first matching entry, and does nothing when the tenant is absent.
 		TenantCollection.Remove(ObjTen)
 	End Sub
