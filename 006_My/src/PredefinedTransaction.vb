@@ -144,12 +144,11 @@
         While objScheduleDate < StopDate
             ' .Date drops any time of day, so every date recorded after StartDate falls at
             ' midnight.
-            objScheduleDate = objScheduleDate.Date.AddMonths(Frequency.Months * dblIncrementFactor)
+            objScheduleDate = StartDate.Date.AddMonths(Frequency.Months * dblIncrementFactor)
             objScheduleDate = objScheduleDate.Date.AddDays(Frequency.Days * dblIncrementFactor)
-            ScheduledOnDates.Add(objScheduleDate)
-            ' Years are added after the date is recorded, so a yearly step first shows in the next
-            ' recorded date.
+            ' Each date is counted from StartDate, with years added before the date is recorded.
             objScheduleDate = objScheduleDate.AddYears(Frequency.Years * dblIncrementFactor)
+            ScheduledOnDates.Add(objScheduleDate)
             dblIncrementFactor += 1
         End While
         ' The loop always records one date at or past StopDate before it ends, and this drops that
@@ -164,7 +163,7 @@
             Throw New Exception(Nothing)
         ElseIf CancelledOnDates.Contains(ArgDate) Then
             'execute transaction on this date
-            If MessageBox.Show(Nothing) <> DialogResult.None Then
+            If MessageBox.Show("Process: " & FormatDateAsString(ArgDate), Nothing, MessageBoxButtons.YesNo) <> DialogResult.Yes Then
                 Exit Sub
             Else
                 ' A cancelled date goes back onto the schedule so that the check below picks it
