@@ -578,14 +578,12 @@ Public Class ProfitAndLossInfo
                 newRow.Item("ProvisionForTaxEntityPast") = Utilities.FormatNumberForAccounting(decProfitbeforetaxuntiypast - decprofitafterTaxUntiyPast)
             End If
             If ArgBlnShowConsolidated = True Then
-                ' The consolidated pretax figure comes from the displayed rows, which are limited
-                ' to intLevel. The consolidated after-tax figure comes from
+                ' The consolidated provision is the sum of each entity's tax from
                 ' GetConsolidatedTaxableAmounts, which covers every active non-summary account of
-                ' each entity and subtracts expenses in full. The provision is the difference of
-                ' those two figures.
-                newRow.Item("ProvisionForTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting(decProfitbeforetaxconsolidatedcurrent - decProfitAfterTaxConsolidatedCurrent)
+                ' each entity and works out each entity's tax from its own schedules.
+                newRow.Item("ProvisionForTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting(decTotalConsCurrProvision)
                 If argComparisonStartDate <> Nothing AndAlso argComparisonEndDate <> Nothing Then
-                    newRow.Item("ProvisionForTaxConsolidatedPast") = Utilities.FormatNumberForAccounting(decProfitbeforetaxconsolidatedPast - decProfitAfterTaxConsoidatedPast)
+                    newRow.Item("ProvisionForTaxConsolidatedPast") = Utilities.FormatNumberForAccounting(decTotalConsPastProvision)
                 End If
             End If
             Dim decTotalTaxPayableEntityCurrent As Decimal = 0
@@ -655,16 +653,16 @@ Public Class ProfitAndLossInfo
         ' column is DBNull, IsNumeric is False, and profit after tax falls back to profit before
         ' tax plus deferred income.
         If IsNumeric(newRow.Item("TotalTaxPayableEntityCurrent")) Then
-            ' Profit after tax = profit before tax + tax-deferred income − total tax payable.
-            ' Payable is already net of tax paid and credits, so those are not subtracted again.
-            ' Example: 50,000 + 2,000 − 6,000 = 46,000.
-            newRow.Item("ProfitAfterTaxEntityCurrent") = Utilities.FormatNumberForAccounting((decProfitbeforetaxuntiyCurrent + decTaxDefferedIncome) - CDec(newRow.Item("TotalTaxPayableEntityCurrent")))
+            ' Profit after tax = profit before tax + tax-deferred income − provision for tax.
+            ' Tax paid and credits only settle the provision, so they do not change the expense.
+            ' Example: 50,000 + 2,000 − 12,000 = 40,000.
+            newRow.Item("ProfitAfterTaxEntityCurrent") = Utilities.FormatNumberForAccounting((decProfitbeforetaxuntiyCurrent + decTaxDefferedIncome) - CDec(newRow.Item("ProvisionForTaxEntityCurrent")))
         Else
             newRow.Item("ProfitAfterTaxEntityCurrent") = Utilities.FormatNumberForAccounting(decProfitbeforetaxuntiyCurrent + decTaxDefferedIncome)
         End If
         If argComparisonStartDate <> Nothing AndAlso argComparisonEndDate <> Nothing Then
             If IsNumeric(newRow.Item("TotalTaxPayableEntityPast")) Then
-                newRow.Item("ProfitAfterTaxEntityPast") = Utilities.FormatNumberForAccounting((decProfitbeforetaxuntiypast + decTotalTaxDeferredPast) - CDec(newRow.Item("TotalTaxPayableEntityPast")))
+                newRow.Item("ProfitAfterTaxEntityPast") = Utilities.FormatNumberForAccounting((decProfitbeforetaxuntiypast + decTotalTaxDeferredPast) - CDec(newRow.Item("ProvisionForTaxEntityPast")))
             Else
                 newRow.Item("ProfitAfterTaxEntityPast") = Utilities.FormatNumberForAccounting(decProfitbeforetaxuntiypast + decTotalTaxDeferredPast)
             End If
@@ -674,13 +672,13 @@ Public Class ProfitAndLossInfo
             ' The consolidated columns follow the same rule as the entity ones. Without tax lines
             ' the profit after tax is pretax plus deferred income.
             If IsNumeric(newRow.Item("TotalTaxPayableConsolidatedCurrent")) Then
-                newRow.Item("ProfitAfterTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting((decProfitbeforetaxconsolidatedcurrent + decConsolidatedTaxDeferred) - CDec(newRow.Item("TotalTaxPayableConsolidatedCurrent")))
+                newRow.Item("ProfitAfterTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting((decProfitbeforetaxconsolidatedcurrent + decConsolidatedTaxDeferred) - CDec(newRow.Item("ProvisionForTaxConsolidatedCurrent")))
             Else
                 newRow.Item("ProfitAfterTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting(decProfitbeforetaxconsolidatedcurrent + decConsolidatedTaxDeferred)
             End If
             If argComparisonStartDate <> Nothing AndAlso argComparisonEndDate <> Nothing Then
                 If IsNumeric(newRow.Item("TotalTaxPayableConsolidatedCurrent")) Then
-                    newRow.Item("ProfitAfterTaxConsolidatedPast") = Utilities.FormatNumberForAccounting((decProfitbeforetaxconsolidatedPast + decConsolidatedTaxDeferredPast) - CDec(newRow.Item("TotalTaxPayableConsolidatedPast")))
+                    newRow.Item("ProfitAfterTaxConsolidatedPast") = Utilities.FormatNumberForAccounting((decProfitbeforetaxconsolidatedPast + decConsolidatedTaxDeferredPast) - CDec(newRow.Item("ProvisionForTaxConsolidatedPast")))
                 Else
                     newRow.Item("ProfitAfterTaxConsolidatedPast") = Utilities.FormatNumberForAccounting(decProfitbeforetaxconsolidatedPast + decConsolidatedTaxDeferredPast)
                 End If
@@ -1122,7 +1120,7 @@ Public Class ProfitAndLossInfo
                         ' A band with UpperLimit set has no maximum. Everything above
                         ' MinimumIncomeLevel falls in it.
                         If decTaxableIncomeEntity >= income.MinimumIncomeLevel Then
-                            decBetweenBands = (decTaxableIncomeEntity - income.MinimumIncomeLevel) - 1
+                            decBetweenBands = decTaxableIncomeEntity - (income.MinimumIncomeLevel - 1)
                             decTaxEntityCurrent += (decBetweenBands * (income.MarginalRate / 100))
                             decTaxEntityCurrent += income.SetAmount
                         End If
@@ -1144,7 +1142,7 @@ Public Class ProfitAndLossInfo
                         End If
                     Else
                         If decTaxableIncomeEntityPast >= income.MinimumIncomeLevel Then
-                            decBetweenBands = (decTaxableIncomeEntityPast - income.MinimumIncomeLevel) - 1
+                            decBetweenBands = decTaxableIncomeEntityPast - (income.MinimumIncomeLevel - 1)
                             decTaxEntityPast += (decBetweenBands * (income.MarginalRate / 100))
                             decTaxEntityPast += income.SetAmount
                         End If
@@ -1256,7 +1254,7 @@ Public Class ProfitAndLossInfo
                             End If
                         Else
                             If decTaxableIncomeEntity >= income.MinimumIncomeLevel Then
-                                decBetweenBands = (decTaxableIncomeEntity - income.MinimumIncomeLevel) - 1
+                                decBetweenBands = decTaxableIncomeEntity - (income.MinimumIncomeLevel - 1)
                                 decTaxEntityCurrent += (decBetweenBands * (income.MarginalRate / 100))
                                 decTaxEntityCurrent += income.SetAmount
                             End If
@@ -1278,7 +1276,7 @@ Public Class ProfitAndLossInfo
                             End If
                         Else
                             If decTaxableIncomeEntityPast >= income.MinimumIncomeLevel Then
-                                decBetweenBands = (decTaxableIncomeEntityPast - income.MinimumIncomeLevel) - 1
+                                decBetweenBands = decTaxableIncomeEntityPast - (income.MinimumIncomeLevel - 1)
                                 decTaxEntityPast += (decBetweenBands * (income.MarginalRate / 100))
                                 decTaxEntityPast += income.SetAmount
                             End If
@@ -1321,13 +1319,15 @@ Public Class ProfitAndLossInfo
     ''' <summary>
     ''' Same statement as CreateDataset, but every figure is a percentage of total income: the
     ''' entity's own income for the entity columns and consolidated income for the consolidated
-    ''' ones. Returns Nothing, after showing a message, when a divisor it would need is zero. Unlike
-    ''' CreateDataset the start dates are not shifted back a day.
+    ''' ones. Returns Nothing, after showing a message, when a divisor it would need is zero. As in
+    ''' CreateDataset the start dates are shifted back a day.
     ''' </summary>
     Public Shared Function CreateDatasetCommonSize(ByVal argMakeCurrent As Entity, ByVal argEntityList As ArrayList, ByVal argStartDate As Date, ByVal argEndDate As Date, ByVal argComparisonStartDate As Date, ByVal argComparisonEndDate As Date, ByRef frmProg As FrmReportProgress, ByVal showAccNum As Boolean, ByVal intLevel As Integer, ByVal hideZeros As Boolean, ByVal ArgBlnShowConsolidated As Boolean, ByVal argBlnShowTaxes As Boolean) As ProfitAndLoss
         frmProg.UpdateSetMajorTask("Creating Profit and Loss Statement for " & argMakeCurrent.Name)
         frmProg.UpdateSetMaxValue(100)
         GlobalValues.CurrentEntity = argMakeCurrent
+        argStartDate = argStartDate.AddDays(-1)
+        If argComparisonStartDate <> Nothing Then argComparisonStartDate = argComparisonStartDate.AddDays(-1)
 
         Dim blnIsSummary As Boolean = True
         Dim blnTransactedTransaction As Boolean = False
@@ -1738,7 +1738,7 @@ Public Class ProfitAndLossInfo
         End If
 
         If ArgBlnShowConsolidated = True Then
-            newRow.Item("ProvisionForTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting(((decProfitbeforetaxconsolidatedcurrent - decProfitAfterTaxConsolidatedCurrent) / decConsoIncome) * 100)
+            newRow.Item("ProvisionForTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting((decTotalConsCurrProvision / decConsoIncome) * 100)
             ' Consolidated profit after tax here comes straight from GetConsolidatedTaxableAmounts
             ' without adding tax-deferred income, unlike CreateDataset.
             newRow.Item("ProfitAfterTaxConsolidatedCurrent") = Utilities.FormatNumberForAccounting(((decProfitAfterTaxConsolidatedCurrent) / decConsoIncome) * 100)
@@ -1746,7 +1746,7 @@ Public Class ProfitAndLossInfo
             ' consolidated and the entity columns.
             newRow.Item("TaxDeferredConsolidatedCurrent") = Utilities.FormatNumberForAccounting(decTaxDeferredConsolidatedCurrent)
             If argComparisonStartDate <> Nothing AndAlso argComparisonEndDate <> Nothing Then
-                newRow.Item("ProvisionForTaxConsolidatedPast") = Utilities.FormatNumberForAccounting(((decProfitbeforetaxconsolidatedPast - decProfitAfterTaxConsoidatedPast) / decConsoIncomePast) * 100)
+                newRow.Item("ProvisionForTaxConsolidatedPast") = Utilities.FormatNumberForAccounting((decTotalConsPastProvision / decConsoIncomePast) * 100)
                 newRow.Item("ProfitAfterTaxConsolidatedPast") = Utilities.FormatNumberForAccounting(((decProfitAfterTaxConsoidatedPast) / decConsoIncomePast) * 100)
                 newRow.Item("TaxDeferredConsolidatedPast") = Utilities.FormatNumberForAccounting(decTaxDeferredConsolidatedPast)
             End If
