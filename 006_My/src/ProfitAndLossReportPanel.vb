@@ -702,7 +702,7 @@ Public Class ProfitAndLossReportPanel
         ParaField = New ParameterField
         ParaField.ParameterFieldName = "ConsolidatedPastHeader"
         fldValue = New ParameterDiscreteValue
-        fldValue.Value = True
+        fldValue.Value = ""
         ParaField.CurrentValues.Add(fldValue)
         ArrParaField.Add(ParaField)
 
