@@ -105,9 +105,9 @@ End Class
     End Sub
     Public Function Exists(ByVal Dte As Date, ByVal BankAccId As String) As Boolean
         For Each objRecon As Reconciliation In Items
-            ' And evaluates both sides, so every stored reconciliation's bank account must still
-            ' resolve, even when the dates differ.
-            If objRecon.BankDate = Dte And objRecon.BankAccount.ID.Equals(BankAccId) Then
+            ' The bank account is only looked up when the dates match, and a stored reconciliation
+            ' whose bank account no longer resolves does not match.
+            If objRecon.BankDate = Dte AndAlso objRecon.BankAccount IsNot Nothing AndAlso objRecon.BankAccount.ID.Equals(BankAccId) Then
                 Return True
             End If
         Next
