@@ -26,6 +26,7 @@ Partial Public Class RestoreBackup
     Private FileInFoSelectedFile As FileInfo
     Private _FrmSelectEntityObjRef As FrmSelectEntity
     Private _FrmMainRef As FrmMain
+    Private _boolCopyFailed As Boolean
     ''' <summary>
     ''' The overwrite default is True and Shared, so changing OverWriteFiles affects every restore
     ''' in the process.
@@ -315,9 +316,11 @@ Partial Public Class RestoreBackup
         If Not objTempFolder.Exists Then objTempFolder.Create()
 
         'Creates the folder that the backed up files will be placed on
+        Dim strOldTempDir As String = Path.Combine(objTempFolder.FullName, "TempDir")
+        If Directory.Exists(strOldTempDir) Then Directory.Delete(strOldTempDir, True)
         Dim SubDir As DirectoryInfo = objTempFolder.CreateSubdirectory("TempDir")
-        ' CreateSubdirectory returns an existing TempDir without clearing it, so anything left
-        ' from an earlier extraction stays alongside the new files.
+        ' A TempDir left from an earlier extraction is removed first, so only the new files
+        ' are present.
         TempFolderPath = SubDir.FullName
 
         'Creates a thread for the extraction process.
@@ -443,7 +446,7 @@ Partial Public Class RestoreBackup
         End While
         FileMovementThread.Join()
 
-        RaiseEvent DirectoryMovementCompleted()
+        If Not _boolCopyFailed Then RaiseEvent DirectoryMovementCompleted()
 
     End Sub
 
@@ -462,7 +465,13 @@ Partial Public Class RestoreBackup
         ProgressForm.UpdateSetMaxValue(intFileCount)
 
         'Move the files from the temporary folder to the restore directory.
-        CopyDirRecurse(TempFolderPath, RestoreLocation, RestoreLocation, OverWriteFiles, intFileCount)
+        _boolCopyFailed = False
+        Try
+            CopyDirRecurse(TempFolderPath, RestoreLocation, RestoreLocation, OverWriteFiles, intFileCount)
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            _boolCopyFailed = True
+            MessageBox.Show("The restored files could not be copied: " & ex.Message, "Restoration Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
         'The copy is complete.
         ProgressForm.UpdateSetComplete()
@@ -540,10 +549,10 @@ Partial Public Class RestoreBackup
 
             Else
 
-                ' A subfolder is skipped only when its full name exactly equals
-                ' originalDestination, as a string. This keeps a destination nested inside the
+                ' A subfolder is skipped when its full name, with a terminal backslash, equals
+                ' originalDestination, ignoring case. This keeps a destination nested inside the
                 ' source from being copied into itself.
-                If fsCurrentItem.FullName <> originalDestination Then
+                If Not String.Equals(FileUtility.AppendTerminalBackslash(fsCurrentItem.FullName), originalDestination, StringComparison.OrdinalIgnoreCase) Then
                     ProgressForm.UpdateSetMinorMessageOnly("Creating directory at " & fsCurrentItem.FullName & "...")
                     'Any file system objects that are not classed as files.
                     CopyDirRecurse(fsCurrentItem.FullName, (destinationPath & fsCurrentItem.Name), originalDestination, overwrite, intSubProgCounter)
