@@ -108,7 +108,7 @@ Imports System.Globalization
 				MessageBox.Show("asset of the revalutaion is nohthing: " & AssetID)
 			End If
 			Dim d As Decimal = NewValue
-			Dim numstring As String = d.ToString
+			Dim numstring As String = d.ToString(GlobalValues.CurrentEntity.CultureInfo)
 			Dim where As Integer = numstring.IndexOf(GlobalValues.CurrentEntity.CultureInfo.NumberFormat.NumberDecimalSeparator)
 			Dim decimals As String = String.Empty
 			If where > -1 Then
