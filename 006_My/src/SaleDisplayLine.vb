@@ -200,7 +200,7 @@ Public Class SaleDisplayLine
                     Me.cmbRuleApplied.SelectedItem = crBestRule
                 Else
                     'The rule may have been deleted: tell user and continue
-                    MessageBox.Show("The capital gain rule used for " & Me.lblAssetDisplay.Text & " for this sale could not be found. It may have been deleted.", "Capital gain rule not found", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show("The capital gain rule used for " & .AssetLabelText & " for this sale could not be found. It may have been deleted.", "Capital gain rule not found", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
                 Me.cmbRuleApplied.SelectedIndex = 0 'default to none
@@ -533,6 +533,9 @@ Public Class SaleDisplayLine
         'Part 1: Setup
         Dim decSalePricePerUnit, decCostOfSale, decTotalSaleExpense, decTaxAmountOnCostForThisLine As Decimal
         decSalePricePerUnit = 0
+        ' With no units to sell on the owner form there is no per-unit figure to explain.
+        If TypeOf Me.objReferenceToOwner Is FrmSellFinancialStandard AndAlso CDec(CType(Me.objReferenceToOwner, FrmSellFinancialStandard).dtxNumberOfUnitsSold.Text) = 0 Then Exit Sub
+        If TypeOf Me.objReferenceToOwner Is FrmSellImportTransaction AndAlso CDec(CType(Me.objReferenceToOwner, FrmSellImportTransaction).dtxNumberOfUnitsSold.Text) = 0 Then Exit Sub
         If TypeOf Me.objReferenceToOwner Is FrmSellFinancialStandard Then
             ' This holds the total sale revenue, sale price x units sold on the owner form. For
             ' example, 12.00 x 100 = 1,200.00.
@@ -557,7 +560,7 @@ Public Class SaleDisplayLine
             End If
 
             ' Net proceeds per unit are (revenue - expense) / units. For example, (1,200.00 -
-            ' 30.00) / 100 = 11.70. Units text of zero makes this division throw.
+            ' 30.00) / 100 = 11.70.
             decCostOfSale = (decSalePricePerUnit - decTotalSaleExpense) / CDec(CType(Me.objReferenceToOwner, FrmSellFinancialStandard).dtxNumberOfUnitsSold.Text)
         ElseIf TypeOf Me.objReferenceToOwner Is FrmSellImportTransaction Then
             If TypeOf CType(Me.objReferenceToOwner, FrmSellImportTransaction).cmbTaxTypeOnCost.SelectedItem Is ConsumptionTax Then
