@@ -93,9 +93,9 @@
 
             ' If this branch runs, lin4 is added even when it was left out because the taxable
             ' total was zero.
-            If Convert.ToDouble(decVariance) <= 0.02 Then
+            If Convert.ToDouble(Math.Abs(decVariance)) <= 0.02 Then
                 objTrans.LineItems.Remove(lin4)
-                lin4.Amount -= decVariance
+                lin4.Amount += decVariance
                 objTrans.LineItems.Add(lin4)
             End If
 
