@@ -98,7 +98,7 @@ Public Class ScripForScripLine
     End Property
     Public Property ToAssetShortName() As String
         Get
-            Return strToAssetName
+            Return strToAssetShortName
         End Get
         Set(ByVal Value As String)
             strToAssetShortName = Value
