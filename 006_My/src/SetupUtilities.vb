@@ -323,7 +323,6 @@
             csvFilePath = ManageInvestRegistry.FilesPath & "\default\" & GlobalValues.CurrentEntity.EntityType & "\defaultassetclasses.csv"
         End If
 
-        GlobalValues.CurrentEntity.ConsumptionTaxCollection = New ConsumptionTaxCollection
         assetclasses = CSVLoader.LoadCSVFile(csvFilePath, "#")
 
         For Each assetclassstring In assetclasses
@@ -1322,6 +1321,7 @@
                 End If
 
                 parentAcct = GlobalValues.CurrentEntity.AccountCollection.GetAccount(CStr(strings(0)).Trim)
+                tempChildAcct = Nothing
 
                 For Each tempAcct In parentAcct.Children
 
@@ -1375,7 +1375,7 @@
                 Else
 
                     paidNumber = CStr(tempChildAcct.Number & "-0001")
-                    collectedNumber = CStr(tempChildAcct.Number & "-0001")
+                    collectedNumber = CStr(tempChildAcct.Number & "-0002")
                     If argTax.InputCreditPercent > 0 Then
 
                         If argTax.InputCreditPercent > 0 Then
