@@ -66,6 +66,8 @@ Public Class SharePriceDataController
                                         Table.Add(key, subTable(key))
                                     End If
                                 Next
+                            Else
+                                Return Nothing
                             End If
                         Else
                             Return Nothing
@@ -110,9 +112,12 @@ Public Class SharePriceDataController
             ''create a webrequest of the desired type
             objWebRequest = System.Net.HttpWebRequest.Create(argURL)
             ''get the stream reader for handling respective url
-            objStreamReader = New System.IO.StreamReader(objWebRequest.GetResponse.GetResponseStream)
-            ''read the whole stream
-            objDataDump = objStreamReader.ReadToEnd()
+            Using objResponse As System.Net.WebResponse = objWebRequest.GetResponse
+                objStreamReader = New System.IO.StreamReader(objResponse.GetResponseStream)
+                ''read the whole stream
+                objDataDump = objStreamReader.ReadToEnd()
+                objStreamReader.Close()
+            End Using
             Dim prices As New Hashtable
             For Each line As String In objDataDump.Split(vbLf)
                 If line.Contains("Date") Then
