@@ -6,7 +6,7 @@ Public Class ShortPositionClosingDisplayLine
     Private Sub lnkView_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkView.LinkClicked
         'View the short position closure details record
 
-        Dim frmCloseShortPosition As New FrmCloseShortPosition(DirectCast(Me.Tag, ShortPositionClosing))
+        Using frmCloseShortPosition As New FrmCloseShortPosition(DirectCast(Me.Tag, ShortPositionClosing))
         Dim parent As FrmAddManageFinancialStandard
 
         ' The lists are reloaded only when the dialog returns OK, so a cancelled view leaves the
@@ -20,6 +20,7 @@ Public Class ShortPositionClosingDisplayLine
             parent.LoadShortPositionClosures()
             parent.LoadOwnershipRecords()
         End If
+        End Using
     End Sub
 
     Private Sub lnkReverse_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkReverse.LinkClicked
