@@ -26,12 +26,13 @@ Public Class Test
             SomeEntity.SubEntities.Add(E3)
 
             ' FileMode.Create overwrites any existing file of that name.
-            Dim FS As New FileStream("C:\Temp\This is the file.pwr", FileMode.Create)
+            Using FS As New FileStream("C:\Temp\This is the file.pwr", FileMode.Create)
             Dim BF As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
             ' The whole object graph is written, so every type reachable from the entity must be
             ' Serializable.
             BF.Serialize(FS, CurrentEntity)
             FS.Close()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
