@@ -70,9 +70,9 @@ Public Class TreeViewMaker
     Private Sub DrawTreeView()
 
         Dim objTreeViewNew As New System.Windows.Forms.TreeView
-        ' With 40 accounts this gives 2.5. An empty account collection throws
-        ' DivideByZeroException here, on the worker thread.
-        Dim intNodeCount As Decimal = 100D / GlobalValues.CurrentEntity.AccountCollection.Items.Count
+        ' With 40 accounts this gives 2.5. An empty account collection is treated as one
+        ' account here, giving 100.
+        Dim intNodeCount As Decimal = 100D / Math.Max(1, GlobalValues.CurrentEntity.AccountCollection.Items.Count)
 
         'Clear the nodes
         objTreeViewNew.Nodes.Clear()
@@ -134,7 +134,7 @@ NextItem:
         objTreeView = objTreeViewNew
 
         ' Fire the event
-        RaiseEvent NodesReady(New ArrayList(objTreeView.Nodes))
+        RaiseEvent NodesReady(New ArrayList(objTreeViewNew.Nodes))
 
     End Sub
 
