@@ -64,7 +64,7 @@ Public Class UclAddFinancialAssetsListPanel
     Private Sub LinkClickHandler(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim strAssetClassNumber As String
-        Dim strSelection As String = CType(sender, LinkLabel).Text
+        Dim strSelection As String = CType(sender, LinkLabel).Text.Replace("&&", "&")
 
         ' The class number is the text before the first " - ". A label without that text makes
         ' IndexOf return -1, and Substring then throws.
