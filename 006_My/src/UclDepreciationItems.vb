@@ -123,13 +123,24 @@ Public Class UclDepreciationItems
         CurrBxTotalDepExpense.DecimalValue += DirectCast(sender, CurrencyBox).DecimalValue
     End Sub
 
+    Private Sub SumDepreciationExpense()
+        CurrBxTotalDepExpense.DecimalValue = 0
+        For Each ObjCtrl As Control In PnlShowGround.Controls
+            If TypeOf ObjCtrl Is UclDepItemLine Then
+                CurrBxTotalDepExpense.DecimalValue += DirectCast(ObjCtrl, UclDepItemLine)._CubxDepreciationExpense.DecimalValue
+            End If
+        Next
+    End Sub
+
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If Validation() = True Then
             ' The total is reset before the lines are summed again, so repeated clicks do not add
             ' to an earlier total.
             CurrBxTotalDepExpense.DecimalValue = 0
             Dim ObjUclDepItemLine As UclDepItemLine
-            For Each ObjUclDepItemLine In PnlShowGround.Controls
+            For Each ObjCtrl As Control In PnlShowGround.Controls
+                ObjUclDepItemLine = TryCast(ObjCtrl, UclDepItemLine)
+                If ObjUclDepItemLine Is Nothing Then Continue For
                 ObjUclDepItemLine._CubxDepreciationExpense.Visible = True
                 CurrBxTotalDepExpense.DecimalValue += ObjUclDepItemLine._CubxDepreciationExpense.DecimalValue
                 If ObjUclDepItemLine.Tag IsNot Nothing AndAlso TypeOf (ObjUclDepItemLine.Tag) Is DepreciationItem Then
@@ -138,6 +149,7 @@ Public Class UclDepreciationItems
                     ObjUclDepItemLine._CubxDepreciationExpense.DecimalValue = DirectCast(ObjUclDepItemLine.Tag, DepreciationItem).PerformDepreciation(_DcPerformDepTo.DateValue, False, False, False, True)
                 End If
             Next
+            SumDepreciationExpense()
         End If
     End Sub
 
@@ -147,7 +159,13 @@ Public Class UclDepreciationItems
             CurrBxTotalDepExpense.Text = "$ 0.00"
 
             Dim ObjUclDepItemLine As UclDepItemLine
-            For Each ObjUclDepItemLine In PnlShowGround.Controls
+            For Each ObjCtrl As Control In PnlShowGround.Controls
+                ObjUclDepItemLine = TryCast(ObjCtrl, UclDepItemLine)
+                ' Only the no-items notice is not a line; with no item there is nothing to post.
+                If ObjUclDepItemLine Is Nothing Then
+                    IsThereAnExpense = True
+                    Continue For
+                End If
                 ObjUclDepItemLine._CubxDepreciationExpense.Visible = True
                 CurrBxTotalDepExpense.DecimalValue += ObjUclDepItemLine._CubxDepreciationExpense.DecimalValue
                 If ObjUclDepItemLine.Tag IsNot Nothing AndAlso TypeOf (ObjUclDepItemLine.Tag) Is DepreciationItem Then
@@ -159,6 +177,7 @@ Public Class UclDepreciationItems
                     End If
                 End If
             Next
+            SumDepreciationExpense()
 
             If IsThereAnExpense = False Then
 
@@ -193,7 +212,9 @@ Public Class UclDepreciationItems
                 ' entered.
                 _DcPerformDepTo.DateValue = Date.MinValue
                 Dim ObjProcessedItemLine As UclDepItemLine
-                For Each ObjProcessedItemLine In PnlShowGround.Controls
+                For Each ObjCtrl As Control In PnlShowGround.Controls
+                    ObjProcessedItemLine = TryCast(ObjCtrl, UclDepItemLine)
+                    If ObjProcessedItemLine Is Nothing Then Continue For
                     ' Posted expense moves into accumulated depreciation, e.g. 200 plus 50 shows
                     ' 250 with expense back at 0.
                     ObjProcessedItemLine._CubxAccumulatedDepreciation.DecimalValue += ObjProcessedItemLine._CubxDepreciationExpense.DecimalValue
