@@ -93,7 +93,7 @@ End Class
                 If Not ud1.Label.Equals(ud2.Label) Then
                     Return ud1.Label.CompareTo(ud2.Label)
                 Else
-                    Return 1
+                    Return 0
                 End If
             End If
 
