@@ -18,6 +18,7 @@ Imports System.Windows.Forms
             ObjCulture = System.Threading.Thread.CurrentThread.CurrentCulture
         End Try
         Dim DecimalSeparator As String = ObjCulture.NumberFormat.NumberDecimalSeparator
+        MyString = Number.ToString(ObjCulture)
         Dim IntDecimalPoint As Decimal = MyString.IndexOf(DecimalSeparator)
         Dim IntLength As Decimal = MyString.Length
         ' Digits after the separator: for "12.5", separator at 2 and length 4 give (3 - 4) * -1 =
@@ -47,7 +48,7 @@ Imports System.Windows.Forms
 
             ' Decimal.Round rounds midpoints to even, so 2.345 at 2 places gives 2.34 while 2.355
             ' gives 2.36.
-            MyString = Decimal.Round(Number, DecimalPlaces)
+            MyString = Decimal.Round(Number, DecimalPlaces).ToString(ObjCulture)
             If BlnThousand Then MyString = InsertThousandSeparators(MyString)
             Return MyString
         End If
