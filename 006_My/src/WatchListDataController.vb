@@ -39,10 +39,13 @@ Public Class WatchListDataController
                       CType(System.Net.WebRequest.Create(StrUrl),  _
                             System.Net.HttpWebRequest)
 
-            Dim responseReader As New System.IO.StreamReader( _
-                            request.GetResponse.GetResponseStream())
-
-            Dim response As String = responseReader.ReadToEnd()
+            Dim response As String
+            Using webResponse As System.Net.WebResponse = request.GetResponse()
+                Using responseReader As New System.IO.StreamReader( _
+                                webResponse.GetResponseStream())
+                    response = responseReader.ReadToEnd()
+                End Using
+            End Using
 
             Dim SharePriceHastable As New Hashtable
             ' Each response line is one record, and its fields are separated by commas.
@@ -56,7 +59,7 @@ Public Class WatchListDataController
             Dim decOpeningPrice As Decimal
             Dim decVolume As Decimal
             For Each strSp In StrArray
-                If strSp.Split(",".ToCharArray()).Length > 3 Then
+                If strSp.Split(",".ToCharArray()).Length > 8 Then
                     objReturnValues = strSp.Split(",".ToCharArray())
                     ' Fields used: 1 last price, 4 change, 5 open, 6 high, 7 low, 8 volume.
                     ' PriceDate is not set here.
@@ -75,7 +78,7 @@ Public Class WatchListDataController
                         .LowRange = decLowRange
                         .Volume = decVolume
                     End With
-                    ' Only the first line with more than three fields is applied. If no line
+                    ' Only the first line with more than eight fields is applied. If no line
                     ' qualifies, the function ends with its default result of False.
                     Return True
                 End If
