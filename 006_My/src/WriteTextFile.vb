@@ -7,7 +7,10 @@ Public Class WriteTextFile
     ''' </summary>
     Public Shared Sub Write(ByVal argDirectory As String, ByVal argFileName As String, ByVal argBuilder As System.Text.StringBuilder)
         Dim MyFileWriter As StreamWriter = New StreamWriter(argDirectory & "\" & argFileName)
-        MyFileWriter.Write(argBuilder.ToString)
-        MyFileWriter.Close()
+        Try
+            MyFileWriter.Write(argBuilder.ToString)
+        Finally
+            MyFileWriter.Close()
+        End Try
     End Sub
 End Class
