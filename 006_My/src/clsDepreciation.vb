@@ -109,10 +109,9 @@ Imports System.Exception
 
     Public ReadOnly Property EffectiveLifeEnd() As Date
         Get
-            ' Convert.ToInt32 rounds a Decimal to the nearest whole number, with ties to even.
-            ' E.g. a life of 2.5 gives 2 years and 3.5 gives 4, so the end date ignores fractional
-            ' years.
-            Return Me.ReadyForUseDate.AddYears(Convert.ToInt32(EffectiveLifeInYears))
+            ' Whole years are added as calendar years, and any fractional part is added as days of
+            ' a 365-day year, rounded to the nearest day.
+            Return Me.ReadyForUseDate.AddYears(Convert.ToInt32(Decimal.Truncate(EffectiveLifeInYears))).AddDays(Convert.ToDouble(Decimal.Round((EffectiveLifeInYears - Decimal.Truncate(EffectiveLifeInYears)) * CType(365, Decimal))))
         End Get
     End Property
 
@@ -443,9 +442,10 @@ Imports System.Exception
 
             'Depreciation may not be performed outside of the current financial period
             If DateValidation.IsWithinEntityFinancialPeriod(dteCalculateDepreciationTo) = False Then
-                ' The message does not stop the run, and it is shown even when BlnThrowExceptions
+                ' The message stops the run, and it is shown even when BlnThrowExceptions
                 ' is False.
                 MessageBox.Show("Cannot depreciate an item outside of the current financial period.", "Depreciation Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return Nothing
             End If
 
             'Stop depreciating the item past the end of its effective life.
@@ -609,9 +609,10 @@ Imports System.Exception
                         ' this charge, so it matches the record list. Records hold unrounded
                         ' amounts, so the total can differ by fractions of a cent from the sum of
                         ' the rounded returns.
+                        Dim decStartOfYearOAV As Decimal = Me.OAVAtStartOfYear
                         Me.OpeningAdjustableValue = Me.Cost - decTotalPaid
 
-                        Me.DepreciationSoFarThisYear = Me.OAVAtStartOfYear - Me.OpeningAdjustableValue
+                        Me.DepreciationSoFarThisYear = decStartOfYearOAV - Me.OpeningAdjustableValue
 
                         'Update the underLying DepreciatedToDate property if we have been
                         'asked to.
@@ -1020,10 +1021,9 @@ End Class
     Public Sub ApplyDepreciation(Optional ByVal ToDate As Object = Nothing)
 
         For Each objItem As DepreciationItem In Me.Items
-            ' Only BlnThrowExceptions is passed, so the update flags stay False. Each item is
-            ' computed but no record is added and no OAV changes; only a first-run through-date is
-            ' set. The returned amounts are discarded.
-            objItem.PerformDepreciation(ToDate, , , , True)
+            ' Both update flags are passed as True, so each item's record is added and its OAV and
+            ' through-date are updated. The returned amounts are discarded.
+            objItem.PerformDepreciation(ToDate, True, True, , True)
         Next
 
     End Sub
