@@ -95,7 +95,8 @@ Public Class FrmMarkToMarketPageOne
         'Test to see if the start and end date lie within the current financial year
         If dteStartDate.DateValue < GlobalValues.CurrentEntity.StartOfPeriod OrElse _
             dteStartDate.DateValue > GlobalValues.CurrentEntity.EndOfPeriod OrElse _
-            dteEndDate.DateValue < GlobalValues.CurrentEntity.StartOfPeriod Then
+            dteEndDate.DateValue < GlobalValues.CurrentEntity.StartOfPeriod OrElse _
+            dteStartDate.DateValue > dteEndDate.DateValue Then
 
             MessageBox.Show("Please enter a start and end date within the current financial year and try " & _
                 "again.", "Mark to Market", MessageBoxButtons.OK, MessageBoxIcon.Error)
