@@ -176,8 +176,8 @@ Public Class FrmSellImportTransaction
                 Next
 
                 ' A journal is only created for sale dates from StartOfPeriod inclusive up to
-                ' EndOfPeriod exclusive. Any other date only gets a memo note.
-                If ObjSaleRecord.SaleDate >= GlobalValues.CurrentEntity.StartOfPeriod And ObjSaleRecord.SaleDate < GlobalValues.CurrentEntity.EndOfPeriod Then
+                ' EndOfPeriod inclusive. Any other date only gets a memo note.
+                If ObjSaleRecord.SaleDate >= GlobalValues.CurrentEntity.StartOfPeriod And ObjSaleRecord.SaleDate <= GlobalValues.CurrentEntity.EndOfPeriod Then
 
                     objTransaction = SaleTransactionCreator.CreateJournal(ObjSaleRecord)
 
