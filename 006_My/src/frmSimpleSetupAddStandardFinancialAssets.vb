@@ -114,7 +114,7 @@ Public Class FrmSimpleSetupAddStandardFinancialAssets
         End If
 
 
-        Dim objStreamReader As New System.IO.StreamReader(strFile)
+        Using objStreamReader As New System.IO.StreamReader(strFile)
         Dim strLine As String = objStreamReader.ReadLine()
         Dim intCountFund As Integer = 0
 
@@ -129,6 +129,11 @@ Public Class FrmSimpleSetupAddStandardFinancialAssets
             Dim objPanel As Panel = DirectCast(objTabPage.Controls(0), Panel)
             ' Control 0 is the header, so CSV line n fills row n + 1. Lines are written from the
             ' first row onward, over whatever those rows already hold.
+            If objPanel.Controls.Count <= intCountFund + 1 Then
+                Dim objNewRow As New uclStandardAdd
+                objNewRow.Location = New System.Drawing.Point(0, objPanel.Controls.Count * 26 + 10 + objPanel.AutoScrollPosition.Y)
+                objPanel.Controls.Add(objNewRow)
+            End If
             Dim objUclStandardAdd As uclStandardAdd = DirectCast(objPanel.Controls(intCountFund + 1), uclStandardAdd)
 
             Dim strExchangeValue As String = arrFields(0)
@@ -146,6 +151,7 @@ Public Class FrmSimpleSetupAddStandardFinancialAssets
             strLine = objStreamReader.ReadLine()
             intCountFund += 1
         End While
+        End Using
 
 
     End Sub
