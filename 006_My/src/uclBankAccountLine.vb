@@ -34,6 +34,8 @@ Public Class uclBankAccountLine
     Public Sub New()
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+
+        Me.IsNewBankAccount = True
     End Sub
 
     Public Sub New(ByVal argBankAccount As BankAccount)
