@@ -488,4 +488,16 @@ Public Class ReportTests
         Assert.Equal(Money(506D), colRows.Single(Function(r) Not r.IsNull("TotalPositionTitle"))("TotalPositionAmount"))
     End Sub
 
+    <Fact>
+    Public Sub InvestorPositionCountsTheIncomeOfTheInvestorsOwnAccount()
+        Dim objJane As BusinessCard = AddInvestor()
+        objEntity.AccountCollection.Add(New Account("41500", "", "Jane's interest", AccountType.Income, False, objJane.ID))
+        Posted(TransactionType.CashReceipt, #11/15/2023#, objBank.GLAccountNumber, "41500", 20D, "Interest")
+
+        Dim colRows As List(Of DataRow) = New InvestorPositionInfo().CreateDataSet(#7/1/2023#, #12/31/2023#, objEntity, frmProgress, False, False).Tables(0).Rows.Cast(Of DataRow).ToList
+
+        Assert.Equal(Money(20D), colRows.Single(Function(r) "Interest".Equals(r("AccountTitle")))("AccountAmount"))
+        Assert.Equal(Money(520D), colRows.Single(Function(r) Not r.IsNull("TotalPositionTitle"))("TotalPositionAmount"))
+    End Sub
+
 End Class
