@@ -327,9 +327,10 @@ Public Class OtherJobsTests
             ctlNet = Find(Of Panel)(frm, "pnlCalculationDetails").Controls.OfType(Of YieldAnalysisLineControl).Single(Function(l) Txt(l, "lblHeaderText") = "Net Total")
             Assert.Equal({"$ 420.00", "4.1056 %"}, {Txt(ctlNet, "lblSummaryAmount"), Txt(ctlNet, "lblFinalAmount")})
 
-            ' CBA's broker, set on both its lots, gives the same lines.
+            ' CBA's broker, set on both its lots, gives the same lines, also when the card is an investor too.
             Dim objBroker As New Company("Harbour Broking", "Harbour Broking")
             objBroker.IsBroker = True
+            objBroker.IsInvestor = True
             objEntity.BusinessCardCollection.Add(objBroker)
             For Each objLot As FinancialBase In objEntity.AssetCollection.Items.OfType(Of FinancialBase).Where(Function(a) a.Code = "CBA")
                 objLot.BrokerID = objBroker.ID
