@@ -1190,6 +1190,22 @@ Public Class OtherJobsTests
 
         Assert.False(frmSend.Visible)
         Assert.Contains(strMarker, File.ReadAllText(Path.Combine(Path.GetTempPath(), "webservices-8765-errorlog.txt")))
+
+        ' The error log service cannot be reached: the send fails on its thread and the screen still ends as above.
+        Dim objSettings As Object = GetType(FrmMain).Assembly.GetType("My.MySettings").GetProperty("Default").GetValue(Nothing)
+        Dim strService As String = objSettings("ManageInvest_ErrorLogService_MIErrorLogService")
+        objSettings("ManageInvest_ErrorLogService_MIErrorLogService") = "http://127.0.0.1:9/webservices/MIErrorLogService.asmx"
+        Try
+            Dim frmUnsent As New FrmSendErrorInfo("<ErrorReport><Message>" & strMarker & "-unsent</Message></ErrorReport>")
+            frmUnsent.Show()
+            Using dlg As New Dialogs()
+                Find(Of Button)(frmUnsent, "btnSend").PerformClick()
+                Assert.Equal({"Error"}, dlg.Seen)
+            End Using
+            Assert.DoesNotContain(strMarker & "-unsent", File.ReadAllText(Path.Combine(Path.GetTempPath(), "webservices-8765-errorlog.txt")))
+        Finally
+            objSettings("ManageInvest_ErrorLogService_MIErrorLogService") = strService
+        End Try
     End Sub
 
 #End Region
