@@ -717,8 +717,8 @@ Public Class ManageInvestMenu
         Dim myLine As String
         Dim myTypeNumber As String
 
-        myLine = CType(sender, MenuItem).Text
-        ' Takes everything before the first " - ", e.g. "12 - Bonds && Notes" gives "12". The text
+        myLine = CType(sender, MenuItem).Text.Replace("&&", "&")
+        ' Takes everything before the first " - ", e.g. "12 - Bonds & Notes" gives "12". The text
         ' always holds that separator because UpdateAssetClassItems builds it that way. Without
         ' it, IndexOf returns -1 and Substring throws ArgumentOutOfRangeException. A class number
         ' that itself contains " - " would be cut short.
@@ -755,7 +755,7 @@ Public Class ManageInvestMenu
         Select Case CurrentEntity.AssetClassCollection.GetByTypeNumber(myTypeNumber).AssetClassType
             Case AssetClassType.Physical
                 Dim myFrm As New FrmSellPhysicalStandard
-                myFrm.Text = "Sell " & myLine
+                myFrm.Text = "Sell " & myLine.Replace("&&", "&")
                 myFrm.Heading = myLine
                 myFrm.AssetClassNumber = myTypeNumber
                 Show(myFrm)
@@ -766,7 +766,7 @@ Public Class ManageInvestMenu
         Dim myLine As String
         Dim myTypeNumber As String
 
-        myLine = CType(sender, MenuItem).Text
+        myLine = CType(sender, MenuItem).Text.Replace("&&", "&")
         myTypeNumber = myLine.Substring(0, myLine.IndexOf(" - "))
 
         Select Case CurrentEntity.AssetClassCollection.GetByTypeNumber(myTypeNumber).AssetClassType
@@ -791,7 +791,7 @@ Public Class ManageInvestMenu
         Dim myLine As String
         Dim myTypeNumber As String
 
-        myLine = CType(sender, MenuItem).Text
+        myLine = CType(sender, MenuItem).Text.Replace("&&", "&")
         myTypeNumber = myLine.Substring(0, myLine.IndexOf(" - "))
 
         Select Case CurrentEntity.AssetClassCollection.GetByTypeNumber(myTypeNumber).AssetClassType
