@@ -944,6 +944,13 @@ Public Class AssetJobsTests
             AnswerDialogs(DialogResult.OK)
             Find(Of Button)(frmOne, "btnNext").PerformClick()
             Assert.Equal("Mark to Market", lstCaptions.Last)
+            ' A period that ends before it starts is refused as well.
+            Find(Of DateControl)(frmOne, "dteEndDate").DateValue = #11/30/2023#
+            Find(Of DateControl)(frmOne, "dteStartDate").DateValue = #12/31/2023#
+            AnswerDialogs(DialogResult.OK)
+            Find(Of Button)(frmOne, "btnNext").PerformClick()
+            Assert.True(frmOne.Visible)
+            Find(Of DateControl)(frmOne, "dteStartDate").DateValue = #7/1/2023#
             Find(Of DateControl)(frmOne, "dteEndDate").DateValue = #12/31/2023#
             Find(Of Button)(frmOne, "btnNext").PerformClick()
             Find(Of Button)(Page(Of FrmMarkToMarketPageTwo)(frmMain), "btnNext").PerformClick()
