@@ -967,6 +967,9 @@ Public Class FrmMainMenu
 #Region "User Control Pannel Functions"
 
     Public Sub ShowSubPanel(ByVal argPanel As System.Windows.Forms.Control)
+        For i As Integer = pnlMain.Controls.Count - 1 To 0 Step -1
+            pnlMain.Controls(i).Dispose()
+        Next
         pnlMain.Controls.Clear()
         argPanel.Location = New Point(0, 0)
         pnlMain.Controls.Add(argPanel)
