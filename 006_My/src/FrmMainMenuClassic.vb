@@ -60,6 +60,9 @@ Public Class FrmMainMenuClassic
 
         ' Only one sub-panel is shown at a time. Each Show method builds a new panel, so panel
         ' state is not kept between visits.
+        For i As Integer = Me.pnlMain.Controls.Count - 1 To 0 Step -1
+            Me.pnlMain.Controls(i).Dispose()
+        Next
         Me.pnlMain.Controls.Clear()
         argPanel.Location = New Point(0, 0)
         Me.pnlMain.Controls.Add(argPanel)
