@@ -515,6 +515,20 @@ Public Class StartJobsTests
         Assert.False(objSaved.UseStandardMenu)
         Assert.False(CBool(objSaved.ShowToolTips))
         Assert.True(objSaved.WebPreferences.ElsaRexNews)
+
+        ' A culture the list does not hold: saving keeps it and the type; Off then Cancel changes nothing.
+        GlobalValues.CurrentEntity.CultureInfo = New CultureInfo("en")
+        MenuClick("itmSettings")
+        frmSettings = Child(Of FrmSettings)()
+        ClickLink(Find(Of LinkLabel)(frmSettings, "lnkOff"))
+        Find(Of Button)(frmSettings, "Button1").PerformClick()
+        Assert.True(GlobalValues.CurrentEntity.PasswordOn)
+        MenuClick("itmSettings")
+        frmSettings = Child(Of FrmSettings)()
+        Answering({DialogResult.Yes}, Sub() Find(Of Button)(frmSettings, "btnSaveAndExit").PerformClick())
+        WaitForSave()
+        Assert.Equal("en", GlobalValues.CurrentEntity.CultureInfo.Name)
+        Assert.Equal("Individual", GlobalValues.CurrentEntity.EntityType)
         Application.CurrentCulture = CultureInfo.InvariantCulture
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
     End Sub
