@@ -1072,6 +1072,18 @@ Public Class OtherJobsTests
                 Invoke(frm, "Button1_Click", Nothing, EventArgs.Empty)
             End Using
             Assert.Equal(3, New OutlookInterop.Application().GetNamespace("MAPI").GetDefaultFolder(OutlookInterop.OlDefaultFolders.olFolderCalendar).Items.Count)
+            ' A second entry for that day keeps the hours it leaves empty.
+            Dim strHour8 As String = lstEvents.Single(Function(c) c.DateTimeOfEvent.Date = #2/15/2024#).Text(8)
+            Using frm As New FrmCalendar
+                frm.Show()
+                Find(Of Button)(frm, "btnAddNew").PerformClick()
+                Find(Of DateControl)(frm, "DateControlTxtBx").DateValue = #2/15/2024#
+                Find(Of TextBox)(Find(Of Panel)(frm, "PnlEventDescs").Controls(9), "TxtBox").Text = "Call broker"
+                Find(Of Button)(frm, "btnAdd").PerformClick()
+            End Using
+            Dim objDay As CalendarEvent = objEntity.CalendarEvents.GetAllEvents(True).Cast(Of CalendarEvent).Single(Function(c) c.DateTimeOfEvent.Date = #2/15/2024#)
+            Assert.Equal(strHour8, objDay.Text(8))
+            Assert.Equal("Call broker", objDay.Text(9))
         Finally
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", strDataHome)
         End Try
