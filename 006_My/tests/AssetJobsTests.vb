@@ -994,6 +994,9 @@ Public Class AssetJobsTests
             SelectAssetNode(trvItems, objFlat)
             Dim uclItems As UclDepreciationItems = Find(Of Panel)(frm, "PnlShowGround").Controls.OfType(Of UclDepreciationItems).Single
             Assert.Equal(2, Find(Of Panel)(uclItems, "PnlShowGround").Controls.Count)
+            ' Calculated to another date first: the processed total holds only the new amounts.
+            Find(Of DateControl)(uclItems, "_DcPerformDepTo").DateValue = #11/30/2023#
+            Find(Of Button)(uclItems, "Button2").PerformClick()
             ' A date after the financial period is refused.
             Find(Of DateControl)(uclItems, "_DcPerformDepTo").DateValue = #7/1/2024#
             AnswerDialogs(DialogResult.OK)
@@ -1011,6 +1014,7 @@ Public Class AssetJobsTests
         ' Prime cost: 8,000 x 10% x 153 days / 365.
         Assert.Equal(335.34D, Decimal.Round(objCarpet.Cost - objCarpet.OpeningAdjustableValue, 2))
         Assert.True(decExpense > 335.34D)
+        Assert.Equal(objFlat.DepreciationSchedule.Items.Cast(Of DepreciationItem).Sum(Function(i) Decimal.Round(i.Cost - i.OpeningAdjustableValue, 2)), decExpense)
         Dim objJournal As Transaction = objEntity.TransactionCollection.Items.Cast(Of Transaction).Single(Function(t) t.AdditionalInfoType = AdditionalInfoType.Depreciation)
         Assert.Equal(#12/31/2023#, objJournal.DateMarked)
         Assert.Equal(decExpense, Balance("53000", #12/31/2023#))
