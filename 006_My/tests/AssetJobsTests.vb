@@ -962,6 +962,14 @@ Public Class AssetJobsTests
                 dtxShare.Text = If(objLine.Tag Is objPartner, "40", "60")
                 GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dtxShare, New Object() {EventArgs.Empty})
             Next
+            ' A share above 100 is refused and set back to zero, and the total no longer reads 100.
+            Dim dtxPartner As DecimalTextBox = Find(Of DecimalTextBox)(lstSplit.Single(Function(l) l.Tag Is objPartner), "decPercentage")
+            AnswerDialogs(DialogResult.OK)
+            dtxPartner.Text = "140"
+            GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dtxPartner, New Object() {EventArgs.Empty})
+            Assert.Equal(60D, CDec(Find(Of DecimalTextBox)(frmThree, "decTotalPercentage").Text))
+            dtxPartner.Text = "40"
+            GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dtxPartner, New Object() {EventArgs.Empty})
             Find(Of Button)(frmThree, "btnNext").PerformClick()
             AnswerDialogs(DialogResult.OK)
             Find(Of Button)(Page(Of FrmMarkToMarketPageFour)(frmMain), "btnNext").PerformClick()
