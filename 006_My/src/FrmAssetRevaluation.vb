@@ -525,7 +525,7 @@ Public Class FrmAssetRevaluation
     End Sub
 
     Private Function GetDecimalPlaces(ByVal ArgValue As Decimal) As Integer
-        Dim StrValue As String = ArgValue.ToString
+        Dim StrValue As String = ArgValue.ToString(GlobalValues.CurrentEntity.CultureInfo)
         Dim IntPosition As Integer = StrValue.IndexOf(GlobalValues.CurrentEntity.CultureInfo.NumberFormat.NumberDecimalSeparator)
         Dim StrDecimalStr As String = String.Empty
         If IntPosition > -1 Then
