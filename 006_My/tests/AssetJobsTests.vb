@@ -994,6 +994,8 @@ Public Class AssetJobsTests
     Public Sub A11_DepreciationIsProcessedForTheScheduleAndPostedToTheLedger()
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         ScheduleDepreciation(objFlat)
+        Dim objShed As PhysicalAsset = AddPhysical("Shed", 5000D)
+        objShed.DepreciationRequired = True
         Dim decExpense As Decimal
         Using frm As New FrmProcessDepreciation
             frm.Show()
@@ -1014,6 +1016,12 @@ Public Class AssetJobsTests
             AnswerDialogs(DialogResult.OK)
             Find(Of Button)(uclItems, "BttnProcess").PerformClick()
             decExpense = Find(Of CurrencyBox)(uclItems, "CurrBxTotalDepExpense").DecimalValue
+            ' An asset whose schedule has no items yet: calculating and processing post nothing.
+            SelectAssetNode(trvItems, objShed)
+            uclItems = Find(Of Panel)(frm, "PnlShowGround").Controls.OfType(Of UclDepreciationItems).Single
+            Find(Of DateControl)(uclItems, "_DcPerformDepTo").DateValue = #12/31/2023#
+            Find(Of Button)(uclItems, "Button2").PerformClick()
+            Find(Of Button)(uclItems, "BttnProcess").PerformClick()
         End Using
 
         Assert.Equal("Process Transaction", lstCaptions.Last)
