@@ -412,6 +412,18 @@ Public Class CashJobsTests
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Unbalanced Transaction."}, dlg.Seen)
             End Using
+            ' A purchase whose credit line carries a tax without a collected account is refused after a warning.
+            Find(Of ComboBox)(frm, "cmbJournalType").SelectedItem = "Purchase"
+            FillJournalLines(frm, "52000", 100D, 0D, "51000", 20D, 0D, Bank(0).GLAccountNumber, 0D, 120D)
+            Dim objTax As ConsumptionTax = CType(objEntity.ConsumptionTaxCollection.Items(0), ConsumptionTax)
+            objTax.CollectedAccountNumber = ""
+            Find(Of ComboBox)(Find(Of Panel)(frm, "pnlLines").Controls(2), "cboTax").SelectedItem = objTax
+            Using dlg As New Dialogs(DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnProcess").PerformClick()
+                Assert.Equal({""}, dlg.Seen)
+            End Using
+            Assert.Empty(objEntity.TransactionCollection.Items)
+            Find(Of ComboBox)(frm, "cmbJournalType").SelectedItem = "Neither"
             FillJournalLines(frm, "52000", 100D, 0D, "51000", 20D, 0D, Bank(0).GLAccountNumber, 0D, 120D)
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
