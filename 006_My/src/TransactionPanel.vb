@@ -124,7 +124,7 @@ Partial Public Class TransactionPanel
                     If Me.cbxPrimaryCategoryFilter.Items.Count > 0 Then Me.cbxPrimaryCategoryFilter.SelectedIndex = 0
 
                     Me.cbxSecondaryCategory.Enabled = True
-                    If Me.cbxSecondaryCategory.Items.Count > 0 Then Me.cbxSecondaryCategory.SelectedItem = 0
+                    If Me.cbxSecondaryCategory.Items.Count > 0 Then Me.cbxSecondaryCategory.SelectedIndex = 0
 
                     Me.CbxSearchItems.Items.Clear()
                     Me.CbxSearchItems.Items.Add("-- Select --")
@@ -145,7 +145,7 @@ Partial Public Class TransactionPanel
                 If Me.cbxPrimaryCategoryFilter.Items.Count > 0 Then Me.cbxPrimaryCategoryFilter.SelectedIndex = 0
 
                 Me.cbxSecondaryCategory.Enabled = True
-                If Me.cbxSecondaryCategory.Items.Count > 0 Then Me.cbxSecondaryCategory.SelectedItem = 0
+                If Me.cbxSecondaryCategory.Items.Count > 0 Then Me.cbxSecondaryCategory.SelectedIndex = 0
 
                 Me.CbxSearchItems.Items.Clear()
                 Me.CbxSearchItems.Items.Add("-- Select --")
