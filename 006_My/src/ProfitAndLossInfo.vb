@@ -99,9 +99,9 @@ Public Class ProfitAndLossInfo
 
         frmProg.UpdateSetMessageValue("Extracting Income and Expense Account Details", 5)
         ' The account loop moves progress across 60 points. Example: 120 accounts add 0.5 each, so
-        ' progress goes from 0 up to 60. Count is Integer, so "/" gives a Double. An entity with
-        ' no accounts gives Infinity, and converting that to Decimal throws OverflowException.
-        Dim factoredProgMaxValue As Decimal = 60 / intlistOfAccounts.Count
+        ' progress goes from 0 up to 60. With no accounts the divisor is taken as 1, since the loop
+        ' below then never runs.
+        Dim factoredProgMaxValue As Decimal = 60 / Math.Max(intlistOfAccounts.Count, 1)
         Dim progBarValue As Decimal = 0
 
         For Each acc As Account In intlistOfAccounts
