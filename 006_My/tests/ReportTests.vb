@@ -420,6 +420,37 @@ Public Class ReportTests
         Assert.Equal(Utilities.FormatNumberForAccounting(90D), colRows.Single(Function(r) Not r.IsNull("ProfitBeforeTaxTitle"))("ProfitBeforeTaxEntityCurrent"))
     End Sub
 
+    <Fact>
+    Public Sub ProfitAndLossTaxesTheIncomeAndTakesTheWholeProvisionFromTheProfit()
+        ' One band from 1 with no upper limit at 10%; 3 of the tax was withheld and paid.
+        Dim objSchedule As New IncomeTaxSchedule("1", "Company tax")
+        objSchedule.IncomeTaxes.Add(New IncomeTax(1D, 0D, 10D, 0D, #7/1/2023#, #6/30/2024#, True, "Company"))
+        objEntity.IncomeTaxScheduleCollection.Add(objSchedule)
+        objEntity.AccountCollection.GetAccount("41010").IncomeTaxSchedules = New ArrayList From {objSchedule.ID}
+        objEntity.AccountCollection.Add(New Account("24020", "", "Withholding Tax Paid", AccountType.Liability, False))
+        objEntity.AccountReferences("WTAXPAID") = "24020"
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 100D, "Dividend")
+        Posted(TransactionType.GeneralJournal, #8/15/2023#, "24020", objBank.GLAccountNumber, 3D, "Tax withheld")
+
+        Dim objSet As ProfitAndLoss = ProfitAndLossInfo.CreateDataset(objEntity, New ArrayList From {objEntity}, #7/1/2023#, #12/31/2023#, Nothing, Nothing, frmProgress, False, 5, True, False, True)
+
+        Dim objProfit As DataRow = objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) Not r.IsNull("ProfitBeforeTaxTitle"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(3D), objProfit("TaxPaidEntityCurrent"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(10D), objProfit("ProvisionForTaxEntityCurrent"))
+        Assert.Equal(Utilities.FormatNumberForAccounting(90D), objProfit("ProfitAfterTaxEntityCurrent"))
+    End Sub
+
+    <Fact>
+    Public Sub ProfitAndLossInPercentagesCountsTheFirstDaysTransactions()
+        Posted(TransactionType.CashReceipt, #7/1/2023#, objBank.GLAccountNumber, "41010", 60D, "Dividend")
+        Posted(TransactionType.CashReceipt, #8/15/2023#, objBank.GLAccountNumber, "41010", 40D, "Dividend")
+        Posted(TransactionType.CashPayment, #9/1/2023#, "51000", objBank.GLAccountNumber, 10D, "Fees")
+
+        Dim objSet As ProfitAndLoss = ProfitAndLossInfo.CreateDatasetCommonSize(objEntity, New ArrayList From {objEntity}, #7/1/2023#, #12/31/2023#, Nothing, Nothing, frmProgress, False, 5, True, False, False)
+
+        Assert.Equal(Utilities.FormatNumberForAccounting(10D), objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) r("Title").ToString.Contains("51000"))("EntityCurrent"))
+    End Sub
+
     Private Function AddInvestor() As BusinessCard
         Dim objJane As New Individual("Jane", "Jane", "Doe")
         objJane.IsInvestor = True
