@@ -1182,7 +1182,7 @@ Public Class FrmImportExportTransactions
 
         ' Only in-period sales get a journal. Out-of-period sales still add the sale record and
         ' reduce units, and they set PreviousTransaction so the opening-balance notice appears.
-        If ArgSaleTrans.TransactionDate >= GlobalValues.CurrentEntity.StartOfPeriod And ArgSaleTrans.TransactionDate < GlobalValues.CurrentEntity.EndOfPeriod Then
+        If ArgSaleTrans.TransactionDate >= GlobalValues.CurrentEntity.StartOfPeriod And ArgSaleTrans.TransactionDate <= GlobalValues.CurrentEntity.EndOfPeriod Then
             Dim objTransaction As Transaction = SaleTransactionCreator.CreateJournal(ObjSaleRecord)
             If Not objTransaction Is Nothing Then
                 If Not objTransaction.Process Then
