@@ -206,6 +206,9 @@ Public Class OtherJobsTests
         ' A trade value over a million keeps its columns.
         Import("Type, Code" & vbCrLf & "BUY,BHP,""-$1,000,020.00"",25000,""$40.00"",""$20.00"",""1/05/2024""" & vbCrLf, "AUD")
         Assert.Equal(25000D, Holdings().Last.NumberOfUnitsOwned(#6/30/2024#))
+        ' A sale on the last day of the period is journalled too: the rest of the WBC leaves its account.
+        Import("Type, Code" & vbCrLf & "SELL,WBC,""$1,190.00"",-50,""$24.00"",""$10.00"",""30/06/2024""" & vbCrLf, "AUD")
+        Assert.Equal(0D, Balance(lstHoldings(2).AccountNumber, #6/30/2024#))
     End Sub
 
     <Fact>
