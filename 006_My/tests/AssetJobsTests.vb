@@ -839,6 +839,17 @@ Public Class AssetJobsTests
         Assert.Equal({670.68D, 838.36D}, colItems.Select(Function(i) i.AccumulatedDepreciation))
         Assert.Equal({7329.32D, 3161.64D}, colItems.Select(Function(i) i.WrittenDownValue))
         Assert.Equal(Decimal.Round(objFlat.AccumulatedDepreciation, 2), colItems.Sum(Function(i) i.AccumulatedDepreciation))
+
+        ' Reversed: the sale record goes, and the flat and its kitchen are held again.
+        Using frm As New FrmSellPhysicalStandard
+            frm.AssetClassNumber = "001"
+            frm.Show()
+            SelectAssetNode(Find(Of TreeView)(frm, "trvItems"), objFlat)
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK, DialogResult.OK)
+            Find(Of Button)(frm, "btnReverse").PerformClick()
+        End Using
+        Assert.Empty(objEntity.SaleRecordCollection.Items)
+        Assert.Equal(AssetStatus.Current, objKitchen.Status)
     End Sub
 
     ''' <summary>A9: Manage > Asset Revaluations.</summary>
