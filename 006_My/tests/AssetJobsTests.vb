@@ -748,6 +748,29 @@ Public Class AssetJobsTests
         Assert.Equal(objSale.TransactionID, objEntity.TransactionCollection.Items.Cast(Of Transaction).Last.ID)
     End Sub
 
+    ''' <summary>A7: a discounted gain of odd cents (30.69) halves into two 15.345s that round alike; the journal still balances.</summary>
+    <Fact>
+    Public Sub A7_DiscountedGainOfOddCentsIsStillJournalled()
+        BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Using frm As New FrmSellFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cmbAssetCodes").SelectedItem = "NAB"
+            Find(Of DateControl)(frm, "dclSaleDate").DateValue = #10/2/2023#
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnitsSold").Text = "31"
+            Find(Of CurrencyBox)(frm, "cbxSalePrice").DecimalValue = 2.99D
+            Dim objLine As SaleDisplayLine = Find(Of Panel)(frm, "pnlLines").Controls.Cast(Of SaleDisplayLine).Single
+            Find(Of ComboBox)(objLine, "cmbRuleApplied").SelectedItem = Rule("Discount Method")
+            Find(Of DecimalTextBox)(objLine, "dtxNumberOfUnitsSoldOnLine").Text = "31"
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnProcess").PerformClick()
+        End Using
+
+        Assert.Equal("Transaction Created", lstCaptions.Last)
+        Assert.Equal(-200D + 92.69D, objBank(#10/31/2023#))
+    End Sub
+
     ''' <summary>A7: a bought option is sold through the same screen (its derivative class).</summary>
     <Fact>
     Public Sub A7_BoughtOptionIsSoldAndAWrittenOneIsNotOffered()
