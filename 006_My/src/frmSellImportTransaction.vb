@@ -481,6 +481,11 @@ Public Class FrmSellImportTransaction
 
         decTotalNumberOfUnitsSold = 0
 
+        If cmbBankAccount.SelectedItem Is Nothing Then
+            MessageBox.Show("Please select the bank account that will receive the proceeds of the sale.", "No bank account selected", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End If
+
         ' The units allocated across the lines must equal the units sold exactly, neither fewer
         ' nor more.
         For Each objSaleDisplayLine2 In pnlLines.Controls
