@@ -771,6 +771,28 @@ Public Class AssetJobsTests
         Assert.Equal(-200D + 92.69D, objBank(#10/31/2023#))
     End Sub
 
+    ''' <summary>A7: a tax amount with no tax type is a cost of the sale, also on lines drawn after it was typed.</summary>
+    <Fact>
+    Public Sub A7_TaxWithNoTaxTypeIsACostOfLinesDrawnAfterIt()
+        BuyShares("NAB", #8/1/2022#, 100D, 2D)
+        Using frm As New FrmSellFinancialStandard
+            frm.AssetClassNumber = "501"
+            frm.Show()
+            Find(Of Button)(frm, "btnAddNew").PerformClick()
+            Find(Of ComboBox)(frm, "cmbAssetCodes").SelectedItem = "NAB"
+            Find(Of DecimalTextBox)(frm, "dtxNumberOfUnitsSold").Text = "100"
+            Find(Of CurrencyBox)(frm, "cbxSalePrice").DecimalValue = 3D
+            Find(Of CurrencyBox)(frm, "ctxTaxAmountOnCost").DecimalValue = 5D
+            Find(Of DateControl)(frm, "dclSaleDate").DateValue = #10/2/2023#
+            Find(Of DecimalTextBox)(Find(Of Panel)(frm, "pnlLines").Controls(0), "dtxNumberOfUnitsSoldOnLine").Text = "100"
+            Assert.Equal(95D, Find(Of CurrencyBox)(frm, "cbxProfitTotal").DecimalValue)
+            AnswerDialogs(DialogResult.Yes, DialogResult.OK)
+            Find(Of Button)(frm, "btnProcess").PerformClick()
+        End Using
+
+        Assert.Equal(-200D + 295D, objBank(#10/31/2023#))
+    End Sub
+
     ''' <summary>A7: a bought option is sold through the same screen (its derivative class).</summary>
     <Fact>
     Public Sub A7_BoughtOptionIsSoldAndAWrittenOneIsNotOffered()
