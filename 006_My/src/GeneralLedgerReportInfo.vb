@@ -19,9 +19,7 @@ Public Class GeneralLedgerReportInfo
         If Not (argProgress Is Nothing) Then
             ' The remaining progress is spread over every account, including inactive ones that
             ' may be skipped. Example: a bar at 40 with 120 accounts advances 0.5 per row.
-            If GlobalValues.CurrentEntity.AccountCollection.Items.Count > 0 Then
-                increment = CType((100 - argProgress._ProgressBar.Value) / GlobalValues.CurrentEntity.AccountCollection.Items.Count, Decimal)
-            End If
+            increment = CType((100 - argProgress._ProgressBar.Value) / Math.Max(GlobalValues.CurrentEntity.AccountCollection.Items.Count, 1), Decimal)
             totalComplete = CType(argProgress._ProgressBar.Value, Decimal)
             argProgress.lblMajorTask.Text = "Creating Account Structure Report"
             argProgress.Show()

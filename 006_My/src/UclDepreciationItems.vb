@@ -142,7 +142,6 @@ Public Class UclDepreciationItems
                 ObjUclDepItemLine = TryCast(ObjCtrl, UclDepItemLine)
                 If ObjUclDepItemLine Is Nothing Then Continue For
                 ObjUclDepItemLine._CubxDepreciationExpense.Visible = True
-                CurrBxTotalDepExpense.DecimalValue += ObjUclDepItemLine._CubxDepreciationExpense.DecimalValue
                 If ObjUclDepItemLine.Tag IsNot Nothing AndAlso TypeOf (ObjUclDepItemLine.Tag) Is DepreciationItem Then
                     ' Calculate passes False for the first two flags, while Process passes True
                     ' for them.
@@ -167,7 +166,6 @@ Public Class UclDepreciationItems
                     Continue For
                 End If
                 ObjUclDepItemLine._CubxDepreciationExpense.Visible = True
-                CurrBxTotalDepExpense.DecimalValue += ObjUclDepItemLine._CubxDepreciationExpense.DecimalValue
                 If ObjUclDepItemLine.Tag IsNot Nothing AndAlso TypeOf (ObjUclDepItemLine.Tag) Is DepreciationItem Then
                     ObjUclDepItemLine._CubxDepreciationExpense.DecimalValue = DirectCast(ObjUclDepItemLine.Tag, DepreciationItem).PerformDepreciation(_DcPerformDepTo.DateValue, True, True, False, True)
                     ' A single line with zero expense sets this flag, and that stops the journal
