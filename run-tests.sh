@@ -26,6 +26,7 @@ export MONO_IOMAP=all
 for dll in $(find . -path '*/tests/bin/Release/net48/*Tests.dll' | sort); do
   echo "== $dll"
   # Mono's native drawing layer (libgdiplus) now and then crashes the runner, or its unload hangs,
-  # on its own: a signal or the time limit, not a failed test. Such a run is repeated once.
-  timeout 900 mono "$RUNNER" "$dll" -noshadow || { rc=$?; [ "$rc" -ge 124 ] || exit "$rc"; echo "== again (runner ended with $rc): $dll"; timeout 900 mono "$RUNNER" "$dll" -noshadow; }
+  # on its own: a signal or the time limit, not a failed test. Such a run is repeated once. A runner
+  # stuck in Mono's crash reporter ignores the stop at the limit and is killed 30 seconds later.
+  timeout -k 30 900 mono "$RUNNER" "$dll" -noshadow || { rc=$?; [ "$rc" -ge 124 ] || exit "$rc"; echo "== again (runner ended with $rc): $dll"; timeout -k 30 900 mono "$RUNNER" "$dll" -noshadow; }
 done
