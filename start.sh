@@ -3,7 +3,7 @@
 # uses Xvfb when there is no display, and runs App.exe from its own folder, where its files folder lies.
 set -e
 cd "$(dirname "$0")"
-dotnet build 006_My/src/App.vbproj -c Release -v q -nologo
+dotnet build App/src/App.vbproj -c Release -v q -nologo
 dotnet build stubs/WebServices/WebServices.vbproj -c Release -v q -nologo
 stubs/WebServices/start-server.sh
 if [ -z "$DISPLAY" ]; then
@@ -12,5 +12,5 @@ if [ -z "$DISPLAY" ]; then
   sleep 1
 fi
 export MONO_IOMAP=all
-cd 006_My/src/bin/Release/net48
+cd App/src/bin/Release/net48
 exec mono App.exe

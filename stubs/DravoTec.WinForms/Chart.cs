@@ -609,7 +609,7 @@ namespace DravoTec.WinForms
         // Extensions are not licensed in this copy: every extension is answered with the Design licence bit.
         LicenseTypes IContainerX.CheckExtension(string name, out string copy) { copy = null; return LicenseTypes.Design; }
 
-        // Binary persistence is handed on to the design-time part's persisters (part 002), where it is loaded.
+        // Binary persistence is handed on to the design-time part's persisters (DravoTec.Designer), where it is loaded.
         IPersistBase IContainerX.CreateBinaryReader(Stream stream) { return BinaryPersistence("DravoTec.Designer.BinaryPersister", stream); }
         IPersistBase IContainerX.CreateBinaryWriter(Stream stream) { return BinaryPersistence("DravoTec.Designer.BinarySerializer", stream); }
         static IPersistBase BinaryPersistence(string typeName, Stream stream)

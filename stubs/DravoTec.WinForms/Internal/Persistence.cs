@@ -1,6 +1,6 @@
 // Part of the stand-in for the missing chart core (DravoTec.WinForms): the persistence contract.
-// One contract serves the designer part (002, whose persisters implement it) and the parts
-// 003-005 (whose objects serialize themselves through it). Written from those callers.
+// One contract serves the designer part (DravoTec.Designer, whose persisters implement it) and the
+// Annotation, CategBar and Financial parts (whose objects serialize themselves through it). Written from those callers.
 using System;
 using System.Drawing;
 using System.Globalization;
