@@ -184,17 +184,17 @@ namespace DravoTec.WinForms.Annotation {
 			base.ResetBounds();
 		}
 
-		internal override void Move(int x,int y,bool flag,bool _complete) {
-			base.Move(x,y,flag,_complete);
-			if(!flag)
+		internal override void Move(int x,int y,bool commitChanges,bool reAttach) {
+			base.Move(x,y,commitChanges,reAttach);
+			if(!commitChanges)
 				UpdateArrow();
 		}
 
-		internal override void Resize(int x,int y,bool flag,HitFlag hf,bool acceptMinMax) {
-			base.Resize(x,y,flag,hf,acceptMinMax);
+		internal override void Resize(int x,int y,bool commitChanges,HitFlag flags,bool reAttach) {
+			base.Resize(x,y,commitChanges,flags,reAttach);
 			// While a new balloon is being dragged out, the tail corner follows the drag direction
 			// given by the signs of the bounds.
-			if(flag) {
+			if(commitChanges) {
 				if(!m_useArrow) {
 					if(LogicalBounds.Width >= 0) {
 						if(LogicalBounds.Height >= 0)
@@ -242,9 +242,9 @@ namespace DravoTec.WinForms.Annotation {
 			UpdateArrow();
 		}
 
-		internal override void SetBounds(Rectangle r,bool _complete) {
-			base.SetBounds(r,_complete);
-			if(!_complete)
+		internal override void SetBounds(Rectangle r,bool commitChanges) {
+			base.SetBounds(r,commitChanges);
+			if(!commitChanges)
 				UpdateArrow();
 		}
 
