@@ -74,7 +74,7 @@ namespace DravoTec.WinForms.Annotation {
 			}
 		}
 		
-		internal override void Move(int dx, int dy, bool translateBounds, bool translatePoints) {
+		internal override void Move(int dx, int dy, bool commitChanges, bool reAttach) {
 			Rectangle obounds, nbounds;
 			int odx, ody;
 			int i;
@@ -91,7 +91,7 @@ namespace DravoTec.WinForms.Annotation {
 					this.vertices[i].X += dx - odx;
 					this.vertices[i].Y += dy - ody;
 				}
-			base.Move(dx, dy, translateBounds, translatePoints);
+			base.Move(dx, dy, commitChanges, reAttach);
 		}
 		
 		internal override HitFlag HitTest(int x, int y) {
@@ -110,7 +110,7 @@ namespace DravoTec.WinForms.Annotation {
 			return HitFlag.Capture;
 		}
 
-		internal override void Resize(int dx, int dy, bool translate, HitFlag flag, bool useTransformation) {
+		internal override void Resize(int dx, int dy, bool commitChanges, HitFlag flags, bool reAttach) {
 			if (vertexCount == 0)
 				drawing = true;
 			if (this.activeVertex < 0)
@@ -120,16 +120,16 @@ namespace DravoTec.WinForms.Annotation {
 			// where the drag began, not from the last mouse event.
 			vertices[activeVertex] = this.anchorPoint;
 
-			if ((flag&HitFlag.SizeUp) == HitFlag.SizeUp)
+			if ((flags&HitFlag.SizeUp) == HitFlag.SizeUp)
 				vertices[activeVertex].Y += dy;
-			if ((flag&HitFlag.SizeDown) == HitFlag.SizeDown)
+			if ((flags&HitFlag.SizeDown) == HitFlag.SizeDown)
 				vertices[activeVertex].Y += dy;
-			if ((flag&HitFlag.SizeLeft) == HitFlag.SizeLeft)
+			if ((flags&HitFlag.SizeLeft) == HitFlag.SizeLeft)
 				vertices[activeVertex].X += dx;
-			if ((flag&HitFlag.SizeRight) == HitFlag.SizeRight)
+			if ((flags&HitFlag.SizeRight) == HitFlag.SizeRight)
 				vertices[activeVertex].X += dx;
 
-			if (!translate)
+			if (!commitChanges)
 				return;
 
 			// Ending a drawing drops the trailing rubber-band vertex. It also trims the array to
@@ -146,10 +146,10 @@ namespace DravoTec.WinForms.Annotation {
 			}
 
 			UpdateLogicalBounds();
-			CommitBounds(useTransformation);
+			CommitBounds(reAttach);
 		}	
 	
-		internal override void RotateBounds(bool angle, Point center) {
+		internal override void RotateBounds(bool clockWise, Point center) {
 			int i;
 			Point v;
 			Rectangle r;
@@ -165,8 +165,8 @@ namespace DravoTec.WinForms.Annotation {
 			for (i = 0; i < this.vertexCount; i++) {
 				v = this.vertices[i];
 				// This is a quarter turn about the center; the flag chooses the direction.
-				this.vertices[i].X = center.X + (angle ? -(v.Y - center.Y) : (v.Y - center.Y));
-				this.vertices[i].Y = center.Y - (angle ? -(v.X - center.X) : (v.X - center.X));
+				this.vertices[i].X = center.X + (clockWise ? -(v.Y - center.Y) : (v.Y - center.Y));
+				this.vertices[i].Y = center.Y - (clockWise ? -(v.X - center.X) : (v.X - center.X));
 			}
 			RefreshBounds();
 		}
