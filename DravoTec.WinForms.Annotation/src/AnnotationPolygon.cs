@@ -243,10 +243,10 @@ namespace DravoTec.WinForms.Annotation {
 
 		internal override bool TryScale(Point baseBounds, Point scale) {
 			Rectangle obounds = this.LogicalBounds;
-			bool flag = base.TryScale(baseBounds, scale);
+			bool scaled = base.TryScale(baseBounds, scale);
 			
 			if (this.vertices != null) {
-				if (flag) {
+				if (scaled) {
 					// This copy is taken before scaling so that ResetBounds can restore the exact
 					// unscaled vertices.
 					this.savedVertices = new Point[this.vertices.Length];
@@ -268,7 +268,7 @@ namespace DravoTec.WinForms.Annotation {
 				}
 			}
 
-			return flag;
+			return scaled;
 		}
 			
 		internal override void ResetBounds() {
