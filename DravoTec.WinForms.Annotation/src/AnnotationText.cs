@@ -124,9 +124,9 @@ namespace DravoTec.WinForms.Annotation
 			drawString.Dispose();
 		}
 
-		internal override void Resize(int left, int top, bool move, HitFlag hit, bool copy)
+		internal override void Resize(int x, int y, bool commitChanges, HitFlag flags, bool reAttach)
 		{
-			base.Resize(left, top, move, hit, copy);
+			base.Resize(x, y, commitChanges, flags, reAttach);
 			// A manual resize replaces any pending auto-size.
 			SizePending = false;
 		}
@@ -303,12 +303,12 @@ namespace DravoTec.WinForms.Annotation
 			Invalidate();
 		}
 
-		internal override void RotateBounds(bool rotate, Point center)
+		internal override void RotateBounds(bool clockWise, Point center)
 		{
 			// Adding 3 is the same as subtracting 1 modulo 4, so the value stays in 0..3 while
 			// turning the other way.
-			this.OrientationValue = (this.OrientationValue + (rotate ? 3 : 1)) % 4;
-			base.RotateBounds(rotate, center);
+			this.OrientationValue = (this.OrientationValue + (clockWise ? 3 : 1)) % 4;
+			base.RotateBounds(clockWise, center);
 		}
 
 		internal override bool TryScale(Point pp, Point np)
