@@ -369,16 +369,16 @@ namespace DravoTec.WinForms.CategBar
             internal void DrawTinted(System.Drawing.Graphics graphics, ref Rectangle rect, System.Drawing.Color color)
             {
                 ImageAttributes attributes;
-                Size size;
-                Size size2;
-                Size size3;
-                Size size4;
+                Size topLeft;
+                Size topRight;
+                Size bottomLeft;
+                Size bottomRight;
                 Rectangle rectangle;
                 Brush brush;
-                int num;
-                int num2;
-                int num3;
-                int num4;
+                int leftInset;
+                int topInset;
+                int rightInset;
+                int bottomInset;
                 // The shared attributes are reused only for the tint colour; any other colour gets
                 // temporary attributes that are disposed at the end.
                 if (color == this.Owner.tintColor)
@@ -389,23 +389,23 @@ namespace DravoTec.WinForms.CategBar
                 {
                     attributes = CategoryBarPainter.CreateTintAttributes(color);
                 }
-                this.DrawSegmentRow(graphics, rect, this.SegmentIndex, 0, attributes, out size, out size2);
-                this.DrawSegmentRow(graphics, rect, this.SegmentIndex + 5, DrawDirection.Horizontal, attributes, out size3, out size4);
+                this.DrawSegmentRow(graphics, rect, this.SegmentIndex, 0, attributes, out topLeft, out topRight);
+                this.DrawSegmentRow(graphics, rect, this.SegmentIndex + 5, DrawDirection.Horizontal, attributes, out bottomLeft, out bottomRight);
                 brush = new SolidBrush(color);
                 // The interior fill uses the smaller of each pair of corner sizes so it reaches
                 // under the smaller corner. With a top-left corner 4 wide and a bottom-left 6
                 // wide, the fill starts 4 pixels in.
-                num = Math.Min(size.Width, size3.Width);
-                num2 = Math.Min(size.Height, size2.Height);
-                num3 = Math.Min(size2.Width, size4.Width);
-                num4 = Math.Min(size3.Height, size4.Height);
-                graphics.FillRectangle(brush, rect.X + num, rect.Y + num2, rect.Width - num - num3, rect.Height - num2 - num4);
+                leftInset = Math.Min(topLeft.Width, bottomLeft.Width);
+                topInset = Math.Min(topLeft.Height, topRight.Height);
+                rightInset = Math.Min(topRight.Width, bottomRight.Width);
+                bottomInset = Math.Min(bottomLeft.Height, bottomRight.Height);
+                graphics.FillRectangle(brush, rect.X + leftInset, rect.Y + topInset, rect.Width - leftInset - rightInset, rect.Height - topInset - bottomInset);
                 brush.Dispose();
                 // The left edge spans the height between the top-left and bottom-left corners; the
                 // right edge below uses the right corners.
-                rectangle = new Rectangle(rect.X, rect.Y + size.Height, rect.Width, (rect.Height - size.Height) - size3.Height);
+                rectangle = new Rectangle(rect.X, rect.Y + topLeft.Height, rect.Width, (rect.Height - topLeft.Height) - bottomLeft.Height);
                 this.DrawSegmentStrip(graphics, rectangle, this.SegmentIndex + 3, 0, attributes);
-                rectangle = new Rectangle(rect.X, rect.Y + size2.Height, rect.Width, (rect.Height - size2.Height) - size4.Height);
+                rectangle = new Rectangle(rect.X, rect.Y + topRight.Height, rect.Width, (rect.Height - topRight.Height) - bottomRight.Height);
                 this.DrawSegmentStrip(graphics, rectangle, this.SegmentIndex + 4, DrawDirection.Vertical, attributes);
                 if (color != this.Owner.tintColor)
                 {
