@@ -389,7 +389,7 @@ namespace DravoTec.WinForms.CategBar
 		/// </summary>
 		private void UpdateHotTrackColor()
 		{
-			Color b1;
+			Color highlight;
 			Bitmap b;
 			Graphics g;
 
@@ -397,10 +397,10 @@ namespace DravoTec.WinForms.CategBar
 			// The hot track color is derived by alphapainting the color of
 			// SystemColors.Highlight on white.
 			//
-			b1 = this.Opaque(SystemColors.Highlight);			// Get the color to paint
+			highlight = this.Opaque(SystemColors.Highlight);			// Get the color to paint
 			b = new Bitmap(1, 1);
 			g = Graphics.FromImage(b);
-			hotTrackColor = this.BlendOnWhite(g, b, 64, b1);
+			hotTrackColor = this.BlendOnWhite(g, b, 64, highlight);
 			g.Dispose();
 			b.Dispose();
 		}
