@@ -108,11 +108,11 @@ namespace DravoTec.Designer
         bool IPersistBase.Serialize(string name, ref Font val)
 		{
 			// fonts are shared by reference
-			bool flag;
+			bool mustRead;
 			long refHashCode;
-			object found = Serialize(out flag, out refHashCode);
+			object found = Serialize(out mustRead, out refHashCode);
 
-			if (!flag)
+			if (!mustRead)
 			{
 				val = (Font)found;
 				return false;
@@ -165,11 +165,11 @@ namespace DravoTec.Designer
 
 		public object Serialize(string name, object parent, string sname, ObjFlags flags)
 		{
-			bool flag;
+			bool mustRead;
 			long refHashCode;
-			object arr = Serialize(out flag, out refHashCode);
+			object arr = Serialize(out mustRead, out refHashCode);
 
-			if (!flag)
+			if (!mustRead)
 			{
 				return arr;
 			}
@@ -226,13 +226,13 @@ namespace DravoTec.Designer
 			return false;
 		}
 
-        object Serialize(out bool flag, out long refHashCode)
+        object Serialize(out bool mustRead, out long refHashCode)
         {
             refHashCode = m_reader.ReadInt64();
 
             if (refHashCode == 0)
             {
-                flag = false;
+                mustRead = false;
                 return null;
             }
 
@@ -240,11 +240,11 @@ namespace DravoTec.Designer
 
             if (found == null)
             {
-                flag = true;
+                mustRead = true;
                 return null;
             }
 
-			flag = false;
+			mustRead = false;
 			return found;
         }
 
