@@ -128,9 +128,9 @@ namespace DravoTec.Designer
 
 			for (int i = 0; i < count; i++)
 			{
-				string obj = null;
-				Serialize(name, ref obj);
-				fontNames[i] = obj;
+				string fontName = null;
+				Serialize(name, ref fontName);
+				fontNames[i] = fontName;
 			}
 
 			((IPersistBase)this).Serialize(name, ref emSize, 8f);
