@@ -693,9 +693,9 @@ namespace DravoTec.Designer
 				if (m_imageNew != null && info.IsNew)
 				{
 					SizeF size = e.Graphics.MeasureString(info.Name, e.Font);
-					Size size1 = size.ToSize();
+					Size textSize = size.ToSize();
 					e.Graphics.DrawImageUnscaled(m_imageNew,
-						textRect.X + size1.Width,
+						textRect.X + textSize.Width,
 						(e.Bounds.Y + e.Bounds.Bottom - m_imageNew.Height) / 2);
 				}
 			}
