@@ -229,7 +229,7 @@ namespace DravoTec.Designer
         }
         MemoryStream IChartDesignerHost.ExportSample(IComponent target, Type type)
         {
-            return Export((object)target, type);
+            return Export(target, type);
         }
 
         void IChartDesignerHost.ImportSample(IComponent target, Type type, MemoryStream stream)
@@ -238,7 +238,7 @@ namespace DravoTec.Designer
             {
                 return;
             }
-            Import((object)target, type, stream);
+            Import(target, type, stream);
         }
         object IChartDesignerHost.ELDEVEXDesignerHost
         {
@@ -541,14 +541,14 @@ namespace DravoTec.Designer
 
         private object GetProp(string propertyName)
         {
-            object target = (object)component;
+            object target = component;
             ChartDesigner.SetPropInfo(ref propertyName, ref target);
             return target.GetType().InvokeMember(propertyName, BindingFlags.GetProperty, null, target, null);
         }
 
         private void SetProp(string propertyName, object value)
         {
-            object target = (object)component;
+            object target = component;
             PropertyDescriptor propertyDescriptor = null;
             IComponentChangeService componentChangeService;
             // A PropertyDescriptor is looked up only for a plain name on the component. For dotted
