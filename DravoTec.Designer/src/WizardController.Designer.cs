@@ -652,8 +652,7 @@ namespace DravoTec.Designer
                 if (reflPropertyInfo == null)
                     return null;
 
-                object result = reflPropertyInfo.GetValue(m_wizard, null);
-                return result;
+                return reflPropertyInfo.GetValue(m_wizard, null);
             }
 
             private void SetPropertyValue(string name, object newValue)
