@@ -80,17 +80,17 @@ namespace DravoTec.Designer
 	[System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)]
 	internal struct NcCalcSizeParams
 	{
-		public NativeRect a;
+		public NativeRect Proposed;
 	}
 
-	/// <summary>A rectangle by its edges: a left, b top, c right, d bottom.</summary>
+	/// <summary>A rectangle by its edges.</summary>
 	[System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)]
 	internal struct NativeRect
 	{
-		public int a;
-		public int b;
-		public int c;
-		public int d;
+		public int Left;
+		public int Top;
+		public int Right;
+		public int Bottom;
 	}
 
 	/// <summary>

@@ -85,15 +85,15 @@ namespace DravoTec.Designer
 						return;
 					}
 					NcCalcSizeParams nc = (NcCalcSizeParams) Marshal.PtrToStructure(m.LParam, typeof(NcCalcSizeParams));
-					int vvOrg = nc.a.b; 
+					int vvOrg = nc.Proposed.Top; 
 					int vcHeight = CaptionHeight;
 					int ofs = captionVisible ? 2 : 1;
 					// Reserves the caption height plus frame pixels at the top: two pixels when
 					// the caption is shown, one when it is not.
-					nc.a.b = vvOrg + (vcHeight + ofs);
-					--nc.a.d;
-					++nc.a.a;
-					--nc.a.c;
+					nc.Proposed.Top = vvOrg + (vcHeight + ofs);
+					--nc.Proposed.Bottom;
+					++nc.Proposed.Left;
+					--nc.Proposed.Right;
 					Marshal.StructureToPtr(nc, m.LParam, false);
 					// Tells Windows the rectangles in the structure are valid.
 					m.Result = new IntPtr(WVR_VALIDRECTS);
