@@ -85,12 +85,12 @@ namespace DravoTec.Designer
 						return;
 					}
 					NcCalcSizeParams nc = (NcCalcSizeParams) Marshal.PtrToStructure(m.LParam, typeof(NcCalcSizeParams));
-					int vvOrg = nc.Proposed.Top; 
+					int originalTop = nc.Proposed.Top; 
 					int vcHeight = CaptionHeight;
 					int ofs = captionVisible ? 2 : 1;
 					// Reserves the caption height plus frame pixels at the top: two pixels when
 					// the caption is shown, one when it is not.
-					nc.Proposed.Top = vvOrg + (vcHeight + ofs);
+					nc.Proposed.Top = originalTop + (vcHeight + ofs);
 					--nc.Proposed.Bottom;
 					++nc.Proposed.Left;
 					--nc.Proposed.Right;
