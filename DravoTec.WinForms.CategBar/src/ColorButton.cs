@@ -33,7 +33,7 @@ namespace DravoTec.WinForms.CategBar
 			insideColor = Color.Empty;
 		}
 
-		void IPersistable.Serialize(bool load, IPersistBase persist)
+		void IPersistable.Serialize(bool saving, IPersistBase persist)
 		{
 			persist.Serialize("Face", ref faceColor);
 			persist.Serialize("ActiveFace", ref activeFaceColor);
