@@ -63,7 +63,7 @@ namespace DravoTec.WinForms.CategBar
             this.savedColors = this.bar.Colors.Copy();
             this.bar.BorderGap = borderGap;
             this.bar.ButtonGap = size;
-            this.bar.stateFlags &= ~(CategoryBar.StateFlags) 0x110;
+            this.bar.stateFlags &= ~(CategoryBar.StateFlags.HotTracking | CategoryBar.StateFlags.SelectOnPress);
         }
 
         Rectangle ICategoryBarPainter.PaintExternal(IGraphicsEx g, Rectangle cbd, System.Drawing.Size r, ColorButton colors)
