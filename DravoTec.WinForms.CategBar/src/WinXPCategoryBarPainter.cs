@@ -232,9 +232,9 @@ namespace DravoTec.WinForms.CategBar
 
 
 
-		Rectangle ICategoryBarPainter.AdjustRect(PainterRect rect, Rectangle r)
+		Rectangle ICategoryBarPainter.AdjustRect(PainterRect painterRect, Rectangle r)
 		{
-			switch(rect)
+			switch(painterRect)
 			{
 				case PainterRect.Child:
 					r.Inflate(-TopGap,-TopGap);
