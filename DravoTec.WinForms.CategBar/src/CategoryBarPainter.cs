@@ -66,9 +66,9 @@ namespace DravoTec.WinForms.CategBar
             this.bar.stateFlags &= ~(CategoryBar.StateFlags.HotTracking | CategoryBar.StateFlags.SelectOnPress);
         }
 
-        Rectangle ICategoryBarPainter.PaintExternal(IGraphicsEx g, Rectangle cbd, System.Drawing.Size r, ColorButton colors)
+        Rectangle ICategoryBarPainter.PaintExternal(IGraphicsEx g, Rectangle r, System.Drawing.Size sizeBtn, ColorButton colors)
         {
-            return cbd;
+            return r;
         }
 
         void ICategoryBarPainter.PaintItem(IGraphicsEx g, Rectangle outter, Rectangle inner, Category category, ColorButton colors, PainterItemStates states, Size size)
