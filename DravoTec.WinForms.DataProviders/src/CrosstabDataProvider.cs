@@ -88,7 +88,7 @@ namespace DravoTec.WinForms.DataProviders
 			pointIndices = new System.Collections.Hashtable();
 			seriesPointCounts = new System.Collections.Hashtable();
 			compositeRowHeading = false;
-			nullColumnHeading = a.av("Other");
+			nullColumnHeading = ResourceStrings.GetString("Other");
 			isNullValue = false;
 			isNullFromValue = false;
 			hasFromValue = false;
@@ -281,11 +281,11 @@ namespace DravoTec.WinForms.DataProviders
 				{
 					if (rowHeading == null)
 					{
-						throw new Exception(a.av("RowHeadingRequired"));
+						throw new Exception(ResourceStrings.GetString("RowHeadingRequired"));
 					}
 					if (rowHeading == DBNull.Value)
 					{
-						throw new Exception(a.av("NoNullValues"));
+						throw new Exception(ResourceStrings.GetString("NoNullValues"));
 					}
 				}
 				// Point and series indices must be assigned before the value is read, because the
@@ -633,15 +633,15 @@ namespace DravoTec.WinForms.DataProviders
 			}
 			if (!hasPoint)
 			{
-				throw new Exception(a.av("RowHeadingNotFound"));
+				throw new Exception(ResourceStrings.GetString("RowHeadingNotFound"));
 			}
 			if (!hasSeries)
 			{
-				throw new Exception(a.av("ColumnHeadingNotFound"));
+				throw new Exception(ResourceStrings.GetString("ColumnHeadingNotFound"));
 			}
 			if (!hasValue)
 			{
-				throw new Exception(a.av("ValueHeadingNotFound"));
+				throw new Exception(ResourceStrings.GetString("ValueHeadingNotFound"));
 			}
 		}
 

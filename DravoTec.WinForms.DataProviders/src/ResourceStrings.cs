@@ -4,9 +4,9 @@ namespace DravoTec.WinForms.DataProviders
 	/// The part's resource-string accessor. Its resources are not in the sources, so it answers
 	/// the key it is given.
 	/// </summary>
-	internal static class a
+	internal static class ResourceStrings
 	{
-		internal static string av(string key)
+		internal static string GetString(string key)
 		{
 			return key;
 		}
