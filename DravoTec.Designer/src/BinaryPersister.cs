@@ -674,11 +674,11 @@ namespace DravoTec.Designer
 			}
 
 			// finalize the object
-            IDeserializationCallback callback2 = result as IDeserializationCallback;
+            IDeserializationCallback deserializationCallback = result as IDeserializationCallback;
 
-            if (callback2 != null)
+            if (deserializationCallback != null)
             {
-                callback2.OnDeserialization(null);
+                deserializationCallback.OnDeserialization(null);
             }
 
 			return result;
