@@ -188,9 +188,9 @@ namespace DravoTec.Designer
 			{
 				// Without KeepDescriptorAttributes, the attributes come from reflection on the
 				// declared property only.
-				object[] attrs2 = prop.GetCustomAttributes(false);
-				all = new Attribute[attrs2.Length];
-				attrs2.CopyTo(all, 0);
+				object[] declaredAttributes = prop.GetCustomAttributes(false);
+				all = new Attribute[declaredAttributes.Length];
+				declaredAttributes.CopyTo(all, 0);
 			}
 
 			if ((options & PropertyCopyOptions.MakeBrowsable) != 0)
@@ -252,8 +252,8 @@ namespace DravoTec.Designer
 			try
 			{
 				Type t = obj.GetType();
-				Type t2 = t.GetInterface(Type, true);
-				MethodInfo mi = t2.GetMethod(name);
+				Type interfaceType = t.GetInterface(Type, true);
+				MethodInfo mi = interfaceType.GetMethod(name);
 				if (mi != null)
 				{
 					retVal = mi.Invoke(obj, Params);
