@@ -511,13 +511,13 @@ namespace DravoTec.Designer
 				int n = l.GetIndexes(out indexNames);
 				int[] indices = new int[n];
 
-				foreach (object o2 in EnumerateChildren())
+				foreach (object child in EnumerateChildren())
 				{
-					tagName = GetItemName(o2);
+					tagName = GetItemName(child);
 					if (string.Compare(tagName, "ITEM", true, culture) != 0)
 						continue;
 
-					o = EncodeObject(o2);
+					o = EncodeObject(child);
 					int dimProbe = 0;
 					for (int pindex = 0; pindex < indexNames.Length; pindex++)
 					{
@@ -554,13 +554,13 @@ namespace DravoTec.Designer
 
 			TypeResolver.ClearCollection(elem);
 
-			foreach (object o2 in EnumerateChildren())
+			foreach (object child in EnumerateChildren())
 			{
-				tagName = GetItemName(o2);
+				tagName = GetItemName(child);
 				if (string.Compare(tagName, "ITEM", true, culture) != 0)
 					continue;
 
-				o = EncodeObject(o2);
+				o = EncodeObject(child);
 				value = null;
 
 				if (tIndex != null && TypeResolver.IsSimpleType(tIndex))
