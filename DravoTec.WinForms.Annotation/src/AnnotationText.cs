@@ -318,18 +318,18 @@ namespace DravoTec.WinForms.Annotation
 			{
 				if (pp.Y < np.Y)
 				{
-					Font font1 = this.MyFont;
+					Font currentFont = this.MyFont;
 					// The point size is turned into pixels at 96 DPI and scaled by pp.Y / np.Y.
 					// For example, 12 pt is 16 px, and with pp.Y = 50 and np.Y = 100 the new font
 					// is 8 px. This only runs when np.Y is greater than pp.Y.
-					Font font2 = new Font(font1.FontFamily, (((font1.SizeInPoints * 96.0F) / 72.0F) * pp.Y) / np.Y, font1.Style, GraphicsUnit.Pixel, font1.GdiCharSet, font1.GdiVerticalFont);
+					Font scaledFont = new Font(currentFont.FontFamily, (((currentFont.SizeInPoints * 96.0F) / 72.0F) * pp.Y) / np.Y, currentFont.Style, GraphicsUnit.Pixel, currentFont.GdiCharSet, currentFont.GdiVerticalFont);
 					// The font in use before scaling is kept so that ResetBounds can put it back.
 					if (!this.fontScaled)
 					{
 						this.PreviousFont = this.TextFont;
 						this.fontScaled = true;
 					}
-					this.TextFont = font2;
+					this.TextFont = scaledFont;
 				}
 			}
 			return result;
