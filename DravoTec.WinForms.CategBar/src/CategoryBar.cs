@@ -95,7 +95,7 @@ namespace DravoTec.WinForms.CategBar
 			: base( DravoTec.WinForms.Internal.ElementColor.DockSurfaceRaised )
 		{
 			categories = new Categories( this );
-			activeIndex = -1;
+			activeIndex = defCurrent;
 			nBorderBottomGap = 0;
 			layoutMode = 1;
 			itemStyle = ItemState.Disabled;
