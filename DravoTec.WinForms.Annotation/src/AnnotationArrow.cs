@@ -94,18 +94,18 @@ namespace DravoTec.WinForms.Annotation {
 			bounds = LogicalBounds;
 			// Each handle is a 6 by 6 square centred on an endpoint, for example (97,47)-(103,53)
 			// for an end at (100,50).
-			r.Y = bounds.Top - 3;
-			r.X = bounds.Left - 3;
-			r.Width = 6;
-			r.Height = 6;
+			r.Y = bounds.Top - HandleRadius;
+			r.X = bounds.Left - HandleRadius;
+			r.Width = 2 * HandleRadius;
+			r.Height = 2 * HandleRadius;
 			// The start handle is tested first, so it wins where the two squares overlap on a very
 			// short arrow.
 			if (r.Contains(p))
 				return HitFlag.HitStartArrow;
-			r.Y = bounds.Bottom - 3;
-			r.X = bounds.Right - 3;
-			r.Width = 6;
-			r.Height = 6;
+			r.Y = bounds.Bottom - HandleRadius;
+			r.X = bounds.Right - HandleRadius;
+			r.Width = 2 * HandleRadius;
+			r.Height = 2 * HandleRadius;
 			if (r.Contains(p))
 				return HitFlag.HitEndArrow;
 			return HitFlag.NoHit;
@@ -115,15 +115,15 @@ namespace DravoTec.WinForms.Annotation {
 			Rectangle bounds;
 			r = Rectangle.Empty;
 			bounds = LogicalBounds;
-			r.Y = bounds.Top - 3;
-			r.X = bounds.Left - 3;
-			r.Width = 6;
-			r.Height = 6;
+			r.Y = bounds.Top - HandleRadius;
+			r.X = bounds.Left - HandleRadius;
+			r.Width = 2 * HandleRadius;
+			r.Height = 2 * HandleRadius;
 			gx.FillRectangle(Brushes.Black, r);
-			r.Y = bounds.Bottom - 3;
-			r.X = bounds.Right - 3;
-			r.Width = 6;
-			r.Height = 6;
+			r.Y = bounds.Bottom - HandleRadius;
+			r.X = bounds.Right - HandleRadius;
+			r.Width = 2 * HandleRadius;
+			r.Height = 2 * HandleRadius;
 			gx.FillRectangle(Brushes.Black, r);
 		}
 
