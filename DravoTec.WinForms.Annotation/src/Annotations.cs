@@ -574,21 +574,21 @@ namespace DravoTec.WinForms.Annotation
 
 
 		#region utility
-		internal static string GetQualifiedResourceName(string b) 
+		internal static string GetQualifiedResourceName(string name) 
 		{
 			// The resource base name is this type's namespace plus the given name, for example
 			// namespace + ".Strings".
-			return typeof(Annotations).Namespace + "." + b;
+			return typeof(Annotations).Namespace + "." + name;
 		}
 
-		internal static ResourceManager CreateResourceManager(string name, System.Type c)
+		internal static ResourceManager CreateResourceManager(string name, System.Type usingResourceSet)
 		{
-			return new ResourceManager(GetQualifiedResourceName(name), typeof(Annotations).Assembly, c);
+			return new ResourceManager(GetQualifiedResourceName(name), typeof(Annotations).Assembly, usingResourceSet);
 		}
 
-		internal ResourceSet LoadResourceSet(string name, System.Type c) 
+		internal ResourceSet LoadResourceSet(string name, System.Type usingResourceSet) 
 		{
-			ResourceManager rm = CreateResourceManager(name, c);
+			ResourceManager rm = CreateResourceManager(name, usingResourceSet);
 			// The current UI culture is used, with parent-culture fallback allowed, so a missing
 			// culture falls back to neutral resources.
 			return rm.GetResourceSet(CultureInfo.CurrentUICulture, true, true);
@@ -603,13 +603,13 @@ namespace DravoTec.WinForms.Annotation
 			}
 		}
 
-		internal string GetResourceString(string g) 
+		internal string GetResourceString(string name) 
 		{
 			if (resourceSet == null) 
 			{
 				EnsureResourceSet();
 			}
-			return resourceSet.GetString(g);
+			return resourceSet.GetString(name);
 		}
 		#endregion
 
