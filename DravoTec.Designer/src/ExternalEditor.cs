@@ -229,8 +229,8 @@ namespace DravoTec.Designer
             {
                 return null;
             }
-            string sb = (string)optionsList.SelectedItem;
-            if (sb == "Image Skin")
+            string selected = (string)optionsList.SelectedItem;
+            if (selected == "Image Skin")
             {
                 return "DravoTec.WinForms.Adornments.ImageBorder";
             }
@@ -272,12 +272,12 @@ namespace DravoTec.Designer
             {
                 return null;
             }
-            string sb = (string)optionsList.SelectedItem;
-            if (sb == "Image")
+            string selected = (string)optionsList.SelectedItem;
+            if (selected == "Image")
             {
                 return "DravoTec.WinForms.Adornments.ImageBackground";
             }
-            else if (sb == "Gradient")
+            else if (selected == "Gradient")
             {
                 return "DravoTec.WinForms.Adornments.GradientBackground";
             }
