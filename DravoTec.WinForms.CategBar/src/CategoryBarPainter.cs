@@ -320,8 +320,8 @@ namespace DravoTec.WinForms.CategBar
             internal Rectangle Bounds;
             internal CategoryBarPainter Owner;
             internal int SegmentIndex;
-            internal System.Drawing.Bitmap SourceBitmap;
-            internal System.Drawing.Bitmap TintedBitmap;
+            internal System.Drawing.Bitmap RightEdgeStrip;
+            internal System.Drawing.Bitmap LeftEdgeStrip;
 
             internal BorderGroup(CategoryBarPainter owner)
             {
@@ -477,9 +477,9 @@ namespace DravoTec.WinForms.CategBar
                     return;
                 }
                 // Builds a 200-pixel column of tiles once and reuses it until ReleaseBitmaps. The
-                // right edge goes in SourceBitmap and the left edge in TintedBitmap. The strip
+                // right edge goes in RightEdgeStrip and the left edge in LeftEdgeStrip. The strip
                 // keeps the attributes in effect when it was built.
-                if (this.SourceBitmap == null)
+                if (this.RightEdgeStrip == null)
                 {
                     bitmap = new System.Drawing.Bitmap(this.Owner.segments[index].Width, MaxStripHeight);
                     Graphics stripGraphics = System.Drawing.Graphics.FromImage(bitmap);
@@ -487,22 +487,22 @@ namespace DravoTec.WinForms.CategBar
                     stripGraphics.Dispose();
                     if ((direction & DrawDirection.Vertical) != 0)
                     {
-                        this.SourceBitmap = bitmap;
+                        this.RightEdgeStrip = bitmap;
                         x -= bitmap.Width;
                     }
                     else
                     {
-                        this.TintedBitmap = bitmap;
+                        this.LeftEdgeStrip = bitmap;
                     }
                 }
                 else if ((direction & DrawDirection.Vertical) != 0)
                 {
-                    bitmap = this.SourceBitmap;
+                    bitmap = this.RightEdgeStrip;
                     x -= bitmap.Width;
                 }
                 else
                 {
-                    bitmap = this.TintedBitmap;
+                    bitmap = this.LeftEdgeStrip;
                 }
                 // Whole strips are drawn while more than 200 pixels remain, then the rest is
                 // copied from the top of the strip. For a height of 450, strips go at 0 and 200
@@ -550,15 +550,15 @@ namespace DravoTec.WinForms.CategBar
 
             internal void ReleaseBitmaps()
             {
-                if (this.SourceBitmap != null)
+                if (this.RightEdgeStrip != null)
                 {
-                    this.SourceBitmap.Dispose();
-                    this.SourceBitmap = null;
+                    this.RightEdgeStrip.Dispose();
+                    this.RightEdgeStrip = null;
                 }
-                if (this.TintedBitmap != null)
+                if (this.LeftEdgeStrip != null)
                 {
-                    this.TintedBitmap.Dispose();
-                    this.TintedBitmap = null;
+                    this.LeftEdgeStrip.Dispose();
+                    this.LeftEdgeStrip = null;
                 }
             }
         }
