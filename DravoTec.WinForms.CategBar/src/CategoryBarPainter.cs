@@ -346,12 +346,12 @@ namespace DravoTec.WinForms.CategBar
                 char[] separator = new char[] { ',' };
 
                 string[] strArray = text.Split(separator);
-                CultureInfo ii = CultureInfo.InvariantCulture;
+                CultureInfo invariant = CultureInfo.InvariantCulture;
 
                 for (int i = 0; i < 2 * SegmentsPerGroup; i += 2)
                 {
-                    int width = int.Parse(strArray[i], ii);
-                    int height = int.Parse(strArray[i + 1], ii);
+                    int width = int.Parse(strArray[i], invariant);
+                    int height = int.Parse(strArray[i + 1], invariant);
                     segments[index] = new Rectangle(x, top, width, height);
                     x += width;
                     largest = Math.Max(largest, height);
