@@ -32,7 +32,7 @@ namespace DravoTec.WinForms.CategBar
             // order here must match the file: paint options, four margin values, border gap, two
             // button-gap values, then three group records.
             IImageCache reader = new ResourceStreamReader("Res.", s.ToString());
-            reader.Remove("Border.txt");
+            reader.OpenData("Border.txt");
             this.borderBitmap = reader.LoadImage("Border.bmp");
             this.maskBitmap = reader.LoadImage("Mask.bmp");
             this.maskBitmap.MakeTransparent(System.Drawing.Color.Black);

@@ -14,7 +14,7 @@ namespace DravoTec.WinForms.CategBar
 
 		string GetKey();
 
-		bool Remove(string key);
+		bool OpenData(string key);
 
 		void Flush();
 	}

@@ -9,7 +9,7 @@ namespace DravoTec.WinForms.CategBar
 {
 	/// <summary>
 	/// Serves images and base64-encoded binary data from one resource set; the reader is only valid
-	/// after Remove returns true.
+	/// after OpenData returns true.
 	/// </summary>
 	internal sealed class ResourceStreamReader : IImageCache
 	{
@@ -68,7 +68,7 @@ namespace DravoTec.WinForms.CategBar
 
 
 		/// <summary>
-		/// Reads a 16-bit count from the stream opened by Remove; calling it before Remove
+		/// Reads a 16-bit count from the stream opened by OpenData; calling it before OpenData
 		/// dereferences a null reader.
 		/// </summary>
 		int IImageCache.GetCount()
@@ -84,10 +84,10 @@ namespace DravoTec.WinForms.CategBar
 
 
 		/// <summary>
-		/// Despite its name, this loads the named string resource, decodes it from base64 and opens
-		/// a reader over it; returns false when the resource is absent.
+		/// Loads the named string resource, decodes it from base64 and opens a reader over it;
+		/// returns false when the resource is absent.
 		/// </summary>
-		bool IImageCache.Remove(string resourceName)
+		bool IImageCache.OpenData(string resourceName)
 		{
 			string s = (string)resourceSet.GetObject(resourceName, true);
 			if(s == null)
