@@ -37,10 +37,10 @@ namespace DravoTec.WinForms.CategBar
             this.maskBitmap = reader.LoadImage("Mask.bmp");
             this.maskBitmap.MakeTransparent(System.Drawing.Color.Black);
             // Only the Outlined bit is tested; other bits in this value are ignored.
-            this.options = (PaintOptions) reader.GetCount();
+            this.options = (PaintOptions) reader.ReadInt16();
             this.margins = ReadRectangle(reader);
-            int borderGap = reader.GetCount();
-            Size size = new Size(reader.GetCount(), reader.GetCount());
+            int borderGap = reader.ReadInt16();
+            Size size = new Size(reader.ReadInt16(), reader.ReadInt16());
             // The mask and border bitmaps hold three rows of eight segments, one row per group.
             // Each group's row starts below the tallest segment of the rows above it.
             this.groups = new BorderGroup[GroupCount];
@@ -305,10 +305,10 @@ namespace DravoTec.WinForms.CategBar
         /// </summary>
         internal static Rectangle ReadRectangle(IImageCache reader)
         {
-            int left = reader.GetCount();
-            int top = reader.GetCount();
-            int right = reader.GetCount();
-            int bottom = reader.GetCount();
+            int left = reader.ReadInt16();
+            int top = reader.ReadInt16();
+            int right = reader.ReadInt16();
+            int bottom = reader.ReadInt16();
             return new Rectangle(left, top, right - left, bottom - top);
         }
 
@@ -338,8 +338,8 @@ namespace DravoTec.WinForms.CategBar
             {
                 int largest = 0;
                 this.SegmentIndex = index;
-                this.Options = (BorderGroupOptions) reader.GetCount();
-                this.Dimensions = new Size(reader.GetCount(), reader.GetCount());
+                this.Options = (BorderGroupOptions) reader.ReadInt16();
+                this.Dimensions = new Size(reader.ReadInt16(), reader.ReadInt16());
                 this.Bounds = CategoryBarPainter.ReadRectangle(reader);
                 int x = 0;
                 string text = reader.GetKey();

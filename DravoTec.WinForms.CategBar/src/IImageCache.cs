@@ -10,7 +10,7 @@ namespace DravoTec.WinForms.CategBar
 	{
 		Bitmap LoadImage(string key);
 
-		int GetCount();
+		int ReadInt16();
 
 		string GetKey();
 

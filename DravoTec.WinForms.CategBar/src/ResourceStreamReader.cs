@@ -68,10 +68,10 @@ namespace DravoTec.WinForms.CategBar
 
 
 		/// <summary>
-		/// Reads a 16-bit count from the stream opened by OpenData; calling it before OpenData
+		/// Reads a 16-bit number from the stream opened by OpenData; calling it before OpenData
 		/// dereferences a null reader.
 		/// </summary>
-		int IImageCache.GetCount()
+		int IImageCache.ReadInt16()
 		{
 			return reader.ReadInt16();
 		}
