@@ -342,7 +342,7 @@ namespace DravoTec.WinForms.CategBar
                 this.Dimensions = new Size(reader.ReadInt16(), reader.ReadInt16());
                 this.Bounds = CategoryBarPainter.ReadRectangle(reader);
                 int x = 0;
-                string text = reader.GetKey();
+                string text = reader.ReadString();
                 char[] separator = new char[] { ',' };
 
                 string[] strArray = text.Split(separator);

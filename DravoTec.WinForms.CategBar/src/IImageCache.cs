@@ -12,7 +12,7 @@ namespace DravoTec.WinForms.CategBar
 
 		int ReadInt16();
 
-		string GetKey();
+		string ReadString();
 
 		bool OpenData(string key);
 

@@ -77,7 +77,7 @@ namespace DravoTec.WinForms.CategBar
 		}
 
 
-		string IImageCache.GetKey()
+		string IImageCache.ReadString()
 		{
 			return reader.ReadString();
 		}
