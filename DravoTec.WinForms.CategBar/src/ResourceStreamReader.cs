@@ -52,9 +52,7 @@ namespace DravoTec.WinForms.CategBar
 
 		private static ResourceManager getResourceManager(string name)
 		{
-			ResourceManager res;
-			res = new ResourceManager(prefix(name), System.Reflection.Assembly.GetExecutingAssembly());
-			return res;
+			return new ResourceManager(prefix(name), System.Reflection.Assembly.GetExecutingAssembly());
 		}
 
 
