@@ -100,7 +100,7 @@ namespace DravoTec.WinForms.Annotation
             ICommandCollection commandList = this.commands;
             // The range 0x6500 to 0x65ff is the one DispatchCommand treats as internal; ids below
             // 0x6500 go to the user command event instead.
-            commandList.Init(rs, 0x10, 0x6500, 0x6600, 0x65ff, this.container as ILinkHost);
+            commandList.Init(rs, 0x10, (int) AnnCommandID.FirstCommand, 0x6600, 0x65ff, this.container as ILinkHost);
             commandList.DrawItem += new DrawItemCmdEventHandler(this.OnDrawItem);
             commandList.MeasureItem += new MeasureItemCmdEventHandler(this.OnMeasureItem);
             commandList.Interactive = false;
