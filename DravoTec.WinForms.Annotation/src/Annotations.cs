@@ -82,7 +82,7 @@ namespace DravoTec.WinForms.Annotation
 		void DravoTec.WinForms.Internal.IPersistable.Serialize(bool saving, DravoTec.WinForms.Internal.IPersistBase p)
 		{
 			int Build = 0;
-			int v = p.FileVersion;
+			int callerVersion = p.FileVersion;
 
 			// Bit 2 of the persist flags suppresses the "_Build" entry; when it is suppressed,
 			// Build stays 0 and that is the file version used for the nested entries below.
@@ -94,10 +94,10 @@ namespace DravoTec.WinForms.Annotation
 			// entries are read or written, and restored before returning, so the caller's reader
 			// never sees this value.
 			p.FileVersion = Build;
-			FileContents q = (FileContents)p.FileContents;
+			FileContents contents = (FileContents)p.FileContents;
 			// The annotation list itself is only persisted when the contents mask carries bit 512;
 			// colors, the UI flag and toolbar state are persisted either way.
-			if (((int)q & 512) != 0) 
+			if (((int)contents & 512) != 0) 
 			{
 				// On load this replaces the list instance, so any reference to the old list held
 				// elsewhere stops tracking this extension.
@@ -109,7 +109,7 @@ namespace DravoTec.WinForms.Annotation
 			toolbar.SerializeToolBar(saving, p);
 			// Restoring the caller's version must come after every nested Serialize call,
 			// including the toolbar's, or those calls would run under the caller's version.
-			p.FileVersion = v;
+			p.FileVersion = callerVersion;
 			// A freshly loaded list does not yet point back to this extension; the back reference
 			// is set only on load, after the list has been replaced.
 			if (!saving) 
