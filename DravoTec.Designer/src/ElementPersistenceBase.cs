@@ -394,7 +394,6 @@ namespace DravoTec.Designer
 		/// <returns>The read value, or the current or default value when missing.</returns>
 		public Enum PersistEnum(string name, Enum value, Enum defVal)
 		{
-			object res;
 			string basicRes = ReadValue(name);
 
 			if (basicRes == null)
@@ -403,8 +402,7 @@ namespace DravoTec.Designer
 				else
 					return value;
 
-			res = Enum.Parse(value.GetType(), basicRes, true);
-			return (Enum)res;
+			return (Enum)Enum.Parse(value.GetType(), basicRes, true);
 		}
 
 		Enum IPersistBase.Serialize(string name, Enum value, Enum defValue)
