@@ -445,8 +445,7 @@ namespace DravoTec.Designer
 
             public string GetInitDataString()
             {
-                object result = GetPropertyValue("InitDataString");
-                return (string)result;
+                return (string)GetPropertyValue("InitDataString");
             }
 
             public void SetInitDataString(string value)
