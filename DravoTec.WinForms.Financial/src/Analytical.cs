@@ -2896,7 +2896,7 @@ namespace DravoTec.WinForms.Financial
 			return PricesUserLegBoxItem.ShowLine;
 		}
 
-		void ILegendItemCollection.BeforeLoop(PaintMarkBase pms, bool A_1, bool A_2, ref bool A_3)
+		void ILegendItemCollection.BeforeLoop(PaintMarkBase pms, bool a, bool b, ref bool c)
 		{
 			_legendItemDone = false;
 		}
@@ -2909,10 +2909,10 @@ namespace DravoTec.WinForms.Financial
 		/// Returns a single price item: the first call gives it and sets the done flag, and the
 		/// next call returns false until BeforeLoop clears the flag.
 		/// </summary>
-		bool ILegendItemCollection.NextItem (PaintMarkBase pms, bool A_1, out string A_2, out string text,
+		bool ILegendItemCollection.NextItem (PaintMarkBase pms, bool a, out string tip, out string text,
 			out ILegendBoxItem legendItem, out int index)
 		{
-			A_2 = null;
+			tip = null;
 			text = null;
 			legendItem = null;
 			index = -1;
@@ -2949,14 +2949,14 @@ namespace DravoTec.WinForms.Financial
 			return true;
 		}
 
-		Size ILegendItemCollection.GetTextExtent (IGraphicsEx gh, Font font, out bool A_2, out Size A_3)
+		Size ILegendItemCollection.GetTextExtent (IGraphicsEx gh, Font font, out bool a, out Size b)
 		{
-			A_3 = Size.Empty;
-			A_2 = true;
+			b = Size.Empty;
+			a = true;
 			return gh.MeasureString(PricesUserLegBoxItem.Text, font).ToSize();
 		}
 
-		bool ILegendItemCollection.GetHighlightArgs(Chart chart, int A_1, HighlightEventArgs args)
+		bool ILegendItemCollection.GetHighlightArgs(Chart chart, int index, HighlightEventArgs args)
 		{
 			args.Resolver = new SeriesPointResolver(chart, OwnerChart.DataBindingSettings.CloseSeries, -1);
 			return true;
