@@ -721,9 +721,9 @@ namespace DravoTec.WinForms.Financial
 			downThinPen = DrawingHelpers.CreatePen(downPen.Color, 1f);
 			// The shadow offset follows the series line widths and is at least one pixel.
 			shadowOffset = DrawingHelpers.ClampToMinimumOne(UpPointsSeries.Line.Width, DownPointsSeries.Line.Width);
-			Color A_ = DrawingHelpers.PickDistinctColor(OwnerChart.AttachedChart.BackColor, UpPointsSeries.Color, DownPointsSeries.Color);
-			upShadowPen = DrawingHelpers.CreatePen(A_, (float)UpPointsSeries.Line.Width);
-			downShadowPen = DrawingHelpers.CreatePen(A_, (float)DownPointsSeries.Line.Width);
+			Color shadowColor = DrawingHelpers.PickDistinctColor(OwnerChart.AttachedChart.BackColor, UpPointsSeries.Color, DownPointsSeries.Color);
+			upShadowPen = DrawingHelpers.CreatePen(shadowColor, (float)UpPointsSeries.Line.Width);
+			downShadowPen = DrawingHelpers.CreatePen(shadowColor, (float)DownPointsSeries.Line.Width);
 			ChangeJapanesePixels((Bitmap)DownPointsSeries.Picture, DownPointsSeries.Color);
 			ChangeJapanesePixels((Bitmap)UpPointsSeries.Picture, UpPointsSeries.Color);
 		}
