@@ -56,7 +56,7 @@ namespace DravoTec.WinForms.Financial.Internal
 			{
 				// Bit 1 of the result means the adornment painted everything, so the solid fill is
 				// skipped.
-				if (((int)adornment.Draw(AdornmentItem.Control, gx, ref rect, ref info, ref paintInfo) & 1) != 0)
+				if ((adornment.Draw(AdornmentItem.Control, gx, ref rect, ref info, ref paintInfo) & 1) != 0)
 				{
 					return;
 				}
