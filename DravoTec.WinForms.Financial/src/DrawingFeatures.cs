@@ -207,7 +207,7 @@ namespace DravoTec.WinForms.Financial
 					// This relies on DrawingFeatureLineWidth1 through DrawingFeatureLineWidth6
 					// being consecutive enum values. Subtracting the offset turns each ID directly
 					// into its width, so reordering those members changes the widths.
-					m_Feature.Line.Width = (int)FCID - 26427;
+					m_Feature.Line.Width = (int)FCID - (int)FinCommandID.DrawingFeatureLineWidth;
 					break;
 			}
 		}
