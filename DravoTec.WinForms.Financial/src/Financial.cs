@@ -148,19 +148,19 @@ namespace DravoTec.WinForms.Financial
 			
 			// Galleries is always serialized, while the data binding settings below go out only
 			// when the file contents include the Main part.
-			Galleries = (Galleries)pBase.Serialize("Galleries", (object)Galleries, null, ObjFlags.Content);
+			Galleries = (Galleries)pBase.Serialize("Galleries", Galleries, null, ObjFlags.Content);
 
 			// Try to serialize the contents if possible
 			if ((nFileContents & FileContents.Main) != 0)
 			{
-				DataBindingOptions	= (DataBindingSettings)pBase.Serialize("DataBindingSettings", (object)DataBindingOptions, null, ObjFlags.Content);
+				DataBindingOptions	= (DataBindingSettings)pBase.Serialize("DataBindingSettings", DataBindingOptions, null, ObjFlags.Content);
 			}
 
-			CompressionOptions	= (CompressionSettings)pBase.Serialize("CompressionSettings", (object)CompressionOptions, null, ObjFlags.Content);
-			IntraDayOptions		= (IntraDaySettings)pBase.Serialize("IntraDaySettings", (object)IntraDayOptions, null, ObjFlags.Content);
+			CompressionOptions	= (CompressionSettings)pBase.Serialize("CompressionSettings", CompressionOptions, null, ObjFlags.Content);
+			IntraDayOptions		= (IntraDaySettings)pBase.Serialize("IntraDaySettings", IntraDayOptions, null, ObjFlags.Content);
 			// The key is spelled "Palletes" in existing saved files; renaming it would stop old
 			// settings from loading.
-			PaletteStore		= (Palettes)pBase.Serialize("Palletes", (object)PaletteStore, null, ObjFlags.Content);
+			PaletteStore		= (Palettes)pBase.Serialize("Palletes", PaletteStore, null, ObjFlags.Content);
 			PanesTitleMode		= (ShowPanesTitle)pBase.Serialize("ShowPanesTitle", PanesTitleMode, ShowPanesTitle.OnClick);
 
 			// Deserialization creates fresh objects with no owner, so each one must be linked back
