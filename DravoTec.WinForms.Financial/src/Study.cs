@@ -192,7 +192,7 @@ namespace DravoTec.WinForms.Financial
         seriesCollection = CreateSeriesCollection();
 
       seriesCollection = (StudySeriesCollection)chartWriter.Serialize("StudySeriesCollection",
-        (object)seriesCollection, null, ObjFlags.Resource | ObjFlags.Symmetric | ObjFlags.ReadOnlyProps);
+        seriesCollection, null, ObjFlags.Resource | ObjFlags.Symmetric | ObjFlags.ReadOnlyProps);
       if (!bSaving)
         studySeriesCollection = seriesCollection;
 
