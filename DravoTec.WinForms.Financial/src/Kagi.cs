@@ -64,9 +64,9 @@ namespace DravoTec.WinForms.Financial
             pers.Serialize("ReversalAmount", ref this.reversalAmount, Kagi.DefaultReversalAmount);
         }
 
-        internal override bool PaintBeforeDefault(IGraphicsEx graphics, Rectangle bounds, bool flag, int first, int second)
+        internal override bool PaintBeforeDefault(IGraphicsEx graphics, Rectangle bounds, bool printing, int logX, int logY)
         {
-            bool result = base.PaintBeforeDefault(graphics, bounds, flag, first, second);
+            bool result = base.PaintBeforeDefault(graphics, bounds, printing, logX, logY);
             // Pens are rebuilt on every paint so that changes to series colours and widths are
             // picked up. PaintAfterDefault releases them again.
             this.DisposePens();
@@ -74,9 +74,9 @@ namespace DravoTec.WinForms.Financial
             return result;
         }
 
-        internal override bool PaintAfterDefault(IGraphicsEx graphics, Rectangle bounds, bool flag, int first, int second)
+        internal override bool PaintAfterDefault(IGraphicsEx graphics, Rectangle bounds, bool printing, int logX, int logY)
         {
-            bool result = base.PaintAfterDefault(graphics, bounds, flag, first, second);
+            bool result = base.PaintAfterDefault(graphics, bounds, printing, logX, logY);
             this.DisposePens();
             return result;
         }
