@@ -85,7 +85,7 @@ namespace DravoTec.WinForms.Financial
         /// A line width equal to the Kagi default (3 for yang, 1 for yin) counts as unchanged. In
         /// that case the value is kept only if the line style itself needs serializing.
         /// </summary>
-        internal override bool AllowSeriesValue(SeriesAttributes attributes, bool flag)
+        internal override bool AllowSeriesValue(SeriesAttributes attributes, bool allow)
         {
             int defaultWidth;
             if (attributes == YangSeries)
@@ -135,7 +135,7 @@ namespace DravoTec.WinForms.Financial
             return true;
         }
 
-        internal override bool AllowSeriesStyle(SeriesAttributes attributes, bool flag)
+        internal override bool AllowSeriesStyle(SeriesAttributes attributes, bool allow)
         {
             return ((PointAttributes)attributes).MarkerShape != MarkerShape.JapaneseCandleBodyAll;
         }
