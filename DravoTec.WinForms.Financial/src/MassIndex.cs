@@ -105,24 +105,24 @@ namespace DravoTec.WinForms.Financial
                 }
 
                 double sum = 0;
-                int num = 0;
+                int skipped = 0;
                 int j;
                 // Missing or zero-denominator points extend the window by one each, so the sum
                 // always covers up to periods usable ratios. Example: periods 25 with 2 skipped
                 // points looks back 27 points.
-                for (j=0; j<periods+num && j<=i; j++)
+                for (j=0; j<periods+skipped && j<=i; j++)
                 {
                     if (s[0,i-j]==1e108 || s[1,i-j]==1e108 || s[1,i-j]==0)
                     {
-                        num++;
+                        skipped++;
                         continue;
                     }
                     sum += s[0,i-j] / s[1,i-j];
                 }
 
-                // A full window is reached only when j hits periods+num; otherwise the start of
+                // A full window is reached only when j hits periods+skipped; otherwise the start of
                 // the data ran out and the point stays missing unless incremental.
-                if (j==periods+num || incremental)
+                if (j==periods+skipped || incremental)
                     dest[mode,i] = sum;
                 else
                     dest[mode,i] = 1e108;
