@@ -444,10 +444,10 @@ internal class CommandTable
 			{
 				Type type = array[i];
 				StudyAttribute studyType = StudiesList.LoadStudyType(type);
-				object obj = this.studyCommands[studyType.StudyType];
-				if (obj != null)
+				object commandId = this.studyCommands[studyType.StudyType];
+				if (commandId != null)
 				{
-					this.commands[this.GetCommandIndex((FinCommandID)obj)].Enabled = studyType.IsGoodSourceData(settings);
+					this.commands[this.GetCommandIndex((FinCommandID)commandId)].Enabled = studyType.IsGoodSourceData(settings);
 				}
 			}
 			Analytical analytical = this.financial.Gallery.Analytical;
@@ -455,12 +455,12 @@ internal class CommandTable
 			foreach (Study study in studies)
 			{
 				StudyAttribute studyType = StudiesList.LoadStudyType(study);
-				object obj = this.studyCommands[studyType.StudyType];
-				if (obj == null)
+				object commandId = this.studyCommands[studyType.StudyType];
+				if (commandId == null)
 				{
 					continue;
 				}
-				Command command = this.commands[this.GetCommandIndex((FinCommandID)obj)];
+				Command command = this.commands[this.GetCommandIndex((FinCommandID)commandId)];
 				// A disabled command keeps its check state, but its text still follows the study
 				// name.
 				if (command.Enabled)
