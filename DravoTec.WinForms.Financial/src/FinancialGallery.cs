@@ -942,8 +942,8 @@ namespace DravoTec.WinForms.Financial
                 // Screen conversion or drawing can fail, for example when the window handle is
                 // gone. The failure is swallowed because a missed overlay only leaves a stale XOR
                 // line.
-                Rectangle rectangle1 = ((Control)OwnerChart.Container.Window).RectangleToScreen(this.selectionRect);
-                this.OverlapLine(rectangle1);
+                Rectangle screenRect = ((Control)OwnerChart.Container.Window).RectangleToScreen(this.selectionRect);
+                this.OverlapLine(screenRect);
             }
             catch
             {
