@@ -206,7 +206,7 @@ namespace DravoTec.WinForms.Financial.Internal
 		}
 
 		/// <summary>
-		/// The first call after a save only clears the restoring flag, so the palette is not
+		/// The first call after a load only clears the restoring flag, so the palette is not
 		/// re-read then.
 		/// </summary>
 		internal void SavePaletteIfDirty()
@@ -243,12 +243,12 @@ namespace DravoTec.WinForms.Financial.Internal
 		#endregion
 
 		#region IPersistable Members
-		void IPersistable.Serialize(bool loading, IPersistBase io)
+		void IPersistable.Serialize(bool saving, IPersistBase io)
 		{
 			io.Serialize("PaletteIndx", ref m_paletteIndx, (int)Defaults.Index);
 
-			// Set after saving so the next SavePaletteIfDirty call is skipped once.
-			m_restoring = !loading;
+			// Set after reading so the next SavePaletteIfDirty call is skipped once.
+			m_restoring = !saving;
 		}
 		#endregion
 
