@@ -33,8 +33,8 @@ namespace DravoTec.WinForms.Financial {
 		}
 
 		/// <exclude/>
-		internal override void SerializeStudy(bool isReading, IPersistBase store) {
-			base.SerializeStudy(isReading, store);
+		internal override void SerializeStudy(bool bSaving, IPersistBase store) {
+			base.SerializeStudy(bSaving, store);
 			_Pane = (Pane)store.Serialize("Pane", _Pane, null, ObjFlags.Ambient);
 			store.Serialize("PaneIndex", ref _PaneIndex, 0);
 		}
