@@ -59,11 +59,11 @@ namespace DravoTec.WinForms.Financial {
 		}
 
 		/// <exclude/>
-		internal override void SerializeStudy(bool isReading, IPersistBase store) {
+		internal override void SerializeStudy(bool bSaving, IPersistBase store) {
 			// The indexes are read before the base data so that series creation during the base
 			// load can see them.
 			seriesIndexes = (int[])store.Serialize("LinksArray", seriesIndexes, null, ObjFlags.ProblemSafe);
-			base.SerializeStudy(isReading, store);
+			base.SerializeStudy(bSaving, store);
 		}
 
 		/// <exclude/>
