@@ -56,8 +56,8 @@ namespace DravoTec.WinForms.Financial {
 		}
 
 		/// <exclude/>
-		internal override void SerializeStudy(bool isReading, IPersistBase store) {
-			base.SerializeStudy(isReading, store);
+		internal override void SerializeStudy(bool bSaving, IPersistBase store) {
+			base.SerializeStudy(bSaving, store);
 			// When the value is missing from the store it reads back as true.
 			store.Serialize("IsPriceStudy", ref _IsPriceStudy, true);
 		}
