@@ -34,9 +34,9 @@ namespace DravoTec.WinForms.Financial
 		{
 			_periods=periods;
 		}
-		internal override void SerializeStudy(bool loading, IPersistBase persist)
+		internal override void SerializeStudy(bool bSaving, IPersistBase persist)
 		{
-			base.SerializeStudy (loading, persist);
+			base.SerializeStudy (bSaving, persist);
 			// Same default as the Periods attribute, so an unchanged value round-trips.
 			persist.Serialize("Periods",ref _periods,DefaultPeriod);
 		}
