@@ -21,7 +21,7 @@ namespace DravoTec.WinForms.Financial
 
         #region IPersistable Members
 
-        void IPersistable.Serialize(bool bInput, DravoTec.WinForms.Internal.IPersistBase container)
+        void IPersistable.Serialize(bool saving, DravoTec.WinForms.Internal.IPersistBase container)
         {
         }
 
