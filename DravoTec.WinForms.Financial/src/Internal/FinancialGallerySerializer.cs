@@ -55,8 +55,7 @@ namespace DravoTec.WinForms.Financial.Internal
 					// matching one; an empty collection is returned instead.
 					if (IsOurProperty(prop, "GalleryObj"))
 					{
-						CodeStatementCollection col = new CodeStatementCollection();
-						return col;
+						return new CodeStatementCollection();
 					}
 				}
 
