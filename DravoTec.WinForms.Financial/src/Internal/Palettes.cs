@@ -152,7 +152,7 @@ namespace DravoTec.WinForms.Financial.Internal
 				}
 			}
 
-			return -1;
+			return (int)Defaults.NoValue;
 		}
 
 		private void UpdatePalettes()
