@@ -88,7 +88,7 @@ namespace DravoTec.WinForms.Financial.Internal
 		/// </summary>
 		private static string AppendAssemblyName(string s)
 		{
-			string str = "";
+			string palette = "";
 
 			string name = Assembly.GetExecutingAssembly().FullName;
 			int pos = name.IndexOf(',');
@@ -101,15 +101,15 @@ namespace DravoTec.WinForms.Financial.Internal
 
 			if (pos != -1)
 			{
-				str = s.Substring(pos + 1);
+				palette = s.Substring(pos + 1);
 				s = s.Substring(0, pos);
 			}
 			else
 			{
-				str = s;
+				palette = s;
 			}
 
-			s = string.Format("{0}|{0}.Palettes|{1}.pal|{2}", name, s, str);
+			s = string.Format("{0}|{0}.Palettes|{1}.pal|{2}", name, s, palette);
 
 			return s;
 		}
