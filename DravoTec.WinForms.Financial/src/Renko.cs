@@ -47,7 +47,7 @@ namespace DravoTec.WinForms.Financial
 			pers.Serialize("BoxSize", ref m_boxSize, c_dBoxSize);
 			pers.Serialize("PercentualBox", ref m_percentualBox, c_bPercentual);
 		}
-		internal override bool AllowSeriesAttribute(SeriesAttributes attr, bool flag)
+		internal override bool AllowSeriesAttribute(SeriesAttributes attr, bool allow)
 		{
 			return ShouldSerializeBoxSeriesBorder(attr);
 		}
