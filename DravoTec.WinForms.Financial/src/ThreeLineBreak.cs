@@ -46,7 +46,7 @@ namespace DravoTec.WinForms.Financial
 			base.SerializeChart(bSaving, pers);
 			pers.Serialize("BreakDays", ref m_breakDays, c_iBreakDays);
 		}
-		internal override bool AllowSeriesAttribute(SeriesAttributes attr, bool flag)
+		internal override bool AllowSeriesAttribute(SeriesAttributes attr, bool allow)
 		{
 			return ShouldSerializeBoxSeriesBorder(attr);
 		}
