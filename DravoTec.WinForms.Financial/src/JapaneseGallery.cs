@@ -42,11 +42,11 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (nAttr == GalleryAttribute.CumulativeSumUpward)
 			{
-				IDataArray dummy = ( (IData) OwnerChart.Renderer.CloseValues ).Y;
+				IDataArray yValues = ( (IData) OwnerChart.Renderer.CloseValues ).Y;
 
 				// A point counts as rising when its second value exceeds its first, which places
 				// it in series 0; otherwise it goes to series 1.
-				if (dummy[1, pms.m_currentPoint] > dummy[0, pms.m_currentPoint])
+				if (yValues[1, pms.m_currentPoint] > yValues[0, pms.m_currentPoint])
 					return 0;
 				return 1;
 			}
