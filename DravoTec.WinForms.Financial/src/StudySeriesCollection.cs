@@ -83,9 +83,9 @@ namespace DravoTec.WinForms.Financial
         void ICollection.CopyTo(Array array, int index)
         {
             position = 0;
-            for (int num = 0; num < series.Length; num++)
+            for (int i = 0; i < series.Length; i++)
             {
-                array.SetValue(Current, index + num);
+                array.SetValue(Current, index + i);
                 MoveNext();
             }
             // Resets the shared position so that a later enumeration starts fresh.
@@ -95,9 +95,9 @@ namespace DravoTec.WinForms.Financial
         public void CopyTo(SeriesAttributes[] items, int index)
         {
             position = 0;
-            for (int num = 0; num < series.Length; num++)
+            for (int i = 0; i < series.Length; i++)
             {
-                items[index + num] = (SeriesAttributes)Current;
+                items[index + i] = (SeriesAttributes)Current;
                 MoveNext();
             }
             Reset();
