@@ -59,9 +59,9 @@ namespace DravoTec.WinForms.Financial
         #endregion
 
 		#region IPersistent Members
-		internal override void SerializeStudy (bool loading, IPersistBase persist)
+		internal override void SerializeStudy (bool bSaving, IPersistBase persist)
 		{
-			base.SerializeStudy (loading, persist);
+			base.SerializeStudy (bSaving, persist);
 			persist.Serialize("Shift", ref ShiftValue, Envelopes.DefaultShift);
 		}
 		#endregion
