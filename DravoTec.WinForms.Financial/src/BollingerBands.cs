@@ -59,9 +59,9 @@ namespace DravoTec.WinForms.Financial
 		#endregion
 
 		#region IPersistent Members
-		internal override void SerializeStudy (bool loading, IPersistBase persist)
+		internal override void SerializeStudy (bool bSaving, IPersistBase persist)
 		{
-			base.SerializeStudy (loading, persist);
+			base.SerializeStudy (bSaving, persist);
 			// Stored only when it differs from the default, so the default constant and the
 			// DefaultValue attribute must stay equal.
 			persist.Serialize ("Deviations", ref DeviationValue, BollingerBands.DefaultDeviations);
