@@ -368,16 +368,16 @@ namespace DravoTec.WinForms.Financial
 
         internal double PixelToValue2(int pixel)
         {
-            double ab;
+            double value;
             // The axis value is rounded to a whole number. Zero is mapped to 1, so callers that
             // subtract 1 never get a negative edge index.
-            ab = System.Math.Round(CurrentAxis.PixelToValue(pixel));
+            value = System.Math.Round(CurrentAxis.PixelToValue(pixel));
 
-            if (ab == 0)
+            if (value == 0)
             {
-                ab = 1;
+                value = 1;
             }			
-            return ab;
+            return value;
         }
 
         internal virtual void UpdateSelectionEdge( int delta )
