@@ -797,30 +797,30 @@ namespace DravoTec.WinForms.Financial
 
 		internal int FindPointIndex(DateTime date)
 		{
-            double ad;
-            IDataEx ab = OwnerChart.Renderer.CloseValues;
-            IDataArray ac = ((IData)ab).X;
-            int ae;
-            if (ac.HasData == false)
+            double dateValue;
+            IDataEx closeValues = OwnerChart.Renderer.CloseValues;
+            IDataArray xValues = ((IData)closeValues).X;
+            int pointCount;
+            if (xValues.HasData == false)
             {
                 return -1;
             }
-            ad = date.ToOADate();
+            dateValue = date.ToOADate();
 
-            int af = 0;
+            int index = 0;
             // X values are assumed to be in ascending order. If the date falls between points, the
             // index of the earlier point is returned. It returns -1 if the date precedes the first
             // point, comes after the last, or there is no X data.
-            ae = ((IData)ab).Points;
-            for (; af < ae; af++)
+            pointCount = ((IData)closeValues).Points;
+            for (; index < pointCount; index++)
             {
-                if (ad == ac[af])
+                if (dateValue == xValues[index])
                 {
-                    return af;
+                    return index;
                 }
-                if (ad < ac[af])
+                if (dateValue < xValues[index])
                 {
-                    return af - 1;
+                    return index - 1;
                 }
             }
             return -1;  
