@@ -97,10 +97,10 @@ namespace DravoTec.WinForms.Financial
 			IFinancialSeries series		= OwnerChart.Renderer;
 			IDataArray pointDataArray	= series.Values;
 			IDataArray fillValueArray	= series.CloseValues;
-			bool		bsFms		= series.IsSorted;
+			bool		useXValues	= series.IsSorted;
 			int			pointsCount	= series.ValueCount;
 			int			bindedIdx	= OwnerChart.DataBindingSettings.GetSeriesIndex(this.DataSeries);
-			bool		bNoNotMI	= (newpointFunc == null);
+			bool		noHandler	= (newpointFunc == null);
 
 			double stepSize;
 			// yValue tracks the top of the last box and xValue its bottom; both start at the first
@@ -129,8 +129,8 @@ namespace DravoTec.WinForms.Financial
 					{
 						// With no handler the loop only counts boxes, so the return value still
 						// gives the box total.
-						if(!bNoNotMI)
-							newpointFunc( yValue, yValue + stepSize, bsFms, bsFms ? fillValueArray[0,idx]:0, idx, boxCount );
+						if(!noHandler)
+							newpointFunc( yValue, yValue + stepSize, useXValues, useXValues ? fillValueArray[0,idx]:0, idx, boxCount );
 						yValue += stepSize;
 						boxCount++;
 					}
@@ -146,8 +146,8 @@ namespace DravoTec.WinForms.Financial
 						continue;
 					for (int i = 0; i < boxes; i++ )
 					{
-						if(!bNoNotMI)
-							newpointFunc( xValue, xValue - stepSize, bsFms, bsFms ? fillValueArray[0,idx]:0, idx, boxCount );
+						if(!noHandler)
+							newpointFunc( xValue, xValue - stepSize, useXValues, useXValues ? fillValueArray[0,idx]:0, idx, boxCount );
 						xValue -= stepSize;
 						boxCount++;
 					}
