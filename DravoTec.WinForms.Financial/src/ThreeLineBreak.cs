@@ -84,10 +84,10 @@ namespace DravoTec.WinForms.Financial
 			IFinancialSeries series		= OwnerChart.Renderer;
 			IDataArray pointDataArray	= series.Values;
 			IDataArray fillValueArray	= series.CloseValues;
-			bool		bsFms		= series.IsSorted;
+			bool		useXValues	= series.IsSorted;
 			int			pointsCount	= series.ValueCount;
 			int			bindedIdx	= OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
-			bool		bNoNotMI	= (newpointFunc == null);
+			bool		noHandler	= (newpointFunc == null);
 
 			xValue = CompactedFinancialData.FindFirstValid(pointDataArray, bindedIdx, pointsCount, out idx);
 
@@ -125,8 +125,8 @@ namespace DravoTec.WinForms.Financial
 						bDown = true;
 					}
 					lineIdx = 0;
-					if(!bNoNotMI)
-						newpointFunc(xValue, dataVal, bsFms, bsFms ? fillValueArray[0, idx]:0, idx, boxCount);
+					if(!noHandler)
+						newpointFunc(xValue, dataVal, useXValues, useXValues ? fillValueArray[0, idx]:0, idx, boxCount);
 					boxCount++;
 					continue;
 				}
@@ -150,8 +150,8 @@ namespace DravoTec.WinForms.Financial
 							Appostrofary(downValues, upValues[lineIdx]);
 							Appostrofary(upValues, dataVal);
 						}
-						if(!bNoNotMI)
-							newpointFunc(downValues[lineIdx], upValues[lineIdx], bsFms, bsFms ? fillValueArray[0, idx]:0, idx, boxCount);
+						if(!noHandler)
+							newpointFunc(downValues[lineIdx], upValues[lineIdx], useXValues, useXValues ? fillValueArray[0, idx]:0, idx, boxCount);
 						boxCount++;
 					}
 					else if(dataVal > downValues[0])
@@ -173,8 +173,8 @@ namespace DravoTec.WinForms.Financial
 							lineIdx = 0;
 						}
 						bDown = false;
-						if(!bNoNotMI)
-							newpointFunc(upValues[lineIdx], downValues[lineIdx], bsFms, bsFms ? fillValueArray[0, idx]:0, idx, boxCount);
+						if(!noHandler)
+							newpointFunc(upValues[lineIdx], downValues[lineIdx], useXValues, useXValues ? fillValueArray[0, idx]:0, idx, boxCount);
 						boxCount++;
 					}
 				}
@@ -193,8 +193,8 @@ namespace DravoTec.WinForms.Financial
 							Appostrofary(upValues, downValues[lineIdx]);
 							Appostrofary(downValues, dataVal);
 						}
-						if(!bNoNotMI)
-							newpointFunc(upValues[lineIdx], downValues[lineIdx], bsFms, bsFms ? fillValueArray[0, idx]:0, idx, boxCount);
+						if(!noHandler)
+							newpointFunc(upValues[lineIdx], downValues[lineIdx], useXValues, useXValues ? fillValueArray[0, idx]:0, idx, boxCount);
 						boxCount++;
 					}
 					else if(dataVal < upValues[0])
@@ -214,8 +214,8 @@ namespace DravoTec.WinForms.Financial
 							lineIdx = 0;
 						}
 						bDown = true;
-						if(!bNoNotMI)
-							newpointFunc(downValues[lineIdx], upValues[lineIdx], bsFms, bsFms ? fillValueArray[0, idx]:0, idx, boxCount);
+						if(!noHandler)
+							newpointFunc(downValues[lineIdx], upValues[lineIdx], useXValues, useXValues ? fillValueArray[0, idx]:0, idx, boxCount);
 						boxCount++;
 					}
 				}
