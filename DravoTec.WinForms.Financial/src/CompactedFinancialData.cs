@@ -67,7 +67,7 @@ namespace DravoTec.WinForms.Financial
 			if (!IsCompactionPending)
 				return;
 			IsCompactionPending = false;
-			IDataEx data = IsSorted;
+			IDataEx data = EffectiveData;
 			Compression.Step = data.CompactedBy;
 
 			if (IntraDay.Enabled)
@@ -134,7 +134,7 @@ namespace DravoTec.WinForms.Financial
 
 		void CompactIntraDay()
 		{
-			IDataEx data = IsSorted;
+			IDataEx data = EffectiveData;
 			IDataArray dates = data.X;
 			if (compactionReady)
 				return;
@@ -200,7 +200,7 @@ namespace DravoTec.WinForms.Financial
 				PrepareCompaction();
 				if (IsIntraDayActive)
 					return pointCount;
-				return IsSorted.Points;
+				return EffectiveData.Points;
 			}
 		}
 		int IFinancialSeries.LabelCount
@@ -208,7 +208,7 @@ namespace DravoTec.WinForms.Financial
 			get
 			{
 				PrepareCompaction();
-				return IsSorted.Series;
+				return EffectiveData.Series;
 			}
 		}
 		IDataArray IFinancialSeries.Values
@@ -218,7 +218,7 @@ namespace DravoTec.WinForms.Financial
 				PrepareCompaction();
 				if (IsIntraDayActive)
 					return CompactedValues;
-				return IsSorted.Y;
+				return EffectiveData.Y;
 			}
 		}
 		IDataArray IFinancialSeries.CloseValues
@@ -228,7 +228,7 @@ namespace DravoTec.WinForms.Financial
 				PrepareCompaction();
 				if (IsIntraDayActive)
 					return CompactedDates;
-				return IsSorted.X;
+				return EffectiveData.X;
 			}
 		}
 		bool IFinancialSeries.IsSorted
@@ -337,7 +337,7 @@ namespace DravoTec.WinForms.Financial
 		/// Prefers the compacted data when compaction is active and its result exists, otherwise
 		/// the raw data.
 		/// </summary>
-		internal IDataEx IsSorted
+		internal IDataEx EffectiveData
 		{
 			get
 			{
@@ -362,7 +362,7 @@ namespace DravoTec.WinForms.Financial
 
 		internal SeriesAttributesCollection GetEffectiveSeriesAttributes()
 		{
-			return IsSorted.GetSeriesAttributes();
+			return EffectiveData.GetSeriesAttributes();
 		}
 
 		internal DravoTec.WinForms.Internal.ILabelCollection GetRawLabels()
