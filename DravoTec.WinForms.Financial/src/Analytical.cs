@@ -1381,12 +1381,12 @@ namespace DravoTec.WinForms.Financial
 		{
 			// A series already in the attribute collection is skipped so the data is not given a
 			// second column for it.
-			if (((RequiresAmbientCollection)OwnerChart.Renderer.GetSeriesAttributes2()).IndexOf(series.Attributes) != -1)
+			if (((RequiresAmbientCollection)OwnerChart.Renderer.GetCachedSeriesAttributes()).IndexOf(series.Attributes) != -1)
 			{
 				return;
 			}
 
-			OwnerChart.Renderer.GetSeriesAttributes2().Add(series.Attributes);
+			OwnerChart.Renderer.GetCachedSeriesAttributes().Add(series.Attributes);
 			IData data = OwnerChart.Renderer.CloseValues;
 			// The new series is the last column, so its values are written at data.Series - 1.
 			data.Series = data.Series + 1;
@@ -1430,7 +1430,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (activate)
 			{
-				((RequiresAmbientCollection)OwnerChart.Renderer.GetSeriesAttributes2()).Clear();
+				((RequiresAmbientCollection)OwnerChart.Renderer.GetCachedSeriesAttributes()).Clear();
 				OwnerChart.Renderer.CloseValues.Clear();
 				((IData)OwnerChart.Renderer.CloseValues).Points = ((IFinancialSeries)OwnerChart.Renderer).ValueCount;
 
@@ -1860,7 +1860,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			LegendItemAttributesCollection boxItemAttrs;
 
-			SeriesAttributesCollection attrColl = OwnerChart.Renderer.GetSeriesAttributes2();
+			SeriesAttributesCollection attrColl = OwnerChart.Renderer.GetCachedSeriesAttributes();
 			int index = ((RequiresAmbientCollection)attrColl).IndexOf (attrs);
 			if (index == -1)
 			{

@@ -352,7 +352,7 @@ namespace DravoTec.WinForms.Financial
 		/// <summary>
 		/// Cached until SetDualData switches the data source.
 		/// </summary>
-		internal SeriesAttributesCollection GetSeriesAttributes2()
+		internal SeriesAttributesCollection GetCachedSeriesAttributes()
 		{
 			if (CachedSeriesAttributes != null)
 				return CachedSeriesAttributes;

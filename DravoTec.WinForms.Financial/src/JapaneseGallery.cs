@@ -256,7 +256,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal virtual void ActivateGallerySeries(bool bActivate) {
 			if (bActivate)
 			{
-				SeriesAttributesCollection allSeries = OwnerChart.Renderer.GetSeriesAttributes2 ();
+				SeriesAttributesCollection allSeries = OwnerChart.Renderer.GetCachedSeriesAttributes ();
 				allSeries.Clear ();
 				// Up attributes go to series 0 and down attributes to series 1, matching the split
 				// made in GetGalleryAttr.
