@@ -1209,7 +1209,7 @@ namespace DravoTec.WinForms.Financial
 			SolidBrush brush = new SolidBrush(PriceAxis.TextColor);
 			Pane pane = OwnerChart.AttachedChart.Panes[0];
 			Font font = pane.Title.Font;
-			double value = PixelToValue2(pixel);
+			double value = PixelToRoundedValue(pixel);
 			bool sorted = ((IFinancialSeries)OwnerChart.Renderer).IsSorted;
 			Font boldFont = new Font(font.FontFamily, font.Size, FontStyle.Bold, font.Unit);
 			int x = OwnerChart.Ambient.ScaleInfo.m_rcChart.left;

@@ -366,7 +366,7 @@ namespace DravoTec.WinForms.Financial
             }
 		}
 
-        internal double PixelToValue2(int pixel)
+        internal double PixelToRoundedValue(int pixel)
         {
             double value;
             // The axis value is rounded to a whole number. Zero is mapped to 1, so callers that
@@ -464,7 +464,7 @@ namespace DravoTec.WinForms.Financial
             // is down" flag that mouse move and mouse up check.
             OwnerChart.AttachedChart.GetTip += new GetTipEventHandler(this.OnGetTipEmpty);
             TipAttached = true;
-            m_dValue = PixelToValue2(e.X);
+            m_dValue = PixelToRoundedValue(e.X);
             switch (OwnerChart.Theme)
             {
                 case TextAlignment.Left:
@@ -546,7 +546,7 @@ namespace DravoTec.WinForms.Financial
                     }
                     else if (OwnerChart.Theme == 0)
                     {
-                        double dNewValue = PixelToValue2(e.X);
+                        double dNewValue = PixelToRoundedValue(e.X);
                         UpdateSelectionEdge((int)dNewValue - 1);
                         m_nTrackX = e.X;
                     }
@@ -564,7 +564,7 @@ namespace DravoTec.WinForms.Financial
                         {
                             return false;
                         }
-                        double dNewValue = PixelToValue2(e.X);
+                        double dNewValue = PixelToRoundedValue(e.X);
                         // Reversible lines are XOR-drawn. The previous track line is drawn again
                         // first to erase it, then the new one is drawn.
                         if (m_nTrackX != -1)
@@ -597,7 +597,7 @@ namespace DravoTec.WinForms.Financial
 
                 case TextAlignment.Center:
                     {
-                        SelectionAnchor = PixelToValue2(e.X);
+                        SelectionAnchor = PixelToRoundedValue(e.X);
                         Rectangle paneRect = OwnerChart.AttachedChart.Panes[0].BoundingRectangle;
                         // The old selection line is erased before the rectangle changes and
                         // redrawn after it. Both calls must stay paired.
