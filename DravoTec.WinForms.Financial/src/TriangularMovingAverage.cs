@@ -54,8 +54,8 @@ namespace DravoTec.WinForms.Financial
 			int periods )
 		{
 			int i;
-			bool ff;
-			IDataArrayEx ar;
+			bool evenPeriods;
+			IDataArrayEx firstAverage;
 
 			// calculates
 			if( dataArray == null || !dataArray.HasData || periods <= 0 )
@@ -68,21 +68,21 @@ namespace DravoTec.WinForms.Financial
 			// The period is split into two simple averages; 10 gives passes of 5 and 6, and 9
 			// gives 5 and 5.
 			i = periods / 2;
-			ff = ( periods % 2 == 0 );
-			if( !ff )
+			evenPeriods = ( periods % 2 == 0 );
+			if( !evenPeriods )
 				i++;
 
 			// the simple moving average of the source data is being performed
-			ar = CompactedFinancialData.CreateDataArray( resultDataArray.Data, 1, count );
-			SimpleMovingAverage.CalculateSimple( dataArray, ind1, ar, 0, count, showIncomplete, i );
+			firstAverage = CompactedFinancialData.CreateDataArray( resultDataArray.Data, 1, count );
+			SimpleMovingAverage.CalculateSimple( dataArray, ind1, firstAverage, 0, count, showIncomplete, i );
 
-			if( ff )
+			if( evenPeriods )
 				i++;
 
 			// in improving phase the simple moving average of result data is being performed
-			SimpleMovingAverage.CalculateSimple( ar, 0, resultDataArray, ind2, count, showIncomplete, i );
+			SimpleMovingAverage.CalculateSimple( firstAverage, 0, resultDataArray, ind2, count, showIncomplete, i );
 			// The temporary array is cleared once the second pass has read it.
-			ar.Clear();
+			firstAverage.Clear();
 		}
 	}
 }
