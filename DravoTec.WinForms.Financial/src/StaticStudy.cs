@@ -120,21 +120,21 @@ namespace DravoTec.WinForms.Financial {
 			if ( NeedRecalc ) {
 				ResetSeriesData();
 
-				IData mm = Chart.OwnerChart.Renderer.CloseValues;
-				IDataArrayEx CalcArray = mm.Y as IDataArrayEx;
+				IData closeData = Chart.OwnerChart.Renderer.CloseValues;
+				IDataArrayEx CalcArray = closeData.Y as IDataArrayEx;
 				int DimSeries = seriesIndexes.Length;
-				int Points = mm.Points;
+				int Points = closeData.Points;
 
 				for ( int n = 0; n < DimSeries; n++ ) {
-					StudySeries ss = Series.GetSeries(n);
-					IValueSeries yy = ss.Data;
+					StudySeries studySeries = Series.GetSeries(n);
+					IValueSeries values = studySeries.Data;
 					// Each value is written at the series' original position in the close-values
 					// array, not at its position in this study.
-					int nsd = ss.Attributes.OriginalPosition;
+					int position = studySeries.Attributes.OriginalPosition;
 
-					if ( yy != null )
+					if ( values != null )
 						for ( int ry = 0; ry < Points; ry++ )
-							CalcArray[nsd, ry] = yy.GetValue(ry);
+							CalcArray[position, ry] = values.GetValue(ry);
 				}
 				return true;
 			}
