@@ -62,20 +62,20 @@ namespace DravoTec.WinForms.Financial {
 			}
 			// The intermediate short average needs its own one-series buffer, because result is
 			// the output of the second pass and would be overwritten.
-			IDataArrayEx ida = CompactedFinancialData.CreateDataArray(result.Data, 1, count);
-			SimpleMovingAverage.CalculateSimple(data, series, ida, 0, count, showIncomplete, shortPeriod);
+			IDataArrayEx shortAverage = CompactedFinancialData.CreateDataArray(result.Data, 1, count);
+			SimpleMovingAverage.CalculateSimple(data, series, shortAverage, 0, count, showIncomplete, shortPeriod);
 			SimpleMovingAverage.CalculateSimple(data, series, result, resultSeries, count, showIncomplete, longPeriod);
 			for (int i = 0; i < count; i++) {
 				// A point stays missing if the source or either average is missing, so gaps are
 				// never subtracted as if they were real numbers.
-				if (data[series, i] == 1.0E+108 || ida[0, i] == 1.0E+108 || result[resultSeries, i] == 1.0E+108)
+				if (data[series, i] == 1.0E+108 || shortAverage[0, i] == 1.0E+108 || result[resultSeries, i] == 1.0E+108)
 					result[resultSeries, i] = 1.0E+108;
 				else
-					result[resultSeries, i] = ida[0, i] - result[resultSeries, i];
+					result[resultSeries, i] = shortAverage[0, i] - result[resultSeries, i];
 			}
 			// The temporary buffer is cleared once the subtraction has read every point from it.
-			ida.Clear();
-			ida = null;
+			shortAverage.Clear();
+			shortAverage = null;
 		}
 	}
 }
