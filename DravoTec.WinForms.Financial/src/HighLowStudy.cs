@@ -23,11 +23,11 @@ namespace DravoTec.WinForms.Financial {
 				return false;
 			CompactedFinancialData data = Chart.OwnerChart.Renderer;
 			IFinancialSeries financialSeries = data;
-			int ivs = Chart.IndexOfSeries(Series.GetSeries(0));
+			int seriesIndex = Chart.IndexOfSeries(Series.GetSeries(0));
 			// Results are written into the Y array of the close values at this study's first
 			// series index.
 			CalculateHighLowSeries ((IDataArrayEx)financialSeries.Values, Chart.OwnerChart.DataBindingSettings.HighSeries, Chart.OwnerChart.DataBindingSettings.LowSeries, 
-				(IDataArrayEx)((IData)data.CloseValues).Y, ivs, financialSeries.ValueCount, ShowIncompleteResult);
+				(IDataArrayEx)((IData)data.CloseValues).Y, seriesIndex, financialSeries.ValueCount, ShowIncompleteResult);
 			return true;
 		}
 	}
