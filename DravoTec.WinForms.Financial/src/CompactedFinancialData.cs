@@ -166,7 +166,7 @@ namespace DravoTec.WinForms.Financial
 			target.Points = pointCount;
 			CompactedValues = CreateDataArray(target, series, pointCount);
 			CompactedDates = CreateDataArrayView(target, series, pointCount);
-			IDataArray yn = data.Y;
+			IDataArray values = data.Y;
 			IDataArray newValues = CompactedValues;
 			IDataArray newDates = CompactedDates;
 
@@ -181,7 +181,7 @@ namespace DravoTec.WinForms.Financial
 				else
 				{
 					for (int s = 0; s < series; s++)
-						newValues[s, i] = yn[s, i];
+						newValues[s, i] = values[s, i];
 					newDates[0, i] = dates[0, i];
 				}
 			}
