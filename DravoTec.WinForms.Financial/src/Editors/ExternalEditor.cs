@@ -22,7 +22,7 @@ namespace DravoTec.WinForms.Financial.Editors
 			client.AddResourceManagerType("Commands", null);
 		}
 
-		private IFinancialEditor GetI(object obj)
+		private IFinancialEditor GetFinancialEditor(object obj)
 		{
 			return obj as IFinancialEditor; 
 		}
@@ -62,14 +62,14 @@ namespace DravoTec.WinForms.Financial.Editors
 						if (control == null)
 							return base.EditValue(context, provider, value);
 
-						IFinancialEditor ds = GetI(control);
-						if (ds == null)
+						IFinancialEditor editor = GetFinancialEditor(control);
+						if (editor == null)
 							return base.EditValue(context, provider, value);
 
 						// The picker must get the editor service and wire its selection handler
 						// before the drop-down opens; a selection change then closes the
 						// drop-down.
-						ds.TryEditValue(context, editorService, value);
+						editor.TryEditValue(context, editorService, value);
 						
                         control.Height = 80;
 						control.Visible = true;
@@ -78,7 +78,7 @@ namespace DravoTec.WinForms.Financial.Editors
 						editorService.DropDownControl(control);
 						object result = null;
 
-						result = ds.EditValue(context, provider, value);
+						result = editor.EditValue(context, provider, value);
 						
 						value = result;
 					}
