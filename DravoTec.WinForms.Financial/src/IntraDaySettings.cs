@@ -198,11 +198,11 @@ namespace DravoTec.WinForms.Financial
 
 		#region IPersistable Members
 		void IPersistable.Serialize(bool writing, IPersistBase io) {
-			_intra_day_type = (IntraDayType)(Enum)io.Serialize("IntraDayType", (Enum)_intra_day_type, (Enum)IntraDayType.SingleDay);
-			_market_close_time = (MarketTime)(Enum)io.Serialize("MarketTime", (Enum)_market_close_time, (Enum)defaultMarketCloseTime);
+			_intra_day_type = (IntraDayType)io.Serialize("IntraDayType", _intra_day_type, IntraDayType.SingleDay);
+			_market_close_time = (MarketTime)io.Serialize("MarketTime", _market_close_time, defaultMarketCloseTime);
 			// The default is computed from the 4:30 PM preset rather than the field's literal.
 			io.Serialize("MarketCloseTime", ref _custom_market_close_time, GetCloseTime(defaultMarketCloseTime));
-			_intra_day_interval = (IntraDayInterval)(Enum)io.Serialize("IntraDayInterval", (Enum)_intra_day_interval, (Enum)defaultIntraDayInterval);
+			_intra_day_interval = (IntraDayInterval)io.Serialize("IntraDayInterval", _intra_day_interval, defaultIntraDayInterval);
 			io.Serialize("Enabled", ref _enabled, false);
 		}
 		#endregion
