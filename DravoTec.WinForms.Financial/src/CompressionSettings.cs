@@ -160,8 +160,8 @@ namespace DravoTec.WinForms.Financial
 		void IPersistable.Serialize(bool writing, IPersistBase io) {
 			_compression_interval =
 				(Compression)io.Serialize("Interval",
-					(Enum)_compression_interval,
-					(Enum)defaultCompressionInterval);
+					_compression_interval,
+					defaultCompressionInterval);
 			io.Serialize("Enabled", ref _compression_enabled, false);
 		}
 		#endregion
