@@ -152,7 +152,7 @@ namespace DravoTec.WinForms.Financial {
 			// skipped; files before version 2 carry no Current entry.
 			bool skipPlots = ( (int) bParent.Flags & 2 ) != 0;
 			if ( skipPlots || bParent.FileVersion >= 2 )
-				this.currentGallery = (Gallery)bParent.Serialize ( "Current", (Enum)this.currentGallery, (Enum)Gallery.None);
+				this.currentGallery = (Gallery)bParent.Serialize ( "Current", this.currentGallery, Gallery.None);
 
 			// Deserialization may hand back new plot instances, so the fields are reassigned from
 			// the results.
