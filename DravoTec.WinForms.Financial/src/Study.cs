@@ -176,7 +176,7 @@ namespace DravoTec.WinForms.Financial
         chartWriter.Serialize("Name", ref userName);
 
       this.dataSource = (SourceData)chartWriter.Serialize("DataSeries",
-        (Enum)this.dataSource, (Enum)sourceDataDefault);
+        this.dataSource, sourceDataDefault);
 
       #region AxisY
       studyAxis = (AxisY)chartWriter.Serialize("AxisY",
