@@ -54,7 +54,7 @@ namespace DravoTec.WinForms.Financial
 			base.SerializeState(fWriting, persistor);
 			// The default is passed along with the current value so the persistor can tell when
 			// the stored style equals the default.
-			StoredLineStyle = (DashStyle)persistor.Serialize("SignalStyle", (Enum)StoredLineStyle, (Enum)DefaultSignalLineStyle);
+			StoredLineStyle = (DashStyle)persistor.Serialize("SignalStyle", StoredLineStyle, DefaultSignalLineStyle);
 		}
 
 		/// <summary>
