@@ -622,7 +622,7 @@ namespace DravoTec.WinForms.Financial
 			int x, y1, y2, right;
 			double dd, maxdd, mindd;
 			int a = 1, b = 2, c;
-			bool t = false;
+			bool penSwapped = false;
 			System.Drawing.Pen pen;
 			pen = this.CreateSignalPen(hitTest);
 			y1 = r.Top;
@@ -648,13 +648,13 @@ namespace DravoTec.WinForms.Financial
 				if (x > right)
 					break;
 				gx.DrawLine(pen, x, y1, x, y2);
-				if (!t)
+				if (!penSwapped)
 				{
 					pen.Dispose();
 					// Only the first line, the origin, uses the signal pen. The pen is swapped
-					// once, and t keeps the swap from repeating.
+					// once, and penSwapped keeps the swap from repeating.
 					pen = this.CreatePen(hitTest);
-					t = true;
+					penSwapped = true;
 				}
 				// The step follows the Fibonacci sequence 1, 2, 3, 5, 8 and so on. From an origin
 				// of 10, lines fall at 10, 11, 13, 16, 21, 29.
