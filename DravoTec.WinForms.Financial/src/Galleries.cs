@@ -407,7 +407,7 @@ namespace DravoTec.WinForms.Financial {
 		double from, to, s;
 		int pos;
 		double close;
-		bool even = true;
+		bool rising = true;
 		Financial financial;
 		DataBindingSettings bindings;
 
@@ -448,7 +448,7 @@ namespace DravoTec.WinForms.Financial {
 
 				// A rising bar moves close up by up to half of s and spreads the rest of s around
 				// the bar, e.g. s 10 and a draw of 0.4 give close c+2, high c+6, low c-4.
-				if ( even ) {
+				if ( rising ) {
 					double s2 = this.s / 2 * rnd.NextDouble ();
 					this.close = c + s2;
 					s2 = (this.s - s2) / 2;
@@ -459,7 +459,7 @@ namespace DravoTec.WinForms.Financial {
 					// int; with SurfaceIndex 20 that is every 6 points. A SurfaceIndex below 4
 					// truncates to 0, so the step is kept at least 1.
 					if ( this.pos % Math.Max ( 1, (int ) ( SurfaceIndex * 0.3 ) ) == 0 ) {
-						even = false;
+						rising = false;
 					}
 				} else {
 					double s2 = this.s / 2 * rnd.NextDouble ();
@@ -469,7 +469,7 @@ namespace DravoTec.WinForms.Financial {
 					l = this.close - s2;
 
 					if ( this.pos % Math.Max ( 1, (int ) ( SurfaceIndex * 0.3 ) ) == 0 ) {
-						even = true;
+						rising = true;
 					}
 				}
 
