@@ -51,7 +51,7 @@ namespace DravoTec.WinForms.Financial
 		internal static void CalculateVhf(IDataArrayEx srcArray, int srcSeries, IDataArrayEx destArray, int destSeries, int nnDataPoints, bool showIncompleteValues, int periods)
 		{
 			int j, k, l, skipped;
-			double proximityPrice, hhpu, llhd, currentClosingPrice;
+			double changeSum, highest, lowest, currentClosingPrice;
 
 			if(srcArray == null || !srcArray.HasData)
 			{
@@ -68,9 +68,9 @@ namespace DravoTec.WinForms.Financial
 					continue;
 				}
 
-				proximityPrice = 0.0;
-				llhd = double.MaxValue;
-				hhpu = double.MinValue;
+				changeSum = 0.0;
+				lowest = double.MaxValue;
+				highest = double.MinValue;
 				skipped = 0;
 
 				// Missing points lengthen the look-back so that up to periods valid points are
@@ -85,21 +85,21 @@ namespace DravoTec.WinForms.Financial
 						continue;
 					}
 
-					hhpu = System.Math.Max(hhpu, currentClosingPrice);
-					llhd = System.Math.Min(llhd, currentClosingPrice);
+					highest = System.Math.Max(highest, currentClosingPrice);
+					lowest = System.Math.Min(lowest, currentClosingPrice);
 
 					// A change is summed only when the earlier neighbour is valid, so a gap adds
 					// nothing to the denominator.
 					if(l - 1 >= 0 && srcArray[srcSeries, l - 1] != InvalidValue)
-						proximityPrice += System.Math.Abs(currentClosingPrice - srcArray[srcSeries, l - 1]);
+						changeSum += System.Math.Abs(currentClosingPrice - srcArray[srcSeries, l - 1]);
 				}
 
 				// A zero sum of changes, which happens on a flat or single-point window, is
 				// written as missing to avoid dividing by zero.
-				if(proximityPrice == 0.0)
+				if(changeSum == 0.0)
 					destArray[destSeries, j] = InvalidValue;
 				else if(k == periods + skipped || showIncompleteValues)
-					destArray[destSeries, j] = System.Math.Abs(hhpu - llhd) / proximityPrice;
+					destArray[destSeries, j] = System.Math.Abs(highest - lowest) / changeSum;
 				else
 					destArray[destSeries, j] = InvalidValue;
 			}
