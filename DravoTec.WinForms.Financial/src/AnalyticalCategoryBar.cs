@@ -545,13 +545,13 @@ public sealed class AnalyticalCategoryBar : CategoryBar, DravoTec.WinForms.Inter
     {
         PropertyGridContainer result;
         result = new PropertyGridContainer();
-        System.Windows.Forms.PropertyGrid child0;
-        child0 = result.PropertyGrid;
-        child0.ToolbarVisible = false;
-        child0.ViewBackColor = this.Colors.Face;
-        child0.CommandsVisibleIfAvailable = false;
-        child0.HelpVisible = false;
-        child0.PropertySort = System.Windows.Forms.PropertySort.NoSort;
+        System.Windows.Forms.PropertyGrid propertyGrid;
+        propertyGrid = result.PropertyGrid;
+        propertyGrid.ToolbarVisible = false;
+        propertyGrid.ViewBackColor = this.Colors.Face;
+        propertyGrid.CommandsVisibleIfAvailable = false;
+        propertyGrid.HelpVisible = false;
+        propertyGrid.PropertySort = System.Windows.Forms.PropertySort.NoSort;
         return result;
     }
 
