@@ -171,13 +171,12 @@ internal class CommandTable
 		}
 		// Slots 12, 13, 15, 16 and 17 are placeholders filled below with indexes that are known
 		// only after the merge; -1 entries are kept as given.
-		int[] array = new int[] { 29513, 29457, 29442, -1, 29467, 29517, 29518, -1, 29522, 29453, 29456, -1, 0, 0, 29558, 0, 0, 0 };
-		array[12] = this.GetCommandIndex(FinCommandID.FirstCommand);
-		array[13] = this.GetCommandIndex(FinCommandID.Studies);
-		array[15] = this.GetCommandIndex(FinCommandID.ZoomIn);
-		array[16] = this.GetCommandIndex(FinCommandID.DrawingFeatures);
-		array[17] = this.GetCommandIndex(FinCommandID.Legend);
-		int[] defaultToolbarItems = array;
+		int[] defaultToolbarItems = new int[] { 29513, 29457, 29442, -1, 29467, 29517, 29518, -1, 29522, 29453, 29456, -1, 0, 0, 29558, 0, 0, 0 };
+		defaultToolbarItems[12] = this.GetCommandIndex(FinCommandID.FirstCommand);
+		defaultToolbarItems[13] = this.GetCommandIndex(FinCommandID.Studies);
+		defaultToolbarItems[15] = this.GetCommandIndex(FinCommandID.ZoomIn);
+		defaultToolbarItems[16] = this.GetCommandIndex(FinCommandID.DrawingFeatures);
+		defaultToolbarItems[17] = this.GetCommandIndex(FinCommandID.Legend);
 		toolBar.Init(defaultToolbarItems);
 	}
 
