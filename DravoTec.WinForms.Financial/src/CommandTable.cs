@@ -151,10 +151,9 @@ internal class CommandTable
 			bool ignoreDirty = commandList.IgnoreDirty;
 			commandList.IgnoreDirty = true;
 			ResourceSet commandResourceSet = owner.Resources.GetResourceSet("Commands", null);
-			int num = 72;
 			// The merge returns the index where the financial commands begin; that index becomes
 			// the base for all later conversions.
-			this.commandBase = commandList.Merge(commandResourceSet, num);
+			this.commandBase = commandList.Merge(commandResourceSet, 72);
 			commandList.IgnoreDirty = ignoreDirty;
 		}
 	}
