@@ -74,7 +74,7 @@ namespace DravoTec.WinForms.Galleries
         object IGalleryType.GetAttr(int gallery, GalleryAttribute attr, object param, PaintMarkBase pms) { return null; }
         int IGalleryType.GetNumSeries(int gallery) { return 1; }
         GalleryProp IGalleryType.GetProperties(int gallery) { return GalleryProp.SingleArrayOnly | GalleryProp.NoCategories; }
-        void IGalleryType.Paint(int gallery, PaintMarkBase pms, out int a, out int b) { a = b = 0; }
+        void IGalleryType.Paint(int gallery, PaintMarkBase pms, out int changeSeries, out int changePoint) { changeSeries = changePoint = 0; }
         void IGalleryType.Reset() { ExplodingMode = ExplodingMode.None; }
     }
 
@@ -84,7 +84,7 @@ namespace DravoTec.WinForms.Galleries
         object IGalleryType.GetAttr(int gallery, GalleryAttribute attr, object param, PaintMarkBase pms) { return null; }
         int IGalleryType.GetNumSeries(int gallery) { return HighLowClose4Series ? 4 : 3; }
         GalleryProp IGalleryType.GetProperties(int gallery) { return GalleryProp.YAxisOHLC; }
-        void IGalleryType.Paint(int gallery, PaintMarkBase pms, out int a, out int b) { a = b = 0; }
+        void IGalleryType.Paint(int gallery, PaintMarkBase pms, out int changeSeries, out int changePoint) { changeSeries = changePoint = 0; }
         void IGalleryType.Reset() { }
     }
 }

@@ -161,7 +161,7 @@ namespace DravoTec.WinForms.Internal
         object GetAttr(int gallery, GalleryAttribute attr, object param, PaintMarkBase pms);
         int GetNumSeries(int gallery);
         GalleryProp GetProperties(int gallery);
-        void Paint(int gallery, PaintMarkBase pms, out int a, out int b);
+        void Paint(int gallery, PaintMarkBase pms, out int changeSeries, out int changePoint);
         void Reset();
     }
 
