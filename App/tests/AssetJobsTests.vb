@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Windows.Forms
 
 ''' <summary>
-''' The asset jobs (A1-A16): each screen is opened the way its menu entry opens it, filled in as a
+''' The asset jobs: each screen is opened the way its menu entry opens it, filled in as a
 ''' user would, and its result checked in the asset, the ledger and the entity. The entity is built
 ''' by the create-entity wizard's code from the shipped defaults (en-AU, Individual).
 ''' </summary>
@@ -170,9 +170,9 @@ Public Class AssetJobsTests
         Return objEntity.AssetCollection.Items.OfType(Of T).Where(Function(a) Not TypeOf a Is Cash).ToList
     End Function
 
-    ''' <summary>A1: Manage > Add or Manage Assets > Financial Assets > 501 - Australian Shares.</summary>
+    ''' <summary>Manage > Add or Manage Assets > Financial Assets > 501 - Australian Shares.</summary>
     <Fact>
-    Public Sub A1_StandardAssetPurchasesPostThroughTheBankAndShowInTheAssetsHistory()
+    Public Sub StandardAssetPurchasesPostThroughTheBankAndShowInTheAssetsHistory()
         Using frm As New FrmAddManageFinancialStandard
             frm.AssetClassNumber = "501"
             frm.Show()
@@ -267,9 +267,9 @@ Public Class AssetJobsTests
         End Using
     End Sub
 
-    ''' <summary>A1: a dividend reinvestment purchase records the dividend through FrmDividend.</summary>
+    ''' <summary>A dividend reinvestment purchase records the dividend through FrmDividend.</summary>
     <Fact>
-    Public Sub A1_DividendReinvestmentPurchaseIsRecordedAsAReinvestedDividend()
+    Public Sub DividendReinvestmentPurchaseIsRecordedAsAReinvestedDividend()
         Using frm As New FrmAddManageFinancialStandard
             frm.AssetClassNumber = "501"
             frm.Show()
@@ -301,9 +301,9 @@ Public Class AssetJobsTests
         Assert.Equal(0D, objBank(#10/31/2023#))
     End Sub
 
-    ''' <summary>A1: a short sale (negative units) and the closing of part of it.</summary>
+    ''' <summary>A short sale (negative units) and the closing of part of it.</summary>
     <Fact>
-    Public Sub A1_ShortSaleIsOpenedAndPartlyClosedWithItsProfit()
+    Public Sub ShortSaleIsOpenedAndPartlyClosedWithItsProfit()
         Using frm As New FrmAddManageFinancialStandard
             frm.AssetClassNumber = "501"
             frm.Show()
@@ -397,9 +397,9 @@ Public Class AssetJobsTests
         Find(Of ComboBox)(argForm, "cmbTransactionToGenerate").SelectedIndex = 2
     End Sub
 
-    ''' <summary>A2: Manage > Add or Manage Assets > Financial Assets > a derivative class.</summary>
+    ''' <summary>Manage > Add or Manage Assets > Financial Assets > a derivative class.</summary>
     <Fact>
-    Public Sub A2_OptionsTakenAndWrittenPostTheirPremiums()
+    Public Sub OptionsTakenAndWrittenPostTheirPremiums()
         DefineClass("504", "Options", AssetClassType.DerivativeFinancial)
         Using frm As New FrmAddManageFinancialDerivative
             frm.AssetClassNumber = "504"
@@ -470,9 +470,9 @@ Public Class AssetJobsTests
         Return Assets(Of PhysicalAsset).Single(Function(a) a.ShortName = argShortName)
     End Function
 
-    ''' <summary>A3: Manage > Add or Manage Assets > Physical Assets > 001 - Property.</summary>
+    ''' <summary>Manage > Add or Manage Assets > Physical Assets > 001 - Property.</summary>
     <Fact>
-    Public Sub A3_PhysicalAssetAndItsImprovementArePurchasedOwnedAndInsured()
+    Public Sub PhysicalAssetAndItsImprovementArePurchasedOwnedAndInsured()
         Dim objInsurer As New Company("Insurer Ltd", "Insurer Ltd")
         objEntity.BusinessCardCollection.Add(objInsurer)
         Using frm As New FrmAddManagePhysicalStandard
@@ -560,9 +560,9 @@ Public Class AssetJobsTests
         Return frm
     End Function
 
-    ''' <summary>A4: the physical asset's "Add partial payment" link.</summary>
+    ''' <summary>The physical asset's "Add partial payment" link.</summary>
     <Fact>
-    Public Sub A4_PartialPaymentsOfAPurchaseArePostedToTheAsset()
+    Public Sub PartialPaymentsOfAPurchaseArePostedToTheAsset()
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         Using frm As FrmAddManagePhysicalStandard = OpenPhysical(objFlat)
             WhenShown(Of FrmAddPartialPayment)(Sub(frmPayments)
@@ -595,9 +595,9 @@ Public Class AssetJobsTests
         Assert.Equal(TransactionType.GeneralJournal, objJournal.Type)
     End Sub
 
-    ''' <summary>A5: the physical asset's tenant links.</summary>
+    ''' <summary>The physical asset's tenant links.</summary>
     <Fact>
-    Public Sub A5_TenantsOfAPropertyAreKeptWithTheirRent()
+    Public Sub TenantsOfAPropertyAreKeptWithTheirRent()
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         Dim objAnn As New Individual With {.CardName = "Ann Tenant", .Firstname = "Ann", .Surname = "Tenant"}
         Dim objBob As New Individual With {.CardName = "Bob Tenant", .Firstname = "Bob", .Surname = "Tenant"}
@@ -668,9 +668,9 @@ Public Class AssetJobsTests
         End Using
     End Sub
 
-    ''' <summary>A6: the physical asset's depreciation-schedule link.</summary>
+    ''' <summary>The physical asset's depreciation-schedule link.</summary>
     <Fact>
-    Public Sub A6_DepreciationScheduleIsSetUpFromTheAssetScreen()
+    Public Sub DepreciationScheduleIsSetUpFromTheAssetScreen()
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         ScheduleDepreciation(objFlat)
 
@@ -703,9 +703,9 @@ Public Class AssetJobsTests
         Return objEntity.CapitalGainRuleCollection.Items.Cast(Of CapitalGainRule).First(Function(r) r.NameOfMethod = argName)
     End Function
 
-    ''' <summary>A7: Manage > Sell Assets > Financial Assets > 501 - Australian Shares.</summary>
+    ''' <summary>Manage > Sell Assets > Financial Assets > 501 - Australian Shares.</summary>
     <Fact>
-    Public Sub A7_SaleOfTwoLotsPostsTheProceedsAndTheTaxableAndDiscountedGains()
+    Public Sub SaleOfTwoLotsPostsTheProceedsAndTheTaxableAndDiscountedGains()
         Dim objOld As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objNew As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         Using frm As New FrmSellFinancialStandard
@@ -748,9 +748,9 @@ Public Class AssetJobsTests
         Assert.Equal(objSale.TransactionID, objEntity.TransactionCollection.Items.Cast(Of Transaction).Last.ID)
     End Sub
 
-    ''' <summary>A7: a discounted gain of odd cents (30.69) halves into two 15.345s that round alike; the journal still balances.</summary>
+    ''' <summary>A discounted gain of odd cents (30.69) halves into two 15.345s that round alike; the journal still balances.</summary>
     <Fact>
-    Public Sub A7_DiscountedGainOfOddCentsIsStillJournalled()
+    Public Sub DiscountedGainOfOddCentsIsStillJournalled()
         BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Using frm As New FrmSellFinancialStandard
             frm.AssetClassNumber = "501"
@@ -771,9 +771,9 @@ Public Class AssetJobsTests
         Assert.Equal(-200D + 92.69D, objBank(#10/31/2023#))
     End Sub
 
-    ''' <summary>A7: a tax amount with no tax type is a cost of the sale, also on lines drawn after it was typed.</summary>
+    ''' <summary>A tax amount with no tax type is a cost of the sale, also on lines drawn after it was typed.</summary>
     <Fact>
-    Public Sub A7_TaxWithNoTaxTypeIsACostOfLinesDrawnAfterIt()
+    Public Sub TaxWithNoTaxTypeIsACostOfLinesDrawnAfterIt()
         BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Using frm As New FrmSellFinancialStandard
             frm.AssetClassNumber = "501"
@@ -793,9 +793,9 @@ Public Class AssetJobsTests
         Assert.Equal(-200D + 295D, objBank(#10/31/2023#))
     End Sub
 
-    ''' <summary>A7: a bought option is sold through the same screen (its derivative class).</summary>
+    ''' <summary>A bought option is sold through the same screen (its derivative class).</summary>
     <Fact>
-    Public Sub A7_BoughtOptionIsSoldAndAWrittenOneIsNotOffered()
+    Public Sub BoughtOptionIsSoldAndAWrittenOneIsNotOffered()
         DefineClass("504", "Options", AssetClassType.DerivativeFinancial)
         Using frm As New FrmAddManageFinancialDerivative
             frm.AssetClassNumber = "504"
@@ -831,9 +831,9 @@ Public Class AssetJobsTests
         Assert.Equal(-200D + 300D + 150D, objBank(#10/31/2023#))
     End Sub
 
-    ''' <summary>A8: Manage > Sell Assets > Physical Assets > 001 - Property.</summary>
+    ''' <summary>Manage > Sell Assets > Physical Assets > 001 - Property.</summary>
     <Fact>
-    Public Sub A8_PropertyIsSoldWithItsImprovement()
+    Public Sub PropertyIsSoldWithItsImprovement()
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         Dim objKitchen As PhysicalAsset = AddPhysical("Kitchen", 20000D)
         objKitchen.ImprovementParentID = objFlat.ID
@@ -897,9 +897,9 @@ Public Class AssetJobsTests
         Assert.Equal(AssetStatus.Current, objKitchen.Status)
     End Sub
 
-    ''' <summary>A9: Manage > Asset Revaluations.</summary>
+    ''' <summary>Manage > Asset Revaluations.</summary>
     <Fact>
-    Public Sub A9_ManualRevaluationsReachEveryLotOfTheCodeAndThePhysicalAsset()
+    Public Sub ManualRevaluationsReachEveryLotOfTheCodeAndThePhysicalAsset()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
@@ -979,9 +979,9 @@ Public Class AssetJobsTests
         Return argMain.MdiChildren.OfType(Of T).Single(Function(f) f.Visible)
     End Function
 
-    ''' <summary>A10: Manage > Mark to Market (the wizard).</summary>
+    ''' <summary>Manage > Mark to Market (the wizard).</summary>
     <Fact>
-    Public Sub A10_MarkToMarketPostsTheChangeInValueSplitBetweenTheInvestors()
+    Public Sub MarkToMarketPostsTheChangeInValueSplitBetweenTheInvestors()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         For Each objLot As FinancialStandard In {objFirst, objSecond}
@@ -1045,9 +1045,9 @@ Public Class AssetJobsTests
         Assert.Equal(62.5D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("501").IncreaseInMarketValueAssetAccountNumber, #12/31/2023#))
     End Sub
 
-    ''' <summary>A11: Manage > Depreciation Processing.</summary>
+    ''' <summary>Manage > Depreciation Processing.</summary>
     <Fact>
-    Public Sub A11_DepreciationIsProcessedForTheScheduleAndPostedToTheLedger()
+    Public Sub DepreciationIsProcessedForTheScheduleAndPostedToTheLedger()
         Dim objFlat As PhysicalAsset = AddPhysical("Flat", 100000D)
         ScheduleDepreciation(objFlat)
         Dim objShed As PhysicalAsset = AddPhysical("Shed", 5000D)
@@ -1093,9 +1093,9 @@ Public Class AssetJobsTests
         Assert.Equal(decExpense, Math.Abs(Balance(objFlat.AccumulatedDepreciationAccountNumber, #12/31/2023#)))
     End Sub
 
-    ''' <summary>A12: Manage > Corporate Actions > Bonus Units.</summary>
+    ''' <summary>Manage > Corporate Actions > Bonus Units.</summary>
     <Fact>
-    Public Sub A12_BonusUnitsAreSharedBetweenTheLotsAndLowerTheirCostBase()
+    Public Sub BonusUnitsAreSharedBetweenTheLotsAndLowerTheirCostBase()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         Using frm As New FrmBonusUnits
@@ -1140,9 +1140,9 @@ Public Class AssetJobsTests
         Assert.Equal(3D, objSecond.CostBasePerUnit)
     End Sub
 
-    ''' <summary>A13: Manage > Corporate Actions > Scrip for Scrip.</summary>
+    ''' <summary>Manage > Corporate Actions > Scrip for Scrip.</summary>
     <Fact>
-    Public Sub A13_ScripForScripRollsEachLotIntoTheNewCodeAndMovesItsCost()
+    Public Sub ScripForScripRollsEachLotIntoTheNewCodeAndMovesItsCost()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         Using frm As New FrmScripForScrip
@@ -1195,9 +1195,9 @@ Public Class AssetJobsTests
         Return frm
     End Function
 
-    ''' <summary>A14: Manage > Corporate Actions > Split / Consolidation.</summary>
+    ''' <summary>Manage > Corporate Actions > Split / Consolidation.</summary>
     <Fact>
-    Public Sub A14_SplitMultipliesEachLotsUnitsAndDividesItsCostBase()
+    Public Sub SplitMultipliesEachLotsUnitsAndDividesItsCostBase()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         Using frm As FrmSplitConsolidation = NewNabSplit(#10/2/2023#)
@@ -1222,9 +1222,9 @@ Public Class AssetJobsTests
         Assert.Equal(350D, Balance(objEntity.AssetClassCollection.GetByTypeNumber("501").GLAccountNumber, #10/31/2023#))
     End Sub
 
-    ''' <summary>A15: Manage > Corporate Actions > Demerger.</summary>
+    ''' <summary>Manage > Corporate Actions > Demerger.</summary>
     <Fact>
-    Public Sub A15_DemergerMovesPartOfEachLotsCostToTheNewShares()
+    Public Sub DemergerMovesPartOfEachLotsCostToTheNewShares()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         ' A 1:2 consolidation first, so each lot holds fewer units than it was bought with.
@@ -1279,9 +1279,9 @@ Public Class AssetJobsTests
         End Using
     End Sub
 
-    ''' <summary>A16: Manage > Corporate Actions > Capital Return.</summary>
+    ''' <summary>Manage > Corporate Actions > Capital Return.</summary>
     <Fact>
-    Public Sub A16_CapitalReturnIsPaidIntoTheBankAndLowersEachLotsCostBase()
+    Public Sub CapitalReturnIsPaidIntoTheBankAndLowersEachLotsCostBase()
         Dim objFirst As FinancialStandard = BuyShares("NAB", #8/1/2022#, 100D, 2D)
         Dim objSecond As FinancialStandard = BuyShares("NAB", #9/1/2023#, 50D, 3D)
         Using frm As New FrmCapitalReturn

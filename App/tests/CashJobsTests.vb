@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Cash, banking, journal and ledger jobs (C1-C7, J1-J11), each run through the program's own
+''' Cash, banking, journal and ledger jobs, each run through the program's own
 ''' screens and controllers on an entity made the way the create-entity wizard makes one.
 ''' </summary>
 Public Class CashJobsTests

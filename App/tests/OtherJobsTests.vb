@@ -28,7 +28,7 @@ Public Class RunnerFilesFixture
 End Class
 
 ''' <summary>
-''' The analysis, import and export, setup and other jobs (N1-N8, I1-I2, S1-S13, O1-O4): each screen
+''' The analysis, import and export, setup and other jobs: each screen
 ''' is opened the way its menu entry opens it and worked as a user would, on an entity made by the
 ''' create-entity wizard's code from the shipped defaults (en-AU, Individual), with a bank account,
 ''' a deposit and a history of share trades imported through File > Import.

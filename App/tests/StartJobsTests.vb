@@ -48,7 +48,7 @@ Public Class StartJobsFixture
 End Class
 
 ''' <summary>
-''' The jobs from the start (E1-E11): the licence and trial check, the activator, the sample
+''' The jobs from the start: the licence and trial check, the activator, the sample
 ''' picker and the entity list, the create-entity wizard, save, settings, both home screens, and
 ''' the scheduled transactions and policy reminders offered when an entity opens.
 ''' </summary>
@@ -184,10 +184,8 @@ Public Class StartJobsTests
         Return objActivator.DecryptString(objActivator.GetSubKeyValue(argNode, argValue))
     End Function
 
-    ' ---- E1 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E1_StartCountsTheUseInBothRegistryNodesAndTheExpiredTrialKeepsContinueDisabled()
+    Public Sub StartCountsTheUseInBothRegistryNodesAndTheExpiredTrialKeepsContinueDisabled()
         Dim objActivator As New Activator
         Dim intBefore As Integer = 0
         If objActivator.CheckIfMainRegistryNodesExist = RegistryExistence.Both Then
@@ -216,10 +214,8 @@ Public Class StartJobsTests
         End Using
     End Sub
 
-    ' ---- E2 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E2_ActivatorRefusesABlankNumberTheOnlineCheckAndAWrongOverrideCode()
+    Public Sub ActivatorRefusesABlankNumberTheOnlineCheckAndAWrongOverrideCode()
         Using frm As New FrmActualActivator
             frm.Show()
             Dim btnActivate As Button = Find(Of Button)(frm, "BttnActivate")
@@ -240,10 +236,8 @@ Public Class StartJobsTests
         Assert.Equal("Demo", Stored("ManageInvest", "Activation_Level"))
     End Sub
 
-    ' ---- E3 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E3_WithNoEntityListTheSamplePickerCopiesASampleListsItAndItOpens()
+    Public Sub WithNoEntityListTheSamplePickerCopiesASampleListsItAndItOpens()
         File.Delete(GlobalValues.EntityRegistryFileName)
         Dim strDrive As String = Path.GetPathRoot(Application.StartupPath).TrimEnd("\"c, "/"c)
         Dim blnDataExisted As Boolean = Directory.Exists(strDrive & "\ManageInvestData")
@@ -288,10 +282,8 @@ Public Class StartJobsTests
         End Try
     End Sub
 
-    ' ---- E4 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E4_EntityListOpensAskingForThePasswordSwitchesBrowsesReportsAnOpenFileAndRemoves()
+    Public Sub EntityListOpensAskingForThePasswordSwitchesBrowsesReportsAnOpenFileAndRemoves()
         Dim objPlain As EntityDefinition = SampleCopy(arrSamples(2), "Plain")
         Dim objGuarded As EntityDefinition = SampleCopy(arrSamples(1), "Guarded")
         GlobalValues.CurrentEntity = Controller.LoadEntity(objGuarded)
@@ -348,15 +340,13 @@ Public Class StartJobsTests
         Assert.True(File.Exists(strElsewhere))
     End Sub
 
-    ' ---- E5 ------------------------------------------------------------------------------------
-
     <Theory>
     <InlineData("en-US", "Individual", "Texas", "USD")>
     <InlineData("en-CA", "Company", "Ontario", "CAD")>
     <InlineData("en-GB", "Company", Nothing, "GBP")>
     <InlineData("en-AU", "Individual", Nothing, "AUD")>
     <InlineData("fr-FR", "Individual", Nothing, "EUR")>
-    Public Sub E5_CreateRunsTheSevenWizardPagesAndOpensTheNewEntity(ByVal argCulture As String, ByVal argType As String, ByVal argState As String, ByVal argCurrency As String)
+    Public Sub CreateRunsTheSevenWizardPagesAndOpensTheNewEntity(ByVal argCulture As String, ByVal argType As String, ByVal argState As String, ByVal argCurrency As String)
         ' An empty entity list.
         Controller.SaveEntityRegistry()
         frmMain.LoadMainFrm()
@@ -446,10 +436,8 @@ Public Class StartJobsTests
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
     End Sub
 
-    ' ---- E6 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E6_SaveAndSaveAsKeepWhatWasEnteredForTheNextOpening()
+    Public Sub SaveAndSaveAsKeepWhatWasEnteredForTheNextOpening()
         Dim objEntity As Entity = OpenSample(arrSamples(2))
         Settle(Child(Of FrmMainMenu)())
         Dim strFile As String = Path.Combine(GlobalValues.EntitySourceFolder, GlobalValues.EntityFileName)
@@ -478,10 +466,8 @@ Public Class StartJobsTests
         Assert.Contains("Registry Ltd", colCards)
     End Sub
 
-    ' ---- E8 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E8_SettingsChangeTheEntityKeepItAndSwitchTheHomeScreen()
+    Public Sub SettingsChangeTheEntityKeepItAndSwitchTheHomeScreen()
         OpenSample(arrSamples(2))
         Settle(Child(Of FrmMainMenu)())
         MenuClick("itmSettings")
@@ -533,10 +519,8 @@ Public Class StartJobsTests
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
     End Sub
 
-    ' ---- E9 ------------------------------------------------------------------------------------
-
     <Fact>
-    Public Sub E9_BothHomeScreensShowTheEntityAndEachPanelLinkOpensItsPanel()
+    Public Sub BothHomeScreensShowTheEntityAndEachPanelLinkOpensItsPanel()
         OpenSample(arrSamples(2))
         Dim frmHome As FrmMainMenu = Child(Of FrmMainMenu)()
         ' The allocation table: the shares and the cash, as held today (its threads end first).
@@ -576,7 +560,6 @@ Public Class StartJobsTests
         Return argParent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    ' ---- E10, E11 ------------------------------------------------------------------------------
 
     ''' <summary>A rent received into argBank by direct credit, scheduled on argDates until argEnd, added to argEntity.</summary>
     Private Shared Function ScheduledRent(ByVal argEntity As Entity, ByVal argBank As BankAccount, ByVal argName As String, ByVal argAmount As Decimal, ByVal argEnd As Date, ByVal ParamArray argDates() As Date) As Template
@@ -596,7 +579,7 @@ Public Class StartJobsTests
     End Function
 
     <Fact>
-    Public Sub E10_DueScheduledTransactionsAreOfferedAndPostedOnYes()
+    Public Sub DueScheduledTransactionsAreOfferedAndPostedOnYes()
         Dim objEntity As Entity = Controller.LoadEntity(SampleCopy(arrSamples(2), "Scheduled"))
         GlobalValues.CurrentEntity = objEntity
         objEntity.StartOfPeriod = Today.AddMonths(-6)
@@ -620,7 +603,7 @@ Public Class StartJobsTests
     End Sub
 
     <Fact>
-    Public Sub E11_DuePolicyRenewalsAreShownAndRemovedOnYes()
+    Public Sub DuePolicyRenewalsAreShownAndRemovedOnYes()
         Dim objEntity As Entity = Controller.LoadEntity(SampleCopy(arrSamples(2), "Reminders"))
         GlobalValues.CurrentEntity = objEntity
         Dim objCar As New PhysicalAsset

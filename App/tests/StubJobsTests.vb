@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Backup and restore of the entity folder as a zip (S10, S11), written and read through
+''' Backup and restore of the entity folder as a zip, written and read through
 ''' ZipUtility and the J# zip classes.
 ''' </summary>
 Public Class BackupRestoreTests
@@ -82,8 +82,8 @@ End Class
 
 ''' <summary>
 ''' The jobs that call web services or fixed web addresses, through the program's proxies and the
-''' settings and proxy of App.config: ticker lists (W1), share prices and watch-list quotes (W2),
-''' the currency converter (W3), error reports (O4) and online activation, which is refused (E2).
+''' settings and proxy of App.config: ticker lists, share prices and watch-list quotes,
+''' the currency converter, error reports and online activation, which is refused.
 ''' </summary>
 Public Class WebServiceJobsTests
     Implements IClassFixture(Of WebServicesFixture), IClassFixture(Of RunnerFilesFixture)

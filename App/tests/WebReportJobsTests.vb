@@ -2,9 +2,9 @@ Imports System.IO
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Share prices fetched from the price service revalue the financial assets (W2), and the Report
+''' Share prices fetched from the price service revalue the financial assets, and the Report
 ''' Tool's batch report runs the ticked reports over the chosen entities, shows them and exports
-''' them (R1), each from its screen.
+''' them, each from its screen.
 ''' </summary>
 Public Class WebReportJobsTests
     Implements IClassFixture(Of WebServicesFixture)
