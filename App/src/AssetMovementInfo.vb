@@ -481,7 +481,7 @@ Public Class AssetMovementInfo
                     ' Market value is the units held at the end date times the NewValue of the
                     ' revaluation found for the end date. A revaluation must be returned for that
                     ' date.
-                    .Item("ClosingBalanceAssetMarket") = Utilities.FormatAsLocalCurrency(FB(AssetMovementInfo.ReportEndDate) * DirectCast(FB, FinancialBase).RevaluationCollection.GetRevaluation(AssetMovementInfo.ReportEndDate).NewValue, 2)
+                    .Item("ClosingBalanceAssetMarket") = Utilities.FormatAsLocalCurrency(FB(AssetMovementInfo.ReportEndDate) * FB.RevaluationCollection.GetRevaluation(AssetMovementInfo.ReportEndDate).NewValue, 2)
                     If TypeOf FB Is Cash Then
                         .Item("ClosingBalanceAssetMarket") = Utilities.FormatAsLocalCurrency(DirectCast(FB, Cash)(AssetMovementInfo.ReportEndDate), 2)
                     End If
