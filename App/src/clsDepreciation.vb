@@ -580,8 +580,8 @@ Imports System.Exception
                 'Need to calculate the deduction based on the methods of the item...
                 If Me.DepreciationType = Global.DepreciationType.StraightLine Then
                     'Calculate the total deduction for the year.
-                    decTotalDepreciation = CType(Me.Cost - Me.SalvageValue, Decimal) * _
-                    (decDepreciationDays / CType(365, Decimal)) * (Me.PercentageRate / CType(100, Decimal)) * ((CType(100, Decimal) - CType(Me.PercentageNonTaxableUse, Decimal)) / CType(100, Decimal))
+                    decTotalDepreciation = (Me.Cost - Me.SalvageValue) * _
+                    (decDepreciationDays / CType(365, Decimal)) * (Me.PercentageRate / CType(100, Decimal)) * ((CType(100, Decimal) - Me.PercentageNonTaxableUse) / CType(100, Decimal))
                     'Generate a Depreciation Record
                     Dim objDepreciationRecord As New DepreciationItemDepreciationRecord(Today, dteDepreciateFrom, dteCalculateDepreciationTo, decTotalDepreciation, DACreditAccount, DADebitAccount)
 
@@ -679,22 +679,22 @@ Imports System.Exception
                     Dim decTotalDueDFDV As Decimal
 
                     'Calculate the figure.
-                    decTotalDueDiminishingValue = ((Me.OAVAtStartOfYear) * ((decDepreciationDays + decDFDVDateDepDays) / CType(365, Decimal)) * (PercentageRate / 100) * ((CType(100, Decimal) - CType(Me.PercentageNonTaxableUse, Decimal)) / CType(100, Decimal)))
+                    decTotalDueDiminishingValue = ((Me.OAVAtStartOfYear) * ((decDepreciationDays + decDFDVDateDepDays) / CType(365, Decimal)) * (PercentageRate / 100) * ((CType(100, Decimal) - Me.PercentageNonTaxableUse) / CType(100, Decimal)))
 
                     'Now check if the value returned is < or > than the salvage value (value remaining at end of life) and if it is then ... we
                     'can only deduct the amount remaining after the value remaining at end of life has been reached.
-                    If Me.SalvageValue > 0 AndAlso decTotalDueDiminishingValue > (CType(Me.OAVAtStartOfYear, Decimal) - (CType(Me.SalvageValue, Decimal))) Then
+                    If Me.SalvageValue > 0 AndAlso decTotalDueDiminishingValue > (Me.OAVAtStartOfYear - Me.SalvageValue) Then
                         ' The cap applies only when SalvageValue > 0, and it applies to the
                         ' cumulative figure before the DFDV share is subtracted. If the DFDV share
                         ' exceeds the capped figure, the net charge is negative.
-                        decTotalDueDiminishingValue = CType(Me.OAVAtStartOfYear, Decimal) - CType(Me.SalvageValue, Decimal)
+                        decTotalDueDiminishingValue = Me.OAVAtStartOfYear - Me.SalvageValue
                     End If
 
                     'Calculate the remaining DV element 
-                    decTotalDueDFDV = CType(Me.OAVAtStartOfYear, Decimal) * (decDFDVDateDepDays / CType(365, Decimal)) * (Me.PercentageRate / CType(100, Decimal)) * ((CType(100, Decimal) - CType(Me.PercentageNonTaxableUse, Decimal)) / 100)
+                    decTotalDueDFDV = Me.OAVAtStartOfYear * (decDFDVDateDepDays / CType(365, Decimal)) * (Me.PercentageRate / CType(100, Decimal)) * ((CType(100, Decimal) - Me.PercentageNonTaxableUse) / 100)
 
                     'Reduce the RemainingDV figure from the decTotalDueDiminishingValue figure
-                    decTotalDueDiminishingValue = CType(decTotalDueDiminishingValue, Decimal) - CType(decTotalDueDFDV, Decimal)
+                    decTotalDueDiminishingValue = decTotalDueDiminishingValue - decTotalDueDFDV
 
                     'Build the depreciation record!
                     Dim objDepreciationRecord As New DepreciationItemDepreciationRecord(Today, dteDepreciateFrom, dteCalculateDepreciationTo, decTotalDueDiminishingValue, DACreditAccount, DADebitAccount)
