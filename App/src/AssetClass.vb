@@ -713,9 +713,7 @@ End Class
 
     Public Overrides Function Add(ByVal Itm As ManageInvestObjectBase) As ManageInvestObjectBase
 
-        Dim objReturn As ManageInvestObjectBase = MyBase.Add(Itm)
-
-        Return objReturn
+        Return MyBase.Add(Itm)
     End Function
 #End Region
 
