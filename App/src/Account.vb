@@ -331,8 +331,7 @@
 
     Public Property Tax() As ConsumptionTax
         Get
-            Dim objTax As ConsumptionTax = GlobalValues.CurrentEntity.ConsumptionTaxCollection.GetObjectById(Me.strTaxId)
-            Return objTax
+            Return GlobalValues.CurrentEntity.ConsumptionTaxCollection.GetObjectById(Me.strTaxId)
         End Get
         Set(ByVal value As ConsumptionTax)
             ' value must not be Nothing; its ID is read directly.
