@@ -100,26 +100,26 @@ Public Class AssetYieldInfo
                     ElseIf TypeOf Asset Is FinancialStandard Then
                         ' A standard lot is listed only if it was bought on or before the report
                         ' end and still holds a non-zero quantity at that date.
-                        If CDate(CType(Asset, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
+                        If CType(Asset, FinancialStandard).PurchaseDate <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
                     ElseIf TypeOf Asset Is FinancialDerivative Then
                         ' Only taken derivative positions are listed. Written positions are left
                         ' out even when they hold a quantity.
-                        If CDate(CType(Asset, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
+                        If CType(Asset, FinancialDerivative).DateTakenOrWritten <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
                     End If
                 Else
                     ' A physical asset counts if it was acquired by the report end and is either
                     ' unsold, shown by the default date #12:00:00 AM#, or sold after the end.
-                    If CDate(CType(Asset, PhysicalAsset).AcquisitionDate) <= DateEndReport And (CType(Asset, PhysicalAsset).SaleDate = #12:00:00 AM# OrElse CType(Asset, PhysicalAsset).SaleDate > DateEndReport) Then
+                    If CType(Asset, PhysicalAsset).AcquisitionDate <= DateEndReport And (CType(Asset, PhysicalAsset).SaleDate = #12:00:00 AM# OrElse CType(Asset, PhysicalAsset).SaleDate > DateEndReport) Then
                         ' add all physical assets
                         If CType(Asset, PhysicalAsset).IsMaster Then
                             colTempAssets.Add(Asset)
                             For Each PhysAsset As PhysicalAsset In CType(Asset, PhysicalAsset).AllImprovements
-                                If CDate(PhysAsset.AcquisitionDate) <= DateEndReport AndAlso (CDate(PhysAsset.SaleDate) = #12:00:00 AM# OrElse CDate(PhysAsset.SaleDate) > DateEndReport) Then colTempAssets.Add(PhysAsset)
+                                If PhysAsset.AcquisitionDate <= DateEndReport AndAlso (PhysAsset.SaleDate = #12:00:00 AM# OrElse PhysAsset.SaleDate > DateEndReport) Then colTempAssets.Add(PhysAsset)
                             Next
                         End If
                     ElseIf CType(Asset, PhysicalAsset).IsMaster Then
                         For Each PhysAsset As PhysicalAsset In CType(Asset, PhysicalAsset).AllImprovements
-                            If CDate(PhysAsset.AcquisitionDate) <= DateEndReport AndAlso (CDate(PhysAsset.SaleDate) = #12:00:00 AM# OrElse CDate(PhysAsset.SaleDate) > DateEndReport) Then colTempAssets.Add(PhysAsset)
+                            If PhysAsset.AcquisitionDate <= DateEndReport AndAlso (PhysAsset.SaleDate = #12:00:00 AM# OrElse PhysAsset.SaleDate > DateEndReport) Then colTempAssets.Add(PhysAsset)
                         Next
                     End If
                 End If
@@ -136,9 +136,9 @@ Public Class AssetYieldInfo
                 For Each Asset As Asset In ArgEntity.AssetCollection.Items
                     If TypeOf Asset Is Cash Then
                     ElseIf TypeOf Asset Is FinancialStandard Then
-                        If CDate(CType(Asset, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
+                        If CType(Asset, FinancialStandard).PurchaseDate <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(Asset)
                     ElseIf TypeOf Asset Is FinancialDerivative Then
-                        If CDate(CType(Asset, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
+                        If CType(Asset, FinancialDerivative).DateTakenOrWritten <= DateEndReport AndAlso CType(Asset, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(Asset, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(Asset)
                     End If
                 Next
 
@@ -151,9 +151,9 @@ Public Class AssetYieldInfo
                         ' add only financial blocks
                         If TypeOf assTemp Is FinancialBase Then
                             If TypeOf assTemp Is FinancialStandard Then
-                                If CDate(CType(assTemp, FinancialStandard).PurchaseDate) <= DateEndReport AndAlso CType(assTemp, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(assTemp)
+                                If CType(assTemp, FinancialStandard).PurchaseDate <= DateEndReport AndAlso CType(assTemp, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 Then colTempAssets.Add(assTemp)
                             ElseIf TypeOf assTemp Is FinancialDerivative Then
-                                If CDate(CType(assTemp, FinancialDerivative).DateTakenOrWritten) <= DateEndReport AndAlso CType(assTemp, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(assTemp, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(assTemp)
+                                If CType(assTemp, FinancialDerivative).DateTakenOrWritten <= DateEndReport AndAlso CType(assTemp, FinancialBase).NumberOfUnitsOwned(DateEndReport) <> 0 AndAlso CType(assTemp, FinancialDerivative).DerivativeAction = DerivativeAction.Take Then colTempAssets.Add(assTemp)
                             End If
                         End If
                     End If
@@ -170,16 +170,16 @@ Public Class AssetYieldInfo
                 For Each Asset As Asset In ArgEntity.AssetCollection.Items
 
                     If TypeOf Asset Is PhysicalAsset Then
-                        If CDate(CType(Asset, PhysicalAsset).AcquisitionDate) <= DateEndReport And (CType(Asset, PhysicalAsset).SaleDate = #12:00:00 AM# OrElse CType(Asset, PhysicalAsset).SaleDate > DateEndReport) Then
+                        If CType(Asset, PhysicalAsset).AcquisitionDate <= DateEndReport And (CType(Asset, PhysicalAsset).SaleDate = #12:00:00 AM# OrElse CType(Asset, PhysicalAsset).SaleDate > DateEndReport) Then
                             If CType(Asset, PhysicalAsset).IsMaster Then
                                 colTempAssets.Add(Asset)
                                 For Each PhysAsset As PhysicalAsset In CType(Asset, PhysicalAsset).AllImprovements
-                                    If CDate(PhysAsset.AcquisitionDate) <= DateEndReport AndAlso (CDate(PhysAsset.SaleDate) = #12:00:00 AM# OrElse CDate(PhysAsset.SaleDate) > DateEndReport) Then colTempAssets.Add(PhysAsset)
+                                    If PhysAsset.AcquisitionDate <= DateEndReport AndAlso (PhysAsset.SaleDate = #12:00:00 AM# OrElse PhysAsset.SaleDate > DateEndReport) Then colTempAssets.Add(PhysAsset)
                                 Next
                             End If
                         ElseIf CType(Asset, PhysicalAsset).IsMaster Then
                             For Each PhysAsset As PhysicalAsset In CType(Asset, PhysicalAsset).AllImprovements
-                                If CDate(PhysAsset.AcquisitionDate) <= DateEndReport AndAlso (CDate(PhysAsset.SaleDate) = #12:00:00 AM# OrElse CDate(PhysAsset.SaleDate) > DateEndReport) Then colTempAssets.Add(PhysAsset)
+                                If PhysAsset.AcquisitionDate <= DateEndReport AndAlso (PhysAsset.SaleDate = #12:00:00 AM# OrElse PhysAsset.SaleDate > DateEndReport) Then colTempAssets.Add(PhysAsset)
                             Next
                         End If
                     End If
@@ -188,16 +188,16 @@ Public Class AssetYieldInfo
                 For Each Asset As Asset In ArgEntity.AssetCollection.Items
                     If Asset.AssetClassNumber = ArgAssetClassCode Then
                         If TypeOf Asset Is PhysicalAsset Then
-                            If CDate(CType(Asset, PhysicalAsset).AcquisitionDate) <= DateEndReport And (CType(Asset, PhysicalAsset).SaleDate = #12:00:00 AM# OrElse CType(Asset, PhysicalAsset).SaleDate > DateEndReport) Then
+                            If CType(Asset, PhysicalAsset).AcquisitionDate <= DateEndReport And (CType(Asset, PhysicalAsset).SaleDate = #12:00:00 AM# OrElse CType(Asset, PhysicalAsset).SaleDate > DateEndReport) Then
                                 If CType(Asset, PhysicalAsset).IsMaster Then
                                     colTempAssets.Add(Asset)
                                     For Each PhysAsset As PhysicalAsset In CType(Asset, PhysicalAsset).AllImprovements
-                                        If CDate(PhysAsset.AcquisitionDate) <= DateEndReport AndAlso (CDate(PhysAsset.SaleDate) = #12:00:00 AM# OrElse CDate(PhysAsset.SaleDate) > DateEndReport) Then colTempAssets.Add(PhysAsset)
+                                        If PhysAsset.AcquisitionDate <= DateEndReport AndAlso (PhysAsset.SaleDate = #12:00:00 AM# OrElse PhysAsset.SaleDate > DateEndReport) Then colTempAssets.Add(PhysAsset)
                                     Next
                                 End If
                             ElseIf CType(Asset, PhysicalAsset).IsMaster Then
                                 For Each PhysAsset As PhysicalAsset In CType(Asset, PhysicalAsset).AllImprovements
-                                    If CDate(PhysAsset.AcquisitionDate) <= DateEndReport AndAlso (CDate(PhysAsset.SaleDate) = #12:00:00 AM# OrElse CDate(PhysAsset.SaleDate) > DateEndReport) Then colTempAssets.Add(PhysAsset)
+                                    If PhysAsset.AcquisitionDate <= DateEndReport AndAlso (PhysAsset.SaleDate = #12:00:00 AM# OrElse PhysAsset.SaleDate > DateEndReport) Then colTempAssets.Add(PhysAsset)
                                 Next
                             End If
                         End If
