@@ -282,7 +282,7 @@ Public Class AssetPerformanceInfo
 
                     Dim strNumberToEndDate As String = Utilities.FormatDateAsString(ABase.RevaluationCollection.MostRecent.RevaluationDate)
 
-                    DRow("BlockDescriptor") = ABase.ShortName & " (" & CStr(ABase.Code) & ")"
+                    DRow("BlockDescriptor") = ABase.ShortName & " (" & ABase.Code & ")"
 
                     'Quantity Asset
                     DRow("QtyOwnedAsset") = ABase.NumberOfUnitsOwned(DateEndReport)
