@@ -954,12 +954,12 @@ Public Class AssetYieldInfo
                 If decimal.Parse(CType(NewRecord("CostTotalClass"), String), Globalization.NumberStyles.Currency, GlobalValues.CurrentEntity.CultureInfo) <> 0 Then
                     Dim decClassRev As Decimal = GetClassRevenue(csh.AssetClassNumber, ArgEntity)
                     Dim decClassExp As Decimal = GetClassExpenses(csh.AssetClassNumber, ArgEntity)
-                    Dim decTemp1 As Decimal
-                    If Not csh.GetValueOn(DateStartReport) Is Nothing Then decTemp1 = csh.GetValueOn(DateStartReport).NewValue
+                    Dim decCashStartValue As Decimal
+                    If Not csh.GetValueOn(DateStartReport) Is Nothing Then decCashStartValue = csh.GetValueOn(DateStartReport).NewValue
 
                     ' rate of return, unless cost is zero
-                    If decTemp1 <> 0 Then
-                        NewRecord("YieldByCostClassTotal") = FormatNumber(((decClassRev - decClassExp) / decTemp1) * 100, 4, True) & " %"
+                    If decCashStartValue <> 0 Then
+                        NewRecord("YieldByCostClassTotal") = FormatNumber(((decClassRev - decClassExp) / decCashStartValue) * 100, 4, True) & " %"
                     Else
                         NewRecord("YieldByCostClassTotal") = "n/a"
                     End If
