@@ -335,12 +335,12 @@ Public Class AssetChangeInMarketValuePanel
         For Each id As EntityDefinition In ArrIncluded
             If Not ReportCrashed Then
                 FrmPrg.HideCancel()
-                Dim objEntity2 As Entity = DataController.LoadEntity(id, False)
-                FrmPrg.UpdateSetProgress("Market Value Report For: " & objEntity2.Name)
+                Dim objReportEntity As Entity = DataController.LoadEntity(id, False)
+                FrmPrg.UpdateSetProgress("Market Value Report For: " & objReportEntity.Name)
                 ' The Header parameter reads GlobalValues.CurrentEntity.Name, so the entity being
                 ' reported must be current while its thread runs. The original entity is put back
                 ' at the end.
-                GlobalValues.CurrentEntity = objEntity2
+                GlobalValues.CurrentEntity = objReportEntity
 
                 ObjReportTh = New Thread(AddressOf ExecuteThreadedReport)
                 ' ObjObject must be filled before Start, because ExecuteThreadedReport reads the
@@ -349,7 +349,7 @@ Public Class AssetChangeInMarketValuePanel
                 ' A background thread does not keep the process alive if the application closes.
                 ObjReportTh.IsBackground = True
 
-                ObjReportTh.Start(objEntity2)
+                ObjReportTh.Start(objReportEntity)
                 FrmPrg.ShowCancel()
 
                 ' The loop pumps messages with DoEvents while it waits. This lets the worker's
