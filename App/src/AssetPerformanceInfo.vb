@@ -484,21 +484,21 @@ Public Class AssetPerformanceInfo
 
                     'Physical Asset
                 Else 'The Asset is a Physical Asset and may be standalone or part of a group 
-                    Dim Property1 As PhysicalAsset = CType(Asset, PhysicalAsset)
+                    Dim PhysicalProperty As PhysicalAsset = CType(Asset, PhysicalAsset)
                     'This is a standalone asset or a group asset master.
-                    If Property1.IsMaster Then
-                        DRow("AssetName") = Property1.ShortName
+                    If PhysicalProperty.IsMaster Then
+                        DRow("AssetName") = PhysicalProperty.ShortName
                         If ArgInclNotes = True Then
                             Try
-                                DRow("AssetName") = DRow("AssetName").ToString & ArgEntity.AccountCollection.GetAccount(Property1.AccountNumber).NoteToString
+                                DRow("AssetName") = DRow("AssetName").ToString & ArgEntity.AccountCollection.GetAccount(PhysicalProperty.AccountNumber).NoteToString
                             Catch
                             End Try
                         End If
                     Else 'This is a group asset improvement and will have 4 spaces in the front of the string
-                        DRow("AssetName") = "    " & Property1.ShortName
+                        DRow("AssetName") = "    " & PhysicalProperty.ShortName
                         If ArgInclNotes = True Then
                             Try
-                                DRow("AssetName") = DRow("AssetName").ToString & ArgEntity.AccountCollection.GetAccount(Property1.AccountNumber).NoteToString
+                                DRow("AssetName") = DRow("AssetName").ToString & ArgEntity.AccountCollection.GetAccount(PhysicalProperty.AccountNumber).NoteToString
                             Catch
                             End Try
                         End If
@@ -506,8 +506,8 @@ Public Class AssetPerformanceInfo
 
                     'Initialize certain fields
                     DRow("AssetCode") = ""
-                    DRow("AssetClassName") = ArgEntity.AssetClassCollection.GetByTypeNumber(Property1.AssetClassNumber).Name
-                    DRow("AssetClassNumber") = Property1.AssetClassNumber
+                    DRow("AssetClassName") = ArgEntity.AssetClassCollection.GetByTypeNumber(PhysicalProperty.AssetClassNumber).Name
+                    DRow("AssetClassNumber") = PhysicalProperty.AssetClassNumber
                     DRow("BlockDescriptor") = ""
                     ' Initialize Quantity fields
                     DRow("QtyOwnedAsset") = "1"
@@ -515,34 +515,34 @@ Public Class AssetPerformanceInfo
                     ' the block fields stay empty.
                     DRow("QtyOwnedBlock") = ""
                     ' The physical class label carries no quantity after "Summary:".
-                    DRow("QtyOwnedClass") = ArgEntity.AssetClassCollection.GetByTypeNumber(Property1.AssetClassNumber).Name & "  Summary: "
+                    DRow("QtyOwnedClass") = ArgEntity.AssetClassCollection.GetByTypeNumber(PhysicalProperty.AssetClassNumber).Name & "  Summary: "
 
                     'Cost Asset
-                    DRow("CostPerUnitAsset") = Utilities.FormatAsLocalCurrency(Property1.RevaluationCollection.OriginalPrice, 2)
+                    DRow("CostPerUnitAsset") = Utilities.FormatAsLocalCurrency(PhysicalProperty.RevaluationCollection.OriginalPrice, 2)
                     'Written Down Value Asset
-                    DRow("WDVAsset") = Utilities.FormatAsLocalCurrency(Property1.WrittenDownValue, 2)
+                    DRow("WDVAsset") = Utilities.FormatAsLocalCurrency(PhysicalProperty.WrittenDownValue, 2)
 
                     'Cost Total Asset
-                    Dim CostTotalAssetValue As Decimal = Property1.RevaluationCollection.OriginalPrice
+                    Dim CostTotalAssetValue As Decimal = PhysicalProperty.RevaluationCollection.OriginalPrice
                     ' Physical cost is the original price, the same figure CostTotalClass uses.
                     DRow("CostTotalAsset") = Utilities.FormatAsLocalCurrency(CostTotalAssetValue, 2)
                     'Cost Total Class
-                    Dim CostTotalClassValue As Decimal = CostTotalClass(Property1.AssetClassNumber)
+                    Dim CostTotalClassValue As Decimal = CostTotalClass(PhysicalProperty.AssetClassNumber)
                     DRow("CostTotalClass") = Utilities.FormatAsLocalCurrency(CostTotalClassValue, 2)
 
                     'Cost Total FUll
                     DRow("CostTotalFull") = Utilities.FormatAsLocalCurrency(CostTotalFullValue, 2)
 
-                    DRow("CostAverageAsset") = Utilities.FormatAsLocalCurrency(Property1.RevaluationCollection.OriginalPrice, 2)
+                    DRow("CostAverageAsset") = Utilities.FormatAsLocalCurrency(PhysicalProperty.RevaluationCollection.OriginalPrice, 2)
 
                     'Market Values
                     'Market Value of Unit at the start of the Period ..(1/1/03)
-                    Dim UnitStartValue As Decimal = GetStartRevaluation(Property1).NewValue
+                    Dim UnitStartValue As Decimal = GetStartRevaluation(PhysicalProperty).NewValue
 
                     'Market Start Asset
-                    DRow("MktStartAsset") = Utilities.FormatAsLocalCurrency(GetStartRevaluation(Property1).NewValue, 2)
+                    DRow("MktStartAsset") = Utilities.FormatAsLocalCurrency(GetStartRevaluation(PhysicalProperty).NewValue, 2)
                     'Market Start Class
-                    Dim MktStartClassValue As Decimal = MarketStartClass(Property1.AssetClassNumber)
+                    Dim MktStartClassValue As Decimal = MarketStartClass(PhysicalProperty.AssetClassNumber)
                     DRow("MktStartClass") = Utilities.FormatAsLocalCurrency(MktStartClassValue, 2)
                     'Market Start Full
                     If BlnIncludeCash Then
@@ -555,11 +555,11 @@ Public Class AssetPerformanceInfo
                     'Market End Asset
                     Dim MktEndAssetValue As Decimal = 0
                     ' With no valuation on the end date, the end value falls back to 0.
-                    If Not Property1.GetValueOn(DateEndReport) Is Nothing Then MktEndAssetValue = Property1.GetValueOn(DateEndReport).NewValue
+                    If Not PhysicalProperty.GetValueOn(DateEndReport) Is Nothing Then MktEndAssetValue = PhysicalProperty.GetValueOn(DateEndReport).NewValue
                     DRow("MktEndAsset") = Utilities.FormatAsLocalCurrency(MktEndAssetValue, 2)
 
                     'Market End Class
-                    Dim MktEndClassValue As Decimal = MarketEndClass(Property1.AssetClassNumber)
+                    Dim MktEndClassValue As Decimal = MarketEndClass(PhysicalProperty.AssetClassNumber)
                     DRow("MktEndClass") = Utilities.FormatAsLocalCurrency(MktEndClassValue, 2)
                     'Market End Full
                     If BlnIncludeCash Then
@@ -571,10 +571,10 @@ Public Class AssetPerformanceInfo
 
                     'Revenue Start
                     'Revenue Block
-                    Dim IncomeTotalAssetValue As Decimal = CDec(hshEntityRevenue(Property1.ID))
-                    Dim ExpenseTotalAssetValue As Decimal = CDec(hshEntityExpense(Property1.ID))
-                    Dim IncomeTotalClassValue As Decimal = GetClassRevenue(Property1.AssetClassNumber, ArgEntity)
-                    Dim ExpenseTotalClassValue As Decimal = GetClassExpenses(Property1.AssetClassNumber, ArgEntity)
+                    Dim IncomeTotalAssetValue As Decimal = CDec(hshEntityRevenue(PhysicalProperty.ID))
+                    Dim ExpenseTotalAssetValue As Decimal = CDec(hshEntityExpense(PhysicalProperty.ID))
+                    Dim IncomeTotalClassValue As Decimal = GetClassRevenue(PhysicalProperty.AssetClassNumber, ArgEntity)
+                    Dim ExpenseTotalClassValue As Decimal = GetClassExpenses(PhysicalProperty.AssetClassNumber, ArgEntity)
                     DRow("IncomeAsset") = Utilities.FormatAsLocalCurrency(IncomeTotalAssetValue, 2)
                     DRow("IncomeClass") = Utilities.FormatAsLocalCurrency(IncomeTotalClassValue, 2)
                     DRow("IncomeFull") = Utilities.FormatAsLocalCurrency(IncomeTotalFullValue, 2)
@@ -588,10 +588,10 @@ Public Class AssetPerformanceInfo
                     ' Depreciation is looked up only when the flag is set. Otherwise all three
                     ' figures stay at 0.
                     If BlnIncludeDepreciation Then
-                        DepreciationAsset = AccumulatedDepreciation(Property1, ArgEntity)
+                        DepreciationAsset = AccumulatedDepreciation(PhysicalProperty, ArgEntity)
                         ' The class figure covers every asset of the class in the entity, not only
                         ' the assets on this report.
-                        DepreciationClass = AccumulatedDepreciation(Property1.AssetClassNumber, ArgEntity)
+                        DepreciationClass = AccumulatedDepreciation(PhysicalProperty.AssetClassNumber, ArgEntity)
                         DepreciationFull = ReportedDepreciation(ArgEntity)
                     End If
                     'Net Earnings Asset
