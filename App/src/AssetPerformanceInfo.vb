@@ -754,18 +754,18 @@ Public Class AssetPerformanceInfo
     ''' </summary>
     Private Shared Function GroupToFinancialBlocks(ByVal ArgCollection As ArrayList) As ArrayList
         Dim ArlReturn As New ArrayList
-        For Each Property1 As Asset In ArgCollection
-            If TypeOf Property1 Is PhysicalAsset Then
-                ArlReturn.Add(Property1)
+        For Each AssetObject As Asset In ArgCollection
+            If TypeOf AssetObject Is PhysicalAsset Then
+                ArlReturn.Add(AssetObject)
             Else
-                Dim Base As FinancialBase = CType(Property1, FinancialBase)
+                Dim Base As FinancialBase = CType(AssetObject, FinancialBase)
                 ' A member already pulled in with an earlier asset of its block is skipped, so
                 ' each financial asset appears once.
                 If Not ArlReturn.Contains(Base) Then
-                    For Each Prop As Asset In ArgCollection
-                        If TypeOf Prop Is FinancialBase Then
-                            If CType(Prop, FinancialBase).AssetClassNumber.Equals(Base.AssetClassNumber) And CType(Prop, FinancialBase).Code.Trim.ToUpper.Equals(Base.Code.Trim.ToUpper) And Not ArlReturn.Contains(Prop) Then
-                                ArlReturn.Add(Prop)
+                    For Each OtherAsset As Asset In ArgCollection
+                        If TypeOf OtherAsset Is FinancialBase Then
+                            If CType(OtherAsset, FinancialBase).AssetClassNumber.Equals(Base.AssetClassNumber) And CType(OtherAsset, FinancialBase).Code.Trim.ToUpper.Equals(Base.Code.Trim.ToUpper) And Not ArlReturn.Contains(OtherAsset) Then
+                                ArlReturn.Add(OtherAsset)
                             End If
                         End If
                     Next
