@@ -45,7 +45,7 @@ Public Class CashFlowInfo
         'get details of cash balances...
         Dim RowGrpEndCash As CashFlowSet.GroupDetailsRow
 
-        Dim DatExcl1 As CashFlowSet = GetCashStartEndRows(ArgArrEntities, ArgEntity, ArgRef, ArgCurrStartDate, ArgCurrEndDate, ArgPastStartDate, ArgPastEndDate, ArgBlnIncludeConsolidated)
+        Dim DatStartEnd As CashFlowSet = GetCashStartEndRows(ArgArrEntities, ArgEntity, ArgRef, ArgCurrStartDate, ArgCurrEndDate, ArgPastStartDate, ArgPastEndDate, ArgBlnIncludeConsolidated)
 
         ArgRef.UpdateSetProgress("Checking Receipts and Payments...")
 
@@ -61,7 +61,7 @@ Public Class CashFlowInfo
 
         ' An exception from either merge is passed on to the caller, so no report is built from
         ' partial data.
-        DatFinal.Merge(DatExcl1)
+        DatFinal.Merge(DatStartEnd)
         DatFinal.Merge(DatInOut)
 
         'add other rows to the group-level table... create the starting cash balance bit...
