@@ -305,8 +305,8 @@ Public Class AssetPerformanceInfo
                     If hshFinancialBlockUnits.ContainsKey(ABase.AssetClassNumber & ABase.Code) Then
                         qtyOwned = CDec(hshFinancialBlockUnits.Item(ABase.AssetClassNumber & ABase.Code))
                     Else
-                        For Each As1 As FinancialBase In blk.Assets
-                            qtyOwned += As1.NumberOfUnitsOwned(DateEndReport)
+                        For Each BlockAsset As FinancialBase In blk.Assets
+                            qtyOwned += BlockAsset.NumberOfUnitsOwned(DateEndReport)
                         Next
                         hshFinancialBlockUnits.Add(ABase.AssetClassNumber & ABase.Code, qtyOwned)
                     End If
