@@ -39,7 +39,7 @@ Imports Microsoft.Office.Interop
         Dim myAccountExpense As New Hashtable
         Dim myAssetID As String
         Dim myFraction As Decimal
-        Dim myFraction2 As Decimal
+        Dim myOwnershipFraction As Decimal
         Dim myAccount As Account
         Dim myFinancialBlock As FinancialBlock
         Dim myAsset As Asset
@@ -139,12 +139,12 @@ Imports Microsoft.Office.Interop
                                             ' as a fraction: 25 gives 0.25, so a 1,000 line adds
                                             ' 250. A zero share still creates an entry of zero for
                                             ' the account.
-                                            myFraction2 = myAsset.GetOwnershipPercentage(argInvestorID) / 100
+                                            myOwnershipFraction = myAsset.GetOwnershipPercentage(argInvestorID) / 100
                                             If myIncomeLine = True Then
-                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare * myFraction2)
+                                                myAccountIncome = AddLine(myAccountIncome, myAccount.Number, myShare * myOwnershipFraction)
                                             End If
                                             If myExpenseLine = True Then
-                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare * myFraction2)
+                                                myAccountExpense = AddLine(myAccountExpense, myAccount.Number, myShare * myOwnershipFraction)
                                             End If
                                         ElseIf argFundManagerID.Trim.Length > 0 Then
                                             If Not myAsset.FundManagerID Is Nothing AndAlso myAsset.FundManagerID.Equals(argFundManagerID) Then
