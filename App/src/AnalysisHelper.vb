@@ -406,8 +406,8 @@ Imports Microsoft.Office.Interop
                                                         Dim myType As String = myAccount.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
                                                     Case TypeAnalysisUnitFilter.Item
-                                                        Dim myAsset1 As Asset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(argAssetID)
-                                                        Dim myType As String = myAsset1.ToString
+                                                        Dim mySelectedAsset As Asset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(argAssetID)
+                                                        Dim myType As String = mySelectedAsset.ToString
                                                         myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, 1, myLineItem.Amount))
                                                 End Select
 
@@ -432,7 +432,7 @@ Imports Microsoft.Office.Interop
                                                                 Dim myType As String = myAccount.ToString
                                                                 myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction))
                                                             Case TypeAnalysisUnitFilter.Item
-                                                                Dim myAsset1 As Asset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(argAssetID)
+                                                                Dim mySelectedAsset As Asset = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(argAssetID)
                                                                 Dim myType As String = myFinancialBlock.Code & " in " & myAssetClass.ToString
                                                                 myTypeAnalysisUnitList.Add(New TypeAnalysisUnit(myType, myType, myLineItem.AccountNumber, myTransaction.ID, myLineItem.ID, myString, myLineItem.Amount, myFraction, myLineItem.Amount * myFraction))
                                                         End Select
