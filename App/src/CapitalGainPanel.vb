@@ -278,8 +278,8 @@ Public Class CapitalGainPanel
 
         Try
             'Unboxing the array
-            Dim CapitalGainReple As String = ObjObject(0).ToString
-            Dim CapitalGainFilterSelectionSelection As String = ObjObject(1).ToString
+            Dim CapitalGainFilterBy As String = ObjObject(0).ToString
+            Dim CapitalGainFilterSelection As String = ObjObject(1).ToString
             Dim CapitalGainSort As String = ObjObject(2).ToString
             Dim DateFrom As Date = CDate(ObjObject(3))
             Dim DateTo As Date = CDate(ObjObject(4))
@@ -290,7 +290,7 @@ Public Class CapitalGainPanel
             Dim Entity As Entity = CType(ArgObject, Entity)
 
             'Get the dataset for this report
-            Dim DSTransactionRecordDetailedInfo As CapitalGainReportSet = CapitalGainInfo.GetCapitalGainsDataSet(Entity, FrmPrg, DateFrom, DateTo, CapitalGainReple, CapitalGainFilterSelectionSelection, CapitalGainSort, BlnIncludeCapitalGainsFromDividends, BlnIncludeCapitalGainsFromWritingDerivatives)
+            Dim DSTransactionRecordDetailedInfo As CapitalGainReportSet = CapitalGainInfo.GetCapitalGainsDataSet(Entity, FrmPrg, DateFrom, DateTo, CapitalGainFilterBy, CapitalGainFilterSelection, CapitalGainSort, BlnIncludeCapitalGainsFromDividends, BlnIncludeCapitalGainsFromWritingDerivatives)
             If DSTransactionRecordDetailedInfo Is Nothing Then
                 FrmPrg.UpdateSetComplete()
                 SetDefaultCursor()
@@ -316,10 +316,10 @@ Public Class CapitalGainPanel
             Dim strSubHeader As New StringBuilder
 
             strSubHeader.Append("From " & DateFrom.ToString("d", GlobalValues.CurrentEntity.CultureInfo) & " to " & DateTo.ToString("d", GlobalValues.CurrentEntity.CultureInfo) + ". ")
-            strSubHeader.Append("Filtered by: " & CapitalGainReple)
+            strSubHeader.Append("Filtered by: " & CapitalGainFilterBy)
             ' For example: "Filtered by: No Filter. Sorted by: Asset Code." Only Asset or Asset
             ' Class adds " is " and the selection.
-            If Not CapitalGainReple.Equals("No Filter") AndAlso Not CapitalGainReple.Equals("-- Select --") Then strSubHeader.Append(" is " & CapitalGainFilterSelectionSelection + ". ") Else strSubHeader.Append(". ")
+            If Not CapitalGainFilterBy.Equals("No Filter") AndAlso Not CapitalGainFilterBy.Equals("-- Select --") Then strSubHeader.Append(" is " & CapitalGainFilterSelection + ". ") Else strSubHeader.Append(". ")
             strSubHeader.Append("Sorted by: " & CapitalGainSort + ". " + vbNewLine)
 
             If BlnIncludeCapitalGainsFromDividends Then
