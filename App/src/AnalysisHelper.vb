@@ -714,7 +714,7 @@ Imports Microsoft.Office.Interop
 
         GatherAssetAmount = 0
 
-        Dim mySpecificVariable As Decimal = 0
+        Dim myAssetValue As Decimal = 0
         Dim myAsset As Asset
         Dim myFinancialAsset As FinancialStandard
         Dim myFinancialDerivative As FinancialDerivative
@@ -725,7 +725,7 @@ Imports Microsoft.Office.Interop
         Dim myOwnershipPercentage As Decimal
         For Each myAsset In GlobalValues.CurrentEntity.AssetCollection.Items
             ' Reset for every asset because the branches below add to it.
-            mySpecificVariable = 0
+            myAssetValue = 0
             If TypeOf myAsset Is FinancialStandard Then
                 myFinancialAsset = myAsset
                 ' Strictly before the end date, while GatherLines includes transactions dated on
@@ -736,27 +736,27 @@ Imports Microsoft.Office.Interop
                     ' multiplied by units held on that date. For example, 500 units at 12.00 give
                     ' 6,000.
                     If argValuationDate = Nothing Then
-                        mySpecificVariable = mySpecificVariable + (myFinancialAsset.CostBasePerUnit * myFinancialAsset.NumberOfUnitsOwned(Today))
+                        myAssetValue = myAssetValue + (myFinancialAsset.CostBasePerUnit * myFinancialAsset.NumberOfUnitsOwned(Today))
                     Else
-                        mySpecificVariable = mySpecificVariable + (myFinancialAsset.GetValueOn(argValuationDate).NewValue * myFinancialAsset.NumberOfUnitsOwned(argValuationDate))
+                        myAssetValue = myAssetValue + (myFinancialAsset.GetValueOn(argValuationDate).NewValue * myFinancialAsset.NumberOfUnitsOwned(argValuationDate))
                     End If
                 End If
             ElseIf TypeOf myAsset Is FinancialDerivative Then
                 myFinancialDerivative = myAsset
                 If myFinancialDerivative.DateTakenOrWritten < argEndDate Then
                     If argValuationDate = Nothing Then
-                        mySpecificVariable = mySpecificVariable + (myFinancialDerivative.CostBasePerUnit * myFinancialDerivative.NumberOfUnitsOwned(Today))
+                        myAssetValue = myAssetValue + (myFinancialDerivative.CostBasePerUnit * myFinancialDerivative.NumberOfUnitsOwned(Today))
                     Else
-                        mySpecificVariable = mySpecificVariable + (myFinancialDerivative.GetValueOn(argValuationDate).NewValue * myFinancialDerivative.NumberOfUnitsOwned(argValuationDate))
+                        myAssetValue = myAssetValue + (myFinancialDerivative.GetValueOn(argValuationDate).NewValue * myFinancialDerivative.NumberOfUnitsOwned(argValuationDate))
                     End If
                 End If
             ElseIf TypeOf myAsset Is PhysicalAsset Then
                 myPhysicalAsset = myAsset
                 If myPhysicalAsset.AcquisitionDate < argEndDate Then
                     If argValuationDate = Nothing Then
-                        mySpecificVariable = mySpecificVariable + myPhysicalAsset.CostBase
+                        myAssetValue = myAssetValue + myPhysicalAsset.CostBase
                     Else
-                        mySpecificVariable = mySpecificVariable + myPhysicalAsset.GetValueOn(argValuationDate).NewValue
+                        myAssetValue = myAssetValue + myPhysicalAsset.GetValueOn(argValuationDate).NewValue
                     End If
                 End If
             End If
@@ -764,15 +764,15 @@ Imports Microsoft.Office.Interop
             ' Filters are tried in the same order as in GatherLines, and the first that matches
             ' adds this asset's value.
             If argAssetClassNumber.Trim.Length > 0 AndAlso argAssetCode.Trim.Length = 0 AndAlso myAsset.AssetClassNumber.Equals(argAssetClassNumber) Then
-                GatherAssetAmount += mySpecificVariable
+                GatherAssetAmount += myAssetValue
             ElseIf argAssetAllocationCategoryName.Trim.Length > 0 AndAlso myAsset.AssetAllocationTable.FullTable.ContainsKey(argAssetAllocationCategoryName) AndAlso myAsset.AssetAllocationTable.GetUnit(argAssetAllocationCategoryName).Percentage <> 0 Then
                 ' For example, a 40% share of an asset worth 10,000 adds 4,000.
                 myFraction = myAsset.AssetAllocationTable.GetUnit(argAssetAllocationCategoryName).Percentage / 100
-                GatherAssetAmount += mySpecificVariable * myFraction
+                GatherAssetAmount += myAssetValue * myFraction
             ElseIf argGICSSectorNumber.Trim.Length > 0 AndAlso TypeOf myAsset Is FinancialStandard AndAlso CType(myAsset, FinancialStandard).GICSCode.StartsWith(argGICSSectorNumber) Then
-                GatherAssetAmount += mySpecificVariable
+                GatherAssetAmount += myAssetValue
             ElseIf argAssetID.Trim.Length > 0 AndAlso myAsset.ID.Equals(argAssetID) Then
-                GatherAssetAmount += mySpecificVariable
+                GatherAssetAmount += myAssetValue
             ElseIf argAssetClassNumber.Trim.Length > 0 AndAlso argAssetCode.Trim.Length > 0 Then
                 If TypeOf myAsset Is FinancialBase Then
                     If myAsset.AssetClassNumber.Equals(argAssetClassNumber) AndAlso CType(myAsset, FinancialBase).Code.Equals(argAssetCode) Then
@@ -781,21 +781,21 @@ Imports Microsoft.Office.Interop
                         myFinancialBlock = New FinancialBlock(New ArrayList, argAssetCode, myAssetClass.Name, myAssetClass.Number, Today)
                         myFinancialBlock.Gather(argValuationDate)
                         myFraction = myFinancialBlock.Fraction(myAsset.ID, myValuationDate)
-                        GatherAssetAmount += mySpecificVariable
+                        GatherAssetAmount += myAssetValue
                     End If
                 End If
             ElseIf argInvestorID.Trim.Length > 0 Then
                 ' For example, a 25% owner of an asset worth 18,000 adds 4,500.
                 myOwnershipPercentage = myAsset.GetOwnershipPercentage(argInvestorID) / 100
-                GatherAssetAmount += mySpecificVariable * myOwnershipPercentage
+                GatherAssetAmount += myAssetValue * myOwnershipPercentage
             ElseIf argFundManagerID.Trim.Length > 0 Then
-                If argFundManagerID.Equals(myAsset.FundManagerID) Then GatherAssetAmount += mySpecificVariable
+                If argFundManagerID.Equals(myAsset.FundManagerID) Then GatherAssetAmount += myAssetValue
             ElseIf argAdvisorID.Trim.Length > 0 Then
-                If argAdvisorID.Equals(myAsset.AdvisorID) Then GatherAssetAmount += mySpecificVariable
+                If argAdvisorID.Equals(myAsset.AdvisorID) Then GatherAssetAmount += myAssetValue
             ElseIf argBrokerID.Trim.Length > 0 Then
-                If argBrokerID.Equals(myAsset.BrokerID) Then GatherAssetAmount += mySpecificVariable
+                If argBrokerID.Equals(myAsset.BrokerID) Then GatherAssetAmount += myAssetValue
             ElseIf argAssetClassNumber.Trim.Length = 0 AndAlso argAssetAllocationCategoryName.Trim.Length = 0 AndAlso argGICSSectorNumber.Trim.Length = 0 AndAlso argAssetID.Trim.Length = 0 AndAlso argAssetCode.Trim.Length = 0 AndAlso argInvestorID.Trim.Length = 0 Then
-                GatherAssetAmount += mySpecificVariable
+                GatherAssetAmount += myAssetValue
             End If
         Next
 
