@@ -154,7 +154,7 @@ Public Class AssetSummaryPanel
             Dim BlnIncludeCash As Boolean
             Dim BlnNotesIncluded As Boolean
             Dim DateReport As Date
-            Dim AsdGainLoss As AssetSummarySet
+            Dim AsdAssetSummary As AssetSummarySet
             Dim PrmField As CrystalDecisions.Shared.ParameterField
             Dim PrmDiscrete As CrystalDecisions.Shared.ParameterDiscreteValue
             Dim PrmFields As CrystalDecisions.Shared.ParameterFields
@@ -167,13 +167,13 @@ Public Class AssetSummaryPanel
 
             ArgFrmPrg.UpdateSetProgress("Generating dataset...")
             Try
-                AsdGainLoss = AssetSummaryInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DateReport, BlnNotesIncluded, ArgFrmPrg, ArgEntity)
+                AsdAssetSummary = AssetSummaryInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DateReport, BlnNotesIncluded, ArgFrmPrg, ArgEntity)
             Catch ex As Exception
                 My.MyApplication.DisplayError(ex.ToString & Environment.NewLine & ex.StackTrace)
                 Return Nothing
             End Try
-            If AsdGainLoss Is Nothing Then
-                AsdGainLoss = New AssetSummarySet
+            If AsdAssetSummary Is Nothing Then
+                AsdAssetSummary = New AssetSummarySet
             End If
             ArgFrmPrg.UpdateSetProgress("Finishing...")
 
@@ -207,7 +207,7 @@ Public Class AssetSummaryPanel
             PrmField.CurrentValues.Add(PrmDiscrete)
             PrmFields.Add(PrmField)
 
-            Return New SubReportDataSetFields(AsdGainLoss, PrmFields)
+            Return New SubReportDataSetFields(AsdAssetSummary, PrmFields)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -362,7 +362,7 @@ Public Class AssetSummaryPanel
             Dim BlnNotesIncluded As Boolean
             Dim DateReport As Date
             Dim entEntity As Entity
-            Dim AsdGainLoss As AssetSummarySet
+            Dim AsdAssetSummary As AssetSummarySet
             Dim NtsSet As NotesToAccountsSet
             Dim PrmField As CrystalDecisions.Shared.ParameterField
             Dim PrmDiscrete As CrystalDecisions.Shared.ParameterDiscreteValue
@@ -377,11 +377,11 @@ Public Class AssetSummaryPanel
 
             entEntity = CType(ArgObject, Entity)
 
-            AsdGainLoss = AssetSummaryInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DateReport, BlnNotesIncluded, FrmPrg, entEntity)
+            AsdAssetSummary = AssetSummaryInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DateReport, BlnNotesIncluded, FrmPrg, entEntity)
 
             ' A Nothing result and an empty AssetTable are both treated as no data. Setting
             ' ReportCrashed also stops the later entities in the loop.
-            If AsdGainLoss Is Nothing Then
+            If AsdAssetSummary Is Nothing Then
                 FrmPrg.UpdateSetComplete()
                 SetDefaultCursor()
                 MessageBox.Show("There are no Assets matching the defined criteria.", "No Assets Match.", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -389,7 +389,7 @@ Public Class AssetSummaryPanel
                 Exit Sub
             End If
 
-            If AsdGainLoss.AssetTable.Rows.Count = 0 Then
+            If AsdAssetSummary.AssetTable.Rows.Count = 0 Then
                 FrmPrg.UpdateSetComplete()
                 SetDefaultCursor()
                 MessageBox.Show("There are no Assets matching the defined criteria.", "No Assets Match.", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -408,7 +408,7 @@ Public Class AssetSummaryPanel
             RsrReport.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperA4
             FrmPrg.UpdateSetProgress("Finishing...")
 
-            RsrReport.SetDataSource(AsdGainLoss)
+            RsrReport.SetDataSource(AsdAssetSummary)
 
             PrmFields = New CrystalDecisions.Shared.ParameterFields
 
