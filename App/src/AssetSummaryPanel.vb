@@ -529,7 +529,7 @@ Public Class AssetSummaryPanel
     ''' for Physical.
     ''' </summary>
     Private Sub cmbAssetsToInclude_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbAssetsToInclude.SelectedIndexChanged
-        Dim AsdAsset As AssetClass
+        Dim AsdAssetClass As AssetClass
 
         ChkIncludeCashSummary.Checked = False
         CmbAssetClassSummary.Items.Clear()
@@ -539,8 +539,8 @@ Public Class AssetSummaryPanel
             Case "All Assets"
                 CmbAssetClassSummary.Enabled = False
                 CmbAssetClassSummary.Items.Add("All Assets")
-                For Each AsdAsset In GlobalValues.CurrentEntity.AssetClassCollection.Items
-                    CmbAssetClassSummary.Items.Add(AsdAsset.Number & " - " & AsdAsset.Name)
+                For Each AsdAssetClass In GlobalValues.CurrentEntity.AssetClassCollection.Items
+                    CmbAssetClassSummary.Items.Add(AsdAssetClass.Number & " - " & AsdAssetClass.Name)
                 Next
                 CmbAssetClassSummary.SelectedIndex = 1
                 CmbAssetClassSummary.Enabled = False
@@ -549,9 +549,9 @@ Public Class AssetSummaryPanel
             Case "Physical Assets Only"
                 CmbAssetClassSummary.Enabled = True
                 CmbAssetClassSummary.Items.Add("All Physical Assets")
-                For Each AsdAsset In GlobalValues.CurrentEntity.AssetClassCollection.Items
-                    If AsdAsset.AssetClassType = AssetClassType.Physical And Not AsdAsset.Undefined Then
-                        CmbAssetClassSummary.Items.Add(AsdAsset.Number & " - " & AsdAsset.Name)
+                For Each AsdAssetClass In GlobalValues.CurrentEntity.AssetClassCollection.Items
+                    If AsdAssetClass.AssetClassType = AssetClassType.Physical And Not AsdAssetClass.Undefined Then
+                        CmbAssetClassSummary.Items.Add(AsdAssetClass.Number & " - " & AsdAssetClass.Name)
                     End If
                 Next
                 CmbAssetClassSummary.SelectedIndex = 0
@@ -561,9 +561,9 @@ Public Class AssetSummaryPanel
             Case "Financial Assets Only"
                 CmbAssetClassSummary.Enabled = True
                 CmbAssetClassSummary.Items.Add("All Financial Assets")
-                For Each AsdAsset In GlobalValues.CurrentEntity.AssetClassCollection.Items
-                    If (AsdAsset.AssetClassType = AssetClassType.DerivativeFinancial Or AsdAsset.AssetClassType = AssetClassType.StandardFinancial) And Not AsdAsset.Undefined Then
-                        CmbAssetClassSummary.Items.Add(AsdAsset.Number & " - " & AsdAsset.Name)
+                For Each AsdAssetClass In GlobalValues.CurrentEntity.AssetClassCollection.Items
+                    If (AsdAssetClass.AssetClassType = AssetClassType.DerivativeFinancial Or AsdAssetClass.AssetClassType = AssetClassType.StandardFinancial) And Not AsdAssetClass.Undefined Then
+                        CmbAssetClassSummary.Items.Add(AsdAssetClass.Number & " - " & AsdAssetClass.Name)
                     End If
                 Next
                 CmbAssetClassSummary.SelectedIndex = 0
