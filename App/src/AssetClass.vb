@@ -601,24 +601,24 @@ End Class
             If strRefId.IndexOf("-PIMV") <> -1 AndAlso blnIsPhysical Then
                 ' Physical classes get their market value account by adding the class number to
                 ' the "-PIMV" reference, so reference 1000 with class 120 gives 1120.
-                objResult.IncreaseInMarketValueAssetAccountNumber = CDec(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal) + CType(objResult.Number, Decimal)).ToString
+                objResult.IncreaseInMarketValueAssetAccountNumber = (CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal) + CType(objResult.Number, Decimal)).ToString
 
             ElseIf strRefId.IndexOf("-FIMV") <> -1 AndAlso Not blnIsPhysical Then
                 ' Other classes subtract 500 before adding to the "-FIMV" reference, so class 501
                 ' takes offset 1 and class 510 with reference 2000 gives 2010. Cash (0) is not
                 ' physical, so it also takes this branch.
-                objResult.IncreaseInMarketValueAssetAccountNumber = CDec(Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal) - 500)).ToString
+                objResult.IncreaseInMarketValueAssetAccountNumber = Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal) - 500).ToString
 
             ElseIf Success = (strRefId.IndexOf("-CGT") <> -1) Then
                 ' Capital gain and carried-forward loss accounts add the full class number for
                 ' every class type, e.g. reference 3000 with class 510 gives 3510.
-                objResult.CapitalGainTaxableAccountNumber = CDec(Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal))).ToString
+                objResult.CapitalGainTaxableAccountNumber = Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal)).ToString
 
             ElseIf Success = (strRefId.IndexOf("-CGNT") <> -1) Then
-                objResult.CapitalGainNonTaxableAccountNumber = CDec(Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal))).ToString
+                objResult.CapitalGainNonTaxableAccountNumber = Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal)).ToString
 
             ElseIf Success = (strRefId.IndexOf("-CFCL") <> -1) Then
-                objResult.CarriedFwdCapitalLossesAccountNumber = CDec(Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal))).ToString
+                objResult.CarriedFwdCapitalLossesAccountNumber = Decimal.Add(CType(GlobalValues.CurrentEntity.AccountReferences(strRefId), Decimal), CType(objResult.Number, Decimal)).ToString
 
             End If
 
