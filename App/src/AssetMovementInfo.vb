@@ -1669,7 +1669,7 @@ Public Class AssetMovementInfo
         If Not Convert.IsDBNull(ArgRow("AdditionsAssetQty")) Then DecAdditions = CDec(ArgRow("AdditionsAssetQty"))
         DecSales = CDec(ArgRow("SalesAssetQty"))
 
-        If CDec((DecOpeningAssetQty + DecAdditions) - DecSales) <> DecClosingAssetQty Then
+        If (DecOpeningAssetQty + DecAdditions) - DecSales <> DecClosingAssetQty Then
             'remember to change the quantity off both additions and closing balance block aswell
             DecAdditions = ((DecClosingAssetQty - DecSales) - DecOpeningAssetQty)
             ' The block additions quantity is increased by the derived additions, not by the
