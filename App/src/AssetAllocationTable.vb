@@ -46,7 +46,7 @@
     ''' </summary>
     Public Sub UpdateLabel(ByVal StrOldLab As String, ByVal StrNewLab As String)
         Dim ObjTest As AssetAllocationUnit
-        Dim ArrAssets As ArrayList
+        Dim ArrAssetClasses As ArrayList
 
         ' ObjTest stays Nothing when the old label is Nothing or is not a key here, so the new
         ' label is then added at 0.
@@ -78,11 +78,11 @@
             End If
         Next
 
-        ArrAssets = New ArrayList(GlobalValues.CurrentEntity.AssetClassCollection.Items)
-        ArrAssets.Sort()
+        ArrAssetClasses = New ArrayList(GlobalValues.CurrentEntity.AssetClassCollection.Items)
+        ArrAssetClasses.Sort()
 
         Dim DecHoldAC As Decimal
-        For Each ObjAC As AssetClass In ArrAssets
+        For Each ObjAC As AssetClass In ArrAssetClasses
             If StrOldLab IsNot Nothing AndAlso ObjAC.DefaultAssetAllocationTable.FullTable.ContainsKey(StrOldLab) Then
                 DecHoldAC = CType(ObjAC.DefaultAssetAllocationTable.FullTable(StrOldLab), AssetAllocationUnit).Percentage
                 ObjAC.DefaultAssetAllocationTable.FullTable.Remove(StrOldLab)
