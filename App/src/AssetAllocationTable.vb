@@ -66,15 +66,15 @@
 
         'update all other asset allocation tables
         Dim DecHold As Decimal
-        For Each ObjAcc As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
+        For Each ObjAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
             ' A percentage held under the old label moves to the new label. A table without the
             ' old label gets the new label at 0, unless it already has one.
-            If StrOldLab IsNot Nothing AndAlso ObjAcc.AssetAllocationTable.FullTable.ContainsKey(StrOldLab) Then
-                DecHold = CType(ObjAcc.AssetAllocationTable.FullTable(StrOldLab), AssetAllocationUnit).Percentage
-                ObjAcc.AssetAllocationTable.FullTable.Remove(StrOldLab)
-                ObjAcc.AssetAllocationTable.Add(New AssetAllocationUnit(StrNewLab, DecHold))
+            If StrOldLab IsNot Nothing AndAlso ObjAsset.AssetAllocationTable.FullTable.ContainsKey(StrOldLab) Then
+                DecHold = CType(ObjAsset.AssetAllocationTable.FullTable(StrOldLab), AssetAllocationUnit).Percentage
+                ObjAsset.AssetAllocationTable.FullTable.Remove(StrOldLab)
+                ObjAsset.AssetAllocationTable.Add(New AssetAllocationUnit(StrNewLab, DecHold))
             Else
-                ObjAcc.AssetAllocationTable.Add(New AssetAllocationUnit(StrNewLab, 0))
+                ObjAsset.AssetAllocationTable.Add(New AssetAllocationUnit(StrNewLab, 0))
             End If
         Next
 
