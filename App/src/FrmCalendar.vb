@@ -457,7 +457,7 @@ Public Class FrmCalendar
     Private Function ValidateInformation() As Boolean
         ' An empty date control yields Date.MinValue; the designer's New Date(0) is that same
         ' value.
-        If (DateTime.Compare(CType(DateControlTxtBx.DateValue, DateTime), Date.MinValue)) <> 0 Then
+        If (DateTime.Compare(DateControlTxtBx.DateValue, Date.MinValue)) <> 0 Then
             Dim AtleastOneDetail As Boolean = False
             For i As Integer = 0 To 23
                 Dim midCtrl As UclLblMultiLineTextBox = DirectCast(PnlEventDescs.Controls(i), UclLblMultiLineTextBox)
