@@ -232,7 +232,7 @@ Public Class FrmAssetAllocationList
             ' The line at position i is placed at y = i * 24, so the 0th line is at 0 and the 4th
             ' at 96.
             newline.Location = New Point(24, intY * 24)
-            intY = CInt(intY + 1)
+            intY = intY + 1
         Next
     End Sub
 End Class
