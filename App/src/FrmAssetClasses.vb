@@ -562,7 +562,7 @@ Public Class FrmAssetClasses
                 If aclCapitalGainsTaxable.Account IsNot Nothing Then
                     objCurrentAssetClass.CapitalGainTaxableAccountNumber = aclCapitalGainsTaxable.Account.Number
                     ' Make sure we make the AC declared (for Accpac)
-                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(CStr(objCurrentAssetClass.CapitalGainTaxableAccountNumber))
+                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(objCurrentAssetClass.CapitalGainTaxableAccountNumber)
                     If objAccount IsNot Nothing Then
                         objAccount.Activate()
                         CurrentEntity.AccountCollection.Update(objAccount)
@@ -573,7 +573,7 @@ Public Class FrmAssetClasses
                 If aclCapitalGainsTaxNonTaxable.Account IsNot Nothing Then
                     objCurrentAssetClass.CapitalGainNonTaxableAccountNumber = aclCapitalGainsTaxNonTaxable.Account.Number
                     ' Make sure we make the AC declared (for Accpac)
-                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(CStr(objCurrentAssetClass.CapitalGainNonTaxableAccountNumber))
+                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(objCurrentAssetClass.CapitalGainNonTaxableAccountNumber)
                     If objAccount IsNot Nothing Then
                         objAccount.Activate()
                         CurrentEntity.AccountCollection.Update(objAccount)
@@ -584,7 +584,7 @@ Public Class FrmAssetClasses
                 If aclCarriedFwdCapitalLosses.Account IsNot Nothing Then
                     objCurrentAssetClass.CarriedFwdCapitalLossesAccountNumber = aclCarriedFwdCapitalLosses.Account.Number
                     ' Make sure we make the AC declared (for Accpac)
-                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(CStr(objCurrentAssetClass.CarriedFwdCapitalLossesAccountNumber))
+                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(objCurrentAssetClass.CarriedFwdCapitalLossesAccountNumber)
                     If objAccount IsNot Nothing Then
                         objAccount.Activate()
                         CurrentEntity.AccountCollection.Update(objAccount)
@@ -595,7 +595,7 @@ Public Class FrmAssetClasses
                 If aclIncreaseInMarketValue.Account IsNot Nothing Then
                     objCurrentAssetClass.IncreaseInMarketValueAssetAccountNumber = aclIncreaseInMarketValue.Account.Number
                     ' Make sure we make the AC declared (for Accpac)
-                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(CStr(objCurrentAssetClass.IncreaseInMarketValueAssetAccountNumber))
+                    Dim objAccount As Account = CurrentEntity.AccountCollection.GetAccount(objCurrentAssetClass.IncreaseInMarketValueAssetAccountNumber)
                     If objAccount IsNot Nothing Then
                         objAccount.Activate()
                         CurrentEntity.AccountCollection.Update(objAccount)
