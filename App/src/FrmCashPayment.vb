@@ -582,7 +582,7 @@ Public Class FrmCashPayment
                 End If
 
 
-                If MessageBox.Show("Are you sure you wish to process a Reversal for: " & CStr(CType(trvCashPayments.SelectedNode.Tag, Transaction).ID) & "?", _
+                If MessageBox.Show("Are you sure you wish to process a Reversal for: " & CType(trvCashPayments.SelectedNode.Tag, Transaction).ID & "?", _
                  "Reverse?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     ' The tree is redrawn afterwards, so the reversal entries appear when the
                     ' filter is ticked.
