@@ -87,7 +87,7 @@ Partial Public Class FrmAddManageFixedIncome
 
         ' Capitalised cost spread over the units: 1060 over 10 units gives 106. Zero units makes
         ' the division throw.
-        newFin.CostBasePerUnit = CType(cbxCapitalisedCost.DecimalValue / CType(dtxNumberOfUnits.Text, Decimal), Decimal)
+        newFin.CostBasePerUnit = cbxCapitalisedCost.DecimalValue / CType(dtxNumberOfUnits.Text, Decimal)
         newFin.TotalPurchaseCost = cbxCapitalisedCost.DecimalValue
 
         'Add to ownership record for the initial purchase
