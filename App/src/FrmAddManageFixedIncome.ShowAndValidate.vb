@@ -403,7 +403,7 @@ Partial Public Class FrmAddManageFixedIncome
             Dim objTax As ConsumptionTax = CType(Me.cmbTaxOnPurchasePrice.SelectedItem, ConsumptionTax)
             ' Expected tax is units x cost per unit x rate, rounded to cents. For example, 100 x
             ' 9.50 x 10% = 95.00. A difference only warns and does not stop the save.
-            Dim decTaxAmount As Decimal = CType(CDec(Me.dtxNumberOfUnits.Text) * Me.cbxCostPerUnit.DecimalValue * (objTax.Percentage / 100), Decimal)
+            Dim decTaxAmount As Decimal = CDec(Me.dtxNumberOfUnits.Text) * Me.cbxCostPerUnit.DecimalValue * (objTax.Percentage / 100)
             decTaxAmount = Math.Round(decTaxAmount, 2)
 
             If Me.cbxTaxAmountOnPurchase.DecimalValue <> decTaxAmount Then
@@ -419,7 +419,7 @@ Partial Public Class FrmAddManageFixedIncome
             Dim objTax As ConsumptionTax = CType(Me.cmbTaxOnBrokerage.SelectedItem, ConsumptionTax)
             ' Expected brokerage tax is fee x rate, rounded to cents. For example, 30.00 at 10% =
             ' 3.00. A mismatch only warns.
-            Dim decTaxAmount As Decimal = CType(Me.cbxBrokerage.DecimalValue * (objTax.Percentage / 100), Decimal)
+            Dim decTaxAmount As Decimal = Me.cbxBrokerage.DecimalValue * (objTax.Percentage / 100)
             decTaxAmount = Math.Round(decTaxAmount, 2)
 
             If Me.cbxTaxPaid.DecimalValue <> decTaxAmount Then
