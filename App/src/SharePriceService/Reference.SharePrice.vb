@@ -119,7 +119,7 @@ Namespace SharePriceService
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.elsarex.com/webservices/GetWatchListSharePriceURL", RequestNamespace:="http://www.elsarex.com/webservices", ResponseNamespace:="http://www.elsarex.com/webservices", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function GetWatchListSharePriceURL(ByVal argList() As Object) As Object
             Dim results() As Object = Me.Invoke("GetWatchListSharePriceURL", New Object() {argList})
-            Return CType(results(0),Object)
+            Return results(0)
         End Function
         
         Public Function BeginGetWatchListSharePriceURL(ByVal argList() As Object, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
@@ -128,7 +128,7 @@ Namespace SharePriceService
         
         Public Function EndGetWatchListSharePriceURL(ByVal asyncResult As System.IAsyncResult) As Object
             Dim results() As Object = Me.EndInvoke(asyncResult)
-            Return CType(results(0),Object)
+            Return results(0)
         End Function
         
         Public Overloads Sub GetWatchListSharePriceURLAsync(ByVal argList() As Object)
