@@ -475,9 +475,9 @@ Public Class FrmBonusUnits
                         ' Ratio of units before to units after. For example, 300 units at 2.00
                         ' each that receive 30 bonus units give 300/330, so the new cost is
                         ' 1.8181... per unit, and 330 x 1.8181... keeps the 600 total cost.
-                        Dim costBaseBeforeMultBy1000 As Decimal = newBonusRecord.NumberOfUnitsBefore / newBonusRecord.NumberOfUnitsAfter
+                        Dim unitsBeforeToAfterRatio As Decimal = newBonusRecord.NumberOfUnitsBefore / newBonusRecord.NumberOfUnitsAfter
 
-                        newBonusRecord.CostBasePerUnitAfter = DirectCast(asset, FinancialStandard).CostBasePerUnit * costBaseBeforeMultBy1000
+                        newBonusRecord.CostBasePerUnitAfter = DirectCast(asset, FinancialStandard).CostBasePerUnit * unitsBeforeToAfterRatio
 
                         ' Rows are 24 pixels apart and placed by the count before this line is
                         ' added. Even rows, starting with the first, get the light shading.
@@ -547,8 +547,8 @@ Public Class FrmBonusUnits
             totalAllocated += CDec(line.dtxBonusUnitsAllocatedOnLine.Text)
             If line.Asset IsNot Nothing Then
                 ' Label texts are read, so the ratio follows what the line currently displays.
-                Dim costBaseBeforeMultBy1000 As Decimal = CDec(line.lblNumberOfUnitsBefore.Text) / CDec(line.lblNUmberOfUnitsAfter.Text)
-                line.CostBasePerUnitAfter = line.Asset.CostBasePerUnit * costBaseBeforeMultBy1000
+                Dim unitsBeforeToAfterRatio As Decimal = CDec(line.lblNumberOfUnitsBefore.Text) / CDec(line.lblNUmberOfUnitsAfter.Text)
+                line.CostBasePerUnitAfter = line.Asset.CostBasePerUnit * unitsBeforeToAfterRatio
                 line.UpdateLine()
             End If
         Next
