@@ -459,7 +459,7 @@ Public Class FrmBonusUnits
 
                         ' For example, holdings of 300 and 100 units with 40 units received give
                         ' shares of 0.75 and 0.25, so 30 and 10 bonus units.
-                        Dim percentage As Decimal = DirectCast(newBonusRecord.Asset, FinancialStandard).Item(dclDateOfEvent.DateValue) / totalInUnits
+                        Dim percentage As Decimal = newBonusRecord.Asset.Item(dclDateOfEvent.DateValue) / totalInUnits
                         newBonusRecord.dtxBonusUnitsAllocatedOnLine.DecimalPlaces = dtxNumberOfUnitsReceived.ActualDecimalPlaces
                         newBonusRecord.lblAssetID.Text = DirectCast(asset, FinancialStandard).ID
                         newBonusRecord.lblAssetDesc.Text = DirectCast(asset, FinancialStandard).ToString
