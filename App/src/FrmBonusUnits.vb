@@ -583,7 +583,7 @@ Public Class FrmBonusUnits
 
                 If (asset IsNot Nothing) Then
                     'make sure that they cannot reverse an event that would put the asset prior to the Date of Acquisition.
-                    Dim failureMessage As String = FinancialAssetActivity.ValidationString(asset.ID, DirectCast(asset, Asset).ToString, asset.AssetClassNumber, dclDateOfEvent.DateValue, "Bonus units")
+                    Dim failureMessage As String = FinancialAssetActivity.ValidationString(asset.ID, asset.ToString, asset.AssetClassNumber, dclDateOfEvent.DateValue, "Bonus units")
 
                     If failureMessage.Trim.Length > 0 Then
                         MessageBox.Show(failureMessage, "Chronological order violated", MessageBoxButtons.OK, MessageBoxIcon.Error)
