@@ -151,12 +151,12 @@ Public Class FrmGICSTarget
                         ' The handler is detached while the parent's text is written, so that
                         ' write cannot re-enter this method through the parent's TargetChanged. It
                         ' is re-attached straight after.
-                        RemoveHandler CType(tmpParent, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
-                        CType(tmpParent, UClGICSTargetvb).dtxPercentage.Text = TempDec.ToString
+                        RemoveHandler tmpParent.TargetChanged, AddressOf dtxPercentage_TextChanged
+                        tmpParent.dtxPercentage.Text = TempDec.ToString
                         ' The parent's GICSUnit gets the derived sum as well as its text box, so
                         ' the in-memory unit stays equal to what is shown.
-                        CType(CType(CType(tmpParent, UClGICSTargetvb), UClGICSTargetvb).Tag, GICSUnit).PlannedPercentage = TempDec
-                        AddHandler CType(tmpParent, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
+                        CType(tmpParent.Tag, GICSUnit).PlannedPercentage = TempDec
+                        AddHandler tmpParent.TargetChanged, AddressOf dtxPercentage_TextChanged
 
                         'Get the value of all the Industry Group controls
                         Dim CLSumOfIndGoup As Decimal = 0
@@ -189,10 +189,10 @@ Public Class FrmGICSTarget
 
                         'Update the parent control with the sum value
                         Dim tmpParent As UClGICSTargetvb = ctrl.ParentCntrl
-                        RemoveHandler CType(tmpParent, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
-                        CType(tmpParent, UClGICSTargetvb).dtxPercentage.Text = TempDec.ToString
-                        CType(CType(CType(tmpParent, UClGICSTargetvb), UClGICSTargetvb).Tag, GICSUnit).PlannedPercentage = TempDec
-                        AddHandler CType(tmpParent, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
+                        RemoveHandler tmpParent.TargetChanged, AddressOf dtxPercentage_TextChanged
+                        tmpParent.dtxPercentage.Text = TempDec.ToString
+                        CType(tmpParent.Tag, GICSUnit).PlannedPercentage = TempDec
+                        AddHandler tmpParent.TargetChanged, AddressOf dtxPercentage_TextChanged
 
                         ' An industry row belongs to a group that belongs to a sector, so the
                         ' sector is recomputed after the group.
@@ -213,10 +213,10 @@ Public Class FrmGICSTarget
 
                             'Update the parent control with the sum value
                             Dim tmpParent2 As UClGICSTargetvb = myUcl.ParentCntrl
-                            RemoveHandler CType(tmpParent2, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
-                            CType(tmpParent2, UClGICSTargetvb).dtxPercentage.Text = TempDec.ToString
-                            CType(CType(CType(tmpParent2, UClGICSTargetvb), UClGICSTargetvb).Tag, GICSUnit).PlannedPercentage = TempDec
-                            AddHandler CType(tmpParent2, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
+                            RemoveHandler tmpParent2.TargetChanged, AddressOf dtxPercentage_TextChanged
+                            tmpParent2.dtxPercentage.Text = TempDec.ToString
+                            CType(tmpParent2.Tag, GICSUnit).PlannedPercentage = TempDec
+                            AddHandler tmpParent2.TargetChanged, AddressOf dtxPercentage_TextChanged
                         End If
 
                         Dim CLSumOfInd As Decimal = 0
@@ -244,10 +244,10 @@ Public Class FrmGICSTarget
 
                         'Update the parent control with the sum value
                         Dim tmpParent As UClGICSTargetvb = ctrl.ParentCntrl
-                        RemoveHandler CType(tmpParent, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
-                        CType(tmpParent, UClGICSTargetvb).dtxPercentage.Text = TempDec.ToString
-                        CType(CType(CType(tmpParent, UClGICSTargetvb), UClGICSTargetvb).Tag, GICSUnit).PlannedPercentage = TempDec
-                        AddHandler CType(tmpParent, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
+                        RemoveHandler tmpParent.TargetChanged, AddressOf dtxPercentage_TextChanged
+                        tmpParent.dtxPercentage.Text = TempDec.ToString
+                        CType(tmpParent.Tag, GICSUnit).PlannedPercentage = TempDec
+                        AddHandler tmpParent.TargetChanged, AddressOf dtxPercentage_TextChanged
 
                         If Not ctrl.ParentCntrl.ParentCntrl Is Nothing Then
                             'Get the value of the Industry control
@@ -266,10 +266,10 @@ Public Class FrmGICSTarget
 
                             'Update the parent control with the sum value
                             Dim tmpParent2 As UClGICSTargetvb = myUcl.ParentCntrl
-                            RemoveHandler CType(tmpParent2, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
-                            CType(tmpParent2, UClGICSTargetvb).dtxPercentage.Text = TempDec.ToString
-                            CType(CType(CType(tmpParent2, UClGICSTargetvb), UClGICSTargetvb).Tag, GICSUnit).PlannedPercentage = TempDec
-                            AddHandler CType(tmpParent2, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
+                            RemoveHandler tmpParent2.TargetChanged, AddressOf dtxPercentage_TextChanged
+                            tmpParent2.dtxPercentage.Text = TempDec.ToString
+                            CType(tmpParent2.Tag, GICSUnit).PlannedPercentage = TempDec
+                            AddHandler tmpParent2.TargetChanged, AddressOf dtxPercentage_TextChanged
                         End If
 
                         ' Walks from sub industry to industry, industry group and sector. Each
@@ -291,10 +291,10 @@ Public Class FrmGICSTarget
 
                             'Update the parent control with the sum value
                             Dim tmpParent3 As UClGICSTargetvb = mySecondUcl.ParentCntrl
-                            RemoveHandler CType(tmpParent3, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
-                            CType(tmpParent3, UClGICSTargetvb).dtxPercentage.Text = TempDec.ToString
-                            CType(CType(CType(tmpParent3, UClGICSTargetvb), UClGICSTargetvb).Tag, GICSUnit).PlannedPercentage = TempDec
-                            AddHandler CType(tmpParent3, UClGICSTargetvb).TargetChanged, AddressOf dtxPercentage_TextChanged
+                            RemoveHandler tmpParent3.TargetChanged, AddressOf dtxPercentage_TextChanged
+                            tmpParent3.dtxPercentage.Text = TempDec.ToString
+                            CType(tmpParent3.Tag, GICSUnit).PlannedPercentage = TempDec
+                            AddHandler tmpParent3.TargetChanged, AddressOf dtxPercentage_TextChanged
                         End If
 
                         Dim CLSumOfSub As Decimal = 0
