@@ -66,7 +66,7 @@ Public Class FrmGeneralLedger
             ' IsEdit must be True, with the account passed in, for FrmAddAccount to edit the
             ' account instead of adding one.
             frmAccount.IsEdit = True
-            frmAccount.SelectedAccount = CType(acc, Account)
+            frmAccount.SelectedAccount = acc
 
             ' The tree is rebuilt only for DialogResult.Yes. Any other result leaves the tree and
             ' the detail fields as they were.
