@@ -1615,7 +1615,7 @@ Public Class FrmImportExportTransactions
         Me.FrmPrg.Show()
         ' The maximum is the FileUtility.GetDirectorySize value plus 3. BackupZipFolder reports
         ' cumulative bytes written against it.
-        Me.FrmPrg.UpdateSetMaxValue(CInt(Me.IntBackupSize) + 3)
+        Me.FrmPrg.UpdateSetMaxValue(Me.IntBackupSize + 3)
 
         'Start backup thread
         Dim BackUpthrd As New Thread(AddressOf Me.StartBackUp)
