@@ -323,12 +323,12 @@ Public Class FrmDemerger
         strConfirmationText &= "From: " & cmbAsset.SelectedItem.ToString & vbNewLine
         strConfirmationText &= "To: " & txtCode.Text & vbNewLine
         strConfirmationText &= "The value of " & txtCode.Text & " as a percentage of " & cmbAsset.SelectedItem.ToString _
-                        & " before demerger, is: " & CStr(txtVDEP.Text) & "." & vbNewLine
+                        & " before demerger, is: " & txtVDEP.Text & "." & vbNewLine
         If cmbExchange.SelectedItem.ToString = "None" Then
             strConfirmationText &= txtCode.Text & " is not listed on a stock exchange." & vbNewLine & vbNewLine
         Else
             strConfirmationText &= txtCode.Text & " will be recorded as being listed on the " _
-                        & CStr(cmbExchange.SelectedItem.ToString) & vbNewLine & vbNewLine
+                        & cmbExchange.SelectedItem.ToString & vbNewLine & vbNewLine
         End If
 
         strConfirmationText &= "Do you wish to proceed?"
