@@ -58,7 +58,7 @@ Public Class FrmTenant
 
         ' Handle the old-new discrepancy in the way we store Rent Payable
         ' Fields
-        Select Case CType(CurrentAssetTenant.RentPayable, AssetRentPayable)
+        Select Case CurrentAssetTenant.RentPayable
             ' Turns the stored monthly rent back into a per-period amount, the inverse of the save
             ' step. For example, monthly 521.40 gives 521.40 / 52.14 * 12 = 120.00 weekly, and
             ' monthly 300 quarterly gives 300 / 4 * 12 = 900.00.
