@@ -360,7 +360,7 @@ Public Class FrmMarkToMarketPageTwo
                                             decChangingValue = 0
 
                                             objTempLine = New AssetValueLine
-                                            objTempLine.lblAsset.Text = CType(objInnerFinancialAsset, Asset).ToString
+                                            objTempLine.lblAsset.Text = objInnerFinancialAsset.ToString
                                             ' The start and end unit values are both multiplied by
                                             ' the same figure taken at the end date, so the change
                                             ' reflects only the move in unit value. For example,
@@ -382,7 +382,7 @@ Public Class FrmMarkToMarketPageTwo
                                             decCategoryTotalChangeValue += decChangingValue
 
                                             Dim objInnerAsset As New MarkToMarketInnerLine
-                                            objInnerAsset.AssetName = CType(objInnerFinancialAsset, Asset).ToString()
+                                            objInnerAsset.AssetName = objInnerFinancialAsset.ToString()
                                             objInnerAsset.StartValue = decStartingValue
                                             objInnerAsset.EndValue = decEndingValue
                                             objInnerAsset.ChangeValue = decChangingValue
