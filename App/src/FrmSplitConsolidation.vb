@@ -415,7 +415,7 @@ Public Class FrmSplitConsolidation
             If Not (fin Is Nothing) Then
                 ' The class and date come from the controls that ShowSplitRecord filled for the
                 ' selected record.
-                strMessage = FinancialAssetActivity.ValidationString(fin.ID, CType(fin, Asset).ToString, CType(Me.cboAssetClass.SelectedItem, AssetClass).Number, Me.dclDateOfEvent.DateValue, "Split or consolidation")
+                strMessage = FinancialAssetActivity.ValidationString(fin.ID, fin.ToString, CType(Me.cboAssetClass.SelectedItem, AssetClass).Number, Me.dclDateOfEvent.DateValue, "Split or consolidation")
                 If strMessage.Trim.Length > 0 Then
                     Windows.Forms.MessageBox.Show(strMessage, "Chronological order violated", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Hand)
                     Exit Sub
