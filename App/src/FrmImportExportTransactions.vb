@@ -215,8 +215,7 @@ Public Class FrmImportExportTransactions
     Private Sub ReportDelegateComplete(ByVal obj As ReportClass)
         If Me.InvokeRequired Then
             Dim handler As New ReportCompleteHandler(AddressOf ReportDelegateComplete)
-            Dim objObj As Object = obj
-            Me.Invoke(handler, New Object() {objObj})
+            Me.Invoke(handler, New Object() {obj})
         Else
             FrmViewer = New FrmReportView
             FrmViewer.crvViewer.ReportSource = obj
