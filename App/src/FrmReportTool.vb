@@ -127,10 +127,9 @@ Public Class FrmReportTool
             ' Invoke blocks the worker until the UI thread has exported and shown the report, so
             ' the thread stays alive while that runs.
             Dim _reportCompleteDel As New ReportCompleteHandler(AddressOf ReportDelegateComplete)
-            Dim _obj As Object = obj
             'This means we need to call Invoke to let the UI thread pick it up, and then call the procedure
             'on the UI thread rather than this background thread
-            Invoke(_reportCompleteDel, New Object() {_obj})
+            Invoke(_reportCompleteDel, New Object() {obj})
         Else
             'Configure viewer and add report document to it
             FrmViewer = New FrmReportView
