@@ -393,9 +393,8 @@ Partial Public Class FrmMain
         ' the order they were posted.
         If Me.InvokeRequired Then
             Dim d As New SetValuesHandler(AddressOf UpdateSetvalues_Impl)
-            Dim obj As Object = IntValue
 
-            Me.BeginInvoke(d, New Object() {obj})
+            Me.BeginInvoke(d, New Object() {IntValue})
 
         Else
 
@@ -439,9 +438,8 @@ Partial Public Class FrmMain
     Private Sub UpdateStepProgress(ByVal StrMessage As String)
         If Me.InvokeRequired Then
             Dim d As New StepProgressHandler(AddressOf UpdateStepprogress_Impl)
-            Dim obj As Object = StrMessage
 
-            Me.BeginInvoke(d, New Object() {obj})
+            Me.BeginInvoke(d, New Object() {StrMessage})
 
         Else
 
