@@ -714,7 +714,7 @@ Public Class FrmGeneralJournal
 
                 objJournalLine.JournalType = CInt(System.Enum.Parse(GetType(JournalType), CStr(cmbJournalType.SelectedItem)))
 
-                objInvestor = DirectCast(GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(objLineItem.InvestorID), BusinessCard)
+                objInvestor = GlobalValues.CurrentEntity.BusinessCardCollection.GetCardByID(objLineItem.InvestorID)
                 If Not objInvestor Is Nothing Then
                     objJournalLine.cboInvestor.SelectedItem = objInvestor
                     ' A card that is not among the combo's items leaves the selection at index 0.
