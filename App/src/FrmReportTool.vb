@@ -1113,7 +1113,7 @@ Public Class FrmReportTool
             ' The file holds the GrpDefaults control settings. Loading must use the same ";" and
             ' "," separators.
             Dim Writer As New StreamWriter(DlgSaveSettings.FileName)
-            Writer.WriteLine(CStr(ControlNamesSettingGatherer.Gather(GrpDefaults, ";", ",", False).ToString))
+            Writer.WriteLine(ControlNamesSettingGatherer.Gather(GrpDefaults, ";", ",", False).ToString)
             Writer.Flush()
             Writer.Close()
         End If
