@@ -38,7 +38,7 @@ Partial Public Class FrmDefineTarget
     Private NdSelectedNode As TreeNode
 
 #Region "Form Events Handlers"
-    Private Sub FrmAssetClasses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmDefineTarget_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         '-------------------------------------------------------------------
         ' PURPOSE: Assets Load
