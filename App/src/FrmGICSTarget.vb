@@ -60,7 +60,7 @@ Public Class FrmGICSTarget
 
 #Region " Form Events "
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmGICSTarget_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "TargetingGICSCodes.htm")
 
         'Set the mode of the form
