@@ -56,7 +56,7 @@ Public Class FrmMinutes
         End Set
     End Property
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmMinutes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CascadeHelp(Me, "Minutes.htm")
         LoadComboBx()
         DrawTree()
