@@ -24,7 +24,7 @@ Public Class FrmNotesToAccounts
     End Property
 
    
-    Private Sub FrmAssetClasses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmNotesToAccounts_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Utilities.CascadeHelp(Me, "NotestoAccounts.htm")
 
         DrawTree()
