@@ -23,7 +23,7 @@ Public Class FrmProcessDepreciation
 
 #Region "Form Load/Unload"
 
-    Private Sub FrmDepreciationItemes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmProcessDepreciation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "DepreciationProcessing.htm")
         ' The tree is built before switching to View, which enables it.
         DrawTree()
