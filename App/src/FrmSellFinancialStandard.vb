@@ -4,7 +4,7 @@ Public Class FrmSellFinancialStandard
 
 #Region " Event Handlers "
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSellFinancialStandard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Utilities.CascadeHelp(Me, "SellingFinancialAssets.htm")
 
