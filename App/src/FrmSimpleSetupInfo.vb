@@ -31,7 +31,7 @@ Public Class FrmSimpleSetupInfo
         Me.WizardController.Cancel(Me)
     End Sub
 
-    Private Sub FrmCreateEntityPageThree_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSimpleSetupInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 End Class
