@@ -4,7 +4,7 @@ Public Class FrmSplitConsolidation
 
     Private enuMode As FormMode
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSplitConsolidation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Asset As AssetClass
 
         Call Utilities.CascadeHelp(Me, "SplitandConsolidation.htm")
