@@ -206,7 +206,7 @@ Partial Public Class FrmTransactionTemplates
     ''' The combos must be filled before DrawTree and Mode. Setting SelectedIndex = 0 raises
     ''' cmbTransType_SelectedIndexChanged, which hides all three type groups.
     ''' </summary>
-    Private Sub FrmAssetClasses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmTransactionTemplates_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "TransactionTemplates.htm")
         Me.cmbTransType.Items.Clear()
         Me.cmbTransType.Items.Add("-- Select --")
