@@ -31,7 +31,7 @@ Public Class FrmSellImportTransaction
         End Get
     End Property
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSellImportTransaction_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objAssetClass As AssetClass
         Dim objConsumptionTax As ConsumptionTax
         Dim objBankAcc As BankAccount
