@@ -33,7 +33,7 @@ Public Class FrmSimpleSetupAddStandardFinancialAssets
         Me.WizardController.Cancel(Me)
     End Sub
 
-    Private Sub FrmSimpleSetupAddFinancialAssets_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSimpleSetupAddStandardFinancialAssets_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Populate heading
         lnlInfo.Text = "Please enter the details of all standard financial assets owned as at : " + GlobalValues.CurrentEntity.StartOfPeriod.ToShortDateString()
         ' Removes the designer's placeholder tabs before one tab per asset class is built.
