@@ -637,20 +637,20 @@ Public Class FrmExchanges
             Dim NCategory As New TreeNode(strLetters.Substring(i, 1).ToUpper)
             arlLetters.Add(NCategory)
             Dim nCurrentSelection As New ArrayList
-            Dim i1 As String
+            Dim strKnownCode As String
             ' Every code is scanned once per category, so n codes cost 36 × n comparisons.
-            For Each i1 In objCurrentExchange.KnownCodes
+            For Each strKnownCode In objCurrentExchange.KnownCodes
 
-                If i1.Substring(0, 1).ToUpper.Equals(strLetters.Substring(i, 1).ToUpper) Then
-                    nCurrentSelection.Add(i1)
+                If strKnownCode.Substring(0, 1).ToUpper.Equals(strLetters.Substring(i, 1).ToUpper) Then
+                    nCurrentSelection.Add(strKnownCode)
                 End If
 
             Next
             nCurrentSelection.Sort()
 
-            Dim i2 As String
-            For Each i2 In nCurrentSelection
-                Dim nc As New TreeNode(i2)
+            Dim strSelectedCode As String
+            For Each strSelectedCode In nCurrentSelection
+                Dim nc As New TreeNode(strSelectedCode)
                 NCategory.Nodes.Add(nc)
             Next
 
