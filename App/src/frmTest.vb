@@ -726,16 +726,16 @@ Public Class FrmTest
                 InvestorId = ""
             End If
             Dim ArrAssetId As ArrayList = Nothing
-            Dim Sas As Object = GetAsset()
-            If Not Sas Is Nothing Then
-                If TypeOf Sas Is PhysicalAsset Then
+            Dim AssetOrBlock As Object = GetAsset()
+            If Not AssetOrBlock Is Nothing Then
+                If TypeOf AssetOrBlock Is PhysicalAsset Then
                     ArrAssetId = New ArrayList
                     ' A physical asset contributes one ID. A FinancialBlock contributes all of its
                     ' asset IDs.
-                    ArrAssetId.Add(CType(Sas, Asset).ID)
-                ElseIf TypeOf Sas Is FinancialBlock Then
+                    ArrAssetId.Add(CType(AssetOrBlock, Asset).ID)
+                ElseIf TypeOf AssetOrBlock Is FinancialBlock Then
                     ArrAssetId = New ArrayList
-                    ArrAssetId.AddRange(CType(Sas, FinancialBlock).AssetIDs)
+                    ArrAssetId.AddRange(CType(AssetOrBlock, FinancialBlock).AssetIDs)
                 End If
             Else
                 ArrAssetId = Nothing
