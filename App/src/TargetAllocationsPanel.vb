@@ -85,8 +85,8 @@ Public Class TargetAllocationsPanel
           decTotal += htActuals.Item(key)
         Next
 
-        Dim arrayList2 As New ArrayList
-        Dim arrayList As New ArrayList
+        Dim arrChartItems As New ArrayList
+        Dim arrChartedCategories As New ArrayList
         For Each strItem As String In GlobalValues.CurrentEntity.AssetAllocationTable.FullTable.Keys
           Dim strName As String
           strName = strItem
@@ -109,21 +109,21 @@ Public Class TargetAllocationsPanel
           ' Categories with neither a target nor a holding are left off the chart.
           If decPlanned > 0 OrElse decActual > 0 Then
             Dim objAll As New AllocationObject(strName, decPlanned, decActual)
-            arrayList2.Add(objAll)
-            arrayList.Add(strItem)
+            arrChartItems.Add(objAll)
+            arrChartedCategories.Add(strItem)
           End If
         Next
 
         ' Holdings whose category has no target entry are still charted, with a planned share of
-        ' 0. arrayList holds the names already added, so none appears twice.
-        Dim arrayList3 As New ArrayList
+        ' 0. arrChartedCategories holds the names already added, so none appears twice.
+        Dim arrUntargetedCategories As New ArrayList
         For Each s As String In htActuals.Keys
-          If Not arrayList.Contains(s) Then
-            arrayList3.Add(s)
+          If Not arrChartedCategories.Contains(s) Then
+            arrUntargetedCategories.Add(s)
           End If
         Next
 
-        For Each strItem As String In arrayList3
+        For Each strItem As String In arrUntargetedCategories
           Dim strName As String
           strName = strItem
 
@@ -137,12 +137,12 @@ Public Class TargetAllocationsPanel
 
           If decPlanned > 0 OrElse decActual > 0 Then
             Dim objAll As New AllocationObject(strName, decPlanned, decActual)
-            arrayList2.Add(objAll)
-            arrayList.Add(strItem)
+            arrChartItems.Add(objAll)
+            arrChartedCategories.Add(strItem)
           End If
         Next
 
-        If arrayList.Count = 0 Then
+        If arrChartedCategories.Count = 0 Then
           chrtPlannedvsActual.LegendBox.Visible = False
         Else
           chrtPlannedvsActual.LegendBox.Visible = True
@@ -150,11 +150,11 @@ Public Class TargetAllocationsPanel
 
         ' With nothing to plot, the chart keeps the data cleared above and the axis settings below
         ' are not applied.
-        If arrayList2.Count = 0 Then
+        If arrChartItems.Count = 0 Then
           Exit Sub
         End If
 
-        Dim dataArray As New DravoTec.WinForms.DataProviders.ListProvider(arrayList2.ToArray)
+        Dim dataArray As New DravoTec.WinForms.DataProviders.ListProvider(arrChartItems.ToArray)
         chrtPlannedvsActual.DataSource = dataArray
       ElseIf radGICS.Checked Then
 
