@@ -1374,8 +1374,8 @@
 
                 Else
 
-                    paidNumber = CStr(tempChildAcct.Number & "-0001")
-                    collectedNumber = CStr(tempChildAcct.Number & "-0002")
+                    paidNumber = tempChildAcct.Number & "-0001"
+                    collectedNumber = tempChildAcct.Number & "-0002"
                     If argTax.InputCreditPercent > 0 Then
 
                         If argTax.InputCreditPercent > 0 Then
