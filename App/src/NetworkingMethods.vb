@@ -37,7 +37,7 @@ Public Class NetworkingMethods
     End Property
     Public Shared ReadOnly Property LocalHostName() As String
         Get
-            Return CStr(System.Net.Dns.GetHostName)
+            Return System.Net.Dns.GetHostName
         End Get
     End Property
     Public Shared Function IPToHostName(ByVal IPAddress As String) As String
