@@ -117,7 +117,7 @@ End Class
     Public Function TasksByDate(ByVal D As Date, Optional ByVal SortByImportance As Boolean = False) As ArrayList
         Dim ArrTasks As New ArrayList
         For Each TaskItem As Task In GlobalValues.CurrentEntity.ToDoList.Items
-            If CType(TaskItem, Task).RemiderDate.Date.Equals(D) Then ArrTasks.Add(TaskItem)
+            If TaskItem.RemiderDate.Date.Equals(D) Then ArrTasks.Add(TaskItem)
         Next
         If SortByImportance Then
             Return Utilities.SortTasksByImportance(ArrTasks)
