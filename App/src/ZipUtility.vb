@@ -374,7 +374,7 @@ Public Class ZipUtility
 
             ' Example: 4,096,000 bytes in 10 entries gives 2000 + 10 + 2 = 2012. The entry count
             ' matches the +1 per file further down.
-            LObjFR.UpdateSetMaxValue(CInt(totalBytesInZip / 2048) + Ltotal + 2)
+            LObjFR.UpdateSetMaxValue(CInt(totalBytesInZip / BUFFER) + Ltotal + 2)
             Dim bytesRead As Integer = 0
             While zipEntries2.hasMoreElements
 
