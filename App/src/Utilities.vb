@@ -308,7 +308,7 @@ Imports System.Windows.Forms
     ''' is not an integer, or the date is invalid.
     ''' </summary>
     Public Shared Function ConvertToDate(ByVal ArgStr As String) As Date
-        Return New Date(CInt(ArgStr.Split(CStr("/").ToCharArray())(2)), CInt(ArgStr.Split(CStr("/").ToCharArray())(1)), CInt(ArgStr.Split(CStr("/").ToCharArray())(0)))
+        Return New Date(CInt(ArgStr.Split("/".ToCharArray())(2)), CInt(ArgStr.Split("/".ToCharArray())(1)), CInt(ArgStr.Split("/".ToCharArray())(0)))
     End Function
     ''' <summary>
     ''' True only for letters, digits and whitespace; an empty string returns True.
