@@ -225,7 +225,7 @@ Public Class ProfitAndLossReportPanel
         Me.ObjObject = New Object() {dclStart.DateValue, dclEnd.DateValue, dclComparisonStart.DateValue, dclComparisonEnd.DateValue, chkHideAccountNumbers.Checked, CType(cmbLevelOfDetail.SelectedItem, Integer), chkHideZeros.Checked, chkShowConsolidatedColumns.Checked, ChkIncludeTax.Checked}
         Return Me.ObjObject
     End Function
-    Private Sub ProfitAndLossReportPanel_Load(ByVal byvalsender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProfitAndLossReportPanel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "ProfitandLoss.htm")
         ReportName = SubReportNames.ProfitAndLossReportPanel
         ' The panel must be hosted on a FrmReportTool, otherwise DirectCast throws. If the panel
