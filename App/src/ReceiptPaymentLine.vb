@@ -312,30 +312,30 @@ Public Class ReceiptPaymentLine
                     Dim asItem As Asset
                     asItem = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strID), Asset)
 
-                    Dim decDummyAuote As Decimal = 0D
+                    Dim decItemWeight As Decimal = 0D
 
                     If TypeOf asItem Is FinancialBase Then
 
                         ' A financial asset's weight uses the date of the hosting receipt or
                         ' payment form. Under any other form it keeps weight 0.
                         If TypeOf Me.FindForm Is FrmCashReceipt Then
-                            decDummyAuote = CType(asItem, FinancialBase).CostBasePerUnit * _
+                            decItemWeight = CType(asItem, FinancialBase).CostBasePerUnit * _
                              CType(asItem, FinancialBase)(CType(Me.FindForm, FrmCashReceipt).dctDate.DateValue)
                         End If
                         If TypeOf Me.FindForm Is FrmCashPayment Then
-                            decDummyAuote = CType(asItem, FinancialBase).CostBasePerUnit * _
+                            decItemWeight = CType(asItem, FinancialBase).CostBasePerUnit * _
                              CType(asItem, FinancialBase)(CType(Me.FindForm, FrmCashPayment).dctDate.DateValue)
                         End If
 
                     Else
 
                         ' Physical assets are weighted by their CostBase.
-                        decDummyAuote = CType(asItem, PhysicalAsset).CostBase
+                        decItemWeight = CType(asItem, PhysicalAsset).CostBase
 
                     End If
 
-                    hstIDtoWeight.Add(strID, decDummyAuote)
-                    decTotalWeight += decDummyAuote
+                    hstIDtoWeight.Add(strID, decItemWeight)
+                    decTotalWeight += decItemWeight
 
                 Next
 
@@ -370,28 +370,28 @@ Public Class ReceiptPaymentLine
                     Dim asItem As Asset
                     asItem = CType(GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strID), Asset)
 
-                    Dim decDummyAuote As Decimal = 0D
+                    Dim decItemWeight As Decimal = 0D
 
                     If TypeOf asItem Is FinancialBase Then
 
                         If TypeOf Me.FindForm Is FrmCashReceipt Then
-                            decDummyAuote = _
+                            decItemWeight = _
                             CType(asItem, FinancialBase)(CType(Me.FindForm, FrmCashReceipt).dctDate.DateValue)
                         End If
                         If TypeOf Me.FindForm Is FrmCashPayment Then
-                            decDummyAuote = _
+                            decItemWeight = _
                             CType(asItem, FinancialBase)(CType(Me.FindForm, FrmCashPayment).dctDate.DateValue)
                         End If
 
                     Else
 
                         ' Each physical asset counts as one unit.
-                        decDummyAuote = 1D
+                        decItemWeight = 1D
 
                     End If
 
-                    hstIDtoWeight.Add(strID, decDummyAuote)
-                    decTotalWeight += decDummyAuote
+                    hstIDtoWeight.Add(strID, decItemWeight)
+                    decTotalWeight += decItemWeight
 
                 Next
 
