@@ -217,9 +217,9 @@ Public Class UclWatchListLine
 
         If Me.InvokeRequired Then
 
-            Dim FooBar As New DelRefreshData(AddressOf RefreshData)
+            Dim DelRefresh As New DelRefreshData(AddressOf RefreshData)
 
-            Me.Invoke(FooBar)
+            Me.Invoke(DelRefresh)
         Else
             With WatchListCodeItem
 
