@@ -437,40 +437,40 @@ Public Class TimeWeightedReturnCalculator
             While dteCurrentDate <= Me.EndDate
                 Dim tempList As New ArrayList
 
-                Dim decSub1 As Decimal
-                Dim decGreen As Decimal
-                Dim decSub3 As Decimal
-                Dim decRed As Decimal
+                Dim decOpeningValue As Decimal
+                Dim decNetFlow As Decimal
+                Dim decClosingValue As Decimal
+                Dim decGrowthFactor As Decimal
 
                 ' Date lookups only match keys equal to StartDate plus whole days, time of day
                 ' included.
-                decSub1 = Me.hshRawEndingMarketValues(dteCurrentDate.AddDays(-1))
-                tempList.Add(decSub1)
+                decOpeningValue = Me.hshRawEndingMarketValues(dteCurrentDate.AddDays(-1))
+                tempList.Add(decOpeningValue)
 
-                decGreen = 0
+                decNetFlow = 0
                 If Me.blnUsingWholePortfolio Then
-                    decGreen = Me.hshNetContributions(dteCurrentDate)
-                    tempList.Add(decGreen)
+                    decNetFlow = Me.hshNetContributions(dteCurrentDate)
+                    tempList.Add(decNetFlow)
                 Else
                     Dim decBuy As Decimal = Me.hshBuyTable(dteCurrentDate)
                     Dim decSale As Decimal = Me.hshSaleTable(dteCurrentDate)
-                    decGreen = decBuy - decSale
+                    decNetFlow = decBuy - decSale
 
-                    tempList.Add(decGreen)
+                    tempList.Add(decNetFlow)
 
                 End If
 
-                decSub3 = Me.hshRawEndingMarketValues(dteCurrentDate)
-                tempList.Add(decSub3)
+                decClosingValue = Me.hshRawEndingMarketValues(dteCurrentDate)
+                tempList.Add(decClosingValue)
 
-                decRed = 1
+                decGrowthFactor = 1
                 ' If opening value plus flow is 0, the factor stays 1, so that day leaves the
                 ' product unchanged.
-                If Not (decSub1 + decGreen) = 0 Then
-                    decRed = decSub3 / (decSub1 + decGreen)
+                If Not (decOpeningValue + decNetFlow) = 0 Then
+                    decGrowthFactor = decClosingValue / (decOpeningValue + decNetFlow)
                 End If
 
-                tempList.Add(decRed)
+                tempList.Add(decGrowthFactor)
 
 
                 hshReturn.Add(dteCurrentDate, tempList)
@@ -484,43 +484,43 @@ Public Class TimeWeightedReturnCalculator
             Dim strPortfolioID As String = Me.AssetIDList(1)
 
             Dim hshPrices As Hashtable = Controller.GetStockPriceTable(strPortfolioID, strBenchmarkID, Me.StartDate.AddDays(-1), Me.EndDate)
-            Dim decLastSub1 As Decimal = 0
-            Dim decLastSub3 As Decimal = 0
+            Dim decLastClosingValue As Decimal = 0
+            Dim decLastOpeningValue As Decimal = 0
 
             While dteCurrentDate <= Me.EndDate
                 Dim tempList As New ArrayList
 
-                Dim decSub1 As Decimal
-                Dim decGreen As Decimal
-                Dim decSub3 As Decimal
-                Dim decRed As Decimal
+                Dim decOpeningValue As Decimal
+                Dim decNetFlow As Decimal
+                Dim decClosingValue As Decimal
+                Dim decGrowthFactor As Decimal
 
                 ' A 0 price (non-trading day) is replaced by the last nonzero one seen.
-                ' decLastSub3 tracks opening prices and decLastSub1 closing prices.
-                decSub1 = hshPrices(dteCurrentDate.AddDays(-1))
+                ' decLastOpeningValue tracks opening prices and decLastClosingValue closing prices.
+                decOpeningValue = hshPrices(dteCurrentDate.AddDays(-1))
                 'Adjust prices to current value. In case of 0 value for stock (Sat/Sun)
-                If decSub1 = 0 Then decSub1 = decLastSub3 Else decLastSub3 = decSub1
-                tempList.Add(decSub1)
+                If decOpeningValue = 0 Then decOpeningValue = decLastOpeningValue Else decLastOpeningValue = decOpeningValue
+                tempList.Add(decOpeningValue)
 
-                decGreen = 0
-                tempList.Add(decGreen)
+                decNetFlow = 0
+                tempList.Add(decNetFlow)
 
-                decSub3 = hshPrices(dteCurrentDate)
+                decClosingValue = hshPrices(dteCurrentDate)
 
                 'Adjust prices to current value. In case of 0 value for stock (Sat/Sun)
-                If decSub3 = 0 Then decSub3 = decLastSub1 Else decLastSub1 = decSub3
-                tempList.Add(decSub3)
+                If decClosingValue = 0 Then decClosingValue = decLastClosingValue Else decLastClosingValue = decClosingValue
+                tempList.Add(decClosingValue)
 
-                decRed = 1
-                If Not (decSub1 + decGreen) = 0 Then
-                    decRed = decSub3 / (decSub1 + decGreen)
+                decGrowthFactor = 1
+                If Not (decOpeningValue + decNetFlow) = 0 Then
+                    decGrowthFactor = decClosingValue / (decOpeningValue + decNetFlow)
                 End If
 
-                tempList.Add(decRed)
+                tempList.Add(decGrowthFactor)
 
 
                 ' Days whose factor is 0 (no closing price seen yet) are left out of the result.
-                If decRed <> 0 Then hshReturn.Add(dteCurrentDate, tempList)
+                If decGrowthFactor <> 0 Then hshReturn.Add(dteCurrentDate, tempList)
                 dteCurrentDate = dteCurrentDate.AddDays(1)
             End While
 
@@ -618,15 +618,15 @@ Public Class TimeWeightedReturnCalculator
 
                 ' Buys add to the day's capital and sales remove it, so trading does not count as
                 ' gain or loss.
-                Dim decSub1 As Decimal = decStartMarketValue + decNetContributions - decSales
-                Dim decSub2 As Decimal = decEndMarketValue
+                Dim decOpeningCapital As Decimal = decStartMarketValue + decNetContributions - decSales
+                Dim decClosingValue As Decimal = decEndMarketValue
 
-                Dim decSub3 As Decimal = 1
-                If decSub1 <> 0 Then
-                    decSub3 = decSub2 / decSub1
+                Dim decGrowthFactor As Decimal = 1
+                If decOpeningCapital <> 0 Then
+                    decGrowthFactor = decClosingValue / decOpeningCapital
                 End If
 
-                decTotal = decTotal * decSub3
+                decTotal = decTotal * decGrowthFactor
 
                 dteCurrentDate = dteCurrentDate.AddDays(1)
 
@@ -655,15 +655,15 @@ Public Class TimeWeightedReturnCalculator
                 Dim decNetContributions As Decimal = Me.hshNetContributions(dteCurrentDate)
                 Dim decEndMarketValue As Decimal = Me.hshRawEndingMarketValues(dteCurrentDate)
 
-                Dim decSub1 As Decimal = decStartMarketValue + decNetContributions
-                Dim decSub2 As Decimal = decEndMarketValue
+                Dim decOpeningCapital As Decimal = decStartMarketValue + decNetContributions
+                Dim decClosingValue As Decimal = decEndMarketValue
 
-                Dim decSub3 As Decimal = 1
-                If decSub1 <> 0 Then
-                    decSub3 = decSub2 / decSub1
+                Dim decGrowthFactor As Decimal = 1
+                If decOpeningCapital <> 0 Then
+                    decGrowthFactor = decClosingValue / decOpeningCapital
                 End If
 
-                decTotal = decTotal * decSub3
+                decTotal = decTotal * decGrowthFactor
 
                 dteCurrentDate = dteCurrentDate.AddDays(1)
 
@@ -679,22 +679,22 @@ Public Class TimeWeightedReturnCalculator
             ' Uses a price series instead of market values, so the flow is always 0.
             Dim hshPrices As Hashtable = Controller.GetStockPriceTable(strPortfolioID, strBenchmarkID, Me.StartDate.AddDays(-1), Me.EndDate)
             Dim dteCurrentDate As Date = Me.StartDate
-            Dim decLastSub1 As Decimal = 0
-            Dim decLastSub3 As Decimal = 0
+            Dim decLastClosingValue As Decimal = 0
+            Dim decLastOpeningValue As Decimal = 0
 
             While dteCurrentDate <= Me.EndDate
-                Dim decSub1 As Decimal = hshPrices(dteCurrentDate.AddDays(-1))
+                Dim decOpeningValue As Decimal = hshPrices(dteCurrentDate.AddDays(-1))
                 'Adjust prices to current value. In case of 0 value for stock (Sat/Sun)
-                If decSub1 = 0 Then decSub1 = decLastSub3 Else decLastSub3 = decSub1
+                If decOpeningValue = 0 Then decOpeningValue = decLastOpeningValue Else decLastOpeningValue = decOpeningValue
 
-                Dim decSub3 As Decimal = hshPrices(dteCurrentDate)
+                Dim decClosingValue As Decimal = hshPrices(dteCurrentDate)
                 'Adjust prices to current value. In case of 0 value for stock (Sat/Sun)
-                If decSub3 = 0 Then decSub3 = decLastSub1 Else decLastSub1 = decSub3
+                If decClosingValue = 0 Then decClosingValue = decLastClosingValue Else decLastClosingValue = decClosingValue
 
-                Dim decRed As Decimal = 1
-                If decSub1 <> 0 Then decRed = decSub3 / decSub1
+                Dim decGrowthFactor As Decimal = 1
+                If decOpeningValue <> 0 Then decGrowthFactor = decClosingValue / decOpeningValue
                 ' A zero factor is skipped (treated as 1) rather than zeroing the whole product.
-                If decRed <> 0 Then decTotal = decTotal * decRed
+                If decGrowthFactor <> 0 Then decTotal = decTotal * decGrowthFactor
 
                 dteCurrentDate = dteCurrentDate.AddDays(1)
             End While
