@@ -122,7 +122,7 @@ Public Class CapitalGainPanel
     '---------------------------------------------------------------------------
     ' FUNCTIONS AND SUBS FOR UI
     '---------------------------------------------------------------------------
-    Private Sub DividendPanel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CapitalGainPanel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Utilities.CascadeHelp(Me, "CapitalGainsReport.htm")
 
