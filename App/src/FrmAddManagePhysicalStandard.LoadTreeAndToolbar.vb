@@ -8,7 +8,7 @@ Partial Public Class FrmAddManagePhysicalStandard
 
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmAddManagePhysicalStandard_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objBankAccount As BankAccount
         Dim objPrimeBankAccount As BankAccount
         Dim objConTax As ConsumptionTax
