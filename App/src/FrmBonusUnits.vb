@@ -21,7 +21,7 @@ Public Class FrmBonusUnits
     ''' Index 0 of both combos is always a placeholder. Validation and FillLines treat index 0 as
     ''' nothing chosen, so the placeholder must be added first.
     ''' </summary>
-    Private Sub FrmAssetClasses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmBonusUnits_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "BonusUnits.htm")
 
         DrawTree()
