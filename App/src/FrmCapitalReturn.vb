@@ -4,7 +4,7 @@ Public Class FrmCapitalReturn
     Private enuMode As FormMode
 
 
-    Private Sub FrmAssetClasses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmCapitalReturn_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "CapitalReturn.htm")
 
         DrawTree()
