@@ -142,7 +142,7 @@ Public Class FrmCompleteDetails
     ''' <summary>
     ''' Initializes the form
     ''' </summary>
-    Private Sub FrmDividend_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmCompleteDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'Use the correct context sensitive help
         If Me.DividendDistribution = DividendDistributionType.Distribution Then
             CascadeHelp(Me, "PastDistributions.htm")
