@@ -31,7 +31,7 @@ Public Class FrmCreateEntityPageFive
         Me.WizardController.Cancel(Me)
     End Sub
 
-    Private Sub FrmCreateEntityPageThree_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmCreateEntityPageFive_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
     End Sub
 
     Private Sub lnkRemove_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkRemove.LinkClicked
