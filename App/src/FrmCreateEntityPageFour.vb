@@ -25,7 +25,7 @@ Public Class FrmCreateEntityPageFour
     ''' Runs on every activation, not just once. A non-empty Tag means accounts were already
     ''' generated, so the stored state is shown locked instead of reloading the list.
     ''' </summary>
-    Private Sub FrmCreateEntityPageThree_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmCreateEntityPageFour_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         SetToLocal(Me)
 
         Dim standardCultures As ArrayList
