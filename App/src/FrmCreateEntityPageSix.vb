@@ -25,7 +25,7 @@ Public Class FrmCreateEntityPageSix
     ''' Activated fires again whenever the form regains focus, including after each message box and
     ''' folder browser closes, so this handler runs many times per entity.
     ''' </summary>
-    Private Sub FrmCreateEntityPageFour_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub FrmCreateEntityPageSix_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         'only fill in the default folders once per entity, so that user input survives dialogs
         If strDefaultFoldersEntityName IsNot Nothing AndAlso strDefaultFoldersEntityName = GlobalValues.CurrentEntity.Name Then
             Exit Sub
