@@ -397,7 +397,7 @@ Public Class InvestorPositionPanel
     End Sub
 
 
-    Private Sub MemberPositionPanel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub InvestorPositionPanel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         '****************************************************************
         'Modified:  14/09/06
         '****************************************************************
