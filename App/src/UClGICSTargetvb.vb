@@ -14,7 +14,7 @@ Public Class UClGICSTargetvb
 
     End Sub
 
-    Private Sub TargetLine_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub UClGICSTargetvb_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
 
