@@ -61,7 +61,7 @@ namespace DravoTec.WinForms.Financial
 			{
 				for (currentXValueIndex = 0; currentXValueIndex < count; ++currentXValueIndex)
 				{
-					yValues[outRow, currentXValueIndex] = 1e108;
+					yValues[outRow, currentXValueIndex] = Data.Hidden;
 				}
 				return;
 			}
@@ -70,13 +70,13 @@ namespace DravoTec.WinForms.Financial
 				// Each point starts from the previous obtained total.
 				yValues[outRow, currentXValueIndex] = lastIndicatorValuesObtained;
 				if (
-					prices[highRow, currentXValueIndex] == 1e108 ||
-					prices[lowRow, currentXValueIndex] == 1e108 ||
-					prices[closeRow, currentXValueIndex] == 1e108 ||
-					prices[volumeRow, currentXValueIndex] == 1e108
+					prices[highRow, currentXValueIndex] == Data.Hidden ||
+					prices[lowRow, currentXValueIndex] == Data.Hidden ||
+					prices[closeRow, currentXValueIndex] == Data.Hidden ||
+					prices[volumeRow, currentXValueIndex] == Data.Hidden
 					)
 				{
-					yValues[outRow, currentXValueIndex] = 1e108;
+					yValues[outRow, currentXValueIndex] = Data.Hidden;
 					continue;
 				}
 				// When high equals low the divisor would be zero, so the point only carries the
