@@ -968,9 +968,9 @@ namespace DravoTec.WinForms.Financial
 				case 'D':
 				case 'P':
 					value = CompactedFinancialData.GetRoundedChange(yValues, ClosePriceSeries.SeriesIndex, _hoverPoint, decimals, out previous, out basis);
-					// The value 1e108 marks a point with no data; the change text then falls back
+					// The value Data.Hidden marks a point with no data; the change text then falls back
 					// to the common hidden string and the percent text is left empty.
-					if (value == 1e108)
+					if (value == Data.Hidden)
 					{
 						style = FontStyle.Regular;
 						text = (code == 'D') ? _categoryBarCommonText : string.Empty;
@@ -1012,9 +1012,9 @@ namespace DravoTec.WinForms.Financial
 					return;
 			}
 
-			// Low, Open, Close and High reach here; a 1e108 value shows the common hidden string,
+			// Low, Open, Close and High reach here; a Data.Hidden value shows the common hidden string,
 			// any other value the currency symbol and the formatted number.
-			if (value == 1e108)
+			if (value == Data.Hidden)
 				text = _categoryBarCommonText;
 			else
 				text = OwnerChart.CurrencySymbol + FormatValue(decimals, value);
@@ -1043,7 +1043,7 @@ namespace DravoTec.WinForms.Financial
 
 			double previous, basis;
 			double change = CompactedFinancialData.GetRoundedChange(((IData)OwnerChart.Renderer.CloseValues).Y, ClosePriceSeries.SeriesIndex, _hoverPoint, PriceAxis.LabelsFormat.Decimals, out previous, out basis);
-			if (change == 1e108)
+			if (change == Data.Hidden)
 				return;
 
 			Brush brush = Brushes.Black;
@@ -1094,7 +1094,7 @@ namespace DravoTec.WinForms.Financial
 
 			int decimals = _hoverStudy.AxisY.LabelsFormat.Decimals;
 			double value = _hoverStudy[int.Parse(key), _hoverPoint];
-			if (value == 1e108)
+			if (value == Data.Hidden)
 			{
 				text = _categoryBarCommonText;
 				style = FontStyle.Regular;
