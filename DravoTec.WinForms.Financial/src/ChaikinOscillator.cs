@@ -128,7 +128,7 @@ namespace DravoTec.WinForms.Financial
 			if (prices == null || !prices.HasData)
 			{
 				for (i = 0; i < count; i++)
-					yValues[outRow, i] = 1e108;
+					yValues[outRow, i] = Data.Hidden;
 				return;
 			}
 			// A two-row scratch array: row 0 holds the accumulation/distribution line and row 1
@@ -142,9 +142,9 @@ namespace DravoTec.WinForms.Financial
 			for (i = 0; i < count; i++)
 			{
 				// If either EMA has no value at a point, the result has no value there. For
-				// example, 5.0 - 3.0 gives 2.0, while 5.0 - 1e108 gives 1e108.
-				if (yValues[outRow, i] == 1e108 || tempYValues[1, i] == 1e108)
-					yValues[outRow, i] = 1e108;
+				// example, 5.0 - 3.0 gives 2.0, while 5.0 - Data.Hidden gives Data.Hidden.
+				if (yValues[outRow, i] == Data.Hidden || tempYValues[1, i] == Data.Hidden)
+					yValues[outRow, i] = Data.Hidden;
 				else
 					yValues[outRow, i] = yValues[outRow, i] - tempYValues[1, i];
 			}
