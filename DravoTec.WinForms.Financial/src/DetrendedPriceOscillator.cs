@@ -39,7 +39,7 @@ namespace DravoTec.WinForms.Financial {
 			int resultsRowIdx, int period, bool closeValues, int periods) {
 			if (prices == null || !prices.HasData) {
 				for (int i = 0; i < period; i ++)
-					results[resultsRowIdx, i] = 1e108;
+					results[resultsRowIdx, i] = Data.Hidden;
 				return;
 			}
 
@@ -55,7 +55,7 @@ namespace DravoTec.WinForms.Financial {
 			// Only the first usable point, where price and average are both present, is needed as
 			// the fallback for early values.
 			for (int j = 0; j - skipped < shift && j < period; j ++) {
-				if (prices[pricesRowIdx, j] == 1e108 || mov[0, j] == 1e108) {
+				if (prices[pricesRowIdx, j] == Data.Hidden || mov[0, j] == Data.Hidden) {
 					skipped ++;
 					continue;
 				}
@@ -65,13 +65,13 @@ namespace DravoTec.WinForms.Financial {
 
 			int delayed = 0;
 			for (int j = 0; j < period; j ++) {
-				if (prices[pricesRowIdx, j] == 1e108 || mov[0, j] == 1e108) {
-					results[resultsRowIdx, j] = 1e108;
+				if (prices[pricesRowIdx, j] == Data.Hidden || mov[0, j] == Data.Hidden) {
+					results[resultsRowIdx, j] = Data.Hidden;
 					continue;
 				}
 				// delayed skips points whose price or average is blank, so it always points at a
 				// usable average.
-				while (delayed < period && (prices[pricesRowIdx, delayed] == 1e108 || mov[0, delayed] == 1e108))
+				while (delayed < period && (prices[pricesRowIdx, delayed] == Data.Hidden || mov[0, delayed] == Data.Hidden))
 					delayed ++;
 				// Once the current point is at least shift points past the delayed one, price
 				// minus that earlier average is the result.
@@ -81,7 +81,7 @@ namespace DravoTec.WinForms.Financial {
 				} else if (closeValues)
 					results[resultsRowIdx, j] = prices[pricesRowIdx, j] - mov[0, firstIndex];
 				else
-					results[resultsRowIdx, j] = 1e108;
+					results[resultsRowIdx, j] = Data.Hidden;
 			}
 
 			mov.Clear();
