@@ -153,31 +153,31 @@ namespace DravoTec.WinForms.Financial
             if (source==null || !source.HasData)
             {
                 for (int i=0; i<count; i++)
-                    dest[easeIndex, i] = dest[averageIndex, i] = 1e108;
+                    dest[easeIndex, i] = dest[averageIndex, i] = Data.Hidden;
                 return;
             }
 
-            double dHigh = 1e108, dLow = 1e108;
+            double dHigh = Data.Hidden, dLow = Data.Hidden;
             double value;
 
             for (int i=0; i<count; i++) 
             {
                 // Points with missing price or zero or missing volume are skipped; zero volume
                 // would divide by zero. They do not replace the previous high and low.
-                if (source[lowIndex,i]==1e108 || source[highIndex,i]==1e108 ||
-                    source[volume_index,i]==1e108 || source[volume_index,i]==0)
+                if (source[lowIndex,i]==Data.Hidden || source[highIndex,i]==Data.Hidden ||
+                    source[volume_index,i]==Data.Hidden || source[volume_index,i]==0)
 			    {
-                    dest[averageIndex, i] = 1e108;
+                    dest[averageIndex, i] = Data.Hidden;
                     continue;
 			    }
 
                 // The first usable point only seeds the previous high and low and has no value of
                 // its own.
-                if (dHigh == 1e108)
+                if (dHigh == Data.Hidden)
                 {
                     dHigh = source[highIndex, i];
                     dLow = source[lowIndex, i];
-                    dest[averageIndex, i] = 1e108;
+                    dest[averageIndex, i] = Data.Hidden;
                     continue;
                 }
 
