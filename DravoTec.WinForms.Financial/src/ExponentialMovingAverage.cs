@@ -56,7 +56,7 @@ namespace DravoTec.WinForms.Financial
 			if( dataArray == null || !dataArray.HasData || periods <= 0 )
 			{
 				for( i = 0; i < count; i++ )
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 				return;
 			}
 
@@ -76,7 +76,7 @@ namespace DravoTec.WinForms.Financial
 			if( dataArray == null || !dataArray.HasData || DoublePrecision <= 0.0 )
 			{
 				for( j = 0; j < count; j++ )
-					resultDataArray[ind2, j] = 1e108;
+					resultDataArray[ind2, j] = Data.Hidden;
 				return;
 			}
 
@@ -90,7 +90,7 @@ namespace DravoTec.WinForms.Financial
 				// Leading missing values are copied through unchanged; the first valid value seeds
 				// the average, and i keeps its index.
 				resultDataArray[ind2, j] = dataArray[ind1, j];
-				if( dataArray[ind1, j] != 1e108 )
+				if( dataArray[ind1, j] != Data.Hidden )
 				{
 					i = j++;
 					n++;
@@ -100,7 +100,7 @@ namespace DravoTec.WinForms.Financial
 
 			for( ; j < count; j++ )
 			{
-				if( dataArray[ind1, j] == 1e108 )
+				if( dataArray[ind1, j] == Data.Hidden )
 				{
 					resultDataArray[ind2, j] = dataArray[ind1, j];
 					continue;
@@ -111,7 +111,7 @@ namespace DravoTec.WinForms.Financial
 				// When incomplete results are hidden, the previous result is cleared only after it
 				// has fed the new one, so the chain of values stays intact.
 				if( !showIncomplete && n < periods )
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 				n++;
 				i = j;
 			}
@@ -119,7 +119,7 @@ namespace DravoTec.WinForms.Financial
 			// Covers the final result, which the loop never clears because it is never used as a
 			// previous value.
 			if( !showIncomplete && n < periods )
-				resultDataArray[ind2, i] = 1e108;
+				resultDataArray[ind2, i] = Data.Hidden;
 		}
 	}
 }
