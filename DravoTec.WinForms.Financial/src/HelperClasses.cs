@@ -20,9 +20,9 @@ namespace DravoTec.WinForms.Financial
 
 		public double GetValue(int series)
 		{
-			// 1E108 is the value returned when a series has no data, shared by every value source
+			// Data.Hidden is the value returned when a series has no data, shared by every value source
 			// here.
-			return 1E108;
+			return Data.Hidden;
 		}
 	}
 
@@ -50,7 +50,7 @@ namespace DravoTec.WinForms.Financial
 						if (tick >= 0)
 							if (tick < _tick)
 								return data[_series, tick];
-			return 1E108;
+			return Data.Hidden;
 		}
 	}
 
@@ -72,7 +72,7 @@ namespace DravoTec.WinForms.Financial
 			if (dataDelegate != null && tick >= 0)
 				if (dataDelegate(tick, this, out value, args))
 					return value;
-			return 1E108;
+			return Data.Hidden;
 		}
 	}
 
