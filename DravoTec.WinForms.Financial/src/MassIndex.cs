@@ -66,12 +66,12 @@ namespace DravoTec.WinForms.Financial
             int count,
             bool incremental, int periods)
         {
-            // With no source data every output point is marked missing with 1e108, the empty-value
+            // With no source data every output point is marked missing with Data.Hidden, the empty-value
             // marker used throughout.
             if (source==null || !source.HasData) 
             {
                 for (int i=0; i<count; i++)
-                    dest[mode,i] = 1e108;
+                    dest[mode,i] = Data.Hidden;
                 return ;
             }
 
@@ -81,9 +81,9 @@ namespace DravoTec.WinForms.Financial
 
             for(int i=0; i<count; i++) 
             {
-                if (source[lowIndex,i]==1e108 || source[highIndex,i]==1e108)
+                if (source[lowIndex,i]==Data.Hidden || source[highIndex,i]==Data.Hidden)
                 {
-                    dest[mode,i] = 1e108;
+                    dest[mode,i] = Data.Hidden;
                     continue;
                 }
 
@@ -98,9 +98,9 @@ namespace DravoTec.WinForms.Financial
 
             for(int i=0; i<count; i++) 
             {
-                if (s[0,i]==1e108 || s[1,i]==1e108)
+                if (s[0,i]==Data.Hidden || s[1,i]==Data.Hidden)
                 {
-                    dest[mode,i] = 1e108;
+                    dest[mode,i] = Data.Hidden;
                     continue;
                 }
 
@@ -112,7 +112,7 @@ namespace DravoTec.WinForms.Financial
                 // points looks back 27 points.
                 for (j=0; j<periods+skipped && j<=i; j++)
                 {
-                    if (s[0,i-j]==1e108 || s[1,i-j]==1e108 || s[1,i-j]==0)
+                    if (s[0,i-j]==Data.Hidden || s[1,i-j]==Data.Hidden || s[1,i-j]==0)
                     {
                         skipped++;
                         continue;
@@ -125,7 +125,7 @@ namespace DravoTec.WinForms.Financial
                 if (j==periods+skipped || incremental)
                     dest[mode,i] = sum;
                 else
-                    dest[mode,i] = 1e108;
+                    dest[mode,i] = Data.Hidden;
             }
 
             // Releases the scratch rows taken from dest.Data.
