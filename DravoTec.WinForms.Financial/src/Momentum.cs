@@ -31,13 +31,13 @@ namespace DravoTec.WinForms.Financial {
 			int resultsRowIdx, int period, bool closeValues, int periods) {
 			if (prices == null || prices.HasData == false) {
 				for (int i = 0; i < period; i ++)
-					results[resultsRowIdx, i] = 1e108;
+					results[resultsRowIdx, i] = Data.Hidden;
 				return;
 			}
 			int prevIndex = 0, skipped = 0;
 			// Leading blanks are skipped so the reference starts at the first real price.
-			while (prevIndex < period && prices[pricesRowIdx, prevIndex] == 1e108) {
-				results[resultsRowIdx, prevIndex] = 1e108;
+			while (prevIndex < period && prices[pricesRowIdx, prevIndex] == Data.Hidden) {
+				results[resultsRowIdx, prevIndex] = Data.Hidden;
 				skipped ++;
 				prevIndex ++;
 			}
@@ -45,23 +45,23 @@ namespace DravoTec.WinForms.Financial {
 			// The first periods real prices, plus any blanks among them, get no value because no
 			// price lies far enough back yet.
 			for (; firstIndex < periods + skipped && firstIndex < period; firstIndex ++) {
-				if (prices[pricesRowIdx, firstIndex] == 1e108)
+				if (prices[pricesRowIdx, firstIndex] == Data.Hidden)
 					skipped ++;
-				results[resultsRowIdx, firstIndex] = 1e108;
+				results[resultsRowIdx, firstIndex] = Data.Hidden;
 			}
 			for (; firstIndex < period; firstIndex ++) {
-				if (prices[pricesRowIdx, firstIndex] == 1e108) {
-					results[resultsRowIdx, firstIndex] = 1e108;
+				if (prices[pricesRowIdx, firstIndex] == Data.Hidden) {
+					results[resultsRowIdx, firstIndex] = Data.Hidden;
 					continue;
 				}
 				// A zero reference price gives a blank instead of a division by zero.
 				if (prices[pricesRowIdx, prevIndex] == 0)
-					results[resultsRowIdx, firstIndex] = 1e108;
+					results[resultsRowIdx, firstIndex] = Data.Hidden;
 				else
 					results[resultsRowIdx, firstIndex] = (prices[pricesRowIdx, firstIndex] / prices[pricesRowIdx, prevIndex]) * 100;
 				// The reference moves to the next real price in step with the current point.
 				prevIndex ++;
-				while (prevIndex < period && prices[pricesRowIdx, prevIndex] == 1e108)
+				while (prevIndex < period && prices[pricesRowIdx, prevIndex] == Data.Hidden)
 					prevIndex ++;
 			}
 		}
