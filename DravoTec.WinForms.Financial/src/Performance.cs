@@ -22,17 +22,17 @@ namespace DravoTec.WinForms.Financial {
 		internal static void CalculatePerformance(IDataArrayEx prices, int pricesRowIdx, IDataArrayEx results, 
 			int resultsRowIdx, int period, bool closeValues) {
 			if (prices != null && prices.HasData) {
-				// 1e108 marks a blank point both in the input and in the results, so the first
+				// Data.Hidden marks a blank point both in the input and in the results, so the first
 				// non-blank, non-zero price becomes the base.
-				double firstPrice = 1e108;
+				double firstPrice = Data.Hidden;
 				for (int i = 0; i < period; i ++) {
-					if (prices[pricesRowIdx, i] == 1e108) {
+					if (prices[pricesRowIdx, i] == Data.Hidden) {
 						// This value is a blank value. Ignore.
-						results[resultsRowIdx, i] = 1e108;
+						results[resultsRowIdx, i] = Data.Hidden;
 						continue;
 					}
-					if (firstPrice == 1e108) {
-						results[resultsRowIdx, i] = 1e108;
+					if (firstPrice == Data.Hidden) {
+						results[resultsRowIdx, i] = Data.Hidden;
 						// A zero price is never taken as the base, which avoids dividing by zero;
 						// the search moves on to the next point.
 						if (prices[pricesRowIdx, i] != 0)
@@ -47,7 +47,7 @@ namespace DravoTec.WinForms.Financial {
 				// With no price data every result slot is blanked, so no stale values from an
 				// earlier run are left.
 				for (int i = 0; i < period; i ++)
-					results[resultsRowIdx, i] = 1e108;
+					results[resultsRowIdx, i] = Data.Hidden;
 			}
 		}
 	}
