@@ -44,28 +44,28 @@ namespace DravoTec.WinForms.Financial {
 			int resultsRowIdx, int period, bool closeValues, int periods, bool percents) {
 			if (prices == null || !prices.HasData) {
 				for (int i = 0; i < period; i ++)
-					results[resultsRowIdx, i] = 1e108;
+					results[resultsRowIdx, i] = Data.Hidden;
 				return;
 			}
 
-			double firstPrice = 1e108;
+			double firstPrice = Data.Hidden;
 			int skipped = 0;
 			int index = 0;
 
 			// The warm-up covers the first periods real prices, stretched by the blanks among
 			// them.
 			for (; index < periods + skipped && index < period; index ++) {
-				if (prices[pricesRowIdx, index] == 1e108) {
-					results[resultsRowIdx, index] = 1e108;
+				if (prices[pricesRowIdx, index] == Data.Hidden) {
+					results[resultsRowIdx, index] = Data.Hidden;
 					skipped ++;
 					continue;
 				}
 				// Warm-up values are measured against the first real price; without closeValues
 				// they stay blank.
-				if (firstPrice == 1e108)
+				if (firstPrice == Data.Hidden)
 					firstPrice = prices[pricesRowIdx, index];
 				if (!closeValues)
-					results[resultsRowIdx, index] = 1e108;
+					results[resultsRowIdx, index] = Data.Hidden;
 				else if (percents)
 					results[resultsRowIdx, index] = (prices[pricesRowIdx, index] - firstPrice)/firstPrice;
 				else
@@ -74,12 +74,12 @@ namespace DravoTec.WinForms.Financial {
 
 			int prevIndex = 0;
 			for (; index < period; index ++) {
-				if (prices[pricesRowIdx, index] == 1e108) {
-					results[resultsRowIdx, index] = 1e108;
+				if (prices[pricesRowIdx, index] == Data.Hidden) {
+					results[resultsRowIdx, index] = Data.Hidden;
 					continue;
 				}
 				// prevIndex skips blanks, so each change is measured against a real earlier price.
-				while (prevIndex < period && prices[pricesRowIdx, prevIndex] == 1e108)
+				while (prevIndex < period && prices[pricesRowIdx, prevIndex] == Data.Hidden)
 					prevIndex ++;
 				// With percents a zero earlier price divides by zero and gives an infinite or NaN
 				// result.
