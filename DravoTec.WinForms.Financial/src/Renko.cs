@@ -116,8 +116,8 @@ namespace DravoTec.WinForms.Financial
 			for (idx++; idx < pointsCount; idx++ ) 
 			{
 				double dataVal = (pointDataArray[bindedIdx,idx]);
-				// 1e108 marks a missing value and is skipped without touching the box state.
-				if (dataVal == 1e108)
+				// Data.Hidden marks a missing value and is skipped without touching the box state.
+				if (dataVal == Data.Hidden)
 					continue;
 				if (dataVal > yValue)
 				{
