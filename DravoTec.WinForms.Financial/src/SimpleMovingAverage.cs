@@ -105,13 +105,13 @@ namespace DravoTec.WinForms.Financial
             // 100.
             double q = Math.Pow( 10, DoublePrecision );
 
-            // With no data or a non-positive period, every result slot is marked 1e108 and nothing
+            // With no data or a non-positive period, every result slot is marked Data.Hidden and nothing
             // is averaged.
             if( dataArray == null || !dataArray.HasData || periods <= 0 )
             {
                 for( j = 0; j < count; ++j )
                 {
-                    resultDataArray[ind2, j] = 1e108;
+                    resultDataArray[ind2, j] = Data.Hidden;
                 }
                 return;
             }
@@ -119,19 +119,19 @@ namespace DravoTec.WinForms.Financial
             // Accumulates the first values of the dataset until a whole period is available.
             for( j = 0; j < periods - 1 + n && j < count; ++j )
             {
-                // Missing values (1e108) do not count toward the period: each one raises n, which
+                // Missing values (Data.Hidden) do not count toward the period: each one raises n, which
                 // extends the warm-up loop by one slot.
-                if( dataArray[ind1, j] == 1e108 )
+                if( dataArray[ind1, j] == Data.Hidden )
                 {
                     ++n;
-                    resultDataArray[ind2, j] = 1e108;
+                    resultDataArray[ind2, j] = Data.Hidden;
                     continue;
                 }
                 sum += dataArray[ind1, j];
                 if( showIncomplete )
                     resultDataArray[ind2, j] = sum / ( j + 1 - n ) * q;
                 else
-                    resultDataArray[ind2, j] = 1e108;
+                    resultDataArray[ind2, j] = Data.Hidden;
             }
 
             // Calculates the sum of the consecutive elements of a dataset.
@@ -140,11 +140,11 @@ namespace DravoTec.WinForms.Financial
             {
                 // n is reused as the index of the oldest value still in the running sum, moving
                 // past missing values so the subtraction below drops a real value.
-                while( n < count && dataArray[ind1, n] == 1e108 )
+                while( n < count && dataArray[ind1, n] == Data.Hidden )
                     ++n;
-                if( dataArray[ind1, j] == 1e108 )
+                if( dataArray[ind1, j] == Data.Hidden )
                 {
-                    resultDataArray[ind2, j] = 1e108;
+                    resultDataArray[ind2, j] = Data.Hidden;
                     continue;
                 }
                 sum += dataArray[ind1, j];
