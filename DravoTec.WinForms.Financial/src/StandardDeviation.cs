@@ -40,7 +40,7 @@ namespace DravoTec.WinForms.Financial {
 				mov = null;
 			} else {
 				for (int i = 0; i < period; i ++)
-					results[resultsRowIdx, i] = 1e108;
+					results[resultsRowIdx, i] = Data.Hidden;
 			}
 		}
 
@@ -51,8 +51,8 @@ namespace DravoTec.WinForms.Financial {
 	
 			for (int i = 0; i < period; i ++) {
 				// Points where the price or its average is blank give a blank result.
-				if (prices[pricesRowIdx, i] == 1e108 || movingAverages[movingAveragesRowIdx, i] == 1e108) {
-					results[resultsRowIdx, i] = 1e108;
+				if (prices[pricesRowIdx, i] == Data.Hidden || movingAverages[movingAveragesRowIdx, i] == Data.Hidden) {
+					results[resultsRowIdx, i] = Data.Hidden;
 					continue;
 				}
 
@@ -65,7 +65,7 @@ namespace DravoTec.WinForms.Financial {
 				for (int j = 0; j < periodsCount + skipped; j ++) {
 					if (i - j < 0)
 						break;
-					if (prices[pricesRowIdx, i - j] == 1e108) {
+					if (prices[pricesRowIdx, i - j] == Data.Hidden) {
 						skipped ++;
 						continue;
 					}
@@ -81,7 +81,7 @@ namespace DravoTec.WinForms.Financial {
 				if (count == periodsCount || closeValues)
 					results[resultsRowIdx, i] = System.Math.Sqrt(sum/count);
 				else
-					results[resultsRowIdx, i] = 1e108;
+					results[resultsRowIdx, i] = Data.Hidden;
 			}
 		}
 	}
