@@ -191,7 +191,7 @@ namespace DravoTec.WinForms.Financial
 
 		/// <summary>
 		/// Fills the %K row of yValues, then writes %D as a simple moving average of that row over
-		/// dPeriodCount points. 1e108 marks a point with no value, both in the input and in the
+		/// dPeriodCount points. Data.Hidden marks a point with no value, both in the input and in the
 		/// output.
 		/// </summary>
 		internal static void CalculateStochastics(
@@ -217,7 +217,7 @@ namespace DravoTec.WinForms.Financial
 			if (prices == null || !prices.HasData)
 			{
 				for (currentXValueIndex = 0; currentXValueIndex < count; ++currentXValueIndex)
-					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
+					yValues[kIndicatorIndex, currentXValueIndex] = Data.Hidden;
 				return;
 			}
 			// Warm-up phase. Each point with a missing high, low or close extends the warm-up by
@@ -228,11 +228,11 @@ namespace DravoTec.WinForms.Financial
 				currentXValueIndex < kPeriodCount - 1 + skippedPoints && currentXValueIndex < count; 
 				++currentXValueIndex)
 			{
-				if (prices[lowRow, currentXValueIndex] == 1e108 ||
-					prices[highRow, currentXValueIndex] == 1e108 ||
-					prices[closeRow, currentXValueIndex] == 1e108)
+				if (prices[lowRow, currentXValueIndex] == Data.Hidden ||
+					prices[highRow, currentXValueIndex] == Data.Hidden ||
+					prices[closeRow, currentXValueIndex] == Data.Hidden)
 				{
-					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
+					yValues[kIndicatorIndex, currentXValueIndex] = Data.Hidden;
 					++skippedPoints;
 					continue;
 				}
@@ -242,8 +242,8 @@ namespace DravoTec.WinForms.Financial
 				// points that lack a high or low.
 				for (j = 0; j <= currentXValueIndex; ++j)
 				{
-					if (prices[lowRow, currentXValueIndex - j] == 1e108 ||
-						prices[highRow, currentXValueIndex - j] == 1e108)
+					if (prices[lowRow, currentXValueIndex - j] == Data.Hidden ||
+						prices[highRow, currentXValueIndex - j] == Data.Hidden)
 						continue;
 					minimumValueReceived = Math.Min(minimumValueReceived, 
 						prices[lowRow, currentXValueIndex - j]);
@@ -253,7 +253,7 @@ namespace DravoTec.WinForms.Financial
 				// A flat window would divide by zero, so it yields no value. Warm-up points also
 				// yield no value unless showIncomplete is set.
 				if (maximumValueReceived == minimumValueReceived || !showIncomplete)
-					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
+					yValues[kIndicatorIndex, currentXValueIndex] = Data.Hidden;
 				else
 					yValues[kIndicatorIndex, currentXValueIndex] = 
 						(prices[closeRow, currentXValueIndex] - minimumValueReceived) / 
@@ -264,11 +264,11 @@ namespace DravoTec.WinForms.Financial
 			// points, reading back past the skipped ones.
 			for (; currentXValueIndex < count; ++currentXValueIndex)
 			{
-				if (prices[lowRow, currentXValueIndex] == 1e108 ||
-					prices[highRow, currentXValueIndex] == 1e108 ||
-					prices[closeRow, currentXValueIndex] == 1e108)
+				if (prices[lowRow, currentXValueIndex] == Data.Hidden ||
+					prices[highRow, currentXValueIndex] == Data.Hidden ||
+					prices[closeRow, currentXValueIndex] == Data.Hidden)
 				{
-					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
+					yValues[kIndicatorIndex, currentXValueIndex] = Data.Hidden;
 					continue;
 				}
 				minimumValueReceived = prices[lowRow, currentXValueIndex];
@@ -276,8 +276,8 @@ namespace DravoTec.WinForms.Financial
 				skippedPoints = 0;
 				for (j = 0; j < kPeriodCount + skippedPoints; ++j)
 				{
-					if (prices[lowRow, currentXValueIndex - j] == 1e108 ||
-						prices[highRow, currentXValueIndex - j] == 1e108)
+					if (prices[lowRow, currentXValueIndex - j] == Data.Hidden ||
+						prices[highRow, currentXValueIndex - j] == Data.Hidden)
 					{
 						++skippedPoints;
 						continue;
@@ -288,7 +288,7 @@ namespace DravoTec.WinForms.Financial
 						prices[highRow, currentXValueIndex - j]);
 				}
 				if (maximumValueReceived == minimumValueReceived)
-					yValues[kIndicatorIndex, currentXValueIndex] = 1e108;
+					yValues[kIndicatorIndex, currentXValueIndex] = Data.Hidden;
 				else
 					yValues[kIndicatorIndex, currentXValueIndex] = 
 						(prices[closeRow, currentXValueIndex] - minimumValueReceived) / 
