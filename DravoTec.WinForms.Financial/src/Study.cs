@@ -567,7 +567,7 @@ namespace DravoTec.WinForms.Financial
         if (IsAttached && series < ((System.Collections.ICollection)Series).Count)
           return ((IData)this.Chart.OwnerChart.Renderer.CloseValues).Y[Series[0].SeriesIndex + series, point];
         // This sentinel is returned when detached or when the series index is out of range.
-        return 1e108;
+        return Data.Hidden;
       }
     }
 
