@@ -79,7 +79,7 @@ namespace DravoTec.WinForms.Financial
 			double[]	upValues		= new double[m_breakDays];//save to use after appostrofary
 			double[]	downValues		= new double[m_breakDays];
 
-			double xValue = 1e108;
+			double xValue = Data.Hidden;
 	#region Get Data
 			IFinancialSeries series		= OwnerChart.Renderer;
 			IDataArray pointDataArray	= series.Values;
@@ -97,18 +97,18 @@ namespace DravoTec.WinForms.Financial
 			if (idx == -1)
 				return 0;
 
-			// 1e108 in upValues[0] means no first line has been drawn yet.
-			upValues[0] = 1e108;
+			// Data.Hidden in upValues[0] means no first line has been drawn yet.
+			upValues[0] = Data.Hidden;
 			for (idx++; idx < pointsCount; idx++ )
 			{
 				double dataVal = pointDataArray[bindedIdx,idx];
-				if (dataVal == 1e108)
+				if (dataVal == Data.Hidden)
 					continue;
 
 		#region Packing Data
 				// The first value that differs from the start draws the first line, in whichever
 				// direction it moves; equal values are skipped.
-				if(upValues[0] == 1e108)
+				if(upValues[0] == Data.Hidden)
 				{
 					if(xValue == dataVal)
 						continue;
