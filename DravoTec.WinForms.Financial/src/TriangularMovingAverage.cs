@@ -61,7 +61,7 @@ namespace DravoTec.WinForms.Financial
 			if( dataArray == null || !dataArray.HasData || periods <= 0 )
 			{
 				for( i = 0; i < count; i++ )
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 				return;
 			}
 
