@@ -104,7 +104,7 @@ namespace DravoTec.WinForms.Financial
             if (high_low==null || !high_low.HasData) 
             {
                 for (int i = 0; i < count; ++i)
-                    dest[mode, i] = 1e108;
+                    dest[mode, i] = Data.Hidden;
                 return ;
             }
 
@@ -113,9 +113,9 @@ namespace DravoTec.WinForms.Financial
 
             for( int i = 0; i < count; ++i )
             {
-                if( high_low[high_low_low_index, i] == 1e108 || high_low[high_low_high_index, i] == 1e108 )
+                if( high_low[high_low_low_index, i] == Data.Hidden || high_low[high_low_high_index, i] == Data.Hidden )
                 {
-                    dest[mode, i] = 1e108;
+                    dest[mode, i] = Data.Hidden;
                     continue;
                 }
                 // The range goes into dest first and dest then feeds the average, so dest is fully
@@ -137,18 +137,18 @@ namespace DravoTec.WinForms.Financial
             // missing.
             for( ; ix < shiftDays + skipped - 1 && ix < count; ++ix )
             {
-                if( ema[0, ix] == 1e108 )
+                if( ema[0, ix] == Data.Hidden )
                 {
-                    dest[mode, ix] = 1e108;
+                    dest[mode, ix] = Data.Hidden;
                     skipped++;
                 }
                 else if( pastValueIx == -1 )
                 {
                     pastValueIx = ix;
-                    dest[mode, ix] = 1e108;
+                    dest[mode, ix] = Data.Hidden;
                 }
                 else if( ema[0, pastValueIx] == 0 || !incremental )
-                    dest[mode, ix] = 1e108;
+                    dest[mode, ix] = Data.Hidden;
                 else
                     dest[mode, ix] = ( ema[0, ix] - ema[0, pastValueIx] ) / ema[0, pastValueIx] * 100;
             }
@@ -158,19 +158,19 @@ namespace DravoTec.WinForms.Financial
 
             for( ; ix < count; ++ix )
             {
-                if( ema[0, ix] == 1e108 )
+                if( ema[0, ix] == Data.Hidden )
                 {
-                    dest[mode, ix] = 1e108;
+                    dest[mode, ix] = Data.Hidden;
                     continue;
                 }
 
                 // Moves the base past missing averages so it always points at a usable value,
                 // keeping the two indexes advancing in step.
-                while( pastValueIx < count && ema[0, pastValueIx] == 1e108 )
+                while( pastValueIx < count && ema[0, pastValueIx] == Data.Hidden )
                     pastValueIx++;
 
                 if( ema[0, pastValueIx] == 0 )
-                    dest[mode, ix] = 1e108;
+                    dest[mode, ix] = Data.Hidden;
                 else
                     dest[mode, ix] = ( ema[0, ix] - ema[0, pastValueIx] ) / ema[0, pastValueIx] * 100;
                 // Base and current point advance together, keeping their distance fixed once
