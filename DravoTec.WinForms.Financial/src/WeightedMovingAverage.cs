@@ -124,7 +124,7 @@ namespace DravoTec.WinForms.Financial
 			if( dataArray == null || !dataArray.HasData || periods <= 0 )
 			{
 				for( i = 0; i < count; i++ )
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 				return;
 			}
 
@@ -134,9 +134,9 @@ namespace DravoTec.WinForms.Financial
 			{
 				// As with the simple average, missing values lengthen the warm-up so that it spans
 				// periods - 1 valid values.
-				if( dataArray[ind1, i] == 1e108 )
+				if( dataArray[ind1, i] == Data.Hidden )
 				{
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 					n++;
 					continue;
 				}
@@ -144,7 +144,7 @@ namespace DravoTec.WinForms.Financial
 				if( showIncomplete )
 					resultDataArray[ind2, i] = sum / ( i + 1 - n );
 				else
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 			}
 
 			sum = 0.0;
@@ -155,9 +155,9 @@ namespace DravoTec.WinForms.Financial
 
 			for( ; i < count; i++ )
 			{
-				if( dataArray[ind1, i] == 1e108 )
+				if( dataArray[ind1, i] == Data.Hidden )
 				{
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 					continue;
 				}
 
@@ -168,7 +168,7 @@ namespace DravoTec.WinForms.Financial
 					// Walks backwards from i, pairing weights[periods - 1] with the newest valid
 					// value and skipping missing ones through n.
 					int index = i - n - ( periods - k - 1 );
-					if( dataArray[ind1, index] == 1e108 )
+					if( dataArray[ind1, index] == Data.Hidden )
 					{
 						n++;
 						continue;
@@ -180,7 +180,7 @@ namespace DravoTec.WinForms.Financial
 				if( sum > 0.0 )
 					resultDataArray[ind2, i] = resultDataArray[ind2, i] / sum;
 				else
-					resultDataArray[ind2, i] = 1e108;
+					resultDataArray[ind2, i] = Data.Hidden;
 			}
 		}
 	}
