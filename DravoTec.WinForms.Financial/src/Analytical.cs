@@ -633,7 +633,7 @@ namespace DravoTec.WinForms.Financial
 			// Sized from the whole-unit difference between the first and last X values, e.g. X
 			// running from 3.25 to 6.75 gives (int)3.5 = 3 slots, one per later day that is
 			// started.
-			barColors = new Color[(int)(series.CloseValues[0, series.ValueCount - 1] - series.CloseValues[0, 0])];
+			barColors = new Color[(int)(series.XValues[0, series.ValueCount - 1] - series.XValues[0, 0])];
 			barIndexes = new int[barColors.Length];
 			int colorIndex = 0;
 			// A bar is stored and made transparent only when the integer part of the next X value
@@ -641,7 +641,7 @@ namespace DravoTec.WinForms.Financial
 			for (int i = 1; i < series.ValueCount; i++)
 			{
 				// Compares the integer parts only, so points within the same day never match.
-				if ((int)series.CloseValues[0, i + 1] <= (int)series.CloseValues[0, i])
+				if ((int)series.XValues[0, i + 1] <= (int)series.XValues[0, i])
 					continue;
 
 				// The color is stored only when it was set explicitly; otherwise Color.Empty is
@@ -804,7 +804,7 @@ namespace DravoTec.WinForms.Financial
 					{
 						case 'T':
 						case 't':
-							if (series != null && series.IsSorted)
+							if (series != null && series.HasXValues)
 							{
 								_priceTitle.Add(new TextAdornment("T", "32/12/2005", StringAlignment.Near, new TextStyleProvider(GetPriceLabelInfo), boldFont.Style));
 							}
@@ -1210,7 +1210,7 @@ namespace DravoTec.WinForms.Financial
 			Pane pane = OwnerChart.AttachedChart.Panes[0];
 			Font font = pane.Title.Font;
 			double value = PixelToRoundedValue(pixel);
-			bool sorted = ((IFinancialSeries)OwnerChart.Renderer).IsSorted;
+			bool sorted = ((IFinancialSeries)OwnerChart.Renderer).HasXValues;
 			Font boldFont = new Font(font.FontFamily, font.Size, FontStyle.Bold, font.Unit);
 			int x = OwnerChart.Ambient.ScaleInfo.m_rcChart.left;
 			IResourceProvider resources = OwnerChart;
@@ -1409,11 +1409,11 @@ namespace DravoTec.WinForms.Financial
 		{
 			IFinancialSeries series = OwnerChart.Renderer;
 
-			if (!series.CloseValues.HasData)
+			if (!series.XValues.HasData)
 				return;
 
 			int count = series.ValueCount;
-			IDataArray source = series.CloseValues;
+			IDataArray source = series.XValues;
 			IDataArray target = ((IData)OwnerChart.Renderer.CloseValues).X;
 			for (int i = 0; i < count; i++)
 			{
@@ -2446,7 +2446,7 @@ namespace DravoTec.WinForms.Financial
 				_curUILine.High = 0;
 				_curUILine.Open = PriceAxis.PixelToValue(pricePixel);
 
-				if (((IFinancialSeries)OwnerChart.Renderer).IsSorted)
+				if (((IFinancialSeries)OwnerChart.Renderer).HasXValues)
 				{
 					_curUILine.Low = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)SelectionAnchor - 1];
 				}
@@ -2459,7 +2459,7 @@ namespace DravoTec.WinForms.Financial
 
 			_curUILine.High = PriceAxis.PixelToValue(pricePixel);
 
-			if (((IFinancialSeries)OwnerChart.Renderer).IsSorted)
+			if (((IFinancialSeries)OwnerChart.Renderer).HasXValues)
 			{
 				_curUILine.Close = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)SelectionAnchor - 1];
 			}

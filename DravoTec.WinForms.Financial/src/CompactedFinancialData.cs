@@ -106,7 +106,7 @@ namespace DravoTec.WinForms.Financial
 		void ComputeMaxChange()
 		{
 			IFinancialSeries series = this;
-			IDataArray v = series.CloseValues;
+			IDataArray v = series.XValues;
 			int s = 0;
 			int p = series.ValueCount;
 			if (v.HasData)
@@ -221,7 +221,7 @@ namespace DravoTec.WinForms.Financial
 				return EffectiveData.Y;
 			}
 		}
-		IDataArray IFinancialSeries.CloseValues
+		IDataArray IFinancialSeries.XValues
 		{
 			get
 			{
@@ -231,9 +231,9 @@ namespace DravoTec.WinForms.Financial
 				return EffectiveData.X;
 			}
 		}
-		bool IFinancialSeries.IsSorted
+		bool IFinancialSeries.HasXValues
 		{
-			get { return ((IFinancialSeries)this).CloseValues.HasData; }
+			get { return ((IFinancialSeries)this).XValues.HasData; }
 		}
 		/// <summary>
 		/// Per-series compaction rule: low takes the minimum, high the maximum, open the first

@@ -59,14 +59,14 @@ namespace DravoTec.WinForms.Financial
 		internal virtual void ComputeIndexRange()
 		{
 			IFinancialSeries data = AttachedAnalytical.OwnerChart.Renderer;
-			// For sorted data each end takes the first point whose X is at least the requested
+			// With X values each end takes the first point whose X is at least the requested
 			// value, or the last point if none is. The drawn X snaps to that point. For example,
 			// with X values 10, 20, 30, a request of 15 gives index 1 and X 20, and 35 gives index
 			// 2.
-			if (data.IsSorted)
+			if (data.HasXValues)
 			{
 				StartIndex = EndIndex = -1;
-				IDataArrayEx col = (IDataArrayEx)data.CloseValues;
+				IDataArrayEx col = (IDataArrayEx)data.XValues;
 				for (int i = 0; i < data.ValueCount; i++)
 				{
 					if (StartIndex == -1 && col[0, i] >= StartXValue)
@@ -87,7 +87,7 @@ namespace DravoTec.WinForms.Financial
 			}
 			else
 			{
-				// For unsorted data the X value is a point index, truncated and clamped to [0,
+				// Without X values the X value is a point index, truncated and clamped to [0,
 				// ValueCount], so 7.8 becomes 7 and -3 becomes 0.
 				StartIndex = (int)StartXValue;
 				StartIndex = Math.Min(StartIndex, data.ValueCount);

@@ -7,8 +7,8 @@ namespace DravoTec.WinForms.Financial
         int ValueCount { get; }
         int LabelCount { get; }
         IDataArray Values { get; }
-        IDataArray CloseValues { get; }
-        bool IsSorted { get; }
+        IDataArray XValues { get; }
+        bool HasXValues { get; }
         DravoTec.WinForms.Internal.ILabelCollection Labels();
     }
 

@@ -452,8 +452,8 @@ namespace DravoTec.WinForms.Financial
             pointCount = 0;
             series = OwnerChart.Renderer;
             values = series.Values;
-            xValues = series.CloseValues;
-            useXValues = series.IsSorted;
+            xValues = series.XValues;
+            useXValues = series.HasXValues;
             count = series.ValueCount;
             dataSeries = OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
             notify = (newpointFunc != null);

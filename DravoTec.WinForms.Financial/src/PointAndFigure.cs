@@ -491,8 +491,8 @@ namespace DravoTec.WinForms.Financial
 			bool notify = newpointFunc != null;
 			IFinancialSeries ds = OwnerChart.Renderer;
 			IDataArray values = ds.Values;
-			IDataArray xValues = ds.CloseValues;
-			bool sorted = ds.IsSorted;
+			IDataArray xValues = ds.XValues;
+			bool sorted = ds.HasXValues;
 			int count = ds.ValueCount;
 			int series = OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
 			int highSeries = series;

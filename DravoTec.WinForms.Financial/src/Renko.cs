@@ -96,8 +96,8 @@ namespace DravoTec.WinForms.Financial
 			int boxCount = 0;
 			IFinancialSeries series		= OwnerChart.Renderer;
 			IDataArray pointDataArray	= series.Values;
-			IDataArray fillValueArray	= series.CloseValues;
-			bool		useXValues	= series.IsSorted;
+			IDataArray fillValueArray	= series.XValues;
+			bool		useXValues	= series.HasXValues;
 			int			pointsCount	= series.ValueCount;
 			int			bindedIdx	= OwnerChart.DataBindingSettings.GetSeriesIndex(this.DataSeries);
 			bool		noHandler	= (newpointFunc == null);

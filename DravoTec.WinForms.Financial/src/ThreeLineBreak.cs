@@ -83,8 +83,8 @@ namespace DravoTec.WinForms.Financial
 	#region Get Data
 			IFinancialSeries series		= OwnerChart.Renderer;
 			IDataArray pointDataArray	= series.Values;
-			IDataArray fillValueArray	= series.CloseValues;
-			bool		useXValues	= series.IsSorted;
+			IDataArray fillValueArray	= series.XValues;
+			bool		useXValues	= series.HasXValues;
 			int			pointsCount	= series.ValueCount;
 			int			bindedIdx	= OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
 			bool		noHandler	= (newpointFunc == null);
