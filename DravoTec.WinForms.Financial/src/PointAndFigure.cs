@@ -492,7 +492,7 @@ namespace DravoTec.WinForms.Financial
 			IFinancialSeries ds = OwnerChart.Renderer;
 			IDataArray values = ds.Values;
 			IDataArray xValues = ds.XValues;
-			bool sorted = ds.HasXValues;
+			bool hasXValues = ds.HasXValues;
 			int count = ds.ValueCount;
 			int series = OwnerChart.DataBindingSettings.GetSeriesIndex(DataSeries);
 			int highSeries = series;
@@ -611,8 +611,8 @@ namespace DravoTec.WinForms.Financial
 								if (notify)
 								{
 									// The x value comes from the bar that last extended the
-									// column, and only when the data is sorted.
-									newpointFunc(iniValue, currentValue, sorted, sorted ? xValues[0, lastIndex] : 0.0, lastIndex, pointIndex);
+									// column, and only when the data has X values.
+									newpointFunc(iniValue, currentValue, hasXValues, hasXValues ? xValues[0, lastIndex] : 0.0, lastIndex, pointIndex);
 								}
 								pointIndex++;
 								iniValue = currentValue;
@@ -649,7 +649,7 @@ namespace DravoTec.WinForms.Financial
 						{
 							if (notify)
 							{
-								newpointFunc(iniValue, currentValue, sorted, sorted ? xValues[0, lastIndex] : 0.0, lastIndex, pointIndex);
+								newpointFunc(iniValue, currentValue, hasXValues, hasXValues ? xValues[0, lastIndex] : 0.0, lastIndex, pointIndex);
 							}
 							pointIndex++;
 							iniValue = currentValue;
@@ -680,7 +680,7 @@ namespace DravoTec.WinForms.Financial
 			// returns at least one column.
 			if (notify)
 			{
-				newpointFunc(iniValue, currentValue, sorted, sorted ? xValues[0, lastIndex] : 0.0, lastIndex, pointIndex);
+				newpointFunc(iniValue, currentValue, hasXValues, hasXValues ? xValues[0, lastIndex] : 0.0, lastIndex, pointIndex);
 			}
 			pointIndex++;
 			return pointIndex;
