@@ -1210,7 +1210,7 @@ namespace DravoTec.WinForms.Financial
 			Pane pane = OwnerChart.AttachedChart.Panes[0];
 			Font font = pane.Title.Font;
 			double value = PixelToRoundedValue(pixel);
-			bool sorted = ((IFinancialSeries)OwnerChart.Renderer).HasXValues;
+			bool hasXValues = ((IFinancialSeries)OwnerChart.Renderer).HasXValues;
 			Font boldFont = new Font(font.FontFamily, font.Size, FontStyle.Bold, font.Unit);
 			int x = OwnerChart.Ambient.ScaleInfo.m_rcChart.left;
 			IResourceProvider resources = OwnerChart;
@@ -1218,7 +1218,7 @@ namespace DravoTec.WinForms.Financial
 
 			DrawLabel(resources.GetString("MouseMoveFrom"), g, font, pane.BoundingRectangle.Width, ref x, pane.BoundingRectangle, brush);
 
-			if (!sorted)
+			if (!hasXValues)
 			{
 				text = value.ToString();
 			}
