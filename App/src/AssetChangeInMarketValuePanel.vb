@@ -25,7 +25,7 @@ Public Class AssetChangeInMarketValuePanel
 
     Private FrmViewer As FrmReportView
 
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     ''' <summary>
     ''' This name is shown in every validation message and returned to batch reporting.
     ''' </summary>
@@ -301,8 +301,8 @@ Public Class AssetChangeInMarketValuePanel
         Args(2) = dclStart.DateValue
         Args(3) = dclEnd.DateValue
 
-        ObjObject = Args
-        Return ObjObject
+        ObjReportOptions = Args
+        Return ObjReportOptions
     End Function
 
     ''' <summary>
@@ -343,9 +343,9 @@ Public Class AssetChangeInMarketValuePanel
                 GlobalValues.CurrentEntity = objReportEntity
 
                 ObjReportTh = New Thread(AddressOf ExecuteThreadedReport)
-                ' ObjObject must be filled before Start, because ExecuteThreadedReport reads the
+                ' ObjReportOptions must be filled before Start, because ExecuteThreadedReport reads the
                 ' field, not its argument.
-                ObjObject = GetDataObject()
+                ObjReportOptions = GetDataObject()
                 ' A background thread does not keep the process alive if the application closes.
                 ObjReportTh.IsBackground = True
 
@@ -489,10 +489,10 @@ Public Class AssetChangeInMarketValuePanel
             Dim strParamAssetType As String
             Dim objDataSet As ChangeInMarketValueSet = Nothing
 
-            strParamAssetType = ObjObject(0).ToString
-            strParamAssetClass = ObjObject(1).ToString
-            datDateFrom = CDate(ObjObject(2))
-            datDateTo = CDate(ObjObject(3))
+            strParamAssetType = ObjReportOptions(0).ToString
+            strParamAssetClass = ObjReportOptions(1).ToString
+            datDateFrom = CDate(ObjReportOptions(2))
+            datDateTo = CDate(ObjReportOptions(3))
 
             Dim objEntity As Entity
             objEntity = CType(ArgObject, Entity)

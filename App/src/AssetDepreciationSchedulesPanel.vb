@@ -30,7 +30,7 @@ Public Class AssetDepreciationSchedulesPanel
     ''' Filled by GetDataObject. Element 0 is the include-non-depreciating checkbox, which the
     ''' worker thread reads as BlnRestricted.
     ''' </summary>
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     Private StrReportName As String = SubReportNames.AssetDepreciationSchedulesPanel
@@ -161,11 +161,11 @@ Public Class AssetDepreciationSchedulesPanel
     ''' ExecuteThreadedReport.
     ''' </summary>
     Public Function GetDataObject() As Object() Implements ValidateAndReturnDataSet.GetDataObject
-        ObjObject = New Object(0) {}
+        ObjReportOptions = New Object(0) {}
 
-        ObjObject(0) = chkIncludeNonDep.Checked
+        ObjReportOptions(0) = chkIncludeNonDep.Checked
 
-        Return ObjObject
+        Return ObjReportOptions
     End Function
 
     ''' <summary>
@@ -344,7 +344,7 @@ Public Class AssetDepreciationSchedulesPanel
     ''' </summary>
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
         Try
-            Dim BlnRestricted As Boolean = CType(ObjObject(0), Boolean)
+            Dim BlnRestricted As Boolean = CType(ObjReportOptions(0), Boolean)
 
             'Get Report Data Set
             Dim objMySet As DepreciationScheduleSet

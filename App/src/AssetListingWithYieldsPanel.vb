@@ -12,7 +12,7 @@ Public Class AssetListingWithYieldsPanel
     Private WithEvents FrmToolReport As FrmReportTool
 
     Private ObjReportTh As Threading.Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     Private StrReportName As String = SubReportNames.AssetListingWithYieldsPanel
@@ -261,9 +261,9 @@ Public Class AssetListingWithYieldsPanel
                 StrAssetClass = CmbAssetClassSummary.SelectedItem.ToString.Substring(0, 3)
         End Select
 
-        ObjObject = New Object() {StrAssets, StrAssetClass, DclStart.DateValue, DclEnd.DateValue, ChkIncludeCashSummary.Checked, chkIncludeNotes.Checked}
+        ObjReportOptions = New Object() {StrAssets, StrAssetClass, DclStart.DateValue, DclEnd.DateValue, ChkIncludeCashSummary.Checked, chkIncludeNotes.Checked}
 
-        Return ObjObject
+        Return ObjReportOptions
     End Function
 
     ''' <summary>
@@ -292,8 +292,8 @@ Public Class AssetListingWithYieldsPanel
                     FrmPrg.UpdateSetProgress("Asset Yield Report For: " & ObjEntity.Name)
                     GlobalValues.CurrentEntity = ObjEntity
                     ObjReportTh = New Threading.Thread(AddressOf ExecuteThreadedReport)
-                    ' ObjObject is read by the worker, so it must be set before Start.
-                    ObjObject = GetDataObject()
+                    ' ObjReportOptions is read by the worker, so it must be set before Start.
+                    ObjReportOptions = GetDataObject()
                     ObjReportTh.IsBackground = True
                     ObjReportTh.Start(ObjEntity)
                     FrmPrg.ShowCancel()
@@ -425,18 +425,18 @@ Public Class AssetListingWithYieldsPanel
     End Function
 
     ''' <summary>
-    ''' Worker thread body. The options come from the shared ObjObject and the entity from the Start
+    ''' Worker thread body. The options come from the shared ObjReportOptions and the entity from the Start
     ''' argument.
     ''' </summary>
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
         Try
             Dim ObjAssetYieldSet As AssetYieldSet = Nothing
-            Dim StrAssets As String = ObjObject(0).ToString
-            Dim StrAssetClass As String = ObjObject(1).ToString
-            Dim DateStart As Date = CDate(ObjObject(2))
-            Dim DateEnd As Date = CDate(ObjObject(3))
-            Dim BlnIncludeCash As Boolean = CBool(ObjObject(4))
-            Dim BlnIncludeNotes As Boolean = CBool(ObjObject(5))
+            Dim StrAssets As String = ObjReportOptions(0).ToString
+            Dim StrAssetClass As String = ObjReportOptions(1).ToString
+            Dim DateStart As Date = CDate(ObjReportOptions(2))
+            Dim DateEnd As Date = CDate(ObjReportOptions(3))
+            Dim BlnIncludeCash As Boolean = CBool(ObjReportOptions(4))
+            Dim BlnIncludeNotes As Boolean = CBool(ObjReportOptions(5))
             Dim ObjEntity As Entity = CType(ArgObject, Entity)
             ObjAssetYieldSet = AssetYieldInfo.CreateDataSet(StrAssets, StrAssetClass, BlnIncludeCash, DateStart, DateEnd, FrmPrg, BlnIncludeNotes, ObjEntity)
             ' Nothing and zero rows are treated alike. Setting ReportCrashed also skips every

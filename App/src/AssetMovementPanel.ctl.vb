@@ -9,7 +9,7 @@ Partial Public Class AssetMovementPanel
     Private WithEvents FrmPrg As FrmReportProgress
     Private WithEvents FrmToolReport As FrmReportTool
     Private ObjReportTh As Threading.Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     ''' <summary>
@@ -264,8 +264,8 @@ Partial Public Class AssetMovementPanel
         End Select
         ' The element order (type, class, from, to, cash, notes) is read back by index in
         ' ExecuteThreadedreport and GetReportObject. All three must change together.
-        Me.ObjObject = New Object() {ArgStrType, ArgStrClass, DclStart.DateValue, DclEnd.DateValue, ChkIncludeCashSummary.Checked, chkIncludeNotes.Checked}
-        Return ObjObject
+        Me.ObjReportOptions = New Object() {ArgStrType, ArgStrClass, DclStart.DateValue, DclEnd.DateValue, ChkIncludeCashSummary.Checked, chkIncludeNotes.Checked}
+        Return ObjReportOptions
     End Function
 #End Region
 
@@ -294,9 +294,9 @@ Partial Public Class AssetMovementPanel
                         ' loop.
                         GlobalValues.CurrentEntity = PrintEntity
                         ObjReportTh = New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf ExecuteThreadedreport))
-                        ' ObjObject is the field the worker thread reads, so it must be filled
+                        ' ObjReportOptions is the field the worker thread reads, so it must be filled
                         ' before Start. It is rebuilt for each entity.
-                        ObjObject = GetDataObject()
+                        ObjReportOptions = GetDataObject()
                         ObjReportTh.IsBackground = True
                         ObjReportTh.Start(PrintEntity)
                         ' Cancel stays hidden while the entity loads on the UI thread. It is shown
@@ -426,12 +426,12 @@ Partial Public Class AssetMovementPanel
 
             'Copy data from ArgObject
             Dim AssetMovementDataSet As AssetMovementSet = Nothing
-            Dim StrCode As String = ObjObject(0).ToString
-            Dim StrDesc As String = ObjObject(1).ToString
-            Dim DatFrom As Date = CDate(ObjObject(2))
-            Dim DatTo As Date = CDate(ObjObject(3))
-            Dim BlnIncludeCash As Boolean = CBool(ObjObject(4))
-            Dim BlnIncludeNotes As Boolean = CBool(ObjObject(5))
+            Dim StrCode As String = ObjReportOptions(0).ToString
+            Dim StrDesc As String = ObjReportOptions(1).ToString
+            Dim DatFrom As Date = CDate(ObjReportOptions(2))
+            Dim DatTo As Date = CDate(ObjReportOptions(3))
+            Dim BlnIncludeCash As Boolean = CBool(ObjReportOptions(4))
+            Dim BlnIncludeNotes As Boolean = CBool(ObjReportOptions(5))
             Dim PrintEntity As Entity = CType(ArgObject, Entity)
             'Obtain Dataset    
             AssetMovementDataSet = AssetMovementInfo.CreateDataSet(StrCode, StrDesc, BlnIncludeCash, DatFrom, DatTo, FrmPrg, BlnIncludeNotes, PrintEntity)

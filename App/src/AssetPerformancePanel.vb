@@ -10,7 +10,7 @@ Public Class AssetPerformancePanel
     Private WithEvents FrmPrg As FrmReportProgress
     Private WithEvents FrmToolReport As FrmReportTool
     Private ObjReportTh As System.Threading.Thread 'The thread running the report processing.
-    Private ObjObject() As Object 'Object To Be Given To The Report.
+    Private ObjReportOptions() As Object 'Object To Be Given To The Report.
     Private ArrIncluded As ArrayList
 
     Private FrmViewer As FrmReportView
@@ -258,8 +258,8 @@ Public Class AssetPerformancePanel
         ' Position matters: 0 asset type, 1 asset class, 2 from, 3 to, 4 include cash, 5 include
         ' notes, 6 include depreciation. GetReportObject and ExecuteThreadedReport read by these
         ' indexes.
-        ObjObject = New Object() {StrAssetsToInclude, StrAssetClass, DclStart.DateValue, DclEnd.DateValue, chkIncludeCashSummary.Checked, chkIncludeNotes.Checked, chkIncludeDepreciation.Checked}
-        Return (ObjObject)
+        ObjReportOptions = New Object() {StrAssetsToInclude, StrAssetClass, DclStart.DateValue, DclEnd.DateValue, chkIncludeCashSummary.Checked, chkIncludeNotes.Checked, chkIncludeDepreciation.Checked}
+        Return (ObjReportOptions)
     End Function
     Private Sub GenerateReport()
         'Now we generate all Validations.
@@ -294,10 +294,10 @@ Public Class AssetPerformancePanel
                 GlobalValues.CurrentEntity = EntReportEntity
                 'Prepare The Report.
                 ObjReportTh = New System.Threading.Thread(AddressOf ExecuteThreadedReport)
-                ' ExecuteThreadedReport reads the shared ObjObject field, so it must be filled
+                ' ExecuteThreadedReport reads the shared ObjReportOptions field, so it must be filled
                 ' before Start; it is safe to refill per entity only because the loop waits for
                 ' the previous thread to end.
-                ObjObject = GetDataObject()
+                ObjReportOptions = GetDataObject()
                 ObjReportTh.IsBackground = True
                 ObjReportTh.Start(EntReportEntity)
                 FrmPrg.ShowCancel()
@@ -410,13 +410,13 @@ Public Class AssetPerformancePanel
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
         Try
             Dim ReportDataSet As AssetPerformanceSet = Nothing
-            Dim StrAssetsToInclude As String = ObjObject(0).ToString
-            Dim StrAssetClass As String = ObjObject(1).ToString
-            Dim DtmDateFrom As Date = ObjObject(2)
-            Dim DtmDateTo As Date = ObjObject(3)
-            Dim BlnIncludeCash As Boolean = ObjObject(4)
-            Dim BlnIncludeNotes As Boolean = ObjObject(5)
-            Dim BlnIncludeDepreciation As Boolean = ObjObject(6)
+            Dim StrAssetsToInclude As String = ObjReportOptions(0).ToString
+            Dim StrAssetClass As String = ObjReportOptions(1).ToString
+            Dim DtmDateFrom As Date = ObjReportOptions(2)
+            Dim DtmDateTo As Date = ObjReportOptions(3)
+            Dim BlnIncludeCash As Boolean = ObjReportOptions(4)
+            Dim BlnIncludeNotes As Boolean = ObjReportOptions(5)
+            Dim BlnIncludeDepreciation As Boolean = ObjReportOptions(6)
             Dim EntReportEntity As Entity
             EntReportEntity = CType(ArgObject, Entity)
             ReportDataSet = AssetPerformanceInfo.CreateDataSet(StrAssetsToInclude, StrAssetClass, BlnIncludeCash, DtmDateFrom, DtmDateTo, FrmPrg, BlnIncludeNotes, BlnIncludeDepreciation, EntReportEntity)

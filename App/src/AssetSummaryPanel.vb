@@ -14,7 +14,7 @@ Public Class AssetSummaryPanel
     Private WithEvents FrmToolReport As FrmReportTool
 
     Private ObjReportTh As System.Threading.Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
 
     Private ArrIncluded As ArrayList
 
@@ -268,8 +268,8 @@ Public Class AssetSummaryPanel
         ' The worker thread reads this shared field. The element order (type code, class code,
         ' cash flag, date, notes flag) must match the reads in ExecuteThreadedReport and
         ' GetReportObject.
-        ObjObject = New Object() {StrAssetsToInclude, StrAssetClasses, ChkIncludeCashSummary.Checked, dclDateAsAt.DateValue, chkIncludeNotes.Checked}
-        Return ObjObject
+        ObjReportOptions = New Object() {StrAssetsToInclude, StrAssetClasses, ChkIncludeCashSummary.Checked, dclDateAsAt.DateValue, chkIncludeNotes.Checked}
+        Return ObjReportOptions
     End Function
 
     ''' <summary>
@@ -307,10 +307,10 @@ Public Class AssetSummaryPanel
                     ' after the loop.
                     GlobalValues.CurrentEntity = EntNewEntity
                     ObjReportTh = New System.Threading.Thread(AddressOf ExecuteThreadedReport)
-                    ObjObject = GetDataObject()
+                    ObjReportOptions = GetDataObject()
                     ObjReportTh.IsBackground = True
                     ' The entity is passed through the parameterized Start. The option values go
-                    ' through ObjObject instead.
+                    ' through ObjReportOptions instead.
                     ObjReportTh.Start(EntNewEntity)
                     ' Cancel is only offered while a worker thread exists to abort.
                     FrmPrg.ShowCancel()
@@ -369,11 +369,11 @@ Public Class AssetSummaryPanel
             Dim PrmFields As CrystalDecisions.Shared.ParameterFields
             Dim RsrReport As AssetSummaryReport
 
-            StrAssetsToInclude = ObjObject(0).ToString
-            StrAssetClass = ObjObject(1).ToString
-            BlnIncludeCash = CBool(ObjObject(2))
-            DateReport = CDate(ObjObject(3))
-            BlnNotesIncluded = CBool(ObjObject(4))
+            StrAssetsToInclude = ObjReportOptions(0).ToString
+            StrAssetClass = ObjReportOptions(1).ToString
+            BlnIncludeCash = CBool(ObjReportOptions(2))
+            DateReport = CDate(ObjReportOptions(3))
+            BlnNotesIncluded = CBool(ObjReportOptions(4))
 
             entEntity = CType(ArgObject, Entity)
 

@@ -22,7 +22,7 @@ Public Class BalanceSheetReportPanel
     ''' <summary>
     ''' Option snapshot in GetDataObject's layout, shared with the worker thread.
     ''' </summary>
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     Private ArrEntity As ArrayList
@@ -168,8 +168,8 @@ Public Class BalanceSheetReportPanel
         Values(4) = Me.dclComparisonDate.DateValue
         Values(5) = Me.chkShowConsolidatedColumns.Checked
         ' Kept in the field so the worker can read it after GenerateReport has started the thread.
-        Me.ObjObject = Values
-        Return ObjObject
+        Me.ObjReportOptions = Values
+        Return ObjReportOptions
     End Function
 
     ''' <summary>
@@ -248,9 +248,9 @@ Public Class BalanceSheetReportPanel
                 GlobalValues.CurrentEntity = EntCurrent
                 Me.FrmPrg.UpdateSetMessageValue("Creating " & "Balance Sheet" & " for: " & EntCurrent.Name, 0)
                 Me.ObjReportTh = New Thread(AddressOf Me.ExecuteThreadedReport)
-                ' The option snapshot must be taken on the UI thread and stored in ObjObject
-                ' before Start, because ExecuteThreadedReport reads its options from ObjObject.
-                Me.ObjObject = Me.GetDataObject
+                ' The option snapshot must be taken on the UI thread and stored in ObjReportOptions
+                ' before Start, because ExecuteThreadedReport reads its options from ObjReportOptions.
+                Me.ObjReportOptions = Me.GetDataObject
                 ' Background, so an unfinished report does not keep the process alive after the
                 ' application closes.
                 Me.ObjReportTh.IsBackground = True
@@ -271,16 +271,16 @@ Public Class BalanceSheetReportPanel
     End Sub
     ''' <summary>
     ''' Runs on the worker thread started by GenerateReport. ArgObject must be an Entity, and the
-    ''' options come from the ObjObject snapshot.
+    ''' options come from the ObjReportOptions snapshot.
     ''' </summary>
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
         Try
-            Dim DteBalanceSheetDate As Date = CDate(Me.ObjObject(0))
-            Dim BlnHideAccountNumber As Boolean = CBool(Me.ObjObject(1))
-            Dim IntCurrentLevel As Integer = CType(Me.ObjObject(2), System.Int32)
-            Dim BlnUseMarketValuesOfAssets As Boolean = CBool(Me.ObjObject(3))
-            Dim DteComparisonDate As Date = CDate(Me.ObjObject(4))
-            Dim BlnShowConsolidatedColumns As Boolean = CBool(Me.ObjObject(5))
+            Dim DteBalanceSheetDate As Date = CDate(Me.ObjReportOptions(0))
+            Dim BlnHideAccountNumber As Boolean = CBool(Me.ObjReportOptions(1))
+            Dim IntCurrentLevel As Integer = CType(Me.ObjReportOptions(2), System.Int32)
+            Dim BlnUseMarketValuesOfAssets As Boolean = CBool(Me.ObjReportOptions(3))
+            Dim DteComparisonDate As Date = CDate(Me.ObjReportOptions(4))
+            Dim BlnShowConsolidatedColumns As Boolean = CBool(Me.ObjReportOptions(5))
             Dim EntCurrent As Entity = CType(ArgObject, Entity)
             Me.FrmPrg.UpdateSetMaxValue(0)
             Dim dsBalanceSheet As BalanceSheet = BalanceSheetInfo.CreateDataset(EntCurrent, Me.ArrEntity, DteBalanceSheetDate, BlnHideAccountNumber, IntCurrentLevel, BlnUseMarketValuesOfAssets, DteComparisonDate, BlnShowConsolidatedColumns, Me.FrmPrg)

@@ -26,7 +26,7 @@ Public Class CapitalGainPanel
     Private WithEvents FrmPrg As FrmReportProgress
     Private WithEvents FrmToolReport As FrmReportTool
     Private ObjReportTh As Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
 
@@ -230,10 +230,10 @@ Public Class CapitalGainPanel
                     GlobalValues.CurrentEntity = EnTy
 
                     ObjReportTh = New System.Threading.Thread(AddressOf ExecuteThreadedReport)
-                    ' The worker thread reads the ObjObject field rather than a thread argument,
+                    ' The worker thread reads the ObjReportOptions field rather than a thread argument,
                     ' so it must be refreshed before Start and stay unchanged until the thread
                     ' ends.
-                    ObjObject = GetDataObject()
+                    ObjReportOptions = GetDataObject()
 
                     ' A background thread does not keep the process alive if the app exits
                     ' mid-report.
@@ -278,13 +278,13 @@ Public Class CapitalGainPanel
 
         Try
             'Unboxing the array
-            Dim CapitalGainFilterBy As String = ObjObject(0).ToString
-            Dim CapitalGainFilterSelection As String = ObjObject(1).ToString
-            Dim CapitalGainSort As String = ObjObject(2).ToString
-            Dim DateFrom As Date = CDate(ObjObject(3))
-            Dim DateTo As Date = CDate(ObjObject(4))
-            Dim BlnIncludeCapitalGainsFromDividends As Boolean = CType(ObjObject(5), Boolean)
-            Dim BlnIncludeCapitalGainsFromWritingDerivatives As Boolean = CType(ObjObject(6), Boolean)
+            Dim CapitalGainFilterBy As String = ObjReportOptions(0).ToString
+            Dim CapitalGainFilterSelection As String = ObjReportOptions(1).ToString
+            Dim CapitalGainSort As String = ObjReportOptions(2).ToString
+            Dim DateFrom As Date = CDate(ObjReportOptions(3))
+            Dim DateTo As Date = CDate(ObjReportOptions(4))
+            Dim BlnIncludeCapitalGainsFromDividends As Boolean = CType(ObjReportOptions(5), Boolean)
+            Dim BlnIncludeCapitalGainsFromWritingDerivatives As Boolean = CType(ObjReportOptions(6), Boolean)
 
 
             Dim Entity As Entity = CType(ArgObject, Entity)
@@ -419,7 +419,7 @@ Public Class CapitalGainPanel
 
         ' Element order is a contract. ExecuteThreadedReport and GetReportObject read by index: 0
         ' filter by, 1 selection, 2 sort, 3 start, 4 end, 5 dividends, 6 derivatives.
-        ObjObject = New Object() {CapitalGainReportFilterBy, _
+        ObjReportOptions = New Object() {CapitalGainReportFilterBy, _
                                     CapitalGainReportFilterSelection, _
                                     CapitalGainReportSort, _
                                     dclStartDate.DateValue, _
@@ -427,7 +427,7 @@ Public Class CapitalGainPanel
                                     chkIncludeCapitalGainsFromDividends.Checked, _
                                     chkIncludeCapitalGainFromDerivatives.Checked}
 
-        Return ObjObject
+        Return ObjReportOptions
     End Function
 
     Public Function GetEmptyReportParaFields() As CrystalDecisions.Shared.ParameterFields Implements ValidateAndReturnDataSet.GetEmptyReportParaFields

@@ -14,7 +14,7 @@ Public Class CashFlowPanel
     Private WithEvents FrmPrg As FrmReportProgress
     Private WithEvents FrmToolReport As FrmReportTool
     Private ObjReportTh As Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     Private ArrEntity As ArrayList
@@ -203,8 +203,8 @@ Public Class CashFlowPanel
         ' end, 4 include notes, 5 consolidated, 6 transaction numbers. GetReportObject and
         ' ExecuteThreadedReport read the values by these positions, so reordering or inserting an
         ' item breaks both.
-        ObjObject = New Object() {dclStartDate.DateValue, dclEndDate.DateValue, dclComparisonStart.DateValue, dclComparisonEnd.DateValue, chkIncludeNotes.Checked, chkShowConsolidatedAmount.Checked, ChkShowTransactionIDs.Checked}
-        Return ObjObject
+        ObjReportOptions = New Object() {dclStartDate.DateValue, dclEndDate.DateValue, dclComparisonStart.DateValue, dclComparisonEnd.DateValue, chkIncludeNotes.Checked, chkShowConsolidatedAmount.Checked, ChkShowTransactionIDs.Checked}
+        Return ObjReportOptions
     End Function
 
     Private Sub GenerateReport()
@@ -241,8 +241,8 @@ Public Class CashFlowPanel
                     FrmPrg.UpdateSetProgress("Cash Flow Report For: " & ObjEntity.Name)
                     ObjReportTh = New Thread(AddressOf Me.ExecuteThreadedReport)
                     ' Settings are captured from the controls on the UI thread before the start.
-                    ' The worker reads them from ObjObject; its argument carries only the entity.
-                    ObjObject = GetDataObject()
+                    ' The worker reads them from ObjReportOptions; its argument carries only the entity.
+                    ObjReportOptions = GetDataObject()
                     ' A background thread does not keep the process alive if the application
                     ' closes mid-report.
                     ObjReportTh.IsBackground = True
@@ -479,15 +479,15 @@ Public Class CashFlowPanel
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
         Try
 
-            Dim DtmPeriodFrom As Date = CDate(ObjObject(0))
-            Dim DtmPeriodTo As Date = CDate(ObjObject(1))
+            Dim DtmPeriodFrom As Date = CDate(ObjReportOptions(0))
+            Dim DtmPeriodTo As Date = CDate(ObjReportOptions(1))
 
-            Dim DtmPastPeriodFrom As Date = CDate(ObjObject(2))
-            Dim DtmPastPeriodTo As Date = CDate(ObjObject(3))
+            Dim DtmPastPeriodFrom As Date = CDate(ObjReportOptions(2))
+            Dim DtmPastPeriodTo As Date = CDate(ObjReportOptions(3))
 
-            Dim BlnIncludeNotes As Boolean = CBool(ObjObject(4))
-            Dim BlnShowConsolidated As Boolean = CBool(ObjObject(5))
-            Dim BlnIncludeTransactionIDs As Boolean = CBool(ObjObject(6))
+            Dim BlnIncludeNotes As Boolean = CBool(ObjReportOptions(4))
+            Dim BlnShowConsolidated As Boolean = CBool(ObjReportOptions(5))
+            Dim BlnIncludeTransactionIDs As Boolean = CBool(ObjReportOptions(6))
 
             Dim ObjEntity As Entity = CType(ArgObject, Entity)
             Dim ObjCashFlowDataSet As CashFlowSet = GetCashFlowDataSet(ArrEntity, ObjEntity, FrmPrg, DtmPeriodFrom, DtmPeriodTo, DtmPastPeriodFrom, DtmPastPeriodTo, BlnShowConsolidated, BlnIncludeTransactionIDs)

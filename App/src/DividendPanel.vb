@@ -12,7 +12,7 @@ Partial Public Class DividendPanel
     Private WithEvents FrmPrg As FrmReportProgress
     Private WithEvents FrmToolReport As FrmReportTool
     Private ObjReportTh As Threading.Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     Private BlnReportCrashed As Boolean
@@ -245,8 +245,8 @@ Partial Public Class DividendPanel
                     ObjReportTh = New System.Threading.Thread(AddressOf Me.ExecuteThreadedReport)
 
                     ' This is read on the UI thread before the thread starts, because the worker
-                    ' only reads ObjObject and must not touch the combo boxes itself.
-                    ObjObject = GetDataObject()
+                    ' only reads ObjReportOptions and must not touch the combo boxes itself.
+                    ObjReportOptions = GetDataObject()
 
                     ObjReportTh.IsBackground = True
 
@@ -280,14 +280,14 @@ Partial Public Class DividendPanel
     ''' </summary>
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
         Try
-            Dim StrFilter As String = ObjObject(0).ToString
-            Dim StrCriteria As String = ObjObject(1).ToString
-            Dim StrSort As String = ObjObject(2).ToString
-            Dim DateFrom As Date = CDate(ObjObject(3))
-            Dim DateTo As Date = CDate(ObjObject(4))
-            ' This local shadows the field of the same name. It comes from the ObjObject snapshot,
+            Dim StrFilter As String = ObjReportOptions(0).ToString
+            Dim StrCriteria As String = ObjReportOptions(1).ToString
+            Dim StrSort As String = ObjReportOptions(2).ToString
+            Dim DateFrom As Date = CDate(ObjReportOptions(3))
+            Dim DateTo As Date = CDate(ObjReportOptions(4))
+            ' This local shadows the field of the same name. It comes from the ObjReportOptions snapshot,
             ' not from the panel.
-            Dim enuType As DividendDistributionType = CInt(ObjObject(5))
+            Dim enuType As DividendDistributionType = CInt(ObjReportOptions(5))
             Dim EntReporting As Entity = ArgObject
 
             'Generate the transaction information for the report
@@ -434,10 +434,10 @@ Partial Public Class DividendPanel
 
         Dim StrSortBy As String = cbxSortBy.SelectedItem.ToString
 
-        ObjObject = New Object() {StrFilter, StrFilterCriteria, StrSortBy, _
+        ObjReportOptions = New Object() {StrFilter, StrFilterCriteria, StrSortBy, _
         dclStartDate.DateValue, dclEndDate.DateValue, PanelType}
 
-        Return ObjObject
+        Return ObjReportOptions
     End Function
     ''' <summary>
     ''' These are blank header values for the batch report, with BlnSubReport set to True as in

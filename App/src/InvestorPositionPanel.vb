@@ -31,7 +31,7 @@ Public Class InvestorPositionPanel
     ''' entity, and ReportAborted aborts whichever thread it holds.
     ''' </summary>
     Private ObjReportTh As Threading.Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     Private StrReportName As String = SubReportNames.MemberPositionPanel
@@ -236,9 +236,9 @@ Public Class InvestorPositionPanel
                     ' It is restored after the loop.
                     GlobalValues.CurrentEntity = TempEntity
                     ObjReportTh = New Threading.Thread(AddressOf ExecuteThreadedreport)
-                    ' ObjObject must be filled before Start, because the worker reads its date
+                    ' ObjReportOptions must be filled before Start, because the worker reads its date
                     ' range and options from this field and not from its argument.
-                    ObjObject = GetDataObject()
+                    ObjReportOptions = GetDataObject()
                     ObjReportTh.IsBackground = True
                     ' The entity goes to the worker as its Object argument and is cast back there.
                     ObjReportTh.Start(TempEntity)
@@ -275,12 +275,12 @@ Public Class InvestorPositionPanel
         Try
 
             Dim DateRange As DataSet = Nothing
-            ' ObjObject's layout is set by GetDataObject: 0 start date, 1 end date, 2 change in
+            ' ObjReportOptions's layout is set by GetDataObject: 0 start date, 1 end date, 2 change in
             ' market value, 3 show transaction numbers.
-            Dim StartDate As Date = CDate(ObjObject(0))
-            Dim EndDate As Date = CDate(ObjObject(1))
-            Dim ShowChange As Boolean = CBool(ObjObject(2))
-            Dim ShowIDs As Boolean = CBool(ObjObject(3))
+            Dim StartDate As Date = CDate(ObjReportOptions(0))
+            Dim EndDate As Date = CDate(ObjReportOptions(1))
+            Dim ShowChange As Boolean = CBool(ObjReportOptions(2))
+            Dim ShowIDs As Boolean = CBool(ObjReportOptions(3))
             Dim TempEntity As Entity = CType(ArgObject, Entity)
             Dim InvestorPosition As New InvestorPositionInfo
             ' The progress form is passed in so the data build can update the same window.
@@ -474,12 +474,12 @@ Public Class InvestorPositionPanel
 
     Public Function GetDataObject() As Object() Implements ValidateAndReturnDataSet.GetDataObject
         '*************************************************************************************************************
-        'Description:    Collects the Data From the Screen and puts it into ObjObject
+        'Description:    Collects the Data From the Screen and puts it into ObjReportOptions
         'Parameters:
         'Modified       16/11/07 - code style changes and Validation
         '*************************************************************************************************************
-        ObjObject = New Object() {dteStart.DateValue, dteEnd.DateValue, ChkMarketValue.Checked, ChkShowTransactionIDs.Checked}
-        Return ObjObject
+        ObjReportOptions = New Object() {dteStart.DateValue, dteEnd.DateValue, ChkMarketValue.Checked, ChkShowTransactionIDs.Checked}
+        Return ObjReportOptions
     End Function
     Public Function GetReportObject(ByVal ArgEntity As Entity, ByVal ArgObject() As Object, ByRef ArgFrmPrg As FrmReportProgress, ByVal ArrEntity As ArrayList) As SubReportDataSetFields Implements ValidateAndReturnDataSet.GetReportObject
         '*************************************************************************************************************

@@ -23,7 +23,7 @@ Public Class ProfitAndLossReportPanel
     ''' comparison end, 4 hide account numbers, 5 level of detail, 6 hide zeros, 7 consolidated, 8
     ''' include tax. GetReportObject expects the same layout from its caller.
     ''' </summary>
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
 
     Private FrmViewer As FrmReportView
@@ -222,8 +222,8 @@ Public Class ProfitAndLossReportPanel
     Public Function GetDataObject() As Object() Implements ValidateAndReturnDataSet.GetDataObject
         ' The level items are boxed Integers added in Load, so the cast unboxes them. With nothing
         ' selected, CType of Nothing gives 0.
-        Me.ObjObject = New Object() {dclStart.DateValue, dclEnd.DateValue, dclComparisonStart.DateValue, dclComparisonEnd.DateValue, chkHideAccountNumbers.Checked, CType(cmbLevelOfDetail.SelectedItem, Integer), chkHideZeros.Checked, chkShowConsolidatedColumns.Checked, ChkIncludeTax.Checked}
-        Return Me.ObjObject
+        Me.ObjReportOptions = New Object() {dclStart.DateValue, dclEnd.DateValue, dclComparisonStart.DateValue, dclComparisonEnd.DateValue, chkHideAccountNumbers.Checked, CType(cmbLevelOfDetail.SelectedItem, Integer), chkHideZeros.Checked, chkShowConsolidatedColumns.Checked, ChkIncludeTax.Checked}
+        Return Me.ObjReportOptions
     End Function
     Private Sub ProfitAndLossReportPanel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Utilities.CascadeHelp(Me, "ProfitandLoss.htm")
@@ -308,9 +308,9 @@ Public Class ProfitAndLossReportPanel
 
 
                 ObjReportTh = New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf ExecuteThreadedReport))
-                ' Options are read from the controls again for each entity and stored in ObjObject
-                ' before Start. The worker reads ObjObject, not its argument, for the options.
-                ObjObject = GetDataObject()
+                ' Options are read from the controls again for each entity and stored in ObjReportOptions
+                ' before Start. The worker reads ObjReportOptions, not its argument, for the options.
+                ObjReportOptions = GetDataObject()
 
                 ObjReportTh.IsBackground = True
                 ObjReportTh.Start(LoopEntity)
@@ -337,21 +337,21 @@ Public Class ProfitAndLossReportPanel
 
     ''' <summary>
     ''' Runs on the worker thread, one call per entity, and builds the Crystal report. The common
-    ''' size and notes options come straight from the checkboxes, not from ObjObject.
+    ''' size and notes options come straight from the checkboxes, not from ObjReportOptions.
     ''' </summary>
     Private Sub ExecuteThreadedReport(ByVal ArgObject As Object)
 
         Try
-            ' Unpacks ObjObject in the layout written by GetDataObject.
-            Dim FromDate As Date = CDate(ObjObject(0))
-            Dim ToDate As DateTime = CDate(ObjObject(1))
-            Dim ComparisonFromDate As Date = CDate(ObjObject(2))
-            Dim ComparisonToDate As DateTime = CDate(ObjObject(3))
-            Dim blnHideAccountNumber As Boolean = CType(ObjObject(4), Boolean)
-            Dim intLevel As Integer = CType(ObjObject(5), Integer)
-            Dim blnHideZeros As Boolean = CBool(ObjObject(6))
-            Dim blnIncludeConsolidated As Boolean = CBool(ObjObject(7))
-            Dim blnIncludeTax As Boolean = CBool(ObjObject(8))
+            ' Unpacks ObjReportOptions in the layout written by GetDataObject.
+            Dim FromDate As Date = CDate(ObjReportOptions(0))
+            Dim ToDate As DateTime = CDate(ObjReportOptions(1))
+            Dim ComparisonFromDate As Date = CDate(ObjReportOptions(2))
+            Dim ComparisonToDate As DateTime = CDate(ObjReportOptions(3))
+            Dim blnHideAccountNumber As Boolean = CType(ObjReportOptions(4), Boolean)
+            Dim intLevel As Integer = CType(ObjReportOptions(5), Integer)
+            Dim blnHideZeros As Boolean = CBool(ObjReportOptions(6))
+            Dim blnIncludeConsolidated As Boolean = CBool(ObjReportOptions(7))
+            Dim blnIncludeTax As Boolean = CBool(ObjReportOptions(8))
 
             Dim ObjectEntity As Entity = DirectCast(ArgObject, Entity)
 

@@ -9,7 +9,7 @@ Partial Public Class TransactionPanel
     Private WithEvents FrmPrg As FrmReportProgress
     Private WithEvents FrmToolReport As FrmReportTool
     Private ObjReportTh As Threading.Thread
-    Private ObjObject() As Object
+    Private ObjReportOptions() As Object
     Private ArrIncluded As ArrayList
     Private FrmViewer As FrmReportView
     ''' <summary>
@@ -425,7 +425,7 @@ Partial Public Class TransactionPanel
                     ' The order here is a contract with ExecuteThreadedReport, which reads indices
                     ' 0 to 8 by position. Control values are read now, on the UI thread, so the
                     ' worker never touches the controls.
-                    ObjObject = New Object() {dtxFrom.DateValue, dtxTo.DateValue, cbxPrimaryCategory.SelectedItem.ToString, cbxPrimaryCategoryFilter.SelectedItem, cbxSecondaryCategory.SelectedItem.ToString, cbxSecondaryCategoryFilter.SelectedItem.ToString, CbxSearchItems.SelectedItem, cbxSortBy.SelectedItem.ToString, chkShowReversed.Checked, FrmPrg}
+                    ObjReportOptions = New Object() {dtxFrom.DateValue, dtxTo.DateValue, cbxPrimaryCategory.SelectedItem.ToString, cbxPrimaryCategoryFilter.SelectedItem, cbxSecondaryCategory.SelectedItem.ToString, cbxSecondaryCategoryFilter.SelectedItem.ToString, CbxSearchItems.SelectedItem, cbxSortBy.SelectedItem.ToString, chkShowReversed.Checked, FrmPrg}
                     ' Background, so an unfinished report does not keep the process alive after
                     ' the application closes.
                     ObjReportTh.IsBackground = True
@@ -455,7 +455,7 @@ Partial Public Class TransactionPanel
     End Sub
 
     ''' <summary>
-    ''' Runs on the worker thread started by GenerateReport. Its inputs come only from the ObjObject
+    ''' Runs on the worker thread started by GenerateReport. Its inputs come only from the ObjReportOptions
     ''' snapshot, and cursor changes go through the Invoke-aware helpers.
     ''' </summary>
     Private Sub ExecuteThreadedReport()
@@ -470,15 +470,15 @@ Partial Public Class TransactionPanel
             Dim ObjMinorMainChar As Object
             Dim StrSort As String
 
-            DatFrom = CDate(ObjObject(0))
-            DatTo = CDate(ObjObject(1))
-            StrMainCharType = ObjObject(2).ToString
-            ObjMainChar = ObjObject(3)
-            StrMinorCharType = ObjObject(4).ToString
-            StrMinorChar = ObjObject(5).ToString
-            ObjMinorMainChar = ObjObject(6)
-            StrSort = ObjObject(7).ToString
-            blnReversed = CBool(ObjObject(8))
+            DatFrom = CDate(ObjReportOptions(0))
+            DatTo = CDate(ObjReportOptions(1))
+            StrMainCharType = ObjReportOptions(2).ToString
+            ObjMainChar = ObjReportOptions(3)
+            StrMinorCharType = ObjReportOptions(4).ToString
+            StrMinorChar = ObjReportOptions(5).ToString
+            ObjMinorMainChar = ObjReportOptions(6)
+            StrSort = ObjReportOptions(7).ToString
+            blnReversed = CBool(ObjReportOptions(8))
 
             Dim TransSet As TransactionSet = TransactionInfo.CreateDataSet(DatFrom, DatTo, StrMainCharType, ObjMainChar, StrMinorCharType, StrMinorChar, ObjMinorMainChar, StrSort, blnReversed, FrmPrg)
 
