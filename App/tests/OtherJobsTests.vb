@@ -495,7 +495,8 @@ Public Class OtherJobsTests
             ' The check runs on opening, at market value today.
             frm.Show()
             Dim dtgTargets As DataGridView = Find(Of DataGridView)(frm, "DtgDataTable")
-            WaitFor(Function() dtgTargets.DataSource IsNot Nothing)
+            ' The run fills the grid, draws the chart and only then enables Generate again.
+            WaitFor(Function() dtgTargets.DataSource IsNot Nothing AndAlso Find(Of Button)(frm, "btnGenerateReport").Enabled)
             Dim lstTargets As List(Of TargetHelper) = CType(dtgTargets.DataSource, ArrayList).Cast(Of TargetHelper).ToList
             ' Shares 4,000 + 10,000 + 1,000 + 210 at their prices, cash 5,580.05.
             Dim objShares As TargetHelper = lstTargets.Single(Function(t) t.Category = "Australian Shares")
