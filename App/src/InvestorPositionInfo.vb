@@ -146,15 +146,15 @@ Public Class InvestorPositionInfo
                                             ' The row shows the unsigned share. Whether it raises
                                             ' or lowers the subtotal depends only on the debit or
                                             ' credit side below. Example: 1,000 at 25% shows 250.
-                                            dr("AccountAmount") = Utilities.FormatAsLocalCurrency((CType(lineItem.Amount * CType(decOwnership / 100, Decimal), Decimal)), 2)
+                                            dr("AccountAmount") = Utilities.FormatAsLocalCurrency(lineItem.Amount * (decOwnership / 100), 2)
                                             objInvestorPositionDataSet.Tables(0).Rows.Add(dr)
 
                                             ' For income, credits add to the subtotal and debits
                                             ' subtract.
                                             If lineItem.LineItemType = LineItemType.Credit Then
-                                                decSubTotalIncomes += CType(lineItem.Amount * CType(decOwnership / 100, Decimal), Decimal)
+                                                decSubTotalIncomes += lineItem.Amount * (decOwnership / 100)
                                             Else
-                                                decSubTotalIncomes -= CType(lineItem.Amount * CType(decOwnership / 100, Decimal), Decimal)
+                                                decSubTotalIncomes -= lineItem.Amount * (decOwnership / 100)
                                             End If
                                         End If
                                     End If
@@ -257,7 +257,7 @@ Public Class InvestorPositionInfo
                                 decTotalChangeInMktValue += decChangeInMktValue
                                 ' Ownership is a percentage from 0 to 100, so dividing by 100
                                 ' gives the fraction. Example: 200 at 25% adds 50.
-                                decChangeInMktValuessum += CType(((decChangeInMktValue * decMemberOwnership) / 100), Decimal)
+                                decChangeInMktValuessum += (decChangeInMktValue * decMemberOwnership) / 100
                             End If
 
                         End If
@@ -341,15 +341,15 @@ Public Class InvestorPositionInfo
                                                 End If
                                             End If
 
-                                            dr("AccountAmount") = Utilities.FormatAsLocalCurrency((CType(lineItem.Amount * CType(decOwnership / 100, Decimal), Decimal)), 2)
+                                            dr("AccountAmount") = Utilities.FormatAsLocalCurrency(lineItem.Amount * (decOwnership / 100), 2)
                                             objInvestorPositionDataSet.Tables(0).Rows.Add(dr)
 
                                             ' For expenses the signs are mirrored: debits add to
                                             ' the expense subtotal and credits subtract.
                                             If lineItem.LineItemType = LineItemType.Credit Then
-                                                decSubTotalExpenses -= CType(lineItem.Amount * CType(decOwnership / 100, Decimal), Decimal)
+                                                decSubTotalExpenses -= lineItem.Amount * (decOwnership / 100)
                                             Else
-                                                decSubTotalExpenses += CType(lineItem.Amount * CType(decOwnership / 100, Decimal), Decimal)
+                                                decSubTotalExpenses += lineItem.Amount * (decOwnership / 100)
                                             End If
                                         End If
                                     End If
@@ -538,8 +538,8 @@ Public Class InvestorPositionInfo
     ''' </summary>
     Private Shared Function GetStartRevaluation(ByVal ArgAsset As Asset, ByVal ReportStartDate As Date, ByVal ReportEndDate As Date) As Revaluation
         If TypeOf (ArgAsset) Is PhysicalAsset Then
-            If ReportStartDate <= CType(CType(ArgAsset, PhysicalAsset).AcquisitionDate, Date) Then
-                Dim CostPerUnit As Decimal = CType(CType(ArgAsset, PhysicalAsset), PhysicalAsset).CostBase(ReportEndDate)
+            If ReportStartDate <= CType(ArgAsset, PhysicalAsset).AcquisitionDate Then
+                Dim CostPerUnit As Decimal = CType(ArgAsset, PhysicalAsset).CostBase(ReportEndDate)
                 Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
                 Return StartIncomeRevaluation
             Else
