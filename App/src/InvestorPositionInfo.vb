@@ -540,15 +540,13 @@ Public Class InvestorPositionInfo
         If TypeOf (ArgAsset) Is PhysicalAsset Then
             If ReportStartDate <= CType(ArgAsset, PhysicalAsset).AcquisitionDate Then
                 Dim CostPerUnit As Decimal = CType(ArgAsset, PhysicalAsset).CostBase(ReportEndDate)
-                Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
-                Return StartIncomeRevaluation
+                Return New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
             Else
                 Return ArgAsset.RevaluationCollection.GetRevaluation(ReportStartDate)
             End If
         Else
             Dim CostPerUnit As Decimal = CType(ArgAsset, FinancialBase).AdjustedStartingMarketValuePerUnit(ReportStartDate, ReportEndDate)
-            Dim StartIncomeRevaluation As Revaluation = New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
-            Return StartIncomeRevaluation
+            Return New Revaluation(ReportStartDate, ArgAsset, CostPerUnit, Nothing)
         End If
     End Function
 
