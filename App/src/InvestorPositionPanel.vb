@@ -107,13 +107,11 @@ Public Class InvestorPositionPanel
         '           11-11-2006  Now check to see if UI thread needs to be invoked
         'Modified:  18/02/07
         '*************************************************************************************************************
-        Dim obj1 As Object
         ' This runs on the worker thread when called from ExecuteThreadedreport. Invoke is
         ' synchronous, so the worker stays alive until the viewer has been shown.
         If Me.InvokeRequired Then
             Dim d As New ReportCompleteHandler(AddressOf ReportDelegateComplete)
-            obj1 = obj
-            Me.Invoke(d, New Object() {obj1})
+            Me.Invoke(d, New Object() {obj})
         Else
             FrmViewer = New FrmReportView
             ' obj(1) must hold the ParameterFields and obj(0) the report, in the order
