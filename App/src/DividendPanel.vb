@@ -50,9 +50,7 @@ Partial Public Class DividendPanel
             Dim ObjReportDlgt As New ReportCompleteHandler(AddressOf ReportDelegateComplete)
             ' The array is wrapped as a single Object so Invoke passes it as one argument instead
             ' of spreading its elements as separate arguments.
-            Dim ObjTempO As Object = obj
-
-            Me.Invoke(ObjReportDlgt, New Object() {ObjTempO})
+            Me.Invoke(ObjReportDlgt, New Object() {obj})
         Else
             FrmViewer = New FrmReportView
             FrmViewer.crvViewer.ParameterFieldInfo = obj(1)
