@@ -316,8 +316,7 @@ Public Class InvestorHoldingPanel
 	Private Sub ReportDelegateComplete(ByVal obj() As Object)
 		If Me.InvokeRequired Then
 			Dim RPS As ReportCompleteHandler = New ReportCompleteHandler(AddressOf ReportDelegateComplete)
-			Dim ArgObject As Object = obj
-			Me.Invoke(RPS, New Object() {ArgObject})
+			Me.Invoke(RPS, New Object() {obj})
 		Else
 			FrmViewer = New FrmReportView
 			FrmViewer.crvViewer.ParameterFieldInfo = CType(obj(1), CrystalDecisions.Shared.ParameterFields)
