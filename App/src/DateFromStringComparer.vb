@@ -10,7 +10,6 @@ Imports System.Collections
     ''' </summary>
     Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         Dim strDateX, strdateY As String
-        Dim comparison As Integer
 
         strDateX = CType(x, String)
         strdateY = CType(y, String)
@@ -28,9 +27,7 @@ Imports System.Collections
         Catch
             NewY = New DateTime(CInt(strdateY.Split("/".ToCharArray())(2)), CInt(strdateY.Split("/".ToCharArray())(0)), CInt(strdateY.Split("/".ToCharArray())(1)))
         End Try
-        comparison = NewX.CompareTo(NewY)
-
-        Return comparison
+        Return NewX.CompareTo(NewY)
 
     End Function
 
