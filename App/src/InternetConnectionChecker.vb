@@ -7,16 +7,13 @@ Public Class InternetConnectionChecker
     ''' </summary>
     Public Shared Function BeginIsInternetConnected(ByVal ArgsUrl As String, ByVal ArgsAC As AsyncCallback, ByVal ArgsState As Object) As IAsyncResult
         Dim ObjInternetConnectivity As New EventHandlerInternetConnectivity(AddressOf InternetConnectionChecker.IsInternetConnected)
-        Dim ObjResult As System.IAsyncResult
-        ObjResult = ObjInternetConnectivity.BeginInvoke(ArgsUrl, ArgsAC, ArgsState)
-        Return ObjResult
+        Return ObjInternetConnectivity.BeginInvoke(ArgsUrl, ArgsAC, ArgsState)
     End Function
 
     Public Shared Function EndIsInternetConnected(ByVal argsResult As IAsyncResult) As Boolean
         ' Only accepts the result returned by BeginIsInternetConnected.
         Dim ObjHandler As EventHandlerInternetConnectivity = DirectCast(DirectCast(argsResult, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, EventHandlerInternetConnectivity)
-        Dim ObjResult As Object = ObjHandler.EndInvoke(argsResult)
-        Return CType(ObjResult, Boolean)
+        Return ObjHandler.EndInvoke(argsResult)
     End Function
 
     ''' <summary>
