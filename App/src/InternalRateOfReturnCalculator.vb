@@ -48,12 +48,8 @@ Public Class InternalRateOfReturnCalculator
 
     Public Function IRR(Optional ByVal argStartGuess As Decimal = 0.1D) As Decimal
 
-        Dim decNPV As Decimal
-
         ' Bisection runs between rates of -1 and 10, with NPV rounded to 5 places.
-        decNPV = CalculateIRR(5)
-
-        Return decNPV
+        Return CalculateIRR(5)
     End Function
 
     Private Function CalculateIRR(ByVal argNumberOfDecimalPlaces As Integer) As Decimal
