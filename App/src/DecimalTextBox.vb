@@ -200,7 +200,7 @@ Public Class DecimalTextBox
             If Me.Text.IndexOf(DecimalSeparator) = -1 Then
                 Me.SelectionStart = Me.Text.Length
             Else
-                Me.SelectionStart = CInt(Me.Text.IndexOf(DecimalSeparator) + 1)
+                Me.SelectionStart = Me.Text.IndexOf(DecimalSeparator) + 1
             End If
         ElseIf e.KeyCode = Keys.Delete Then
             ' Delete resets to zero and selects it, so the next keystroke replaces it.
