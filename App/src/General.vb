@@ -878,7 +878,7 @@ Public Class CalendarEventCollection
     End Function
 
     Public Function Count() As Integer
-        Return CInt(Me._Collitems.Count)
+        Return Me._Collitems.Count
     End Function
 
     Public Sub New()
