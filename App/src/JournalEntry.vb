@@ -241,7 +241,6 @@ Public Class JournalEntry
     ''' fields filled first, because account.Account and the type selection are used without checks.
     ''' </summary>
     Public Function ProcessLines(ByVal objBankAccount As BankAccount) As String
-        Dim flag As Boolean = False
         Dim blnAccountFlag As Boolean = True
         Dim lineAmount As Decimal
         Dim bankAmount As Decimal
@@ -425,7 +424,6 @@ Public Class JournalEntry
     ''' not been processed. Check for Nothing and for an empty line list.
     ''' </summary>
     Public Function CreateTransaction(ByVal objBankAccount As BankAccount) As Transaction
-        Dim flag As Boolean = False
         Dim blnAccountFlag As Boolean = True
 
         Dim objTransaction As New Transaction
