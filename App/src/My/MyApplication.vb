@@ -35,11 +35,11 @@ Partial Friend Class MyApplication
     End Sub
 
     'this is what the error thread does
-    Public Shared Sub DisplayErrorForm(ByVal ArgsXmlDocumentObject As Object)
+    Public Shared Sub DisplayErrorForm(ByVal ArgsErrorMessage As Object)
         Try
             Dim StrErrorInfo As String
             ' The thread receives its argument as Object; DisplayError always passes a String.
-            StrErrorInfo = CType(ArgsXmlDocumentObject, String)
+            StrErrorInfo = CType(ArgsErrorMessage, String)
 
             Console.WriteLine("starting New FrmSendError Messagepump")
             Dim tmpFrm As New FrmSendErrorInfo(StrErrorInfo)
