@@ -230,7 +230,7 @@
         ' Example: code "XYZ", underlying "ABC", March expiry and strike 1.25 give "XYZ : ABC Mar
         ' 125 " followed by the type's enum name. The strike is shown times 100, rounded to a
         ' whole number.
-        Return Me.Code & " : " & Me.UnderlyingSecurityCodeOrShortname & " " & MonthName(Me.ExpiryDate.Month, True) & " " & CStr(Decimal.Round(Me.StrikePrice * 100, 0)) & " " & DirectCast(Me.DerivativeTypeCallOrPut, System.Enum).ToString
+        Return Me.Code & " : " & Me.UnderlyingSecurityCodeOrShortname & " " & MonthName(Me.ExpiryDate.Month, True) & " " & CStr(Decimal.Round(Me.StrikePrice * 100, 0)) & " " & Me.DerivativeTypeCallOrPut.ToString
     End Function
 
     ''' <summary>
