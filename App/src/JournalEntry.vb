@@ -466,8 +466,8 @@ Public Class JournalEntry
                     If dteTransDate.DateValue <> Nothing Then message &= "Date: " & dteTransDate.DateValue & vbCrLf Else message &= "Date: " & vbCrLf
                     If cmbTransType.SelectedIndex = 0 Then message &= "Transaction Type: " & vbCrLf Else message &= "Transaction Type: " & cmbTransType.SelectedItem.ToString & vbCrLf
                     message &= "Account: " & account.AccountNumber & vbCrLf
-                    message &= "Debit: " & curDebit.Text.ToString & vbCrLf
-                    message &= "Credit: " & curCredit.Text.ToString & vbCrLf & vbCrLf
+                    message &= "Debit: " & curDebit.Text & vbCrLf
+                    message &= "Credit: " & curCredit.Text & vbCrLf & vbCrLf
                     MessageBox.Show(message, "No Collected Account.", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return objTransaction
                 End If
@@ -600,9 +600,9 @@ Public Class JournalEntry
             'Insert Account
             mandatory_error &= "Account: " & account.AccountNumber & vbCrLf
             'Insert Debit
-            mandatory_error &= "Debit: " & curDebit.Text.ToString & vbCrLf
+            mandatory_error &= "Debit: " & curDebit.Text & vbCrLf
             'Insert Credit
-            mandatory_error &= "Credit: " & curCredit.Text.ToString & vbCrLf & vbCrLf
+            mandatory_error &= "Credit: " & curCredit.Text & vbCrLf & vbCrLf
             ' FindError's leading line break puts the list of reasons under the heading.
             Dim reason As String = FindError()
             mandatory_error &= "Reason for error: " & vbCrLf & reason
