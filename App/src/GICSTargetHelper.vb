@@ -97,17 +97,13 @@
 
     Public Overrides Function ToString() As String
 
-        Dim tmpString As String = String.Empty
-
         ' "P" multiplies by 100 and follows the current culture, so PlannedTarget and ActualValue
         ' hold fractions: 0.25 shows as "25.00 %" under en-US. A Nothing GICSCategory joins as an
         ' empty string rather than failing.
-        tmpString = GICSCategory & " " & _
+        Return GICSCategory & " " & _
                     "{Planned: " & PlannedTarget.ToString("P") & "  " & _
                     "Actual: " & ActualValue.ToString("P") & "  " & _
                     "Amount: " & FormatAsLocalCurrency(ActualAmount, 2) & "}"
-
-        Return tmpString
 
     End Function
 
