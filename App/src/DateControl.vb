@@ -30,8 +30,7 @@ Public Class DateControl
                 ' Missing parts give Date.MinValue. So does an impossible combination such as
                 ' 31/02, whose constructor throws.
                 If IsNumeric(vtxYear.Text) AndAlso IsNumeric(vtxMonth.Text) AndAlso IsNumeric(vtxDay.Text) Then
-                    Dim dteTemp As New Date(CInt(vtxYear.Text), CInt(vtxMonth.Text), CInt(vtxDay.Text))
-                    Return dteTemp
+                    Return New Date(CInt(vtxYear.Text), CInt(vtxMonth.Text), CInt(vtxDay.Text))
                 Else
                     Return Date.MinValue
                 End If
