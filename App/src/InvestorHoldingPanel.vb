@@ -219,9 +219,9 @@ Public Class InvestorHoldingPanel
 			Dim StrInvestor As String = ObjDataArray(1).ToString
 			Dim IncludePooledAssets As Boolean = CBool(ObjDataArray(2))
 			Dim Ownership As Hashtable = CType(ObjDataArray(3), Hashtable)
-			Dim Flag As Boolean = CBool(ObjDataArray(4))
+			Dim ExcludeZeroOwnershipAssets As Boolean = CBool(ObjDataArray(4))
 			Dim WorkingEntity As Entity = CType(ArgObject, Entity)
-			Dim DTSet As InvestorHolding = InvestorHoldingInfo.CreateDataSet(ReportDate, StrInvestor, IncludePooledAssets, Flag, Ownership, FrmPrg, WorkingEntity)
+			Dim DTSet As InvestorHolding = InvestorHoldingInfo.CreateDataSet(ReportDate, StrInvestor, IncludePooledAssets, ExcludeZeroOwnershipAssets, Ownership, FrmPrg, WorkingEntity)
 
 			' A null result and an empty table both set ReportCrashed, which stops the entity
 			' loop.
