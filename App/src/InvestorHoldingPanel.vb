@@ -35,9 +35,9 @@ Public Class InvestorHoldingPanel
 		Me.cboInvestors.Items.Add("-- Select --")
 		Me.cboInvestors.Items.Add("All Investors")
 
-		Dim Int1 As BusinessCard
-		For Each Int1 In GlobalValues.CurrentEntity.BusinessCardCollection.InvestorsOnly
-			cboInvestors.Items.Add(Int1)
+		Dim Investor As BusinessCard
+		For Each Investor In GlobalValues.CurrentEntity.BusinessCardCollection.InvestorsOnly
+			cboInvestors.Items.Add(Investor)
 		Next
 		Me.cboInvestors.SelectedIndex = 1
 		dteReportDate.DateValue = Today()
@@ -50,7 +50,7 @@ Public Class InvestorHoldingPanel
 
 	Private Sub AddInvestorLines()
 		Dim InvestorCol As ArrayList = GlobalValues.CurrentEntity.BusinessCardCollection.InvestorsOnly
-		Dim Int1 As BusinessCard
+		Dim Investor As BusinessCard
 		Dim OwnershipLine As OwnershipTableLine
 		Dim YCoordinate As Integer
 		' Even split to two places, with the rounding gap given to the last investor. With 3
@@ -65,12 +65,12 @@ Public Class InvestorHoldingPanel
 		If (DefaultPercent * InvestorCol.Count) <> 100 Then
 			Remainder = 100 - (DefaultPercent * InvestorCol.Count)
 		End If
-		For Each Int1 In InvestorCol
+		For Each Investor In InvestorCol
 			OwnershipLine = New OwnershipTableLine
-			OwnershipLine.lblInvestorName.Text = Int1.ToString
+			OwnershipLine.lblInvestorName.Text = Investor.ToString
 			OwnershipLine.Width = 235
-			OwnershipLine.Tag = Int1.ID
-			If Remainder <> 0 AndAlso InvestorCol.IndexOf(Int1) = InvestorCol.Count - 1 Then
+			OwnershipLine.Tag = Investor.ID
+			If Remainder <> 0 AndAlso InvestorCol.IndexOf(Investor) = InvestorCol.Count - 1 Then
 				OwnershipLine.dtxInvestorPercentage.Text = (DefaultPercent + Remainder).ToString
 			Else
 				OwnershipLine.dtxInvestorPercentage.Text = DefaultPercent.ToString
