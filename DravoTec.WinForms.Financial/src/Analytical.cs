@@ -562,7 +562,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal override void CalculateChart()
 		{
 			IDataEx dataEx;
-			dataEx = OwnerChart.Renderer.CloseValues;
+			dataEx = OwnerChart.Renderer.ChartData;
 
 			// When the gallery defines series, the chart data is kept; otherwise the compacted
 			// data is cleared.
@@ -732,7 +732,7 @@ namespace DravoTec.WinForms.Financial
 		/// </summary>
 		private void PaintPriceTitle(int point, Graphics g, Color backColor)
 		{
-			IDataArrayEx yValues = (IDataArrayEx)((IData)OwnerChart.Renderer.CloseValues).Y;
+			IDataArrayEx yValues = (IDataArrayEx)((IData)OwnerChart.Renderer.ChartData).Y;
 			// A hover index past the last data point draws nothing.
 			if (point >= ((IData)yValues.Data).Points)
 				return;
@@ -937,7 +937,7 @@ namespace DravoTec.WinForms.Financial
 
 			DataBindingSettings settings = OwnerChart.DataBindingSettings;
 			int decimals = PriceAxis.LabelsFormat.Decimals;
-			IDataArray yValues = ((IData)OwnerChart.Renderer.CloseValues).Y;
+			IDataArray yValues = ((IData)OwnerChart.Renderer.ChartData).Y;
 			char code = key[0];
 			double value = 0;
 			double previous;
@@ -998,12 +998,12 @@ namespace DravoTec.WinForms.Financial
 				case 'T':
 					if (XAxis.LabelsFormat.Format == AxisFormat.Time)
 					{
-						DateTime time = DateTime.FromOADate(((IData)OwnerChart.Renderer.CloseValues).X[_hoverPoint]);
+						DateTime time = DateTime.FromOADate(((IData)OwnerChart.Renderer.ChartData).X[_hoverPoint]);
 						text = time.ToShortTimeString() + " ";
 					}
 					else
 					{
-						DateTime date = DateTime.FromOADate(((IData)OwnerChart.Renderer.CloseValues).X[_hoverPoint]);
+						DateTime date = DateTime.FromOADate(((IData)OwnerChart.Renderer.ChartData).X[_hoverPoint]);
 						text = date.ToShortDateString() + " ";
 					}
 					return;
@@ -1042,7 +1042,7 @@ namespace DravoTec.WinForms.Financial
 			}
 
 			double previous, basis;
-			double change = CompactedFinancialData.GetRoundedChange(((IData)OwnerChart.Renderer.CloseValues).Y, ClosePriceSeries.SeriesIndex, _hoverPoint, PriceAxis.LabelsFormat.Decimals, out previous, out basis);
+			double change = CompactedFinancialData.GetRoundedChange(((IData)OwnerChart.Renderer.ChartData).Y, ClosePriceSeries.SeriesIndex, _hoverPoint, PriceAxis.LabelsFormat.Decimals, out previous, out basis);
 			if (change == Data.Hidden)
 				return;
 
@@ -1225,12 +1225,12 @@ namespace DravoTec.WinForms.Financial
 			else
 			{
 				text = string.Empty;
-				if (value < ((IData)OwnerChart.Renderer.CloseValues).Points)
+				if (value < ((IData)OwnerChart.Renderer.ChartData).Points)
 				{
 					try
 					{
 						// X values are read at anchor - 1, so the anchor is taken to be one-based.
-						double date = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)value - 1];
+						double date = ((IData)OwnerChart.Renderer.ChartData).X[0, (int)value - 1];
 						text = DateTime.FromOADate(date).ToShortDateString();
 					}
 					catch (Exception)
@@ -1387,7 +1387,7 @@ namespace DravoTec.WinForms.Financial
 			}
 
 			OwnerChart.Renderer.GetCachedSeriesAttributes().Add(series.Attributes);
-			IData data = OwnerChart.Renderer.CloseValues;
+			IData data = OwnerChart.Renderer.ChartData;
 			// The new series is the last column, so its values are written at data.Series - 1.
 			data.Series = data.Series + 1;
 
@@ -1414,7 +1414,7 @@ namespace DravoTec.WinForms.Financial
 
 			int count = series.ValueCount;
 			IDataArray source = series.XValues;
-			IDataArray target = ((IData)OwnerChart.Renderer.CloseValues).X;
+			IDataArray target = ((IData)OwnerChart.Renderer.ChartData).X;
 			for (int i = 0; i < count; i++)
 			{
 				target[0, i] = source[0, i];
@@ -1431,8 +1431,8 @@ namespace DravoTec.WinForms.Financial
 			if (activate)
 			{
 				((RequiresAmbientCollection)OwnerChart.Renderer.GetCachedSeriesAttributes()).Clear();
-				OwnerChart.Renderer.CloseValues.Clear();
-				((IData)OwnerChart.Renderer.CloseValues).Points = ((IFinancialSeries)OwnerChart.Renderer).ValueCount;
+				OwnerChart.Renderer.ChartData.Clear();
+				((IData)OwnerChart.Renderer.ChartData).Points = ((IFinancialSeries)OwnerChart.Renderer).ValueCount;
 
 				for (int i = 0; i < _definedDataSeriesCount; i++)
 				{
@@ -1503,7 +1503,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (!_suppressCommit)
 			{
-				OwnerChart.Renderer.CloseValues.CommitChanges();
+				OwnerChart.Renderer.ChartData.CommitChanges();
 			}
 		}
 
@@ -2448,7 +2448,7 @@ namespace DravoTec.WinForms.Financial
 
 				if (((IFinancialSeries)OwnerChart.Renderer).HasXValues)
 				{
-					_curUILine.Low = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)SelectionAnchor - 1];
+					_curUILine.Low = ((IData)OwnerChart.Renderer.ChartData).X[0, (int)SelectionAnchor - 1];
 				}
 				else
 				{
@@ -2461,7 +2461,7 @@ namespace DravoTec.WinForms.Financial
 
 			if (((IFinancialSeries)OwnerChart.Renderer).HasXValues)
 			{
-				_curUILine.Close = ((IData)OwnerChart.Renderer.CloseValues).X[0, (int)SelectionAnchor - 1];
+				_curUILine.Close = ((IData)OwnerChart.Renderer.ChartData).X[0, (int)SelectionAnchor - 1];
 			}
 			else
 			{

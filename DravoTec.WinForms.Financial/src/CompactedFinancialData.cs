@@ -161,7 +161,7 @@ namespace DravoTec.WinForms.Financial
 			int extra = Math.Max(0, (int)Math.Round(remaining / IntraDay.Step, 0));
 			pointCount = points + extra;
 
-			IDataEx target = CloseValues;
+			IDataEx target = ChartData;
 			target.Series = series;
 			target.Points = pointCount;
 			CompactedValues = CreateDataArray(target, series, pointCount);
@@ -329,7 +329,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			IsCompactionPending = true;
 		}
-		internal IDataEx CloseValues
+		internal IDataEx ChartData
 		{
 			get { return Source.Data; }
 		}
@@ -356,7 +356,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (CachedSeriesAttributes != null)
 				return CachedSeriesAttributes;
-			CachedSeriesAttributes = CloseValues.GetSeriesAttributes();
+			CachedSeriesAttributes = ChartData.GetSeriesAttributes();
 			return CachedSeriesAttributes;
 		}
 
@@ -367,7 +367,7 @@ namespace DravoTec.WinForms.Financial
 
 		internal DravoTec.WinForms.Internal.ILabelCollection GetRawLabels()
 		{
-			return CloseValues.GetSeriesAttributes();
+			return ChartData.GetSeriesAttributes();
 		}
 
 		internal double Labels

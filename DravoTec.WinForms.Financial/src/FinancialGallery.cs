@@ -456,7 +456,7 @@ namespace DravoTec.WinForms.Financial
             {
                 return false;
             }
-            if (((IData)OwnerChart.Renderer.CloseValues).Y.HasData == false)
+            if (((IData)OwnerChart.Renderer.ChartData).Y.HasData == false)
             {
                 return false;
             }
@@ -798,8 +798,8 @@ namespace DravoTec.WinForms.Financial
 		internal int FindPointIndex(DateTime date)
 		{
             double dateValue;
-            IDataEx closeValues = OwnerChart.Renderer.CloseValues;
-            IDataArray xValues = ((IData)closeValues).X;
+            IDataEx chartData = OwnerChart.Renderer.ChartData;
+            IDataArray xValues = ((IData)chartData).X;
             int pointCount;
             if (xValues.HasData == false)
             {
@@ -811,7 +811,7 @@ namespace DravoTec.WinForms.Financial
             // X values are assumed to be in ascending order. If the date falls between points, the
             // index of the earlier point is returned. It returns -1 if the date precedes the first
             // point, comes after the last, or there is no X data.
-            pointCount = ((IData)closeValues).Points;
+            pointCount = ((IData)chartData).Points;
             for (; index < pointCount; index++)
             {
                 if (dateValue == xValues[index])

@@ -27,7 +27,7 @@ namespace DravoTec.WinForms.Financial {
 			// Results are written into the Y array of the close values at this study's first
 			// series index.
 			CalculateHighLowSeries ((IDataArrayEx)financialSeries.Values, Chart.OwnerChart.DataBindingSettings.HighSeries, Chart.OwnerChart.DataBindingSettings.LowSeries, 
-				(IDataArrayEx)((IData)data.CloseValues).Y, seriesIndex, financialSeries.ValueCount, ShowIncompleteResult);
+				(IDataArrayEx)((IData)data.ChartData).Y, seriesIndex, financialSeries.ValueCount, ShowIncompleteResult);
 			return true;
 		}
 	}

@@ -42,7 +42,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			if (nAttr == GalleryAttribute.CumulativeSumUpward)
 			{
-				IDataArray yValues = ( (IData) OwnerChart.Renderer.CloseValues ).Y;
+				IDataArray yValues = ( (IData) OwnerChart.Renderer.ChartData ).Y;
 
 				// A point counts as rising when its second value exceeds its first, which places
 				// it in series 0; otherwise it goes to series 1.
@@ -135,7 +135,7 @@ namespace DravoTec.WinForms.Financial
 		/// the data is cleared and not left half built.
 		/// </summary>
 		protected internal override void CalculateChart() {
-			IDataEx calcData = OwnerChart.Renderer.CloseValues;
+			IDataEx calcData = OwnerChart.Renderer.ChartData;
 			int pointCount = CountNewDataPoints ();
 
 			if (pointCount > 0) {
@@ -210,7 +210,7 @@ namespace DravoTec.WinForms.Financial
 			zm = axisY.Max;
 			zM = axisY.Min;
 
-			IDataArray dataArray = ( (IData) OwnerChart.Renderer.CloseValues ).Y;
+			IDataArray dataArray = ( (IData) OwnerChart.Renderer.ChartData ).Y;
 			double l, L;
 			// The loop starts one point before the view start and runs through xM. For example, xm
 			// = 3 and xM = 6 visits indices 2 to 5.
@@ -272,7 +272,7 @@ namespace DravoTec.WinForms.Financial
 		protected internal virtual void DoTradingAnalysis() {}
 		protected internal virtual void StartTradingAnalysis() {
 			if (this.TradingTipNumbers == null)
-				this.TradingTipNumbers = new int[( (IData) OwnerChart.Renderer.CloseValues ).Points];
+				this.TradingTipNumbers = new int[( (IData) OwnerChart.Renderer.ChartData ).Points];
 		}
 		protected internal virtual void DeleteTradingAnalysis() {
 			if (TradingTipNumbers != null)

@@ -172,7 +172,7 @@ namespace DravoTec.WinForms.Financial
             int nextPoint;
 
             yBreak = 0;
-            data = this.OwnerChart.Renderer.CloseValues;
+            data = this.OwnerChart.Renderer.ChartData;
             kind = (LineStyleKind)this.BoxesCount[pms.m_currentPoint];
             ownsPen = false;
             selected = false;
@@ -567,7 +567,7 @@ namespace DravoTec.WinForms.Financial
                 previousKind = (LineStyleKind)this.BoxesCount[pointIndex - 1];
                 // This is the start of the previous line, which is the level a new line has to
                 // cross for the thickness to change.
-                double previousStart = ((IData)OwnerChart.Renderer.CloseValues).Y[0, pointIndex - 1];
+                double previousStart = ((IData)OwnerChart.Renderer.ChartData).Y[0, pointIndex - 1];
                 if (Value > iniValue)
                 {
                     // A rise past the previous start turns a yin line yang partway. A rise that

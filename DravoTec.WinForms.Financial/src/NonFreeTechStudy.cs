@@ -67,7 +67,7 @@ namespace DravoTec.WinForms.Financial
 
 				// The volume series is the main source and the close values are passed as the
 				// second array. Every study writes into series 0 of its own collection.
-				CalculateVolume((IDataArrayEx)series.Values, Chart.OwnerChart.DataBindingSettings.VolumeSeries, (IDataArrayEx)((IData)src.CloseValues).Y, dest, series.ValueCount, ShowIncompleteResult);
+				CalculateVolume((IDataArrayEx)series.Values, Chart.OwnerChart.DataBindingSettings.VolumeSeries, (IDataArrayEx)((IData)src.ChartData).Y, dest, series.ValueCount, ShowIncompleteResult);
 				return true;
 			}
 

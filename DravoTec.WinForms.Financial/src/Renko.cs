@@ -167,7 +167,7 @@ namespace DravoTec.WinForms.Financial
 			int posIdx = 1;
 			int negIdx = 1;
 
-			IDataEx data		= OwnerChart.Renderer.CloseValues;
+			IDataEx data		= OwnerChart.Renderer.ChartData;
 
 			// A signal fires where a box's direction differs from the previous one; comparing Y[1]
 			// with Y[0] gives each box's direction.

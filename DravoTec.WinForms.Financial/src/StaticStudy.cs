@@ -120,7 +120,7 @@ namespace DravoTec.WinForms.Financial {
 			if ( NeedRecalc ) {
 				ResetSeriesData();
 
-				IData closeData = Chart.OwnerChart.Renderer.CloseValues;
+				IData closeData = Chart.OwnerChart.Renderer.ChartData;
 				IDataArrayEx CalcArray = closeData.Y as IDataArrayEx;
 				int DimSeries = seriesIndexes.Length;
 				int Points = closeData.Points;

@@ -353,7 +353,7 @@ namespace DravoTec.WinForms.Financial
       // Chart index of this study's first series, where the calculation writes its results.
       int firstPriceIndx = Chart.IndexOfSeries(this.Series.GetSeries(0));
       CalculateValues((IDataArrayEx)priceData.Values, nDataSeries,
-        (IDataArrayEx)((IData)dataContainer.CloseValues).Y, firstPriceIndx, priceData.ValueCount, ShowIncompleteResult);
+        (IDataArrayEx)((IData)dataContainer.ChartData).Y, firstPriceIndx, priceData.ValueCount, ShowIncompleteResult);
 
       NeedRecalc = false;
       return true;
@@ -565,7 +565,7 @@ namespace DravoTec.WinForms.Financial
       get
       {
         if (IsAttached && series < ((System.Collections.ICollection)Series).Count)
-          return ((IData)this.Chart.OwnerChart.Renderer.CloseValues).Y[Series[0].SeriesIndex + series, point];
+          return ((IData)this.Chart.OwnerChart.Renderer.ChartData).Y[Series[0].SeriesIndex + series, point];
         // This sentinel is returned when detached or when the series index is out of range.
         return Data.Hidden;
       }

@@ -242,7 +242,7 @@ namespace DravoTec.WinForms.Financial
 		{
 			base.DoTradingAnalysis();
 
-			IDataEx data = OwnerChart.Renderer.CloseValues;
+			IDataEx data = OwnerChart.Renderer.ChartData;
 			int negIdx = 1;
 			int posIdx = 1;
 			int count = 1;

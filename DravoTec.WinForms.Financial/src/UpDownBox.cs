@@ -60,7 +60,7 @@ namespace DravoTec.WinForms.Financial {
 		}
 
 		protected internal override int FillNewDataPoints() {
-			int pCount = ( (IData) OwnerChart.Renderer.CloseValues ).Points;
+			int pCount = ( (IData) OwnerChart.Renderer.ChartData ).Points;
 			// Both tables are sized to the point count that CalculateChart just committed.
 			OriginalIndices = new int[pCount];
 			boxesCount = new int[pCount];
@@ -92,7 +92,7 @@ namespace DravoTec.WinForms.Financial {
 		/// </summary>
 		protected internal virtual void AddNewPoint(double iniValue, double Value, bool bUseXValue,
 			double xValue, int originalDataIndex, int pointIndex) {
-			IData data = (IData) OwnerChart.Renderer.CloseValues;
+			IData data = (IData) OwnerChart.Renderer.ChartData;
 			IDataArray dataArray = data.Y;
 
 			dataArray[0, pointIndex] = iniValue;

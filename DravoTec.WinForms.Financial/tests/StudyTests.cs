@@ -224,7 +224,7 @@ namespace DravoTec.WinForms.Financial.Tests
                 Assert.True(study.UpdateValues());
             }
 
-            IDataArray y = ((IData)fin.Renderer.CloseValues).Y;
+            IDataArray y = ((IData)fin.Renderer.ChartData).Y;
             Equal(y, 5, 9, 10, 11.5, 11.5);
             Equal(y, 6, -50, -25, -40, -75);
             Equal(y, 7, H, 200, 350, 50);
