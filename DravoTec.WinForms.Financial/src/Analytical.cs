@@ -892,7 +892,7 @@ namespace DravoTec.WinForms.Financial
 
 							if (withPercent)
 							{
-								percentText = "(" + FormatValue(decimals, OwnerChart.Renderer.Labels * 100) + "%)";
+								percentText = "(" + FormatValue(decimals, OwnerChart.Renderer.MaxRatio * 100) + "%)";
 								_priceTitle.Add(new TextAdornment("D", changeText, StringAlignment.Far, new TextStyleProvider(GetPriceLabelInfo), boldFont.Style));
 								_priceTitle.Add(new TextAdornment("P", percentText, StringAlignment.Near, new TextStyleProvider(GetPriceLabelInfo), boldFont.Style));
 								i++;

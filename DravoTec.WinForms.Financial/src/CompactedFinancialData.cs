@@ -370,7 +370,7 @@ namespace DravoTec.WinForms.Financial
 			return ChartData.GetSeriesAttributes();
 		}
 
-		internal double Labels
+		internal double MaxRatio
 		{
 			get
 			{
