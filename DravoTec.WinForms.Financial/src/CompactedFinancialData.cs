@@ -88,19 +88,19 @@ namespace DravoTec.WinForms.Financial
 			int s = BindingSettings.CloseSeries;
 			if (s == -1)
 				return;
-			double hi = values[s, index];
-			double lo = values[s, index - 1];
+			double close = values[s, index];
+			double previousClose = values[s, index - 1];
 			// A gap on either side of the step is skipped, so no step is measured across a hidden
 			// point.
-			if (hi == Hidden)
+			if (close == Hidden)
 				return;
-			if (lo == Hidden)
+			if (previousClose == Hidden)
 				return;
-			double d = Math.Abs(hi - lo);
+			double d = Math.Abs(close - previousClose);
 			maxRange = Math.Max(d, maxRange);
 			// Relative step is measured against the earlier close: 100 to 110 gives d = 10 and a
 			// ratio of 0.1. A zero earlier close divides by zero.
-			maxRatio = Math.Max(d / lo, maxRatio);
+			maxRatio = Math.Max(d / previousClose, maxRatio);
 		}
 
 		void ComputeMaxChange()
