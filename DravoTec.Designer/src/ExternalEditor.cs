@@ -321,11 +321,11 @@ namespace DravoTec.Designer
 
         object IExternalEditor.GetCurrentValue(ITypeDescriptorContext context, IServiceProvider provider, object value)
         {
-            // Null means the gallery is unchanged; otherwise the selected name is parsed back into
-            // the Gallery enum type.
+            // An unchanged gallery returns the original value; otherwise the selected name is
+            // parsed back into the Gallery enum type.
             if (this.initialIndex == this.optionsList.SelectedIndex)
             {
-                return null;
+                return value;
             }
             {
                 object o = context.Instance;
@@ -489,8 +489,8 @@ namespace DravoTec.Designer
 
         object IExternalEditor.GetCurrentValue(ITypeDescriptorContext context, IServiceProvider provider, object value)
         {
-            // Unlike the other list controls this returns the original value rather than null when
-            // unchanged.
+            // Like the gallery list, and unlike the border and background lists, this returns the
+            // original value rather than null when unchanged.
             if (this.initialIndex == this.optionsList.SelectedIndex)
             {
                 return value;

@@ -94,6 +94,7 @@ namespace DravoTec.Designer.Tests
 			object border = new object();
 
 			Assert.Equal(Gallery.Pie, new DropDown(new EditedChart(), "Gallery", "Pie").Edit(Gallery.Lines));
+			Assert.Equal(Gallery.Lines, new DropDown(new EditedChart(), "Gallery", null).Edit(Gallery.Lines));
 			Assert.Equal("Schemes.Classic", new DropDown(new EditedChart(), "Palette", "Schemes.Classic").Edit("Default"));
 			Assert.Same(border, new DropDown(new EditedChart(), "Border", null).Edit(border));
 		}
