@@ -399,10 +399,10 @@ namespace DravoTec.WinForms.DataProviders
 				currentPointLabel = null;
 				pointIndex = -1;
 				seriesIndex = -1;
-				// Point indices restart on reset but series indices are kept until PostColumnItems
-				// clears them, and seriesPointCounts is never cleared here, so compressed point
-				// numbering carries over.
+				// Point indices and the compressed per-series point counts restart on reset, but
+				// series indices are kept until PostColumnItems clears them.
 				pointIndices = new System.Collections.Hashtable();
+				seriesPointCounts = new System.Collections.Hashtable();
 				isNullValue = false;
 				isNullFromValue = false;
 				// hasFromValue is cleared here and set again only by ValidateFieldMap during

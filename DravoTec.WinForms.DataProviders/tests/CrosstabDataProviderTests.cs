@@ -56,6 +56,12 @@ namespace DravoTec.WinForms.DataProviders.Tests
 
             Assert.Equal(new[] { "Stocks", "Gold" }, new[] { chart.Series[0].Text, chart.Series[1].Text });
             Assert.Equal(30.0, chart.Data.Y[1, 0]);
+
+            // Compressed X values number each series' points from 0 again on every read.
+            provider.RowHeadingSettings = RowHeadingSettings.CompressedXValues;
+            chart.DataSource = provider;
+            chart.DataSource = provider;
+            Assert.Equal(1, chart.Data.Points);
         }
 
         [Fact]
