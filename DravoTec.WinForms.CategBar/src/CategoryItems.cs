@@ -59,8 +59,9 @@ namespace DravoTec.WinForms.CategBar {
 			set {
 				int n = itemList.Count;
 
-				// Shrinking drops the tail items. Growing pads with new items owned by this list
-				// and parent.
+				// Shrinking drops the tail items, and a selection among them first. Growing pads
+				// with new items owned by this list and parent.
+				if (categoryList != null && categoryList.SelectedIndex >= value) categoryList.SelectedIndex = -1;
 				if (n > value)
 					itemList.RemoveRange(value, n - value);
 				else
@@ -129,9 +130,10 @@ namespace DravoTec.WinForms.CategBar {
 			remove a item.
 		*/
 		public void RemoveAt(int index) {
-			// The selection is reset only when it equals the removed index. A selection after the
-			// removed item still points at its old position, so it then refers to the next item.
+			// The selection is reset when it equals the removed index. A selection after the
+			// removed item moves up one with its item, which keeps its Selected flag.
 			if (categoryList != null && categoryList.SelectedIndex == index) categoryList.SelectedIndex = -1;
+			else if (categoryList != null && categoryList.SelectedIndex > index) categoryList.selectedIndex--;
 
 			itemList.RemoveAt(index);
 		}

@@ -217,7 +217,7 @@ namespace DravoTec.WinForms.CategBar
 			}
 		}
 
-		int selectedIndex;
+		internal int selectedIndex;
 
 		///<summary>
 		///Gets or sets the Category index for the currently selected category, or -1 if none are selected.

@@ -175,6 +175,14 @@ namespace DravoTec.WinForms.CategBar.Tests
             list.Items.Clear();
             Assert.Equal(0, list.Items.Count);
 
+            // The selection follows its item past a removal before it, and goes with a dropped tail.
+            list = List("RSI", "MACD", "Line");
+            list.SelectedIndex = 2;
+            list.Items.RemoveAt(0);
+            Assert.Equal(1, list.SelectedIndex);
+            list.Items.Count = 1;
+            Assert.Equal(-1, list.SelectedIndex);
+
             CategoryItems loose = new CategoryItems();
             loose.Add();
             loose.RemoveAt(0);
