@@ -50,8 +50,10 @@ namespace DravoTec.WinForms.CategBar
 
 		public CategoryItem()
 		{
-			// New items start selectable and with all other state bits clear.
+			// New items start selectable and with all other state bits clear, and with no
+			// picture (-1).
 			stateFlags = Flags.Selectable;
+			pictureIndex = -1;
 		}
 
 
@@ -272,7 +274,7 @@ namespace DravoTec.WinForms.CategBar
 			// The minimum width adds 13 for a check box and 20 for an icon. For example, text 50
 			// wide with both comes to 83.
 			if ((this.stateFlags & Flags.CheckBox) != 0) l_local.Width += 13;
-			// -1 means no picture. Note that a fresh item's pictureIndex is 0, not -1.
+			// -1 means no picture, as for a fresh item.
 			if (this.pictureIndex != -1) l_local.Width += 20;
 
 			return(l_local);

@@ -71,6 +71,10 @@ namespace DravoTec.WinForms.CategBar.Tests
             Assert.True(bar.PaintRectangle.Contains(open) && open.Height > 0);
             Assert.True(HasInk(bmp, new Rectangle(open.X, open.Y, open.Width, 16)));
 
+            // An item whose picture was never set draws no image from the list's strip.
+            ((CategoryList)bar.Categories[0].Client).ImageSmall = new Bitmap(16, 16, System.Drawing.Imaging.PixelFormat.Format24bppRgb);
+            Assert.False(HasInk(chart.Draw(), new Rectangle(open.X + 2, open.Y, 14, 16)));
+
             // The open category keeps its place and icon when its client is detached.
             bar.ImageBig = new Bitmap(64, 32);
             bar.Categories[0].Picture = 1;
