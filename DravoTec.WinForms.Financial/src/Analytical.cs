@@ -183,7 +183,7 @@ namespace DravoTec.WinForms.Financial
 				pers.Serialize("PricesLegendTextSetByUser", ref _priceBoxItemTextSetByUser, false);
 				// The legend text is written only when the user has set it.
 				if (ShouldSerializePricesLegendText())
-					pers.Serialize("PriceDisplay", ref _PricesLegendText);
+					pers.Serialize("PricesLegendText", ref _PricesLegendText);
 			}
 
 			pers.Serialize("UserConfiguredPriceDisplay", ref _userConfiguredPriceDisplay, false);

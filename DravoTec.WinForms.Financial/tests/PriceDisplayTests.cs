@@ -1,6 +1,7 @@
 using System.Collections.Generic;
 using System.Drawing;
 using DravoTec.WinForms;
+using DravoTec.WinForms.Internal;
 using Xunit;
 using static DravoTec.WinForms.Financial.Tests.Rig;
 
@@ -93,6 +94,22 @@ namespace DravoTec.WinForms.Financial.Tests
             Assert.Equal(PriceDisplay.HighLowClose, hlc.PriceDisplay);
             hlc.Configure();
             Assert.Equal(Gallery.HighLow, hlc.HighPriceSeries.Gallery);
+        }
+
+        [Fact]
+        public void AnalyticalSavesLegendTextAndPriceDisplay()
+        {
+            Analytical saved = new Analytical();
+            saved.PricesLegendText = "Quotes";
+            saved.PriceDisplay = PriceDisplay.Close;
+            Store store = new Store { FileVersion = 2 };
+            ((IPersistable)saved).Serialize(true, store);
+
+            Analytical loaded = new Analytical();
+            store.Saving = false;
+            ((IPersistable)loaded).Serialize(false, store);
+            Assert.Equal("Quotes", loaded.PricesLegendText);
+            Assert.Equal(PriceDisplay.Close, loaded.PriceDisplay);
         }
 
         [Fact]
