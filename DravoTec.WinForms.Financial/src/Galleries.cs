@@ -146,7 +146,7 @@ namespace DravoTec.WinForms.Financial {
 			// Before saving, the current gallery is taken from what the chart really shows, so a
 			// change made on the chart itself is stored.
 			if ( saving && lastChart != null )
-				SelectGalleryByType ( lastChart.GalleryAttributes.GetType () );
+				SelectGalleryByType ( lastChart.GalleryAttributes != null ? lastChart.GalleryAttributes.GetType () : null );
 
 			// Flag bit 2 means only the gallery selection is stored and the plot objects are
 			// skipped; files before version 2 carry no Current entry.

@@ -113,6 +113,17 @@ namespace DravoTec.WinForms.Financial.Tests
         }
 
         [Fact]
+        public void GalleriesSaveNoneWhenTheChartShowsPlainLines()
+        {
+            Galleries galleries = new Galleries();
+            galleries.Current = Galleries.Gallery.Analytical;
+            // The chart the galleries were last attached to now shows plain lines.
+            galleries.lastChart = new Chart();
+            ((IPersistable)galleries).Serialize(true, new Store { FileVersion = 2 });
+            Assert.Equal(Galleries.Gallery.None, galleries.Current);
+        }
+
+        [Fact]
         public void PriceTitleKeepsFixedWidthMarks()
         {
             int drawnWidth = -1;
