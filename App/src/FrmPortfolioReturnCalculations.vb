@@ -475,7 +475,7 @@ Public Class FrmPortfolioReturnCalculations
                 Dim eachAsset As Asset
 
                 For Each eachAsset In CurrentEntity.AssetCollection.Items
-                    If Not eachAsset.AdvisorID Is Nothing AndAlso eachAsset.AdvisorID.Equals(bc.ID) Then retIDsList.Add(eachAsset.ID)
+                    If Not eachAsset.FundManagerID Is Nothing AndAlso eachAsset.FundManagerID.Equals(bc.ID) Then retIDsList.Add(eachAsset.ID)
                 Next
 
         End Select

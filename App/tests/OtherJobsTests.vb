@@ -420,6 +420,20 @@ Public Class OtherJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PortfolioReturnByFundManagerTakesTheAssetsThatManagerRuns()
+        Dim objManager As New Company("Harbour Funds", "Harbour Funds")
+        objManager.IsFundManager = True
+        objEntity.BusinessCardCollection.Add(objManager)
+        Dim objCash As Asset = CType(objEntity.AssetCollection.Items(0), Asset)
+        objCash.FundManagerID = objManager.ID
+        Using frm As New FrmPortfolioReturnCalculations
+            frm.Show()
+            Find(Of ComboBox)(frm, "cbxPrimarySelection").SelectedItem = "Fund Managers"
+            Assert.Equal({objCash.ID}, CType(Invoke(frm, "GatherAssetIDs", 0), ArrayList).ToArray)
+        End Using
+    End Sub
+
 #End Region
 
 #Region "N5-N8 Allocation and GICS targets"
