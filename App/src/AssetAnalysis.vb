@@ -100,11 +100,11 @@ Imports Microsoft.VisualBasic
                         For Each AssetObject As Asset In AcceptableAssetTable.Values
 
                             'If the Fund has money in the asset
-                            If TypeOf AssetObject Is FinancialBase AndAlso AssetObject.Status <> AssetStatus.Sold Then
+                            If TypeOf AssetObject Is FinancialBase AndAlso AssetObject.Status(Txn.DateMarked) <> AssetStatus.Sold Then
 
-                                ' Only financial assets whose Status today, not on the transaction
-                                ' date, is other than Sold receive a share. The values of all
-                                ' accepted assets still count in the divisor.
+                                ' Only financial assets whose Status on the transaction date is
+                                ' other than Sold receive a share. The values of all accepted
+                                ' assets still count in the divisor.
                                 Dim CurrentAssetObject As FinancialBase = CType(AssetObject, FinancialBase)
                                 Dim CurrentValueOfAsset As Decimal = CurrentAssetObject.NumberOfUnitsOwned(Txn.DateMarked)
 

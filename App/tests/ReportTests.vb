@@ -233,6 +233,12 @@ Public Class ReportTests
         Assert.Equal(Money(250D), objRow("MarketTotalAsset"))
         Assert.Equal(Money(41D), objRow("IncomeBlockTotal"))
         Assert.Equal(Utilities.FormatNumber(16.4D, 4, True) & " %", objRow("YieldByCostFullTotal"))
+
+        ' A holding sold after a dividend it shared with ABC keeps its share of that dividend.
+        Dim objSold As FinancialStandard = BuyShares("XYZ", 100D, 1D, 0D, #8/1/2023#, False)
+        Posted(TransactionType.CashReceipt, #9/1/2023#, objBank.GLAccountNumber, "41010", 60D, "Dividend", objShare, objSold)
+        Sell(objSold, #10/1/2023#, 100D, 1D, 0D, 0D, 0D)
+        Assert.Equal(30D, CDec(AssetAnalysis.GetTotalRevenue(#7/1/2023#, #12/31/2023#)(objSold.ID)))
     End Sub
 
     <Fact>
