@@ -380,10 +380,9 @@ Option Explicit On
             If CDec(Me.Number) < 501 Then Return alReturn
             alCodes = New ArrayList
             For Each objAsset As Asset In GlobalValues.CurrentEntity.AssetCollection.Items
-                ' A code is chosen only if its holding at Today is above zero. argDate only sets
-                ' the date each block is gathered for.
+                ' A code is chosen only if its holding at argDate is above zero.
                 If TypeOf objAsset Is FinancialBase AndAlso objAsset.AssetClassNumber.Equals(Me.Number) AndAlso _
-                    DirectCast(objAsset, FinancialBase)(Today) > Decimal.Zero Then
+                    DirectCast(objAsset, FinancialBase)(argDate) > Decimal.Zero Then
                     If Not alCodes.Contains(CType(objAsset, FinancialBase).Code) Then alCodes.Add(CType(objAsset, FinancialBase).Code)
                 End If
             Next

@@ -791,6 +791,8 @@ Public Class AssetJobsTests
         End Using
 
         Assert.Equal(-200D + 295D, objBank(#10/31/2023#))
+        ' Sold out now, NAB is still a block of the class as of a day it was held.
+        Assert.Equal({"NAB"}, objEntity.AssetClassCollection.GetByTypeNumber("501").FinancialBlocks(#10/1/2023#).Cast(Of FinancialBlock).Select(Function(b) b.Code))
     End Sub
 
     ''' <summary>A bought option is sold through the same screen (its derivative class).</summary>
