@@ -481,7 +481,7 @@ Imports Microsoft.Office.Interop
                                                 End If
 
                                             ElseIf argAdvisorID.Trim.Length > 0 Then
-                                                If myAsset.AdvisorID.Equals(argAdvisorID) Then
+                                                If Not myAsset.AdvisorID Is Nothing AndAlso myAsset.AdvisorID.Equals(argAdvisorID) Then
                                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myAssetFraction.ToString("P") & ")"
                                                     Select Case argFilterType
                                                         Case TypeAnalysisUnitFilter.TransactionType
@@ -498,7 +498,7 @@ Imports Microsoft.Office.Interop
                                                 End If
 
                                             ElseIf argBrokerID.Trim.Length > 0 Then
-                                                If myAsset.BrokerID.Equals(argBrokerID) Then
+                                                If Not myAsset.BrokerID Is Nothing AndAlso myAsset.BrokerID.Equals(argBrokerID) Then
                                                     Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " (" & myAssetFraction.ToString("P") & ")"
                                                     Select Case argFilterType
                                                         Case TypeAnalysisUnitFilter.TransactionType
@@ -519,7 +519,7 @@ Imports Microsoft.Office.Interop
                                         ' Runs after the filter chain for every asset on the line,
                                         ' including those with a zero unit share, which get a
                                         ' record with a zero weighted amount.
-                                        If argAssetClassNumber.Trim.Length = 0 AndAlso argAssetAllocationCategoryName.Trim.Length = 0 AndAlso argGICSSectorNumber.Trim.Length = 0 AndAlso argAssetID.Trim.Length = 0 AndAlso argAssetCode.Trim.Length = 0 AndAlso argInvestorID.Trim.Length = 0 AndAlso argCardID.Trim.Length = 0 Then
+                                        If argAssetClassNumber.Trim.Length = 0 AndAlso argAssetAllocationCategoryName.Trim.Length = 0 AndAlso argGICSSectorNumber.Trim.Length = 0 AndAlso argAssetID.Trim.Length = 0 AndAlso argAssetCode.Trim.Length = 0 AndAlso argInvestorID.Trim.Length = 0 AndAlso argFundManagerID.Trim.Length = 0 AndAlso argAdvisorID.Trim.Length = 0 AndAlso argBrokerID.Trim.Length = 0 AndAlso argCardID.Trim.Length = 0 Then
                                             'Abs yield type item
                                             Dim myString As String = myTransaction.ID & "-" & myLineItem.ID & " " & myAsset.ToString & " " & myAssetFraction.ToString("P")
                                             Select Case argFilterType

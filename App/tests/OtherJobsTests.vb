@@ -418,6 +418,15 @@ Public Class OtherJobsTests
                 Assert.Equal({"No Brokers Found"}, dlg.Seen)
             End Using
         End Using
+
+        ' A broker alone, set on CBA's lots: its dividend and the one reinvested, once each.
+        Dim objBroker As New Company("Harbour Broking", "Harbour Broking")
+        objBroker.IsBroker = True
+        objEntity.BusinessCardCollection.Add(objBroker)
+        For Each objLot As FinancialBase In objEntity.AssetCollection.Items.OfType(Of FinancialBase).Where(Function(a) a.Code = "CBA")
+            objLot.BrokerID = objBroker.ID
+        Next
+        Assert.Equal(420D, AnalysisHelper.GatherTypeRecords(#7/1/2023#, #6/30/2024#, TypeAnalysisUnitFilter.TransactionType, argBrokerID:=objBroker.ID).Cast(Of TypeAnalysisUnit).Sum(Function(u) u.ActualAmount))
     End Sub
 
     <Fact>
