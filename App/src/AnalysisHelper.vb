@@ -61,9 +61,9 @@ Imports Microsoft.Office.Interop
                         ' and as expense when it debits one. A credit to an expense account
                         ' therefore raises income rather than lowering expense. Lines on any other
                         ' account type set neither flag and are never added below.
-                        If (myAccount.Type = AccountType.Income OrElse myAccount.Type = AccountType.Expense) AndAlso myLineItem.LineItemType = LineItemType.Credit Then
+                        If Not myAccount Is Nothing AndAlso (myAccount.Type = AccountType.Income OrElse myAccount.Type = AccountType.Expense) AndAlso myLineItem.LineItemType = LineItemType.Credit Then
                             myIncomeLine = True
-                        ElseIf (myAccount.Type = AccountType.Income OrElse myAccount.Type = AccountType.Expense) AndAlso myLineItem.LineItemType = LineItemType.Debit Then
+                        ElseIf Not myAccount Is Nothing AndAlso (myAccount.Type = AccountType.Income OrElse myAccount.Type = AccountType.Expense) AndAlso myLineItem.LineItemType = LineItemType.Debit Then
                             myExpenseLine = True
                         End If
 

@@ -353,6 +353,10 @@ Public Class OtherJobsTests
                 Assert.Equal({"No Filter Selected"}, dlg.Seen)
             End Using
         End Using
+
+        ' A line whose account is gone from the ledger is passed over.
+        objEntity.AccountCollection.Remove(objEntity.AccountCollection.GetAccount("42010"))
+        Assert.Equal(360D, CDec(CType(AnalysisHelper.GatherLines(#7/1/2023#, #6/30/2024#, #6/30/2024#)(0), Hashtable)("41010")))
     End Sub
 
     <Fact>
