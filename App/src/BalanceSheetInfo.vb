@@ -146,13 +146,13 @@ Public Class BalanceSheetInfo
                             equityTotalConsolidatedPast = heading2CategoryTotalConsolidatedPast
                             equityTotalEntityCurrent = heading2CategoryTotalEntityCurrent
                             equityTotalEntityPast = heading2CategoryTotalEntityPast
-                            ' Unallocated profit is assets plus liabilities minus equity, for
-                            ' example 1000 + 200 - 900 = 300.
-                            unallocatedProfit = heading3CategoryTotalConsolidatedCurrent + liabilityTotalConsolidatedCurrent - equityTotalConsolidatedCurrent
-                            unallocatedProfitPast = heading3CategoryTotalConsolidatedPast + liabilityTotalConsolidatedPast - equityTotalConsolidatedPast
-                            unallocatedProfitEntityCurrent = heading3CategoryTotalEntityCurrent + liabilityTotalEntityCurrent - equityTotalEntityCurrent
-                            unallocatedProfitEntityPast = heading3CategoryTotalEntityPast + liabilityTotalEntityPast - equityTotalEntityPast
-                            ' Equity totals then include the unallocated profit, 900 + 300 = 1200
+                            ' Unallocated profit is assets minus liabilities minus equity, for
+                            ' example 1000 - 200 - 500 = 300.
+                            unallocatedProfit = heading3CategoryTotalConsolidatedCurrent - liabilityTotalConsolidatedCurrent - equityTotalConsolidatedCurrent
+                            unallocatedProfitPast = heading3CategoryTotalConsolidatedPast - liabilityTotalConsolidatedPast - equityTotalConsolidatedPast
+                            unallocatedProfitEntityCurrent = heading3CategoryTotalEntityCurrent - liabilityTotalEntityCurrent - equityTotalEntityCurrent
+                            unallocatedProfitEntityPast = heading3CategoryTotalEntityPast - liabilityTotalEntityPast - equityTotalEntityPast
+                            ' Equity totals then include the unallocated profit, 500 + 300 = 800
                             ' in the example above. These figures are used only as the Total
                             ' Equity of the unallocated profit row.
                             equityTotalConsolidatedCurrent += unallocatedProfit

@@ -485,6 +485,11 @@ Public Class ReportTests
         ' At detail level 1 no heading is listed above the unallocated profit.
         objSet = BalanceSheetInfo.CreateDataset(objEntity, New ArrayList From {objEntity}, #12/31/2023#, False, 1, False, Nothing, False, frmProgress)
         Assert.Contains(objSet.Tables(0).Rows.Cast(Of DataRow), Function(r) r("Title").ToString.Contains("Unallocated Profit"))
+        ' A loan adds as much to the liabilities as to the assets, so the unallocated profit stays.
+        objEntity.AccountCollection.Add(New Account("20000", "", "Loan", AccountType.Liability, False))
+        Posted(TransactionType.CashReceipt, #10/1/2023#, objBank.GLAccountNumber, "20000", 100D, "Loan")
+        objSet = BalanceSheetInfo.CreateDataset(objEntity, New ArrayList From {objEntity}, #12/31/2023#, False, 5, False, Nothing, False, frmProgress)
+        Assert.Equal(Utilities.FormatNumberForAccounting(90D), objSet.Tables(0).Rows.Cast(Of DataRow).Single(Function(r) r("Title").ToString.Contains("Unallocated Profit"))("EntityCurrent"))
     End Sub
 
     <Fact>
