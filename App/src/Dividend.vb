@@ -302,7 +302,7 @@
                 Next
                 ' The assets found must have a non-zero total cost on this date, or decimal
                 ' division throws DivideByZeroException. Example: a line of 50 over a total cost
-                ' of 1000 gives 0.05.
+                ' of 1000 gives 0.05, so a cost base of 2.00 a unit falls by 0.10.
                 decCostBasePercentage = objComponentLine.Amount / decTotalCostBase
                 ' A new table for each line keeps that line's before and after values apart from
                 ' other lines.
@@ -312,7 +312,7 @@
                     objFinancialInstrument = GlobalValues.CurrentEntity.AssetCollection.GetObjectById(strAssetID)
                     If Not objFinancialInstrument Is Nothing Then
                         decOriginalCostBase = objFinancialInstrument.CostBasePerUnit
-                        decDividendAmount = decCostBasePercentage
+                        decDividendAmount = objFinancialInstrument.CostBasePerUnit * decCostBasePercentage
                         decNewCostBase = objFinancialInstrument.CostBasePerUnit - decDividendAmount
                         objFinancialInstrument.CostBasePerUnit = decNewCostBase
                         ' Writes the changed instrument back to the entity's asset collection.

@@ -294,6 +294,12 @@ Public Class CashJobsTests
         Assert.Equal(70D, Bank(0)(datPaid) - Bank(0)(datStart.AddDays(1)))
         Assert.Equal(100D, Account("41010").BalanceOn(datPaid))
         Assert.Equal(-30D, Account("24030").BalanceOn(datPaid))
+        ' A tax-deferred line of 70 over the 1000 units lowers their cost base by 0.07 a unit.
+        Dim objDeferred As New Dividend(datPaid, DividendDistributionType.Distribution, "501", "ABC", False, False, 0D, "", "")
+        objDeferred.AssetIDs.Add(objShare.ID)
+        objDeferred.ComponentLines.Add(New ComponentLine("Tax Deferred Amount", "", True, 70D))
+        objDeferred.ProcessCostBaseReductions()
+        Assert.Equal(1.93D, CType(objEntity.AssetCollection.GetObjectById(objShare.ID), FinancialStandard).CostBasePerUnit)
     End Sub
 
     <Fact>
