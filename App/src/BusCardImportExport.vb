@@ -189,6 +189,10 @@ Public MustInherit Class BusCardImportExport
             ElseIf StrWebWork = "" Then
                 Ind.Web = StrWebHome
             End If
+            StrFaxHome = ""
+            StrFaxWork = ""
+            StrWebHome = ""
+            StrWebWork = ""
 
             Return Ind
         ElseIf Type = "Business" Then
@@ -200,16 +204,32 @@ Public MustInherit Class BusCardImportExport
                 BCCompany.CardName = StrCardName
                 BCCompany.CompanyName = StrCardName
             End If
+            ' Each value is copied and then its Shared field is reset, so the next import does not
+            ' inherit it.
+            StrCompany = ""
+            StrCardName = ""
 
             ' Home address goes to Address and work to SecondAddress, the same mapping Export uses
             ' when writing ADR;HOME and ADR;WORK.
             BCCompany.Address = AddHomeAddress
             BCCompany.SecondAddress = AddWorkAddress
             BCCompany.PhoneAH = StrPhoneAH
+            StrPhoneAH = ""
             BCCompany.PhoneBH = StrPhoneBH
+            StrPhoneBH = ""
             BCCompany.PhoneM = StrPhoneMob
+            StrPhoneMob = ""
             BCCompany.Notes = StrComment
+            StrComment = ""
             BCCompany.Email = StrEmail
+            StrEmail = ""
+
+            ' The name is unused for a Company but is cleared so a later Individual import does
+            ' not take this file's N: values.
+            StrFirstName = ""
+            StrLastName = ""
+            StrMiddleName = ""
+            StrTitle = ""
 
             If StrFaxHome = "" Then
                 BCCompany.Fax = StrFaxWork
@@ -222,6 +242,10 @@ Public MustInherit Class BusCardImportExport
             ElseIf StrWebWork = "" Then
                 BCCompany.Web = StrWebHome
             End If
+            StrFaxHome = ""
+            StrFaxWork = ""
+            StrWebHome = ""
+            StrWebWork = ""
 
             Return BCCompany
         Else

@@ -394,4 +394,15 @@ Public Class FormsTests
         Assert.Same(objCard, Assert.Single(objEntity.BusinessCardCollection.Items))
     End Sub
 
+    <Fact>
+    Public Sub BusinessCardImportTakesOnlyItsOwnFilesValues()
+        Dim strFolder As String = NewFolder()
+        File.WriteAllLines(Path.Combine(strFolder, "a.vcf"), {"ORG:Broker Ltd", "TEL;WORK:111", "NOTE:Old note", "ADR;WORK:;;1 Main St"})
+        File.WriteAllLines(Path.Combine(strFolder, "b.vcf"), {"ORG:Bank Ltd", "ADR;WORK:;;2 High St"})
+        Dim objBroker As BusinessCard = BusCardImportExport.Import(Path.Combine(strFolder, "a.vcf"), "Business")
+        Dim objBank As BusinessCard = BusCardImportExport.Import(Path.Combine(strFolder, "b.vcf"), "Business")
+        Assert.Equal("Bank Ltd", objBank.CardName)
+        Assert.Equal("", objBank.PhoneBH & objBank.Notes)
+    End Sub
+
 End Class
