@@ -212,7 +212,9 @@ Public MustInherit Class BusCardImportExport
             ' Home address goes to Address and work to SecondAddress, the same mapping Export uses
             ' when writing ADR;HOME and ADR;WORK.
             BCCompany.Address = AddHomeAddress
+            AddHomeAddress = New Address
             BCCompany.SecondAddress = AddWorkAddress
+            AddWorkAddress = New Address
             BCCompany.PhoneAH = StrPhoneAH
             StrPhoneAH = ""
             BCCompany.PhoneBH = StrPhoneBH

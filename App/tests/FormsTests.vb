@@ -403,6 +403,7 @@ Public Class FormsTests
         Dim objBank As BusinessCard = BusCardImportExport.Import(Path.Combine(strFolder, "b.vcf"), "Business")
         Assert.Equal("Bank Ltd", objBank.CardName)
         Assert.Equal("", objBank.PhoneBH & objBank.Notes)
+        Assert.Equal("1 Main St", objBroker.SecondAddress.Street)
     End Sub
 
 End Class
