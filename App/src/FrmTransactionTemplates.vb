@@ -429,6 +429,7 @@ Partial Public Class FrmTransactionTemplates
                                                     If currSchedule <= objTemplate.LastProcessedDate Then
                                                         objTemplate.DatesToProcess.RemoveAt(0)
                                                     End If
+                                                    If objTemplate.DatesToProcess.Count = 0 Then Exit Do
                                                     currSchedule = objTemplate.DatesToProcess.Item(0)
                                                 Loop Until currSchedule > objTemplate.LastProcessedDate
                                             End If
@@ -614,6 +615,7 @@ Partial Public Class FrmTransactionTemplates
                                                 If currSchedule <= objTemplate.LastProcessedDate Then
                                                     objTemplate.DatesToProcess.RemoveAt(0)
                                                 End If
+                                                If objTemplate.DatesToProcess.Count = 0 Then Exit Do
                                                 currSchedule = objTemplate.DatesToProcess.Item(0)
                                             Loop Until currSchedule > objTemplate.LastProcessedDate
                                         End If
@@ -816,6 +818,7 @@ Partial Public Class FrmTransactionTemplates
                                                 If currSchedule <= objTemplate.LastProcessedDate Then
                                                     objTemplate.DatesToProcess.RemoveAt(0)
                                                 End If
+                                                If objTemplate.DatesToProcess.Count = 0 Then Exit Do
                                                 currSchedule = objTemplate.DatesToProcess.Item(0)
                                             Loop Until currSchedule > objTemplate.LastProcessedDate
                                         End If

@@ -553,6 +553,19 @@ Public Class CashJobsTests
         Assert.Equal({datFirst, datFirst.AddMonths(3)}, colScheduled.Select(Function(t) t.DateMarked))
         Assert.Equal(-36D, Bank(0)(objEntity.EndOfPeriod))
         Assert.True(CDate(objTemplate.DatesToProcess(0)) >= Today)
+
+        ' Saved again to end today: every date up to then is posted, so none is left to process.
+        Using frm As New FrmTransactionTemplates
+            frm.Show()
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(0)
+            Find(Of DateControl)(frm, "dteEnd").DateValue = Today
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnSaveTemplate").PerformClick()
+                Assert.Equal({"Save Template", "Saved"}, dlg.Seen)
+            End Using
+        End Using
+        Assert.Empty(objTemplate.DatesToProcess)
     End Sub
 
     ''' <summary>
