@@ -495,14 +495,17 @@ Public MustInherit Class BusCardImportExport
                 Line = Line & "TEL;PAGER;VOICE:" & Chr(13) + Chr(10)
                 Line = Line & "TEL;WORK;FAX:" & Card.Fax & Chr(13) + Chr(10)
                 Line = Line & "TEL;HOME;FAX:" & Card.Fax & Chr(13) + Chr(10)
-                ' Both addresses must be set for a Company. Otherwise this line throws and the
-                ' outer Catch returns before any file is written.
-                Line = Line & "ADR;WORK:" & ";" & ";" & Card.SecondAddress.Street & ";" & _
-                Card.SecondAddress.Suburb & ";" & Card.SecondAddress.State & ";" & _
-                Card.SecondAddress.Postcode & ";" & Card.SecondAddress.Country & Chr(13) + Chr(10)
+                ' An address that is not set is left out, as for an Individual.
+                If Not Card.SecondAddress Is Nothing Then
+                    Line = Line & "ADR;WORK:" & ";" & ";" & Card.SecondAddress.Street & ";" & _
+                    Card.SecondAddress.Suburb & ";" & Card.SecondAddress.State & ";" & _
+                    Card.SecondAddress.Postcode & ";" & Card.SecondAddress.Country & Chr(13) + Chr(10)
+                End If
 
-                Line = Line & "ADR;HOME:" & ";" & ";" & Card.Address.Street & ";" & Card.Address.Suburb & ";" & _
-                Card.Address.State & ";" & Card.Address.Postcode & ";" & Card.Address.Country & Chr(13) + Chr(10)
+                If Not Card.Address Is Nothing Then
+                    Line = Line & "ADR;HOME:" & ";" & ";" & Card.Address.Street & ";" & Card.Address.Suburb & ";" & _
+                    Card.Address.State & ";" & Card.Address.Postcode & ";" & Card.Address.Country & Chr(13) + Chr(10)
+                End If
 
 
                 Line = Line & "URL;HOME:" & Card.Web & Chr(13) + Chr(10)

@@ -395,7 +395,7 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub BusinessCardImportTakesOnlyItsOwnFilesValues()
+    Public Sub BusinessCardImportAndExportKeepEachCardsOwnValues()
         Dim strFolder As String = NewFolder()
         File.WriteAllLines(Path.Combine(strFolder, "a.vcf"), {"ORG:Broker Ltd", "TEL;WORK:111", "NOTE:Old note", "ADR;WORK:;;1 Main St"})
         File.WriteAllLines(Path.Combine(strFolder, "b.vcf"), {"ORG:Bank Ltd", "ADR;WORK:;;2 High St"})
@@ -404,6 +404,11 @@ Public Class FormsTests
         Assert.Equal("Bank Ltd", objBank.CardName)
         Assert.Equal("", objBank.PhoneBH & objBank.Notes)
         Assert.Equal("1 Main St", objBroker.SecondAddress.Street)
+
+        ' A company card made on the screen has one address.
+        Dim strFund As String = Path.Combine(strFolder, "c.vcf")
+        BusCardImportExport.Export(strFund, New Company("Fund Ltd", "Fund Ltd") With {.Address = New Address("3 Bay Rd")})
+        Assert.Contains("ORG:Fund Ltd", File.ReadAllText(strFund))
     End Sub
 
 End Class
