@@ -176,17 +176,16 @@ Public MustInherit Class BusCardImportExport
             ' The company is unused for an Individual but is cleared so a later Business import
             ' does not take this file's ORG: value.
             StrCompany = ""
-            ' Fax takes the work number when home is empty, otherwise the home number when work is
-            ' empty. When both are set, neither is copied.
+            ' Fax takes the work number when home is empty, otherwise the home number.
             If StrFaxHome = "" Then
                 Ind.Fax = StrFaxWork
-            ElseIf StrFaxWork = "" Then
+            Else
                 Ind.Fax = StrFaxHome
             End If
 
             If StrWebHome = "" Then
                 Ind.Web = StrWebWork
-            ElseIf StrWebWork = "" Then
+            Else
                 Ind.Web = StrWebHome
             End If
             StrFaxHome = ""
@@ -235,13 +234,13 @@ Public MustInherit Class BusCardImportExport
 
             If StrFaxHome = "" Then
                 BCCompany.Fax = StrFaxWork
-            ElseIf StrFaxWork = "" Then
+            Else
                 BCCompany.Fax = StrFaxHome
             End If
 
             If StrWebHome = "" Then
                 BCCompany.Web = StrWebWork
-            ElseIf StrWebWork = "" Then
+            Else
                 BCCompany.Web = StrWebHome
             End If
             StrFaxHome = ""

@@ -407,8 +407,9 @@ Public Class FormsTests
 
         ' A company card made on the screen has one address.
         Dim strFund As String = Path.Combine(strFolder, "c.vcf")
-        BusCardImportExport.Export(strFund, New Company("Fund Ltd", "Fund Ltd") With {.Address = New Address("3 Bay Rd")})
+        BusCardImportExport.Export(strFund, New Company("Fund Ltd", "Fund Ltd") With {.Address = New Address("3 Bay Rd"), .Fax = "555"})
         Assert.Contains("ORG:Fund Ltd", File.ReadAllText(strFund))
+        Assert.Equal("555", BusCardImportExport.Import(strFund, "Business").Fax)
     End Sub
 
 End Class
