@@ -338,9 +338,9 @@ Partial Public Class FrmTransactionTemplates
                         ' for a Date. An untouched control therefore counts as missing.
                         If dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
                         If dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
-                        ' In VB a string equals Nothing when it is empty, so a blank box is also
-                        ' reported.
-                        If txtFreqNum.Text = Nothing Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
+                        ' Val gives 0 for a blank or unreadable box, so it is reported as well as a
+                        ' number below 1, which would never step the schedule on.
+                        If Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
                         ' Index 0 is the placeholder item added in Load.
                         If cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
 
@@ -395,25 +395,25 @@ Partial Public Class FrmTransactionTemplates
                                             ' ascending order. Example, weekly from 1 Mar to 20
                                             ' Mar: 1, 8 and 15 Mar are added, the next step gives
                                             ' 22 Mar, which is past the end, so the loop stops.
-                                            ' The step comes only from the period; txtFreqNum does
-                                            ' not enter it.
+                                            ' The step is the period times txtFreqNum, for example
+                                            ' every 2 weeks steps 14 days.
                                             Do
                                                 Select Case objTemplate.SchedulePeriod
                                                     Case "Days"
                                                         objTemplate.DatesToProcess.Add(currDate)
-                                                        currDate = currDate.AddDays(1)
+                                                        currDate = currDate.AddDays(objTemplate.ScheduleNumber)
                                                     Case "Weeks"
                                                         objTemplate.DatesToProcess.Add(currDate)
-                                                        currDate = currDate.AddDays(7)
+                                                        currDate = currDate.AddDays(7 * objTemplate.ScheduleNumber)
                                                     Case "Months"
                                                         objTemplate.DatesToProcess.Add(currDate)
                                                         ' AddMonths clamps to the last valid day, and each
                                                         ' step starts from the clamped date. Example: 31
                                                         ' Jan, then 28 Feb in a non-leap year, then 28 Mar.
-                                                        currDate = currDate.AddMonths(1)
+                                                        currDate = currDate.AddMonths(objTemplate.ScheduleNumber)
                                                     Case "Quarters"
                                                         objTemplate.DatesToProcess.Add(currDate)
-                                                        currDate = currDate.AddMonths(3)
+                                                        currDate = currDate.AddMonths(3 * objTemplate.ScheduleNumber)
                                                 End Select
                                             Loop Until currDate > objTemplate.ScheduleEnd
                                             'Remove previously processed dates (if template updated)
@@ -556,7 +556,7 @@ Partial Public Class FrmTransactionTemplates
                     fieldMissing = String.Empty
                     If dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
                     If dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
-                    If txtFreqNum.Text = Nothing Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
+                    If Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
                     If cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
 
                     If Not fieldMissing.Equals(String.Empty) Then
@@ -596,16 +596,16 @@ Partial Public Class FrmTransactionTemplates
                                             Select Case objTemplate.SchedulePeriod
                                                 Case "Days"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddDays(1)
+                                                    currDate = currDate.AddDays(objTemplate.ScheduleNumber)
                                                 Case "Weeks"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddDays(7)
+                                                    currDate = currDate.AddDays(7 * objTemplate.ScheduleNumber)
                                                 Case "Months"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(1)
+                                                    currDate = currDate.AddMonths(objTemplate.ScheduleNumber)
                                                 Case "Quarters"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(3)
+                                                    currDate = currDate.AddMonths(3 * objTemplate.ScheduleNumber)
                                             End Select
                                         Loop Until currDate > objTemplate.ScheduleEnd
                                         'Remove previously processed dates (if template updated)
@@ -754,7 +754,7 @@ Partial Public Class FrmTransactionTemplates
                     ' asks the user to retry.
                     If dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
                     If dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
-                    If txtFreqNum.Text = Nothing Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
+                    If Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
                     If cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
 
                     If Not fieldMissing.Equals(String.Empty) Then
@@ -799,16 +799,16 @@ Partial Public Class FrmTransactionTemplates
                                             Select Case objTemplate.SchedulePeriod
                                                 Case "Days"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddDays(1)
+                                                    currDate = currDate.AddDays(objTemplate.ScheduleNumber)
                                                 Case "Weeks"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddDays(7)
+                                                    currDate = currDate.AddDays(7 * objTemplate.ScheduleNumber)
                                                 Case "Months"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(1)
+                                                    currDate = currDate.AddMonths(objTemplate.ScheduleNumber)
                                                 Case "Quarters"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(3)
+                                                    currDate = currDate.AddMonths(3 * objTemplate.ScheduleNumber)
                                             End Select
                                         Loop Until currDate > objTemplate.ScheduleEnd
                                         'Remove previously processed dates (if template updated)

@@ -531,6 +531,15 @@ Public Class CashJobsTests
             End Using
             Assert.True(objTemplate.IsScheduled)
             Assert.Equal(datFirst.AddMonths(3), objTemplate.DatesToProcess(1))
+            ' Once every 2 quarters steps six months; then it is set back to every quarter.
+            For Each strNumber As String In {"2", "1"}
+                Find(Of TextBox)(frm, "txtFreqNum").Text = strNumber
+                Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                    Find(Of Button)(frm, "btnSaveTemplate").PerformClick()
+                    Assert.Equal({"Save Template", "Saved"}, dlg.Seen)
+                End Using
+                Assert.Equal(datFirst.AddMonths(3 * CInt(strNumber)), objTemplate.DatesToProcess(1))
+            Next
 
             ' Load opens the template in the general journal, ready to post.
             Find(Of Button)(frm, "btnLoad").PerformClick()
