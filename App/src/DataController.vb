@@ -206,6 +206,30 @@ Public Class DataController
 
     End Class
 
+    ''' <summary>
+    ''' Lets an entity file create only what an entity holds: the program's own types (not its data
+    ''' sets, which read their tables with a formatter of their own) and the framework's primitives,
+    ''' strings, dates, collections, cultures and colours.
+    ''' </summary>
+    Private Class EntityFileBinder : Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            Dim l_type As Type = Type.GetType(typeName & ", " & assemblyName, True)
+            If Not IsEntityType(l_type) Then Throw New System.Runtime.Serialization.SerializationException("An entity file cannot hold the type " & l_type.FullName & ".")
+            Return l_type
+        End Function
+
+        Private Shared Function IsEntityType(ByVal argType As Type) As Boolean
+            If argType.IsArray Then Return IsEntityType(argType.GetElementType())
+            If argType.IsGenericType AndAlso Not argType.IsGenericTypeDefinition Then Return IsEntityType(argType.GetGenericTypeDefinition()) AndAlso Array.TrueForAll(argType.GetGenericArguments(), AddressOf IsEntityType)
+            If argType.Assembly Is GetType(Entity).Assembly Then Return Not GetType(System.Runtime.Serialization.ISerializable).IsAssignableFrom(argType)
+            If argType.IsPrimitive OrElse argType.IsEnum Then Return True
+            If argType.Assembly Is GetType(Object).Assembly AndAlso Array.IndexOf(New String() {"System.Collections", "System.Collections.Generic", "System.Globalization"}, argType.Namespace) >= 0 Then Return True
+            Return Array.IndexOf(New Type() {GetType(Object), GetType(String), GetType(Decimal), GetType(Date), GetType(TimeSpan), GetType(Nullable(Of )), GetType(System.Drawing.Color)}, argType) >= 0
+        End Function
+
+    End Class
+
 
     Public Shared Function CreateBackup(ByVal ArgsFilePathsList As ArrayList, ByVal argsBackUpResultCallback As BackUpResultCallback) As Boolean
 
@@ -271,6 +295,7 @@ Public Class DataController
 
                 Dim l_fileStream As New FileStream(argDefinition.FullPath, FileMode.Open)
                 Dim l_binaryFormatter As New BinaryFormatter()
+                l_binaryFormatter.Binder = New EntityFileBinder()
 
                 Dim m_Entity As Entity
                 m_Entity = CType(l_binaryFormatter.Deserialize(l_fileStream), Entity)
@@ -327,6 +352,7 @@ Public Class DataController
         Try
 
             Dim l_binaryFormatter As New BinaryFormatter()
+            l_binaryFormatter.Binder = New EntityFileBinder()
             Dim l_fileStream As New FileStream(ArgFullFileName, FileMode.Open)
 
             Dim m_Entity As Entity

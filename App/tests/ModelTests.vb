@@ -203,6 +203,12 @@ Public Class ModelTests
         End While
         Assert.True(Controller.SafeToExit)
         Dim objLoaded As Entity = Controller.LoadEntity(New EntityDefinition("Model Test", strFolder & "\" & "Model Test.minv"))
+        ' A file holding a type that no entity holds (here in an account's tag) is refused, not built.
+        objEntity.AccountCollection.GetAccount("11010").Tag = New Text.StringBuilder("note")
+        Controller.SaveCurrentEntityAs(strFolder, "Tagged.minv")
+        Using New Dialogs()
+            Assert.Null(DataController.LoadEntityFromFile(Path.Combine(strFolder, "Tagged.minv")))
+        End Using
         Directory.Delete(strFolder, True)
 
         GlobalValues.CurrentEntity = objLoaded
