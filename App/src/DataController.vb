@@ -34,10 +34,11 @@ Public Class DataController
         l_thread.Start()
 
         If argExitAfter Then
-            While Not blnSavingFinished
+            While Not blnSavingFinished AndAlso l_thread.IsAlive
                 System.Threading.Thread.Sleep(10)
             End While
 
+            If Not blnSavingFinished Then Throw New IOException("The entity could not be saved to " & GlobalValues.EntitySourceFolder & "\" & GlobalValues.EntityFileName & ".")
             Application.Exit()
 
         End If

@@ -202,6 +202,10 @@ Public Class ModelTests
             intWait += 1
         End While
         Assert.True(Controller.SafeToExit)
+        ' Saving on exit to a folder that is gone ends with an error, not a wait that never ends.
+        GlobalValues.EntitySourceFolder = Path.Combine(strFolder, "Gone")
+        Dim tskExit As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Controller.SaveCurrentEntity(True))
+        Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskExit.Wait(5000)).InnerException)
         Dim objLoaded As Entity = Controller.LoadEntity(New EntityDefinition("Model Test", strFolder & "\" & "Model Test.minv"))
         ' A file holding a type that no entity holds (here in an account's tag) is refused, not built.
         objEntity.AccountCollection.GetAccount("11010").Tag = New Text.StringBuilder("note")
