@@ -123,7 +123,7 @@ Public Class ZipUtility
 
     ''' <summary>
     ''' Entry names are relative to the folder's parent, so the folder itself stays the top level. A
-    ''' root folder has no parent, and that error is silently swallowed.
+    ''' root folder has no parent. Failures are shown in a message box, not thrown.
     ''' </summary>
     Public Shared Sub ZipFolderWithOutParentDirectoryStructure(ByVal argsDirInfo As DirectoryInfo, ByVal argsZipFileNameWithPath As String)
 
@@ -179,8 +179,11 @@ Public Class ZipUtility
 
         Catch ex2 As java.lang.Exception
 
+            MessageBox.Show(ex2.ToString & " " & ex2.StackTrace)
 
         Catch ex As Exception
+
+            MessageBox.Show(ex.ToString & vbNewLine & ex.StackTrace)
 
         End Try
 

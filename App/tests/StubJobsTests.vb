@@ -36,6 +36,12 @@ Public Class BackupRestoreTests
         Assert.Equal(bytEntity, File.ReadAllBytes(Path.Combine(strTemp, "Zip Test", "ZipTest.minv")))
         Assert.Equal("attachment", File.ReadAllText(Path.Combine(strTemp, "Zip Test", "Attachments", "note.txt")))
         Assert.False(File.Exists(Path.Combine(strTemp, "Zip Test", "unchecked.txt")))
+
+        ' Zipping a drive root, which has no parent folder, tells of the failure.
+        Using dlgFailure As New Dialogs()
+            ZipUtility.ZipFolderWithOutParentDirectoryStructure(New DirectoryInfo(Path.GetPathRoot(strRoot)), Path.Combine(strRoot, "Root.zip"))
+            Assert.Single(dlgFailure.Seen)
+        End Using
     End Sub
 
 End Class
