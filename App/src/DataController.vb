@@ -21,6 +21,8 @@ Public Class DataController
     End Property
 
 
+    Private Shared m_saveThread As System.Threading.Thread
+
     Private Shared m_objFileLockMutex As New System.Threading.Mutex(False, "FileLockMutexName")
 
     Private Shared Backup_objFileLockMutex As New System.Threading.Mutex(False, "BackupFileLockMutex")
@@ -30,15 +32,14 @@ Public Class DataController
 
         blnSavingFinished = False
 
-        Dim l_thread As New System.Threading.Thread(AddressOf SaveCurrent)
-        l_thread.Start()
+        m_saveThread = New System.Threading.Thread(AddressOf SaveCurrent)
+        m_saveThread.Start()
 
         If argExitAfter Then
-            While Not blnSavingFinished AndAlso l_thread.IsAlive
+            While Not SafeToExit()
                 System.Threading.Thread.Sleep(10)
             End While
 
-            If Not blnSavingFinished Then Throw New IOException("The entity could not be saved to " & GlobalValues.EntitySourceFolder & "\" & GlobalValues.EntityFileName & ".")
             Application.Exit()
 
         End If
@@ -84,7 +85,11 @@ Public Class DataController
 
     End Sub
 
+    ''' <summary>
+    ''' True once the last save has finished; a save thread that ended without finishing throws.
+    ''' </summary>
     Public Shared Function SafeToExit() As Boolean
+        If Not blnSavingFinished AndAlso Not m_saveThread.IsAlive Then Throw New IOException("The entity could not be saved to " & GlobalValues.EntitySourceFolder & "\" & GlobalValues.EntityFileName & ".")
         Return blnSavingFinished
 
     End Function

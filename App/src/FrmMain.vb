@@ -377,7 +377,8 @@ Partial Public Class FrmMain
                 GlobalValues.CurrentEntity.IsOpen = False
             End If
             Controller.SaveCurrentEntity(ArgsBoolExitAfter)
-            ' Spins on the calling thread until SafeToExit reports true; there is no timeout.
+            ' Spins on the calling thread until SafeToExit reports true, or throws for a save that
+            ' ended without saving.
             While Not Controller.SafeToExit()
             End While
             CloseEntity = True

@@ -206,6 +206,13 @@ Public Class ModelTests
         GlobalValues.EntitySourceFolder = Path.Combine(strFolder, "Gone")
         Dim tskExit As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Controller.SaveCurrentEntity(True))
         Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskExit.Wait(5000)).InnerException)
+        ' So does the wait of FrmMain.CloseEntity when the entity is switched.
+        Controller.SaveCurrentEntity(False)
+        Dim tskSwitch As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub()
+                                                                              While Not Controller.SafeToExit()
+                                                                              End While
+                                                                          End Sub)
+        Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskSwitch.Wait(5000)).InnerException)
         Dim objLoaded As Entity = Controller.LoadEntity(New EntityDefinition("Model Test", strFolder & "\" & "Model Test.minv"))
         ' A file holding a type that no entity holds (here in an account's tag) is refused, not built.
         objEntity.AccountCollection.GetAccount("11010").Tag = New Text.StringBuilder("note")
