@@ -1,5 +1,8 @@
+using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.IO;
+using System.Reflection;
 using DravoTec.WinForms;
 using DravoTec.WinForms.Internal;
 using Xunit;
@@ -102,12 +105,15 @@ namespace DravoTec.WinForms.Financial.Tests
             Analytical saved = new Analytical();
             saved.PricesLegendText = "Quotes";
             saved.PriceDisplay = PriceDisplay.Close;
-            Store store = new Store { FileVersion = 2 };
-            ((IPersistable)saved).Serialize(true, store);
+            MemoryStream stream = new MemoryStream();
+            Save(saved, stream);
 
             Analytical loaded = new Analytical();
-            store.Saving = false;
-            ((IPersistable)loaded).Serialize(false, store);
+            IPersistBase reader = (IPersistBase)Activator.CreateInstance(Designer.GetType("DravoTec.Designer.XmlPersister"), new MemoryStream(stream.ToArray()), loaded, null);
+            Assert.True(reader.Start(loaded, "ANALYTICAL", PersFlags.None));
+            reader.FileVersion = 2;
+            ((IPersistable)loaded).Serialize(false, reader);
+            reader.Dispose();
             Assert.Equal("Quotes", loaded.PricesLegendText);
             Assert.Equal(PriceDisplay.Close, loaded.PriceDisplay);
         }
@@ -119,8 +125,20 @@ namespace DravoTec.WinForms.Financial.Tests
             galleries.Current = Galleries.Gallery.Analytical;
             // The chart the galleries were last attached to now shows plain lines.
             galleries.lastChart = new Chart();
-            ((IPersistable)galleries).Serialize(true, new Store { FileVersion = 2 });
+            Save(galleries, new MemoryStream());
             Assert.Equal(Galleries.Gallery.None, galleries.Current);
+        }
+
+        // The Designer part's XML persister writes the settings, as the Annotation tests use it.
+        static readonly Assembly Designer = Assembly.Load("DravoTec.Designer");
+
+        static void Save(IPersistable settings, MemoryStream stream)
+        {
+            IPersistBase writer = (IPersistBase)Activator.CreateInstance(Designer.GetType("DravoTec.Designer.XmlStreamPersister"), stream, null);
+            writer.Start(settings, "ANALYTICAL", PersFlags.None);
+            writer.FileVersion = 2;
+            settings.Serialize(true, writer);
+            writer.Dispose();
         }
 
         [Fact]
