@@ -401,7 +401,7 @@ Public Class DataController
         End If
 
         ' get collection of types as directory names from ..\files\EntityTypeFolder
-        Dim l_entityTypeDirectories As ArrayList = Nothing
+        Dim l_entityTypeDirectories As New ArrayList
         If Directory.Exists(l_dirToUse) Then
             l_entityTypeDirectories = New ArrayList(Directory.GetDirectories(l_dirToUse))
         End If
@@ -423,7 +423,7 @@ Public Class DataController
 
 
         ' get collection of types as directory names from ..\files\EntityTypeFolder
-        Dim l_entityTypeDirectories As ArrayList = Nothing
+        Dim l_entityTypeDirectories As New ArrayList
         If Directory.Exists(l_dirToUse) Then
             l_entityTypeDirectories = New ArrayList(Directory.GetDirectories(l_dirToUse))
         End If

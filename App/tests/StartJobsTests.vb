@@ -515,6 +515,14 @@ Public Class StartJobsTests
         WaitForSave()
         Assert.Equal("en", GlobalValues.CurrentEntity.CultureInfo.Name)
         Assert.Equal("Individual", GlobalValues.CurrentEntity.EntityType)
+        ' With no files folder for the culture and none for the default, the settings find no entity types.
+        Dim strFilesPath As String = ManageInvestRegistry.FilesPath
+        ManageInvestRegistry.FilesPath = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
+        Try
+            Assert.Empty(Controller.LoadEntityTypes(New CultureInfo("en")))
+        Finally
+            ManageInvestRegistry.FilesPath = strFilesPath
+        End Try
         Application.CurrentCulture = CultureInfo.InvariantCulture
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
     End Sub
