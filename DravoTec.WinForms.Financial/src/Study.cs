@@ -483,9 +483,9 @@ namespace DravoTec.WinForms.Financial
         SourceData oldDataSource = this.dataSource;
 
         // The value is applied for a trial binding check and rolled back when no valid series
-        // matches it.
+        // matches it. A study not yet on a chart has no binding to check and takes the value.
         this.dataSource = (SourceData)value;
-        if (!this.HasValidDataBinding())
+        if (this.IsAttached && !this.HasValidDataBinding())
           this.dataSource = oldDataSource;
         else
         {

@@ -224,6 +224,11 @@ namespace DravoTec.WinForms.Financial.Tests
                 Assert.True(study.UpdateValues());
             }
 
+            // A study not yet on a chart takes the series it is given.
+            Study detached = new SimpleMovingAverage(2);
+            detached.DataSeriesEditor = DataSeriesEditor.OpenPrice;
+            Assert.Equal(SourceData.OpenPrice, detached.DataSeries);
+
             IDataArray y = ((IData)fin.Renderer.ChartData).Y;
             Equal(y, 5, 9, 10, 11.5, 11.5);
             Equal(y, 6, -50, -25, -40, -75);
