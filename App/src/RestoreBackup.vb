@@ -27,6 +27,7 @@ Partial Public Class RestoreBackup
     Private _FrmSelectEntityObjRef As FrmSelectEntity
     Private _FrmMainRef As FrmMain
     Private _boolCopyFailed As Boolean
+    Private _boolExtractionFailed As Boolean
     ''' <summary>
     ''' The overwrite default is True and Shared, so changing OverWriteFiles affects every restore
     ''' in the process.
@@ -291,7 +292,13 @@ Partial Public Class RestoreBackup
         Console.WriteLine("Thread 2")
         'Will start the unzipping process in to the TempFolderPath. 
         'When this is completed we will be able to continue on.
-        ZipUtility.UnzipBackedUpZipFile(ZipToRestoreFrom, TempFolderPath)
+        _boolExtractionFailed = False
+        Try
+            ZipUtility.UnzipBackedUpZipFile(ZipToRestoreFrom, TempFolderPath)
+        Catch ex As Exception
+            _boolExtractionFailed = True
+            MessageBox.Show("The backup could not be extracted: " & ex.Message, "Restoration Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
     End Sub
 
@@ -354,7 +361,7 @@ Partial Public Class RestoreBackup
         ThreadForExtraction.Join()
 
         'Unzipping is complete.
-        RaiseEvent ExtractionCompleted()
+        If Not _boolExtractionFailed Then RaiseEvent ExtractionCompleted()
 
     End Sub
 

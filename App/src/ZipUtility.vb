@@ -319,7 +319,8 @@ Public Class ZipUtility
 
     ''' <summary>
     ''' A null or empty archive name returns without doing anything. A null or empty target uses the
-    ''' current directory.
+    ''' current directory. A failure (a corrupt archive, a target that cannot be written) is thrown
+    ''' to the caller.
     ''' </summary>
     Public Shared Sub UnzipBackedUpZipFile(ByVal ArgsFile As String, ByVal ArgsPath As String)
         Try
@@ -449,8 +450,10 @@ Public Class ZipUtility
             LObjFR.UpdateSetComplete()
 
         Catch ex As java.io.IOException
+            Throw
         Catch ex As Exception
             Console.WriteLine(ex.ToString() & " " & ex.StackTrace)
+            Throw
         End Try
     End Sub
 

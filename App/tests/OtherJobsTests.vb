@@ -1011,6 +1011,16 @@ Public Class OtherJobsTests
             Dim strRestored As String = Path.Combine(strTarget, "Other Jobs")
             ' The entity is listed already, in another folder: its entry takes the restored path.
             GlobalValues.EntityRegistry.Add(New EntityDefinition("Other Jobs", Path.Combine(NewFolder(), "Other Jobs.minv")))
+            ' A damaged zip is reported once unpacking fails, and the restore goes no further.
+            Dim strDamaged As String = Path.Combine(NewFolder(), "Damaged.zip")
+            File.WriteAllText(strDamaged, "not a zip")
+            Dim objFailed As New RestoreBackup With {.ZipToRestoreFrom = strDamaged}
+            objFailed.ConfirmTempFolder()
+            Using dlg As New Dialogs()
+                ConfirmFolder(NewFolder())
+                Assert.Equal({"Restoration Error"}, dlg.Seen)
+            End Using
+            Assert.DoesNotContain(Application.OpenForms.OfType(Of FrmFolderConfirmer), Function(f) f.Visible)
             Dim objRestore As New RestoreBackup
             objRestore.FrmSelectEntityRef = New FrmSelectEntity
             objRestore.ZipToRestoreFrom = strZip
