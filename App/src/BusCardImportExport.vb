@@ -421,8 +421,8 @@ Public MustInherit Class BusCardImportExport
     '  -------------------------------------------------------------------------- 
     Public Shared Sub Export(ByVal Filename As String, ByVal Card As BusinessCard)
 
-        ' Any failure while building or writing is swallowed, and the caller gets no sign that the
-        ' file was not written.
+        ' A failure while building or writing is shown in a message box, so the user learns that
+        ' the file was not written.
         Try
             Dim sr As StreamWriter
             Dim Line As String
@@ -517,7 +517,8 @@ Public MustInherit Class BusCardImportExport
             sr = New StreamWriter(Filename)
             sr.Write(Line)
             sr.Close()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("The business card could not be exported: " & ex.Message, "Export Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
 
         End Try

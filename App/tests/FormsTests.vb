@@ -409,7 +409,14 @@ Public Class FormsTests
         Dim strFund As String = Path.Combine(strFolder, "c.vcf")
         BusCardImportExport.Export(strFund, New Company("Fund Ltd", "Fund Ltd") With {.Address = New Address("3 Bay Rd"), .Fax = "555"})
         Assert.Contains("ORG:Fund Ltd", File.ReadAllText(strFund))
-        Assert.Equal("555", BusCardImportExport.Import(strFund, "Business").Fax)
+        Dim objFund As Company = CType(BusCardImportExport.Import(strFund, "Business"), Company)
+        Assert.Equal("555", objFund.Fax)
+
+        ' A file that cannot be written is reported.
+        Using dlg As New Dialogs()
+            BusCardImportExport.Export(Path.Combine(strFolder, "missing", "d.vcf"), objFund)
+            Assert.Equal({"Export Failed"}, dlg.Seen)
+        End Using
     End Sub
 
 End Class
