@@ -225,8 +225,9 @@ Public MustInherit Class BusCardImportExport
             BCCompany.Email = StrEmail
             StrEmail = ""
 
-            ' The name is unused for a Company but is cleared so a later Individual import does
-            ' not take this file's N: values.
+            ' The N: name is the contact person (Export writes it in the first-name position). It
+            ' is cleared once copied so a later Individual import does not take this file's values.
+            BCCompany.ContactPerson = Trim(StrFirstName & " " & StrLastName)
             StrFirstName = ""
             StrLastName = ""
             StrMiddleName = ""

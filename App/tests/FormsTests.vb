@@ -407,10 +407,11 @@ Public Class FormsTests
 
         ' A company card made on the screen has one address.
         Dim strFund As String = Path.Combine(strFolder, "c.vcf")
-        BusCardImportExport.Export(strFund, New Company("Fund Ltd", "Fund Ltd") With {.Address = New Address("3 Bay Rd"), .Fax = "555"})
+        BusCardImportExport.Export(strFund, New Company("Fund Ltd", "Fund Ltd") With {.Address = New Address("3 Bay Rd"), .Fax = "555", .ContactPerson = "Jan Lee"})
         Assert.Contains("ORG:Fund Ltd", File.ReadAllText(strFund))
         Dim objFund As Company = CType(BusCardImportExport.Import(strFund, "Business"), Company)
         Assert.Equal("555", objFund.Fax)
+        Assert.Equal("Jan Lee", objFund.ContactPerson)
 
         ' A file that cannot be written is reported.
         Using dlg As New Dialogs()
