@@ -370,10 +370,10 @@ Partial Public Class FrmTransactionTemplates
                                 objSelectedTemplate = CType(trvItems.SelectedNode.Tag, Template)
 
                                 For Each objTemplate As Template In GlobalValues.CurrentEntity.TemplateCollection.Items
-                                    ' Templates are matched by Name, not by reference. This loop
-                                    ' has no Exit For, so every template sharing the selected name
-                                    ' gets the new values. SaveChanges and btnSaveTemplate_Click
-                                    ' stop at the first match.
+                                    ' Templates are matched by Name, not by reference. Exit For
+                                    ' below stops at the first match, as in SaveChanges and
+                                    ' btnSaveTemplate_Click, so a template later in the collection
+                                    ' that bears the new name is not overwritten too.
                                     If objTemplate.Name = objSelectedTemplate.Name Then
                                         ' The rename happens inside the match loop. The tree text
                                         ' is only rebuilt by DrawTree.
@@ -437,6 +437,7 @@ Partial Public Class FrmTransactionTemplates
                                         Else
                                             objTemplate.DatesToProcess = Nothing
                                         End If
+                                        Exit For
                                     End If
                                 Next
 

@@ -575,6 +575,22 @@ Public Class CashJobsTests
             End Using
         End Using
         Assert.Empty(objTemplate.DatesToProcess)
+
+        ' Renamed to the name of a template later in the list and left for it: only the renamed one is saved.
+        Dim objOther As New Template With {.Name = "Bank fee", .Type = TransactionType.GeneralJournal, .DateMarked = datStart.AddDays(5)}
+        objEntity.TemplateCollection.Add(objOther)
+        Using frm As New FrmTransactionTemplates
+            frm.Show()
+            Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(0)
+            Find(Of TextBox)(frm, "txtName").Text = "Bank fee"
+            Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
+                trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(1)
+                Assert.Equal({"Template Changed"}, dlg.Seen)
+            End Using
+        End Using
+        Assert.Equal("Bank fee", objTemplate.Name)
+        Assert.False(objOther.IsScheduled)
     End Sub
 
     ''' <summary>
