@@ -330,19 +330,19 @@ Partial Public Class FrmTransactionTemplates
                              "Do you wish to save your changes?", "Template Changed", _
                        MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-                        'check if start date, end date, frequency num or frequency period not filled
+                        'check if start date, end date, frequency num or frequency period not filled (for a scheduled template)
                         Dim msgStart As String = "The following fields have not been entered or selected:" & ControlChars.NewLine & ControlChars.NewLine
                         Dim fieldMissing As String
                         fieldMissing = String.Empty
                         ' DateValue starts at New Date(0) in the designer, which equals Nothing
                         ' for a Date. An untouched control therefore counts as missing.
-                        If dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
-                        If dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
+                        If chkRegularTrans.Checked AndAlso dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
+                        If chkRegularTrans.Checked AndAlso dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
                         ' Val gives 0 for a blank or unreadable box, so it is reported as well as a
                         ' number below 1, which would never step the schedule on.
-                        If Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
+                        If chkRegularTrans.Checked AndAlso Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
                         ' Index 0 is the placeholder item added in Load.
-                        If cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
+                        If chkRegularTrans.Checked AndAlso cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
 
                         If Not fieldMissing.Equals(String.Empty) Then
                             MessageBox.Show(msgStart & fieldMissing, "Fields Not Filled", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -354,11 +354,11 @@ Partial Public Class FrmTransactionTemplates
                         ' end before today. Only the first failure is reported.
                         If Not bCheckError Then
                             'check if end date is after today
-                            If dteEnd.DateValue < dteStart.DateValue Then
+                            If chkRegularTrans.Checked AndAlso dteEnd.DateValue < dteStart.DateValue Then
                                 msgStart = "End date should not be before start date. Please enter an end date later than the start date."
                                 MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 e.Cancel = True
-                            ElseIf dteEnd.DateValue < DateTime.Now.Date Then
+                            ElseIf chkRegularTrans.Checked AndAlso dteEnd.DateValue < DateTime.Now.Date Then
                                 msgStart = "Please enter an end date after today and try again."
                                 MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 e.Cancel = True
@@ -380,14 +380,14 @@ Partial Public Class FrmTransactionTemplates
                                         objTemplate.Name = txtName.Text
                                         objTemplate.ScheduleStart = Me.dteStart.DateValue
                                         objTemplate.ScheduleEnd = Me.dteEnd.DateValue
-                                        objTemplate.ScheduleNumber = txtFreqNum.Text
+                                        objTemplate.ScheduleNumber = Val(txtFreqNum.Text)
                                         ' The stored period is the enum name, such as "Days",
                                         ' "Weeks" or "Months". The Select Case below matches on
                                         ' those exact strings.
                                         objTemplate.SchedulePeriod = [Enum].GetName(GetType(SchedulePeriod), cmbFreqPeriod.SelectedIndex)
                                         objTemplate.IsScheduled = chkRegularTrans.Checked
                                         'Fill up ArrayList
-                                        If cmbFreqPeriod.SelectedIndex > 0 Then
+                                        If chkRegularTrans.Checked AndAlso cmbFreqPeriod.SelectedIndex > 0 Then
                                             objTemplate.DatesToProcess = New ArrayList
                                             Dim currDate As Date = dteStart.DateValue
                                             ' The body runs before the end test, so the start date
@@ -551,14 +551,14 @@ Partial Public Class FrmTransactionTemplates
                 "Are you sure you wish to save?"
                 If MessageBox.Show(strMessage, "Save Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-                    'check if start date, end date, frequency num or frequency period not filled
+                    'check if start date, end date, frequency num or frequency period not filled (for a scheduled template)
                     Dim msgStart As String = "The following fields have not been entered or selected:" & ControlChars.NewLine & ControlChars.NewLine
                     Dim fieldMissing As String
                     fieldMissing = String.Empty
-                    If dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
-                    If dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
-                    If Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
-                    If cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
+                    If chkRegularTrans.Checked AndAlso dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
+                    If chkRegularTrans.Checked AndAlso dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
+                    If chkRegularTrans.Checked AndAlso Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
+                    If chkRegularTrans.Checked AndAlso cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
 
                     If Not fieldMissing.Equals(String.Empty) Then
                         fieldMissing += ControlChars.CrLf & ControlChars.CrLf & "Please enter the fields above and try again."
@@ -568,10 +568,10 @@ Partial Public Class FrmTransactionTemplates
 
                     If Not bCheckError Then
                         'check if end date is after today
-                        If dteEnd.DateValue < dteStart.DateValue Then
+                        If chkRegularTrans.Checked AndAlso dteEnd.DateValue < dteStart.DateValue Then
                             msgStart = "End date should not be before start date. Please enter an end date later than the start date."
                             MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        ElseIf dteEnd.DateValue < DateTime.Now.Date Then
+                        ElseIf chkRegularTrans.Checked AndAlso dteEnd.DateValue < DateTime.Now.Date Then
                             msgStart = "Please enter an end date after today and try again."
                             MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Else
@@ -586,11 +586,11 @@ Partial Public Class FrmTransactionTemplates
                                     objTemplate.Name = txtName.Text
                                     objTemplate.ScheduleStart = Me.dteStart.DateValue
                                     objTemplate.ScheduleEnd = Me.dteEnd.DateValue
-                                    objTemplate.ScheduleNumber = txtFreqNum.Text
+                                    objTemplate.ScheduleNumber = Val(txtFreqNum.Text)
                                     objTemplate.SchedulePeriod = [Enum].GetName(GetType(SchedulePeriod), cmbFreqPeriod.SelectedIndex)
                                     objTemplate.IsScheduled = chkRegularTrans.Checked
                                     'Fill up ArrayList
-                                    If cmbFreqPeriod.SelectedIndex > 0 Then
+                                    If chkRegularTrans.Checked AndAlso cmbFreqPeriod.SelectedIndex > 0 Then
                                         objTemplate.DatesToProcess = New ArrayList
                                         Dim currDate As Date = dteStart.DateValue
                                         Do
@@ -747,16 +747,16 @@ Partial Public Class FrmTransactionTemplates
                 "Are you sure you wish to save?"
                 If MessageBox.Show(strMessage, "Save Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-                    'check if start date, end date, frequency num or frequency period not filled
+                    'check if start date, end date, frequency num or frequency period not filled (for a scheduled template)
                     Dim msgStart As String = "The following fields have not been entered or selected:" & ControlChars.NewLine & ControlChars.NewLine
                     Dim fieldMissing As String
                     fieldMissing = String.Empty
                     ' Same required-field check as in trvItems_BeforeSelect. Here the message also
                     ' asks the user to retry.
-                    If dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
-                    If dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
-                    If Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
-                    If cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
+                    If chkRegularTrans.Checked AndAlso dteStart.DateValue = Nothing Then fieldMissing += " - Start Date" & ControlChars.NewLine
+                    If chkRegularTrans.Checked AndAlso dteEnd.DateValue = Nothing Then fieldMissing += " - End Date" & ControlChars.NewLine
+                    If chkRegularTrans.Checked AndAlso Val(txtFreqNum.Text) < 1 Then fieldMissing += " - Frequency Number" & ControlChars.NewLine
+                    If chkRegularTrans.Checked AndAlso cmbFreqPeriod.SelectedIndex = 0 Then fieldMissing += " - Frequency Period"
 
                     If Not fieldMissing.Equals(String.Empty) Then
                         fieldMissing += ControlChars.CrLf & ControlChars.CrLf & "Please enter the fields above and try again."
@@ -766,10 +766,10 @@ Partial Public Class FrmTransactionTemplates
 
                     If Not bCheckError Then
                         'check if end date is after today
-                        If dteEnd.DateValue < dteStart.DateValue Then
+                        If chkRegularTrans.Checked AndAlso dteEnd.DateValue < dteStart.DateValue Then
                             msgStart = "End date should not be before start date. Please enter an end date later than the start date."
                             MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        ElseIf dteEnd.DateValue < DateTime.Now.Date Then
+                        ElseIf chkRegularTrans.Checked AndAlso dteEnd.DateValue < DateTime.Now.Date Then
                             msgStart = "Please enter an end date after today and try again."
                             MessageBox.Show(msgStart, "Invalid Date", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Else
@@ -786,11 +786,11 @@ Partial Public Class FrmTransactionTemplates
                                     objTemplate.Name = txtName.Text
                                     objTemplate.ScheduleStart = Me.dteStart.DateValue
                                     objTemplate.ScheduleEnd = Me.dteEnd.DateValue
-                                    objTemplate.ScheduleNumber = txtFreqNum.Text
+                                    objTemplate.ScheduleNumber = Val(txtFreqNum.Text)
                                     objTemplate.SchedulePeriod = [Enum].GetName(GetType(SchedulePeriod), cmbFreqPeriod.SelectedIndex)
                                     objTemplate.IsScheduled = chkRegularTrans.Checked
                                     'Fill up ArrayList
-                                    If cmbFreqPeriod.SelectedIndex > 0 Then
+                                    If chkRegularTrans.Checked AndAlso cmbFreqPeriod.SelectedIndex > 0 Then
                                         ' Builds the dates the same way as trvItems_BeforeSelect:
                                         ' ascending from the start date, one step per period,
                                         ' stopping once past the end.

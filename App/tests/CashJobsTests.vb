@@ -582,14 +582,22 @@ Public Class CashJobsTests
         Using frm As New FrmTransactionTemplates
             frm.Show()
             Dim trvItems As TreeView = Find(Of TreeView)(frm, "trvItems")
+            ' Not scheduled, it is renamed and saved without schedule fields.
+            trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(1)
+            Find(Of TextBox)(frm, "txtName").Text = "Bank fees"
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnSaveTemplate").PerformClick()
+                Assert.Equal({"Save Template", "Saved"}, dlg.Seen)
+            End Using
+            Assert.Equal("Bank fees", objOther.Name)
             trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(0)
-            Find(Of TextBox)(frm, "txtName").Text = "Bank fee"
+            Find(Of TextBox)(frm, "txtName").Text = "Bank fees"
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(1)
                 Assert.Equal({"Template Changed"}, dlg.Seen)
             End Using
         End Using
-        Assert.Equal("Bank fee", objTemplate.Name)
+        Assert.Equal("Bank fees", objTemplate.Name)
         Assert.False(objOther.IsScheduled)
     End Sub
 
