@@ -407,13 +407,14 @@ Partial Public Class FrmTransactionTemplates
                                                         currDate = currDate.AddDays(7 * objTemplate.ScheduleNumber)
                                                     Case "Months"
                                                         objTemplate.DatesToProcess.Add(currDate)
-                                                        ' AddMonths clamps to the last valid day, and each
-                                                        ' step starts from the clamped date. Example: 31
-                                                        ' Jan, then 28 Feb in a non-leap year, then 28 Mar.
-                                                        currDate = currDate.AddMonths(objTemplate.ScheduleNumber)
+                                                        ' AddMonths clamps to the last valid day, so each
+                                                        ' date is counted from the start date, not from the
+                                                        ' clamped one. Example: 31 Jan, then 28 Feb in a
+                                                        ' non-leap year, then 31 Mar.
+                                                        currDate = objTemplate.ScheduleStart.AddMonths(objTemplate.DatesToProcess.Count * objTemplate.ScheduleNumber)
                                                     Case "Quarters"
                                                         objTemplate.DatesToProcess.Add(currDate)
-                                                        currDate = currDate.AddMonths(3 * objTemplate.ScheduleNumber)
+                                                        currDate = objTemplate.ScheduleStart.AddMonths(objTemplate.DatesToProcess.Count * 3 * objTemplate.ScheduleNumber)
                                                 End Select
                                             Loop Until currDate > objTemplate.ScheduleEnd
                                             'Remove previously processed dates (if template updated)
@@ -603,10 +604,10 @@ Partial Public Class FrmTransactionTemplates
                                                     currDate = currDate.AddDays(7 * objTemplate.ScheduleNumber)
                                                 Case "Months"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(objTemplate.ScheduleNumber)
+                                                    currDate = objTemplate.ScheduleStart.AddMonths(objTemplate.DatesToProcess.Count * objTemplate.ScheduleNumber)
                                                 Case "Quarters"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(3 * objTemplate.ScheduleNumber)
+                                                    currDate = objTemplate.ScheduleStart.AddMonths(objTemplate.DatesToProcess.Count * 3 * objTemplate.ScheduleNumber)
                                             End Select
                                         Loop Until currDate > objTemplate.ScheduleEnd
                                         'Remove previously processed dates (if template updated)
@@ -806,10 +807,10 @@ Partial Public Class FrmTransactionTemplates
                                                     currDate = currDate.AddDays(7 * objTemplate.ScheduleNumber)
                                                 Case "Months"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(objTemplate.ScheduleNumber)
+                                                    currDate = objTemplate.ScheduleStart.AddMonths(objTemplate.DatesToProcess.Count * objTemplate.ScheduleNumber)
                                                 Case "Quarters"
                                                     objTemplate.DatesToProcess.Add(currDate)
-                                                    currDate = currDate.AddMonths(3 * objTemplate.ScheduleNumber)
+                                                    currDate = objTemplate.ScheduleStart.AddMonths(objTemplate.DatesToProcess.Count * 3 * objTemplate.ScheduleNumber)
                                             End Select
                                         Loop Until currDate > objTemplate.ScheduleEnd
                                         'Remove previously processed dates (if template updated)

@@ -591,6 +591,16 @@ Public Class CashJobsTests
             End Using
             Assert.Equal("Bank fees", objOther.Name)
             trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(0)
+            ' Monthly from a 31 January: the 31st comes back in March.
+            Dim datJan As New Date(Today.Year + 1, 1, 31)
+            Find(Of DateControl)(frm, "dteStart").DateValue = datJan
+            Find(Of DateControl)(frm, "dteEnd").DateValue = datJan.AddMonths(2)
+            Find(Of ComboBox)(frm, "cmbFreqPeriod").SelectedItem = "Months"
+            Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frm, "btnSaveTemplate").PerformClick()
+                Assert.Equal({"Save Template", "Saved"}, dlg.Seen)
+            End Using
+            Assert.Equal(datJan.AddMonths(2), objTemplate.DatesToProcess(2))
             Find(Of TextBox)(frm, "txtName").Text = "Bank fees"
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 trvItems.SelectedNode = trvItems.Nodes(0).Nodes(0).Nodes(1)
