@@ -354,7 +354,10 @@
         Dim decClosingCostBase As Decimal
         Dim decAmount() As Decimal
 
-        For Each objTaxDeferredIncomeSubCollection In colTaxDeferredIncomeCollection
+        ' Tables are restored last line first, so an asset reduced by several lines ends on the
+        ' cost base it had before the first line.
+        For intIndex As Integer = colTaxDeferredIncomeCollection.Count - 1 To 0 Step -1
+            objTaxDeferredIncomeSubCollection = CType(colTaxDeferredIncomeCollection(intIndex), Hashtable)
             For Each strKey As String In objTaxDeferredIncomeSubCollection.Keys
                 Dim strAssetID As String
                 strAssetID = strKey

@@ -300,6 +300,14 @@ Public Class CashJobsTests
         objDeferred.ComponentLines.Add(New ComponentLine("Tax Deferred Amount", "", True, 70D))
         objDeferred.ProcessCostBaseReductions()
         Assert.Equal(1.93D, CType(objEntity.AssetCollection.GetObjectById(objShare.ID), FinancialStandard).CostBasePerUnit)
+        ' Reversing one with two tax-deferred lines brings back the 1.93 it started from.
+        Dim objTwoLines As New Dividend(datPaid, DividendDistributionType.Distribution, "501", "ABC", False, False, 0D, "", "")
+        objTwoLines.AssetIDs.Add(objShare.ID)
+        objTwoLines.ComponentLines.Add(New ComponentLine("Tax Deferred Amount", "", True, 70D))
+        objTwoLines.ComponentLines.Add(New ComponentLine("Tax Deferred Amount", "", True, 30D))
+        objTwoLines.ProcessCostBaseReductions()
+        objTwoLines.ReverseCostBaseReductions()
+        Assert.Equal(1.93D, CType(objEntity.AssetCollection.GetObjectById(objShare.ID), FinancialStandard).CostBasePerUnit)
     End Sub
 
     <Fact>
