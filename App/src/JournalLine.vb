@@ -78,16 +78,17 @@ Public Class JournalLine
     Private Sub cbxDebit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxDebit.TextChanged
         ' If the Debit amount is anything but zero, the credit amount should be zero
         If Me.cbxDebit.DecimalValue <> 0 Then
-            ' Clearing the credit box raises its TextChanged event. That handler does nothing
+            ' Clearing the credit box raises its TextChanged event. That handler only raises Updated,
             ' because the new value is zero, so the two handlers don't keep calling each other.
             If Me.cbxCredit.DecimalValue <> 0 Then
                 'Only change this if it's necessary
                 Me.cbxCredit.Text = Utilities.FormatAsLocalCurrency(0, Me.cbxCredit.DecimalPlaces)
             End If
 
-            RaiseEvent Updated()
-
         End If
+
+        ' Raised for a zero amount too, so totals drop an amount cleared back to zero.
+        RaiseEvent Updated()
 
     End Sub
 
@@ -95,15 +96,15 @@ Public Class JournalLine
         ' If the Credit amount is anything but zero, the debit amount should be zero
         If Me.cbxCredit.DecimalValue <> 0 Then
             ' Clearing the debit box re-enters cbxDebit_TextChanged, which stops at its zero
-            ' check.
+            ' check and only raises Updated.
             If Me.cbxDebit.DecimalValue <> 0 Then
                 'Only change this if it's necessary
                 Me.cbxDebit.Text = Utilities.FormatAsLocalCurrency(0, Me.cbxDebit.DecimalPlaces)
             End If
 
-            RaiseEvent Updated()
-
         End If
+
+        RaiseEvent Updated()
 
     End Sub
 

@@ -439,6 +439,11 @@ Public Class CashJobsTests
             Assert.Empty(objEntity.TransactionCollection.Items)
             Find(Of ComboBox)(frm, "cmbJournalType").SelectedItem = "Neither"
             FillJournalLines(frm, "52000", 100D, 0D, "51000", 20D, 0D, Bank(0).GLAccountNumber, 0D, 120D)
+            ' A debit cleared back to zero unbalances the lines, so the allocated total drops to zero.
+            Assert.Equal(120D, Find(Of CurrencyBox)(frm, "cbxAllocated").DecimalValue)
+            Find(Of CurrencyBox)(Find(Of Panel)(frm, "pnlLines").Controls(1), "cbxDebit").DecimalValue = 0D
+            Assert.Equal(0D, Find(Of CurrencyBox)(frm, "cbxAllocated").DecimalValue)
+            FillJournalLines(frm, "52000", 100D, 0D, "51000", 20D, 0D, Bank(0).GLAccountNumber, 0D, 120D)
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frm, "btnProcess").PerformClick()
                 Assert.Equal({"Please confirm"}, dlg.Seen)
