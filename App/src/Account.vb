@@ -216,12 +216,12 @@
         End Get
 
         Set(ByVal value As String)
-            ' Nothing is ignored and keeps the earlier sub number. The suffix is added only when
-            ' the sub number is not already a substring of Number. Number "1200" with "01" becomes
-            ' "1200-01", but with "20" it stays "1200".
+            ' Nothing is ignored and keeps the earlier sub number. The suffix is added unless the
+            ' sub number is empty or Number already ends with "-" and it. Number "1200" with "01"
+            ' becomes "1200-01", and with "20" it becomes "1200-20".
             If Not value Is Nothing Then
                 strSubNumber = value
-                If Me.Number.IndexOf(Me.SubNumber) = -1 Then
+                If Me.SubNumber <> "" AndAlso Not Me.Number.EndsWith("-" & Me.SubNumber) Then
                     Me.Number = Me.Number & "-" & Me.SubNumber
                 End If
             End If

@@ -184,6 +184,9 @@ Public Class ModelTests
         Assert.True(objEntity.AccountCollection.Update(objFees))
         Assert.Same(objFees, objEntity.AccountCollection.HashTable("51000 : Bank Charges"))
         Assert.False(objEntity.AccountCollection.HashTable.ContainsKey("51000 : Bank Fees"))
+        ' A sub-account numbered "00", digits its parent's number holds, is added as 51000-00.
+        objEntity.AccountCollection.Add(New Account("51000", "00", "Card Fees", AccountType.Expense, False))
+        Assert.Equal("Card Fees", objEntity.AccountCollection.GetAccount("51000-00").Name)
     End Sub
 
     <Fact>
