@@ -610,8 +610,8 @@ Public Class FrmCompleteDetails
             For Each lineItemToAdd As LineItem In GetLineItems( _
               replacingDividend.AssetIDs, adjustingTransaction.DateMarked, _
               ObjDividend.AssetAccountNumber, percentage)
-                ' These lines are already scaled and rounded, so the transaction only balances if
-                ' they sum to the debit above.
+                ' These lines are already scaled and rounded, the last component line taking the
+                ' rounding difference, so they sum to the debit above.
                 adjustingTransaction.LineItems.Add(lineItemToAdd)
             Next
 
@@ -646,6 +646,7 @@ Public Class FrmCompleteDetails
     ByVal argPercentage As Decimal) As ArrayList
         'Bug #2310
         Dim totalAllocated As Decimal
+        Dim totalToAllocate As Decimal
         ' Builds line items from every component and tax credit control, scaling each amount by
         ' argPercentage and rounding to cents. Component items are built for argDate; tax credit
         ' items come only from the asset IDs.
@@ -654,12 +655,19 @@ Public Class FrmCompleteDetails
         '1. Handle components
         For Each ctlComponent As ComponentLineControl In pnlDistributionComponents.Controls
             For Each ObjLineItem As LineItem In ctlComponent.LineItems(argAssetIDs, argDate)
+                totalToAllocate = totalToAllocate + ObjLineItem.Amount
                 ObjLineItem.Amount = Decimal.Round( _
                   ObjLineItem.Amount * argPercentage, 2)
                 lineItems.Add(ObjLineItem)
                 totalAllocated = totalAllocated + ObjLineItem.Amount
             Next
         Next
+        'The cents gained or lost by rounding each line go on the last component line, so the
+        'component credits add up to this record's share of the total, the debit.
+        If lineItems.Count > 0 Then
+            CType(lineItems(lineItems.Count - 1), LineItem).Amount += _
+              Decimal.Round(totalToAllocate * argPercentage, 2) - totalAllocated
+        End If
         '2. Handle tax credits
         For Each ctlTaxCredit As TaxCreditLineControl In pnlTaxCredits.Controls
             Dim tmpLineItems As ArrayList = ctlTaxCredit.LineItems(argAssetIDs)

@@ -398,6 +398,44 @@ Public Class CashJobsTests
         Assert.Equal(20D, Account("42040").BalanceOn(datPaid))
         Assert.Equal(-30D, Account("24030").BalanceOn(datPaid))
         Assert.Equal(70D, Bank(0)(datPaid) - Bank(0)(datStart.AddDays(1)))
+
+        ' Two lump sums of 100 and 200 completed together: a third and two thirds of each line,
+        ' rounded to cents, still add up to each lump sum.
+        For intDay As Integer = 1 To 2
+            Using frm As New FrmDividend
+                frm.DividendDistribution = DividendDistributionType.Dividend
+                frm.Date = datPaid.AddDays(intDay)
+                frm.BankAccountID = Bank(0).ID
+                frm.TotalDividendAmount = 100D * intDay
+                frm.Show()
+                Find(Of ComboBox)(frm, "cmbAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+                Find(Of ComboBox)(frm, "cmbAsset").SelectedItem = "ABC"
+                Find(Of CheckBox)(frm, "chkDetailsLater").Checked = True
+                Find(Of CurrencyBox)(frm, "cbxAmountReceived").DecimalValue = 100D * intDay
+                Find(Of AccountLine)(frm, "aclDetailsLaterAccount").AccountNumber = "46000"
+                Using dlg As New Dialogs(DialogResult.Yes, DialogResult.OK) With {.Otherwise = DialogResult.Cancel}
+                    Find(Of Button)(frm, "btnProcess").PerformClick()
+                End Using
+            End Using
+        Next
+        Using frm As New FrmCompleteDetails
+            frm.DividendDistribution = DividendDistributionType.Dividend
+            frm.BankAccountID = Bank(0).ID
+            frm.Show()
+            Find(Of ComboBox)(frm, "cmbAssetClass").SelectedItem = objEntity.AssetClassCollection.GetByTypeNumber("501")
+            Find(Of ComboBox)(frm, "cmbAsset").SelectedItem = "ABC"
+            Dim pnlComponents As Panel = Find(Of Panel)(frm, "pnlDistributionComponents")
+            For Each objLine In {Tuple.Create(0, "41010", 1.01D), Tuple.Create(1, "42040", 1.01D), Tuple.Create(2, "41010", 297.98D)}
+                CType(pnlComponents.Controls(objLine.Item1), ComponentLineControl).IncomeAccountNumber = objLine.Item2
+                CType(pnlComponents.Controls(objLine.Item1), ComponentLineControl).Amount = objLine.Item3
+            Next
+            Using dlg As New Dialogs() With {.Otherwise = DialogResult.OK}
+                Find(Of Button)(frm, "btnProcess").PerformClick()
+                Assert.Equal({"Update successful.", "Success", "Entry Processed", "Update successful.", "Success", "Entry Processed"}, dlg.Seen)
+            End Using
+        End Using
+        Assert.Equal(0D, Account("46000").BalanceOn(datPaid.AddDays(2)))
+        Assert.Equal(400D, Account("41010").BalanceOn(datPaid.AddDays(2)) + Account("42040").BalanceOn(datPaid.AddDays(2)))
     End Sub
 
     ''' <summary>Fills the first lines of a general journal: an account number, a debit and a credit each.</summary>
