@@ -125,6 +125,11 @@ Public Class FrmRolloverPageTwo
             MessageBox.Show("Total Debits: " & decTotalDebit & vbCrLf & _
                             "Total Credits: " & decTotalCredit)
 
+            ' The provision and tax credits are open to correction again.
+            ctrProvisionForTax.cbxAmount.ReadOnly = False
+            For Each ctrTaxCredit As ProfitAndLossItemLine In colTaxCreditsControls
+                ctrTaxCredit.cbxAmount.ReadOnly = False
+            Next
             btnBack.Enabled = True
             btnCancel.Enabled = True
             btnNext.Enabled = True
@@ -156,6 +161,11 @@ Public Class FrmRolloverPageTwo
             objEndOfPeriod.IncomeAndExpenseClearingTransaction = objTransaction
         End If
 
+        ' The provision and tax credits are open to correction again, on No or on coming Back.
+        ctrProvisionForTax.cbxAmount.ReadOnly = False
+        For Each ctrTaxCredit As ProfitAndLossItemLine In colTaxCreditsControls
+            ctrTaxCredit.cbxAmount.ReadOnly = False
+        Next
         btnBack.Enabled = True
         btnCancel.Enabled = True
         btnNext.Enabled = True

@@ -1137,6 +1137,19 @@ Public Class CashJobsTests
             Find(Of Button)(WaitForChild(Of FrmRolloverPageOne)(frmMain), "btnNext").PerformClick()
             Dim frmTwo As FrmRolloverPageTwo = WaitForChild(Of FrmRolloverPageTwo)(frmMain)
             Assert.Equal(-150D, frmTwo.TotalAvailableForDistribution)
+            ' Declined: the screen stays, with the provision and the tax credits open to correction.
+            Dim colLines As List(Of ProfitAndLossItemLine) = Find(Of Panel)(frmTwo, "pnlProfitAndLoss").Controls.OfType(Of ProfitAndLossItemLine).ToList
+            Dim intEditable As Integer = colLines.Where(Function(l) Not Find(Of CurrencyBox)(l, "cbxAmount").ReadOnly).Count
+            Using dlg As New Dialogs(DialogResult.No) With {.Otherwise = DialogResult.Cancel}
+                Find(Of Button)(frmTwo, "btnNext").PerformClick()
+                Dim datGiveUp As Date = Now.AddSeconds(20)
+                Do
+                    Application.DoEvents()
+                Loop Until dlg.Seen.Count > 0 OrElse Now > datGiveUp
+                Assert.Equal({"Process?"}, dlg.Seen)
+            End Using
+            Assert.Equal(7, intEditable)
+            Assert.Equal(intEditable, colLines.Where(Function(l) Not Find(Of CurrencyBox)(l, "cbxAmount").ReadOnly).Count)
             Dim frmThree As FrmRolloverPageThree
             Using dlg As New Dialogs(DialogResult.Yes) With {.Otherwise = DialogResult.Cancel}
                 Find(Of Button)(frmTwo, "btnNext").PerformClick()
