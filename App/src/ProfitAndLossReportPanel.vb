@@ -235,11 +235,11 @@ Public Class ProfitAndLossReportPanel
         'need to get the max level of detail in the system
         Dim MaxLevelOfDetail As Integer = 2
 
-        ' Only active asset, liability and equity accounts of the entity that is current at load
-        ' time raise the ceiling. The floor is 2.
+        ' Only active income and expense accounts, the ones the report shows, of the entity that
+        ' is current at load time raise the ceiling. The floor is 2.
         For Each Acc As Account In CurrentEntity.AccountCollection.Items
             If Acc.Active Then
-                If (Acc.Type = AccountType.Asset OrElse Acc.Type = AccountType.Liability OrElse Acc.Type = AccountType.Equity) Then
+                If (Acc.Type = AccountType.Income OrElse Acc.Type = AccountType.Expense) Then
                     Dim intlevel As Integer = Acc.Level
                     If intlevel > MaxLevelOfDetail Then
                         MaxLevelOfDetail = intlevel

@@ -424,6 +424,20 @@ Public Class ReportTests
         Assert.DoesNotContain(colRows, Function(r) r("Title").ToString.Contains("42000"))
         Assert.Equal(Utilities.FormatNumberForAccounting(100D), colRows.Single(Function(r) "Total Income".Equals(r("TotalTitle")))("TotalEntityCurrent"))
         Assert.Equal(Utilities.FormatNumberForAccounting(90D), colRows.Single(Function(r) Not r.IsNull("ProfitBeforeTaxTitle"))("ProfitBeforeTaxEntityCurrent"))
+
+        ' The report's levels reach the income accounts' depth, 4, past the balance sheet's 3.
+        objEntity.AccountCollection.Add(New Account("40000", "", "Income", AccountType.Income, True))
+        objEntity.AccountCollection.Add(New Account("42100", "", "Interest", AccountType.Income, True, Nothing, Nothing, Nothing, objEntity.AccountCollection.GetAccount("40000")))
+        objEntity.AccountCollection.Add(New Account("42110", "", "Bank Interest", AccountType.Income, True, Nothing, Nothing, Nothing, objEntity.AccountCollection.GetAccount("42100")))
+        objEntity.AccountCollection.Add(New Account("42111", "", "Term Deposits", AccountType.Income, False, Nothing, Nothing, Nothing, objEntity.AccountCollection.GetAccount("42110")))
+        Dim objRegistry As EntityRegistry = GlobalValues.EntityRegistry
+        GlobalValues.EntityRegistry = New EntityRegistry
+        Using frm As New FrmReportTool
+            frm.Show()
+            Dim pnlReport As ProfitAndLossReportPanel = Find(Of System.Windows.Forms.Panel)(frm, "pnlFinancial").Controls.OfType(Of ProfitAndLossReportPanel).Single
+            Assert.Equal({2, 3, 4}, Find(Of System.Windows.Forms.ComboBox)(pnlReport, "cmbLevelOfDetail").Items.Cast(Of Integer))
+        End Using
+        GlobalValues.EntityRegistry = objRegistry
     End Sub
 
     <Fact>
