@@ -409,6 +409,7 @@ Public Class FrmCompareGICSTarget
             Catch ex As Exception
                 MessageBox.Show(ex.ToString)
             End Try
+            btnGenerateReport.Enabled = True
         End If
     End Sub
 
@@ -452,7 +453,8 @@ Public Class FrmCompareGICSTarget
         ' Start the report generation on a separate thread
         Dim t As New Thread(AddressOf StartThreadedGenerate)
         ' The calculation runs off the UI thread. The grid, tree and chart updates are marshalled
-        ' back through Invoke.
+        ' back through Invoke. Generate stays disabled until the run has filled the grid and chart.
+        btnGenerateReport.Enabled = False
         t.Start()
 
     End Sub

@@ -578,7 +578,9 @@ Public Class OtherJobsTests
         objEntity.GICSCollection.Update("40", 70)
         Using frm As New FrmCompareGICSTarget
             frm.Show()
-            WaitFor(Function() Find(Of DataGridView)(frm, "DtgvTest").DataSource IsNot Nothing)
+            ' Generate stays disabled while the run started on opening goes, and is enabled once it has filled the grid.
+            Assert.False(Find(Of Button)(frm, "btnGenerateReport").Enabled)
+            WaitFor(Function() Find(Of DataGridView)(frm, "DtgvTest").DataSource IsNot Nothing AndAlso Find(Of Button)(frm, "btnGenerateReport").Enabled)
 
             ' Market value today: BHP 4,000 of 15,210; the banks 10,000 + 210 + 1,000.
             Assert.Equal(0.263D, Math.Round(frm.GICSTable("15").ActualValue, 3))
