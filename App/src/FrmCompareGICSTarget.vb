@@ -269,7 +269,11 @@ Public Class FrmCompareGICSTarget
         ' happens on the UI thread.
         If Me.InvokeRequired Then
             Dim d As New UpdateTreeView(AddressOf DrawTree)
-            Me.Invoke(d, New Object() {ArrNodes})
+            Try
+                Me.Invoke(d, New Object() {ArrNodes})
+            Catch ex As Exception When Me.IsDisposed OrElse Me.Disposing
+                ' The form was closed while the report ran, so there is no tree left to draw.
+            End Try
         Else
             trvGICS.Nodes.Clear()
             For Each Node As TreeNode In ArrNodes
@@ -343,6 +347,8 @@ Public Class FrmCompareGICSTarget
                 Dim d As New UpdateUI(AddressOf GenerateAssetDetailDateTable)
                 Me.Invoke(d)
 
+            Catch ex As Exception When Me.IsDisposed OrElse Me.Disposing
+                ' The form was closed while the report ran, so there is no grid or chart left to fill.
             Catch ex As Exception
                 MessageBox.Show(ex.ToString)
             End Try

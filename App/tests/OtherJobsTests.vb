@@ -594,6 +594,20 @@ Public Class OtherJobsTests
                 Find(Of Button)(frm, "btnGenerateReport").PerformClick()
                 Assert.Equal({"Invalid Date"}, dlg.Seen)
             End Using
+
+            ' A run still going when the form is closed ends quietly, without touching the closed form.
+            frm.Close()
+            Dim exRun As Exception = Nothing
+            Dim thrRun As New Threading.Thread(Sub()
+                                                   Try
+                                                       Invoke(frm, "StartThreadedGenerate")
+                                                   Catch ex As Exception
+                                                       exRun = ex
+                                                   End Try
+                                               End Sub) With {.IsBackground = True}
+            thrRun.Start()
+            Assert.True(thrRun.Join(30000))
+            Assert.Null(exRun)
         End Using
     End Sub
 
