@@ -76,6 +76,7 @@ Public Class DataController
 
         Catch ex As Exception
             Console.WriteLine(ex.ToString & " " & ex.StackTrace())
+            MessageBox.Show("The entity could not be saved to " & GlobalValues.EntitySourceFolder & "\" & GlobalValues.EntityFileName & ":" & vbNewLine & vbNewLine & ex.Message, "Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             ' Release ownership of the mutex object.

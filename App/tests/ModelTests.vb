@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' The posting model: Transaction.Process and its refusals, Reverse, the Boolean selector of
@@ -205,17 +206,29 @@ Public Class ModelTests
             intWait += 1
         End While
         Assert.True(Controller.SafeToExit)
-        ' Saving on exit to a folder that is gone ends with an error, not a wait that never ends.
+        ' Saving on exit to a folder that is gone shows why and ends with an error, not a wait that never ends.
         GlobalValues.EntitySourceFolder = Path.Combine(strFolder, "Gone")
-        Dim tskExit As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Controller.SaveCurrentEntity(True))
-        Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskExit.Wait(5000)).InnerException)
-        ' So does the wait of FrmMain.CloseEntity when the entity is switched.
-        Controller.SaveCurrentEntity(False)
-        Dim tskSwitch As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub()
-                                                                              While Not Controller.SafeToExit()
-                                                                              End While
-                                                                          End Sub)
-        Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskSwitch.Wait(5000)).InnerException)
+        Using dlg As New Dialogs()
+            Dim tskExit As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Controller.SaveCurrentEntity(True))
+            Dim datGiveUp As Date = Now.AddSeconds(5)
+            While Not tskExit.IsCompleted AndAlso Now < datGiveUp
+                Application.DoEvents()
+            End While
+            Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskExit.Wait(0)).InnerException)
+            ' So does the wait of FrmMain.CloseEntity when the entity is switched.
+            Controller.SaveCurrentEntity(False)
+            Dim tskSwitch As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub()
+                                                                                  While Not Controller.SafeToExit()
+                                                                                  End While
+                                                                              End Sub)
+            datGiveUp = Now.AddSeconds(5)
+            While Not tskSwitch.IsCompleted AndAlso Now < datGiveUp
+                Application.DoEvents()
+            End While
+            Assert.IsType(Of IOException)(Assert.Throws(Of AggregateException)(Function() tskSwitch.Wait(0)).InnerException)
+            ' A save that fails is told to the user, not only written to the console.
+            Assert.Equal({"Save Error", "Save Error"}, dlg.Seen)
+        End Using
         Dim objLoaded As Entity = Controller.LoadEntity(New EntityDefinition("Model Test", strFolder & "\" & "Model Test.minv"))
         ' A file holding a type that no entity holds (here in an account's tag) is refused, not built.
         objEntity.AccountCollection.GetAccount("11010").Tag = New Text.StringBuilder("note")
